@@ -1,0 +1,14 @@
+Partial Class frmCDNgang
+    Inherits System.Windows.Forms.Form
+
+
+    Public WithEvents mnu0 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuthoat As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuthaotactep As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuKiemtrakhep As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuKiemTraTuyen As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuKiemTraLuoi As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHuongdan As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuTrogiup As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+End Class

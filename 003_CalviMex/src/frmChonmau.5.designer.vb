@@ -1,0 +1,4 @@
+Partial Class frmChonmau
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmDocument
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbProperties As System.Windows.Forms.ToolStripButton
+    Public WithEvents rtfText As System.Windows.Forms.RichTextBox
+    Friend WithEvents tbLeft As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbCenter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbRight As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbBold As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbItalic As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbUnderline As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Split As System.Windows.Forms.SplitContainer
+    Friend WithEvents cboPattern As System.Windows.Forms.ComboBox
+    Public WithEvents File1 As Microsoft.VisualBasic.Compatibility.VB6.FileListBox
+    Public WithEvents Dir1 As Microsoft.VisualBasic.Compatibility.VB6.DirListBox
+    Public WithEvents Drive1 As Microsoft.VisualBasic.Compatibility.VB6.DriveListBox
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents Stt_LblRow As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents Tool_CboFontName As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents Tool_CboFontSize As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuVematcatLun As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhundiem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCDWGS84VN2000 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTimtiep As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTimvaThay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPopupFindNext As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPopupReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTrutsolieu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuChuyendoiCot As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuBSLun As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBSQTCDN As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CboUser As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuBientapGPS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHelpOnline As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuViewGoogleMaps As ToolStripMenuItem
+    Friend WithEvents mnuMakeGPS As ToolStripMenuItem
+    Friend WithEvents mnuMakeKQBSMB As ToolStripMenuItem
+    Friend WithEvents mnuFFFL As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As ToolStripSeparator
+    Friend WithEvents mnuSodoTC As ToolStripMenuItem
+    Friend WithEvents mnuCalviMexforCAD As ToolStripMenuItem
+    Friend WithEvents mnSannen As ToolStripMenuItem
+    Friend WithEvents mnuSodoMB As ToolStripMenuItem
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmDrawing
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents sbStatusBar As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatus As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents tbDraw As System.Windows.Forms.ToolStrip
+    Public WithEvents tbDraw_Line As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDraw_Polyline As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDraw_Rect As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDraw_Arc As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDraw_Circle As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDraw_Spline As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDraw_Ellipse As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDraw_EllipseArc As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDraw_InsertBlock As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDraw_MakeBlock As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbDraw_Button11 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbDraw_Button12 As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbSnap As System.Windows.Forms.ToolStrip
+    Public WithEvents _tbSnap_Button1 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbSnap_Button2 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbSnap_Button3 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbSnap_Button4 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbSnap_Button5 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbSnap_Button6 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbSnap_Button7 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbSnap_Button8 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbSnap_Button9 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbSnap_Button10 As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbModify As System.Windows.Forms.ToolStrip
+    Public WithEvents _tbModify_Button1 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button2 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button3 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button4 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button5 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button6 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button7 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button8 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button9 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button10 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button11 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button12 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button13 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbModify_Button14 As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbDimension As System.Windows.Forms.ToolStrip
+    Public WithEvents _tbDimension_Button1 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbDimension_Button2 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbDimension_Button3 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbDimension_Button4 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbDimension_Button5 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbDimension_Button6 As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbInquiry As System.Windows.Forms.ToolStrip
+End Class

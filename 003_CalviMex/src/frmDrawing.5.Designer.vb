@@ -1,0 +1,50 @@
+Partial Class frmDrawing
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents _tbInquiry_Button1 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbInquiry_Button2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbToolBarTop As System.Windows.Forms.ToolStrip
+    Friend WithEvents tbTopNew As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopOpen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbTopPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbTopCut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopCopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopPaste As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbTopUndo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopRedo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbTopPan As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopZoom As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbTopZoomIn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopZoomOut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopZoomW As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopZoomE As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbTopZoomP As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuMove As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuZoom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusF3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusF7 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusF8 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusF9 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbProperties As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbDraw_Polygon As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuViewTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewBottom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewLeft As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewRight As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewFront As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewBack As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewSW As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewSE As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewNE As System.Windows.Forms.ToolStripMenuItem
+End Class

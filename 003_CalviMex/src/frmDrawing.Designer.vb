@@ -1,0 +1,55 @@
+Partial Class frmDrawing
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents mnuLine As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuMline As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDraw0 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuPolyline As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPolygon As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuRect As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDraw1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuArc3Points As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArc0 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuDrawArcSCE As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArcSCA As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArcSCL As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArc1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuDrawArcSEA As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArcSED As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArcSER As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArc2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuDrawArcCSE As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArcCSA As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArcCSL As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawArc3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuDrawArcContinute As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuArc As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawCirCR As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawCirCD As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawCir2Point As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawCir3Point As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawCir As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawSpline As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEllip As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDraw2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuPoint As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawMText As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawSText As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuText As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawHatch As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDraw3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuDrawCreatBlock As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDrawInsertBlock As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDraw As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuTools0 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuSnapE As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSnapM As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSnapC As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSnapI As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSnapT As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSnapP As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSnapNo As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSnapNe As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSnap0 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuSnapOption As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmSDTC
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Public WithEvents mnuNew As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuOpen As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSave As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents tbStandard As System.Windows.Forms.ToolStrip
+    Public WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents TabPage0 As System.Windows.Forms.TabPage
+    Public WithEvents SSTab1 As System.Windows.Forms.TabControl
+    Public WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Public WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Public WithEvents cboLuoi As System.Windows.Forms.ComboBox
+    Public WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Public WithEvents Label19 As System.Windows.Forms.Label
+    Public WithEvents txtKtruoc As System.Windows.Forms.TextBox
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents txtKsau As System.Windows.Forms.TextBox
+    Public WithEvents cbChonmia As System.Windows.Forms.ComboBox
+    Public WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Public WithEvents txtdhDen_Do As System.Windows.Forms.TextBox
+    Public WithEvents txtG_T_D As System.Windows.Forms.TextBox
+    Public WithEvents Label17 As System.Windows.Forms.Label
+    Public WithEvents Label18 As System.Windows.Forms.Label
+    Public WithEvents Label15 As System.Windows.Forms.Label
+    Public WithEvents lbdhDen_Do As System.Windows.Forms.Label
+    Public WithEvents txtHmin As System.Windows.Forms.TextBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents txtK As System.Windows.Forms.TextBox
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents lbK As System.Windows.Forms.Label
+    Public WithEvents txtSdSmax As System.Windows.Forms.TextBox
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents txtdSmax As System.Windows.Forms.TextBox
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents txtSmin As System.Windows.Forms.TextBox
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents txtSmax As System.Windows.Forms.TextBox
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents ExportExcel As System.Windows.Forms.ToolStripMenuItem
+End Class
