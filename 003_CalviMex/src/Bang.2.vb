@@ -3,27 +3,27 @@ Imports Microsoft.VisualBasic.Compatibility.VB6
 Partial Class Bang
     Inherits System.Windows.Forms.UserControl
 
-    Private Sub Grid_HandleDestroyed(sender As Object, e As EventArgs)
+    Private Sub Grid_HandleDestroyed(sender As Object, e As EventArgs) Handles Grid.HandleDestroyed
         RaiseEvent GridHandleDestroyed(Me, e)
     End Sub
 
-    Private Sub Grid_ImeModeChanged(sender As Object, e As EventArgs)
+    Private Sub Grid_ImeModeChanged(sender As Object, e As EventArgs) Handles Grid.ImeModeChanged
         RaiseEvent GridImeModeChanged(Me, e)
     End Sub
 
-    Private Sub Grid_Invalidated(sender As Object, e As System.Windows.Forms.InvalidateEventArgs)
+    Private Sub Grid_Invalidated(sender As Object, e As System.Windows.Forms.InvalidateEventArgs) Handles Grid.Invalidated
         RaiseEvent GridInvalidated(Me, e)
     End Sub
 
-    Private Sub Grid_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Grid_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Grid.KeyDown
         RaiseEvent GridKeyDown(Me, e)
     End Sub
 
-    Private Sub Grid_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Grid_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Grid.KeyPress
         RaiseEvent GridKeyPress(Me, e)
     End Sub
 
-    Private Sub Grid_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Grid_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Grid.KeyUp
         ' Any run-time error in this handler is skipped and the next statement runs, so a missing
         ' current cell or an out-of-range index does not stop the host's key handling.
         On Error Resume Next
@@ -122,91 +122,91 @@ Partial Class Bang
         End If
     End Sub
 
-    Private Sub Grid_Layout(sender As Object, e As System.Windows.Forms.LayoutEventArgs)
+    Private Sub Grid_Layout(sender As Object, e As System.Windows.Forms.LayoutEventArgs) Handles Grid.Layout
         RaiseEvent GridLayout(Me, e)
     End Sub
 
-    Private Sub Grid_Leave(sender As Object, e As EventArgs)
+    Private Sub Grid_Leave(sender As Object, e As EventArgs) Handles Grid.Leave
         RaiseEvent GridLeave(Me, e)
     End Sub
 
-    Private Sub Grid_LocationChanged(sender As Object, e As EventArgs)
+    Private Sub Grid_LocationChanged(sender As Object, e As EventArgs) Handles Grid.LocationChanged
         RaiseEvent GridLocationChanged(Me, e)
     End Sub
 
-    Private Sub Grid_LostFocus(sender As Object, e As EventArgs)
+    Private Sub Grid_LostFocus(sender As Object, e As EventArgs) Handles Grid.LostFocus
         RaiseEvent GridLostFocus(Me, e)
     End Sub
 
-    Private Sub Grid_MarginChanged(sender As Object, e As EventArgs)
+    Private Sub Grid_MarginChanged(sender As Object, e As EventArgs) Handles Grid.MarginChanged
         RaiseEvent GridMarginChanged(Me, e)
     End Sub
 
-    Private Sub Grid_MouseCaptureChanged(sender As Object, e As EventArgs)
+    Private Sub Grid_MouseCaptureChanged(sender As Object, e As EventArgs) Handles Grid.MouseCaptureChanged
         RaiseEvent GridMouseCaptureChanged(Me, e)
     End Sub
 
-    Private Sub Grid_MouseClick(sender As Object, e As MouseEventArgs)
+    Private Sub Grid_MouseClick(sender As Object, e As MouseEventArgs) Handles Grid.MouseClick
         RaiseEvent GridMouseClick(Me, e)
     End Sub
 
-    Private Sub Grid_MouseDoubleClick(sender As Object, e As MouseEventArgs)
+    Private Sub Grid_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles Grid.MouseDoubleClick
         RaiseEvent GridMouseDoubleClick(Me, e)
     End Sub
 
-    Private Sub Grid_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub Grid_MouseDown(sender As Object, e As MouseEventArgs) Handles Grid.MouseDown
         RaiseEvent GridMouseDown(Me, e)
     End Sub
 
-    Private Sub Grid_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub Grid_MouseEnter(sender As Object, e As EventArgs) Handles Grid.MouseEnter
         RaiseEvent GridMouseEnter(Me, e)
     End Sub
 
-    Private Sub Grid_MouseHover(sender As Object, e As EventArgs)
+    Private Sub Grid_MouseHover(sender As Object, e As EventArgs) Handles Grid.MouseHover
         RaiseEvent GridMouseHover(Me, e)
     End Sub
 
-    Private Sub Grid_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub Grid_MouseLeave(sender As Object, e As EventArgs) Handles Grid.MouseLeave
         RaiseEvent GridMouseLeave(Me, e)
     End Sub
 
-    Private Sub Grid_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub Grid_MouseMove(sender As Object, e As MouseEventArgs) Handles Grid.MouseMove
         RaiseEvent GridMouseMove(Me, e)
     End Sub
 
-    Private Sub Grid_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub Grid_MouseUp(sender As Object, e As MouseEventArgs) Handles Grid.MouseUp
         RaiseEvent GridMouseUp(Me, e)
     End Sub
 
-    Private Sub Grid_MouseWheel(sender As Object, e As MouseEventArgs)
+    Private Sub Grid_MouseWheel(sender As Object, e As MouseEventArgs) Handles Grid.MouseWheel
         RaiseEvent GridMouseWheel(Me, e)
     End Sub
 
-    Private Sub Grid_Move(sender As Object, e As EventArgs)
+    Private Sub Grid_Move(sender As Object, e As EventArgs) Handles Grid.Move
         RaiseEvent GridMove(Me, e)
     End Sub
 
-    Private Sub Grid_MultiSelectChanged(sender As Object, e As EventArgs)
+    Private Sub Grid_MultiSelectChanged(sender As Object, e As EventArgs) Handles Grid.MultiSelectChanged
         RaiseEvent MultiSelectChanged(Me, e)
     End Sub
 
-    Private Sub Grid_NewRowNeeded(sender As Object, e As DataGridViewRowEventArgs)
+    Private Sub Grid_NewRowNeeded(sender As Object, e As DataGridViewRowEventArgs) Handles Grid.NewRowNeeded
         RaiseEvent NewRowNeeded(Me, e)
     End Sub
 
-    Private Sub Grid_Paint(sender As Object, e As PaintEventArgs)
+    Private Sub Grid_Paint(sender As Object, e As PaintEventArgs) Handles Grid.Paint
         RaiseEvent GridPaint(Me, e)
     End Sub
 
-    Private Sub Grid_ParentChanged(sender As Object, e As EventArgs)
+    Private Sub Grid_ParentChanged(sender As Object, e As EventArgs) Handles Grid.ParentChanged
         RaiseEvent GridParentChanged(Me, e)
     End Sub
 
-    Private Sub Grid_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs)
+    Private Sub Grid_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles Grid.PreviewKeyDown
         RaiseEvent GridPreviewKeyDown(Me, e)
     End Sub
 
-    Private Sub Grid_ReadOnlyChanged(sender As Object, e As EventArgs)
+    Private Sub Grid_ReadOnlyChanged(sender As Object, e As EventArgs) Handles Grid.ReadOnlyChanged
         RaiseEvent ReadOnlyChanged(Me, e)
     End Sub
 

@@ -7,15 +7,15 @@ Partial Public Class Bang
     ''' The grid events are re-raised with Me as sender, so subscribers receive the Bang control
     ''' rather than the inner DataGridView.
     ''' </summary>
-    Private Sub Grid_TabStopChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Grid_TabStopChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid.TabStopChanged
         RaiseEvent GridTabStopChanged(Me, e)
     End Sub
 
-    Private Sub Grid_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs)
+    Private Sub Grid_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles Grid.UserAddedRow
         RaiseEvent UserAddedRow(Me, e)
     End Sub
 
-    Private Sub Grid_UserDeletedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs)
+    Private Sub Grid_UserDeletedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles Grid.UserDeletedRow
         RaiseEvent UserDeletedRow(Me, e)
     End Sub
 
@@ -23,11 +23,11 @@ Partial Public Class Bang
     ''' The same cancel-args object is passed on. Setting e.Cancel in a UserDeletingRow subscriber
     ''' therefore cancels the grid's own row deletion.
     ''' </summary>
-    Private Sub Grid_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs)
+    Private Sub Grid_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles Grid.UserDeletingRow
         RaiseEvent UserDeletingRow(Me, e)
     End Sub
 
-    Private Sub Grid_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Grid_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid.VisibleChanged
         RaiseEvent GridVisibleChanged(Me, e)
     End Sub
 
@@ -560,7 +560,7 @@ Partial Public Class Bang
     ''' 1 leaves only mnuCot1. 2 leaves mnuCot12 and mnuDoannoitiep. 3 leaves only mnuCot123. Items
     ''' are only ever hidden here; this handler never makes one visible again.
     ''' </summary>
-    Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         If AutoText = 0 Then mnuAutotext.Visible = False
         If AutoText = 1 Then
             mnuCot12.Visible = False
@@ -585,7 +585,7 @@ Partial Public Class Bang
     ''' text is copied into mdString.Tentudong. Text typed afterwards is not picked up until the
     ''' item is checked again.
     ''' </summary>
-    Private Sub mnuCot1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCot1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCot1.Click
         mnuCot1.Checked = Not mnuCot1.Checked
         If mnuCot1.Checked Then
             AutoTextStyle = 1
@@ -597,7 +597,7 @@ Partial Public Class Bang
         End If
     End Sub
 
-    Private Sub mnuCot12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCot12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCot12.Click
         mnuCot12.Checked = Not mnuCot12.Checked
         If mnuCot12.Checked Then
             AutoTextStyle = 2
@@ -608,7 +608,7 @@ Partial Public Class Bang
 
     End Sub
 
-    Private Sub mnuCot123_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCot123_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCot123.Click
         mnuCot123.Checked = Not mnuCot123.Checked
         If mnuCot123.Checked Then
             AutoTextStyle = 3
@@ -621,7 +621,7 @@ Partial Public Class Bang
     ''' <summary>
     ''' Unlike the three column options, this style does not copy mnuTentudong text.
     ''' </summary>
-    Private Sub mnuDoannoitep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDoannoitep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDoannoitiep.Click
         mnuDoannoitiep.Checked = Not mnuDoannoitiep.Checked
         If mnuDoannoitiep.Checked Then
             AutoTextStyle = 4
@@ -634,11 +634,11 @@ Partial Public Class Bang
     ''' <summary>
     ''' Only the check mark changes here; no other state is set in this handler.
     ''' </summary>
-    Private Sub mnuAutoUcase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuAutoUcase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAutoUcase.Click
         mnuAutoUcase.Checked = Not mnuAutoUcase.Checked
     End Sub
 
-    Private Sub mnuF2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuF2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuF2.Click
         mnuF2.Checked = Not mnuF2.Checked
     End Sub
 
@@ -648,7 +648,7 @@ Partial Public Class Bang
     ''' Requires a current row. The empty row is inserted at the current row's index, so the current
     ''' row and every row below it shift down by one.
     ''' </summary>
-    Private Sub mnuInsertRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuInsertRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInsertRow.Click
         Dim i As Integer
         Grid.Rows.Insert(Grid.CurrentRow.Index, "")
         ' Renumbers every row, because all numbers below the insert point are now off by one. For
@@ -659,7 +659,7 @@ Partial Public Class Bang
         Next
     End Sub
 
-    Private Sub mnuDeleteRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDeleteRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteRow.Click
         Dim i As Integer
         ' At least one row is always kept, so the grid never becomes empty through this menu.
         If Grid.RowCount > 1 Then
@@ -671,10 +671,10 @@ Partial Public Class Bang
         End If
     End Sub
 
-    Private Sub mnuCutData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCutData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCutData.Click
     End Sub
 
-    Private Sub mnuCopyData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCopyData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopyData.Click
         ' The clipboard is cleared first, so when nothing is selected it ends up empty instead of
         ' holding earlier content.
         Clipboard.Clear()
@@ -692,7 +692,7 @@ Partial Public Class Bang
     ''' "1&lt;Tab&gt;2&lt;CR&gt;&lt;LF&gt;3&lt;Tab&gt;4" pasted at column 1, row 0 fills (1,0),
     ''' (2,0), (1,1) and (2,1).
     ''' </summary>
-    Private Sub mnuPasteData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPasteData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPasteData.Click
         Dim clipboardText As String = Clipboard.GetText()
         ' Rows are split on line feed only. With CR/LF text, each piece except the last keeps its
         ' carriage return at the end of its last value.
@@ -732,7 +732,7 @@ Partial Public Class Bang
     ''' it is pre-filled with the current cell's value and the dialog is shown modally to confirm or
     ''' edit it.
     ''' </summary>
-    Private Sub mnuFindNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuFindNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFindNext.Click
         Dim SearchTerm As String
         Dim FindRow, FindCol, EndRow, endcol As Integer
         Dim Trip As Boolean = False

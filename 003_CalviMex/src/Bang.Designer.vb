@@ -132,7 +132,6 @@ Partial Class Bang
         Me.Grid.RowsDefaultCellStyle = DataGridViewCellStyle6
         Me.Grid.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Grid.RowTemplate.DefaultCellStyle.NullValue = Nothing
-        Me.Grid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         Me.Grid.Size = New System.Drawing.Size(376, 227)
         Me.Grid.TabIndex = 1
         '
@@ -197,6 +196,9 @@ Partial Class Bang
         Me.Column9.HeaderText = ""
         Me.Column9.Name = "Column9"
         Me.Column9.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        ' Set once every column is NotSortable: Mono checks the columns' sort mode here even
+        ' inside BeginInit, and refuses ColumnHeaderSelect while any is still Automatic.
+        Me.Grid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         '
         'ContextMenuStrip1
         '

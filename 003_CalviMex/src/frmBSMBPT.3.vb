@@ -1,7 +1,6 @@
 Partial Friend Class frmBsmbpt
     Inherits System.Windows.Forms.Form
 
-    Const Rm As Double = 6370000.0#
     Private Sub CaiChinhTriDo()
         On Error GoTo Loi
         ReDim ds1(ncanh), ds2(ncanh)

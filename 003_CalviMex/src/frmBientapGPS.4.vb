@@ -11,7 +11,7 @@ Partial Public Class frmBientapGPS
         ' Any runtime error, such as a missing marker giving Mid a negative length, skips only
         ' that statement, and parsing goes on with whatever values are already set.
         On Error Resume Next
-        Dim ilan, iE, iTen, iSolieu, k3 As Long
+        Dim ilan, iE, iTen, iSolieu, k3 As Integer
         Dim daocanh As Boolean
 
         Dim MaGoc As String = " .....°"
@@ -62,7 +62,7 @@ Partial Public Class frmBientapGPS
         ' The first of 102..108 found in the zone text is used. If none is found, the placeholder
         ' above stays.
         For i = 102 To 108
-            If InStr(1, str, i) > 0 Then
+            If InStr(1, str, CStr(i)) > 0 Then
                 MaGoc = Trim(i)
                 Exit For
             End If

@@ -28,7 +28,7 @@ Partial Friend Class frmBsdcpt
 
     Private Sub frmBsdc_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ''--ket noi tap tin xml de luu file vua mo gan day ra ben trai
-        mruList = New BrariLio.MRUMenu(RecentToolStripMenuItem, Me)
+        mruList = New CMRmedia.MRUMenu(RecentToolStripMenuItem, Me)
         ' The recent-file list is kept per user in the Personal folder and holds at most five
         ' entries.
         mruList.FileName = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\Bsdc.xml"

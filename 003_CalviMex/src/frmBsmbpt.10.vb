@@ -469,11 +469,11 @@ Partial Friend Class frmBsmbpt
         PrintLine(FileNum, "\par ---------------------------------------------------------")
         ' Str puts a leading space before a positive number, so a length of 2 means one digit and
         ' a "0" is added. For example, day 7 prints as 07.
-        If Len(Str(Day(Today))) = 2 Then xau1 = "0"
-        If Len(Str(Day(Today))) = 3 Then xau1 = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then xau1 = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then xau1 = ""
         If Len(Str(Month(Today))) = 2 Then xau2 = "0"
         If Len(Str(Month(Today))) = 3 Then xau2 = ""
-        PrintLine(FileNum, UnicodeToRTF("\par                                            Date " & xau1 & Day(Today) & " month " & xau2 & Month(Today) & " year " & Year(Today)))
+        PrintLine(FileNum, UnicodeToRTF("\par                                            Date " & xau1 & DateAndTime.Day(Today) & " month " & xau2 & Month(Today) & " year " & Year(Today)))
         PrintLine(FileNum, UnicodeToRTF("\par        Observing   staff :.................................."))
         PrintLine(FileNum, UnicodeToRTF("\par        Calcutating staff :................................."))
         ' Only the major and minor version numbers of the running assembly are shown.

@@ -718,7 +718,7 @@ Partial Friend Class frmBsmbpt
         If Len(Str(Microsoft.VisualBasic.Day(Today))) = 3 Then xau1 = ""
         If Len(Str(Microsoft.VisualBasic.Month(Today))) = 2 Then xau2 = "0"
         If Len(Str(Microsoft.VisualBasic.Month(Today))) = 3 Then xau2 = ""
-        PrintLine(2, mdString.UnicodeToRTF("\par                                            Ngày " & xau1 & CStr(Day(Today)) & " Tháng " & xau2 & CStr(Month(Today)) & " Năm " & CStr(Year(Today))))
+        PrintLine(2, mdString.UnicodeToRTF("\par                                            Ngày " & xau1 & CStr(DateAndTime.Day(Today)) & " Tháng " & xau2 & CStr(Month(Today)) & " Năm " & CStr(Year(Today))))
         PrintLine(2, mdString.UnicodeToRTF("\par        Người  thực  hiện   đo :.................................."))
         PrintLine(2, mdString.UnicodeToRTF("\par        Người tính toán ghi sổ :................................."))
         PrintLine(2, mdString.UnicodeToRTF("\par        Kết quả được tính toán bằng phần mềm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "."))

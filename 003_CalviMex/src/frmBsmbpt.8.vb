@@ -289,11 +289,11 @@ Private Sub GhiKetQuaRaTepText()
 
 	' Str has a leading space, so a length of 2 means one digit and the value is zero-padded: day
 	' 7 prints as "07".
-	If Len(Str(Day(Today))) = 2 Then xau1 = "0"
-	If Len(Str(Day(Today))) = 3 Then xau1 = ""
+	If Len(Str(DateAndTime.Day(Today))) = 2 Then xau1 = "0"
+	If Len(Str(DateAndTime.Day(Today))) = 3 Then xau1 = ""
 	If Len(Str(Month(Today))) = 2 Then xau2 = "0"
 	If Len(Str(Month(Today))) = 3 Then xau2 = ""
-	PrintLine(2, "                               Ngµy " & xau1 & Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today), vbCrLf)
+	PrintLine(2, "                               Ngµy " & xau1 & DateAndTime.Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today), vbCrLf)
 	PrintLine(2, "        Ng" & ChrW(173) & "êi  thùc  hiÖn   ®o :........................", vbCrLf)
 	PrintLine(2, "        Ng" & ChrW(173) & "êi tÝnh to¸n ghi sæ :........................", vbCrLf)
 	PrintLine(2, "        KÕt qu¶ ®" & ChrW(173) & "îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".", vbCrLf)

@@ -439,11 +439,11 @@ Partial Friend Class frmBsmbpt
         PrintLine(5, "\par ---------------------------------------------------------")
         ' For a non-negative number, Str adds a leading space. A one-digit day such as Str(7) = "
         ' 7" therefore has length 2 and gets a "0" prefix, giving 07.
-        If Len(Str(Day(Today))) = 2 Then xau1 = "0"
-        If Len(Str(Day(Today))) = 3 Then xau1 = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then xau1 = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then xau1 = ""
         If Len(Str(Month(Today))) = 2 Then xau2 = "0"
         If Len(Str(Month(Today))) = 3 Then xau2 = ""
-        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & xau1 & Day(Today) & " tháng " & xau2 & Month(Today) & " năm " & Year(Today)))
+        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & xau1 & DateAndTime.Day(Today) & " tháng " & xau2 & Month(Today) & " năm " & Year(Today)))
         PrintLine(5, UnicodeToRTF("\par        Người  thực  hiện   đo :.................................."))
         PrintLine(5, UnicodeToRTF("\par        Người tính toán ghi sổ :................................."))
         ' Only the major and minor parts of the application version are printed.

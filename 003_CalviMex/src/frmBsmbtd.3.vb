@@ -1,7 +1,6 @@
 Partial Class frmBsmbtd
     Inherits System.Windows.Forms.Form
 
-    Const Rm As Double = 6370000.0
 
     ''' <summary>
     ''' Counts only the leading run of complete rows in each grid. The first row with any required

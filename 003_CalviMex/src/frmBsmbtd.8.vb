@@ -445,11 +445,11 @@ Partial Friend Class frmBsmbtd
         PrintLine(5, "\par ---------------------------------------------------------")
         ' Str puts a leading space before a positive number, so a length of 2 means one digit and
         ' a "0" is padded. For example, day 7 gives " 7" and prints as 07.
-        If Len(Str(Day(Today))) = 2 Then xau1 = "0"
-        If Len(Str(Day(Today))) = 3 Then xau1 = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then xau1 = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then xau1 = ""
         If Len(Str(Month(Today))) = 2 Then xau2 = "0"
         If Len(Str(Month(Today))) = 3 Then xau2 = ""
-        PrintLine(5, "\par                                            Ngµy " & xau1 & Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today))
+        PrintLine(5, "\par                                            Ngµy " & xau1 & DateAndTime.Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today))
         PrintLine(5, "\par        Ng­êi  thùc  hiÖn   ®o :..................................")
         PrintLine(5, "\par        Ng­êi tÝnh to¸n ghi sæ :.................................")
         PrintLine(5, "\par        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".")

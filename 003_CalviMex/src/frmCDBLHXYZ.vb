@@ -192,11 +192,11 @@ Friend Class frmCDBLHXYZ
             PrintLine(2, "    *==============================================================*" & vbNewLine)
         End If
         ' Day and month are padded to two digits. Str(7) is " 7" (length 2), so a "0" is prefixed.
-        If Len(Str(Day(Today))) = 2 Then b = "0"
-        If Len(Str(Day(Today))) = 3 Then b = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then b = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then b = ""
         If Len(Str(Month(Today))) = 2 Then d = "0"
         If Len(Str(Month(Today))) = 3 Then d = ""
-        PrintLine(2, "                               Ngµy " & b & Day(Today) & " Th¸ng " & d & Month(Today) & " N¨m " & Year(Today), vbNewLine)
+        PrintLine(2, "                               Ngµy " & b & DateAndTime.Day(Today) & " Th¸ng " & d & Month(Today) & " N¨m " & Year(Today), vbNewLine)
         PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".", vbNewLine)
         PrintLine(2, "     ----------------------ooo0ooo -------------------------")
         FileClose(2)
@@ -352,11 +352,11 @@ Friend Class frmCDBLHXYZ
         End If
 
         PrintLine(5, "\par          ---------------------------------------------------------")
-        If Len(Str(Day(Today))) = 2 Then b = "0"
-        If Len(Str(Day(Today))) = 3 Then b = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then b = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then b = ""
         If Len(Str(Month(Today))) = 2 Then d = "0"
         If Len(Str(Month(Today))) = 3 Then d = ""
-        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & b & Day(Today) & " tháng " & d & Month(Today) & " năm " & Year(Today)))
+        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & b & DateAndTime.Day(Today) & " tháng " & d & Month(Today) & " năm " & Year(Today)))
         PrintLine(5, UnicodeToRTF("\par            Kết quả được tính toán bằng phần mềm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "."))
         PrintLine(5, "\par          ----------------------ooo0ooo -------------------------")
         ' This closes the footer and document groups that the first line left open.

@@ -172,11 +172,11 @@ Friend Class frmCDBLXY
         End If
         ' Zero-pads the day and month. Str adds a leading space, so a length of 2 means a single
         ' digit.
-        If Len(Str(Day(Today))) = 2 Then b = "0"
-        If Len(Str(Day(Today))) = 3 Then b = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then b = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then b = ""
         If Len(Str(Month(Today))) = 2 Then d = "0"
         If Len(Str(Month(Today))) = 3 Then d = ""
-        PrintLine(2, "                               Ngµy " & b & Day(Today) & " Th¸ng " & d & Month(Today) & " N¨m " & Year(Today), vbNewLine)
+        PrintLine(2, "                               Ngµy " & b & DateAndTime.Day(Today) & " Th¸ng " & d & Month(Today) & " N¨m " & Year(Today), vbNewLine)
         PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".", vbNewLine)
         PrintLine(2, "     ----------------------ooo0ooo -------------------------")
         FileClose(2)
@@ -313,11 +313,11 @@ Friend Class frmCDBLXY
             PrintLine(5, "\intbl\row \pard {\f0\fs28")
         End If
         PrintLine(5, "\par          ---------------------------------------------------------")
-        If Len(Str(Day(Today))) = 2 Then b = "0"
-        If Len(Str(Day(Today))) = 3 Then b = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then b = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then b = ""
         If Len(Str(Month(Today))) = 2 Then d = "0"
         If Len(Str(Month(Today))) = 3 Then d = ""
-        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & b & Day(Today) & " tháng " & d & Month(Today) & " năm " & Year(Today)))
+        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & b & DateAndTime.Day(Today) & " tháng " & d & Month(Today) & " năm " & Year(Today)))
         PrintLine(5, UnicodeToRTF("\par            Kết quả được tính toán bằng phần mềm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "."))
         PrintLine(5, "\par          ----------------------ooo0ooo -------------------------")
         PrintLine(5, "\par}}")

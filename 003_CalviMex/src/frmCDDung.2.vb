@@ -1,6 +1,6 @@
 Imports System.Drawing.Drawing2D
 Imports System.Math
-Partial Public Class frmCDDung
+Partial Friend Class frmCDDung
     Inherits System.Windows.Forms.Form
 
     Private Sub TinhToanMaTran()

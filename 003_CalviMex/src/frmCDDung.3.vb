@@ -167,10 +167,10 @@ Partial Friend Class frmCDDung
                   "        SSTP chªnh  cao  yÕu nhÊt : m(" & RTrim(trido(imaxhij).ds) & " -  " & RTrim(trido(imaxhij).dt) & ") = " & Format(mo * Math.Sqrt(maxhij), "0.00") & " (mm)." & vbCrLf)
         PrintLine(2, "       -----------------------------------------------------" & vbCrLf)
         'Ngày tháng năm đo vẽ
-        If Len(Str(Day(Today))) = 2 Then
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then
             dong1 = "0"
         End If
-        If Len(Str(Day(Today))) = 3 Then
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then
             dong1 = ""
         End If
         If Len(Str(Month(Today))) = 2 Then
@@ -179,7 +179,7 @@ Partial Friend Class frmCDDung
         If Len(Str(Month(Today))) = 3 Then
             dong = ""
         End If
-        PrintLine(2, "                               Ngµy " & dong1 & CStr(Day(Today)) & " Th¸ng " & dong & CStr(Month(Today)) & " N¨m " & CStr(Year(Today)) & vbCrLf)
+        PrintLine(2, "                               Ngµy " & dong1 & CStr(DateAndTime.Day(Today)) & " Th¸ng " & dong & CStr(Month(Today)) & " N¨m " & CStr(Year(Today)) & vbCrLf)
         PrintLine(2, "        Ng" & ChrW(173) & "êi  thùc  hiÖn   ®o :........................" & vbCrLf)
         PrintLine(2, "        Ng" & ChrW(173) & "êi tÝnh to¸n ghi sæ :........................" & vbCrLf)
         ' Prints only the major and minor parts of the assembly version.

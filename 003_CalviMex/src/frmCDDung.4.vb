@@ -277,12 +277,12 @@ Partial Friend Class frmCDDung
         PrintLine(3, "\par       -----------------------------------------------------")
         ' Str puts a leading space before a positive number, so a one-digit day has length 2 and
         ' gets a "0" prefix: day 7 prints as 07. M1 pads the day and D1 the month.
-        If Len(Str(Day(Today))) = 2 Then M1 = "0"
-        If Len(Str(Day(Today))) = 3 Then M1 = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then M1 = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then M1 = ""
         If Len(Str(Month(Today))) = 2 Then D1 = "0"
         If Len(Str(Month(Today))) = 3 Then D1 = ""
 
-        PrintLine(3, "\par                               Ngµy " & M1 & Day(Today) & " Th¸ng " & D1 & Month(Today) & " N¨m " & Year(Today))
+        PrintLine(3, "\par                               Ngµy " & M1 & DateAndTime.Day(Today) & " Th¸ng " & D1 & Month(Today) & " N¨m " & Year(Today))
         PrintLine(3, "\par        Ng­êi  thùc  hiÖn   ®o :........................")
         PrintLine(3, "\par        Ng­êi tÝnh to¸n ghi sæ :........................")
         ' Only the major and minor parts of the application version are printed.

@@ -110,12 +110,12 @@ Partial Friend Class frmCDDung
         Next
         ' Str adds a leading space to positive numbers, so a one-digit day has length 2 and gets a
         ' "0". Example: day 5 becomes "05".
-        If Len(Str(Day(Today))) = 2 Then ngay = "0"
-        If Len(Str(Day(Today))) = 3 Then ngay = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then ngay = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then ngay = ""
         If Len(Str(Month(Today))) = 2 Then thang = "0"
         If Len(Str(Month(Today))) = 3 Then thang = ""
         PrintLine(2, "         ==================================================" & vbNewLine)
-        PrintLine(2, "                               Ngµy " & ngay & Day(Today) & " Th¸ng " & thang & Month(Today) & " N¨m " & Year(Today) & vbNewLine)
+        PrintLine(2, "                               Ngµy " & ngay & DateAndTime.Day(Today) & " Th¸ng " & thang & Month(Today) & " N¨m " & Year(Today) & vbNewLine)
         PrintLine(2, "        Ng­êi  thùc  hiÖn   ®o :........................" & vbNewLine)
         PrintLine(2, "        Ng­êi tÝnh to¸n ghi sæ :........................" & vbNewLine)
         PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & vbNewLine)

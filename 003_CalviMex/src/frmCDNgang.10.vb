@@ -269,12 +269,12 @@ Partial Friend Class frmCDNgang
         PrintLine(2, vbTab & "---------------------------------------------------------" & vbNewLine)
         ' This pads a one-digit day or month with a leading zero, because Str adds a leading space
         ' to non-negative numbers.
-        If Len(Str(Day(Today))) = 2 Then xau1 = "0"
-        If Len(Str(Day(Today))) = 3 Then xau1 = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then xau1 = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then xau1 = ""
         If Len(Str(Month(Today))) = 2 Then xau2 = "0"
         If Len(Str(Month(Today))) = 3 Then xau2 = ""
         ' The second argument writes an extra blank line after the date.
-        PrintLine(2, "                               Ngµy " & xau1 & Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today), vbNewLine)
+        PrintLine(2, "                               Ngµy " & xau1 & DateAndTime.Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today), vbNewLine)
         PrintLine(2, "        Ng­êi  thùc  hiÖn   ®o :........................", vbNewLine)
         PrintLine(2, "        Ng­êi tÝnh to¸n ghi sæ :........................", vbNewLine)
         PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".", vbNewLine)

@@ -233,12 +233,12 @@ Bao:
         Next
         ' Str pads a positive number with a leading space, so a length of 2 means one digit. Day 7
         ' gives " 7" and is printed as "07".
-        If Len(Str(Day(Today))) = 2 Then xau1 = "0"
-        If Len(Str(Day(Today))) = 3 Then xau1 = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then xau1 = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then xau1 = ""
         If Len(Str(Month(Today))) = 2 Then xau2 = "0"
         If Len(Str(Month(Today))) = 3 Then xau2 = ""
         PrintLine(2, "         ==================================================" & Chr(13) & Chr(10))
-        PrintLine(2, "                               Ngµy " & xau1 & Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today) & Chr(13) & Chr(10))
+        PrintLine(2, "                               Ngµy " & xau1 & DateAndTime.Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today) & Chr(13) & Chr(10))
         PrintLine(2, "        Ng­êi  thùc  hiÖn   ®o :........................" & Chr(13) & Chr(10))
         PrintLine(2, "        Ng­êi tÝnh to¸n ghi sæ :........................" & Chr(13) & Chr(10))
         PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & Chr(13) & Chr(10))

@@ -464,11 +464,11 @@ Partial Friend Class frmCDNgang
         ' Str reserves a leading space for the sign, so day 7 becomes " 7" (length 2) and gets
         ' a "0" pad, while 12 becomes " 12" (length 3) and gets none. The month is handled the
         ' same way.
-        If Len(Str(Day(Today))) = 2 Then xau1 = "0"
-        If Len(Str(Day(Today))) = 3 Then xau1 = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then xau1 = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then xau1 = ""
         If Len(Str(Month(Today))) = 2 Then xau2 = "0"
         If Len(Str(Month(Today))) = 3 Then xau2 = ""
-        PrintLine(5, "\par                                            Ngµy " & xau1 & Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today))
+        PrintLine(5, "\par                                            Ngµy " & xau1 & DateAndTime.Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today))
         PrintLine(5, "\par        Ng­êi  thùc  hiÖn   ®o :..................................")
         PrintLine(5, "\par        Ng­êi tÝnh to¸n ghi sæ :.................................")
         ' Only the Major.Minor part of the assembly version is printed.

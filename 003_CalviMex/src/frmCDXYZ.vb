@@ -174,11 +174,11 @@ Friend Class frmCDXYZ
         PrintLine(2, "    *========================================================*" & vbCrLf)
         ' Str puts a leading space before a positive number, so a one-digit day has length 2 and
         ' gets a "0" prefix: day 5 prints as 05.
-        If Len(Str(Day(Today))) = 2 Then dphuy = "0"
-        If Len(Str(Day(Today))) = 3 Then dphuy = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then dphuy = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then dphuy = ""
         If Len(Str(Month(Today))) = 2 Then dthang = "0"
         If Len(Str(Month(Today))) = 3 Then dthang = ""
-        PrintLine(2, "                               Ngµy " & dphuy & Day(Today) & " Th¸ng " & dthang & Month(Today) & " N¨m " & Year(Today), vbCrLf)
+        PrintLine(2, "                               Ngµy " & dphuy & DateAndTime.Day(Today) & " Th¸ng " & dthang & Month(Today) & " N¨m " & Year(Today), vbCrLf)
         PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".", vbCrLf)
         PrintLine(2, "     ----------------------ooo0ooo -------------------------")
         FileClose(2)
@@ -303,11 +303,11 @@ Friend Class frmCDXYZ
         PrintLine(5, "\intbl\row \pard {\f0\fs28")
         PrintLine(5, "\par          ---------------------------------------------------------")
 
-        If Len(Str(Day(Today))) = 2 Then dphuy = "0"
-        If Len(Str(Day(Today))) = 3 Then dphuy = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then dphuy = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then dphuy = ""
         If Len(Str(Month(Today))) = 2 Then dthang = "0"
         If Len(Str(Month(Today))) = 3 Then dthang = ""
-        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & dphuy & Day(Today) & " tháng " & dthang & Month(Today) & " năm " & Year(Today)))
+        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & dphuy & DateAndTime.Day(Today) & " tháng " & dthang & Month(Today) & " năm " & Year(Today)))
         PrintLine(5, UnicodeToRTF("\par            Kết quả được tính toán bằng phần mềm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "."))
         PrintLine(5, "\par          ----------------------ooo0ooo -------------------------")
         PrintLine(5, "\par}}")

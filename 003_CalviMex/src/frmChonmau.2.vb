@@ -460,7 +460,7 @@ Partial Public Class frmChonmau
         lbmauchon.BackColor = M118.BackColor
     End Sub
 
-    Private Sub M119_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M19.Click
+    Private Sub M119_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M119.Click
         txtmauchon.Text = 119
         lbmauchon.BackColor = M119.BackColor
     End Sub

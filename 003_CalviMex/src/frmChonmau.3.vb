@@ -222,7 +222,7 @@ Partial Public Class frmChonmau
         lbmauchon.BackColor = M198.BackColor
     End Sub
 
-    Private Sub M199_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M99.Click
+    Private Sub M199_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M199.Click
         txtmauchon.Text = 199
         lbmauchon.BackColor = M199.BackColor
     End Sub

@@ -1,9 +1,9 @@
 Partial Class frmMatcat
     Inherits System.Windows.Forms.Form
 
-    Dim ii%, j%
-    Dim Htn#(), Stn#()
-    Dim Ma$(), Mota$()
+    Dim ii%
+    Dim Htn#()
+    Dim Ma$()
 
     ''' <summary>
     ''' Fills Stn with spacings and Htn, Ma and Mota with elevations, codes and descriptions for one

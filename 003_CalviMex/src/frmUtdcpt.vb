@@ -355,11 +355,11 @@ L0:     Coloi = True
         PrintLine(2, "       -----------------------------------------------------" & vbCrLf)
         ' Str(Day) has a leading space, so a length of 2 means a one-digit day, which gets a "0"
         ' prefix: 7 becomes "07".
-        If Len(Str(Day(Today))) = 2 Then ngay = "0"
-        If Len(Str(Day(Today))) = 3 Then ngay = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then ngay = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then ngay = ""
         If Len(Str(Month(Today))) = 2 Then thang = "0"
         If Len(Str(Month(Today))) = 3 Then thang = ""
-        PrintLine(2, "                               Ngµy " & ngay & Day(Today) & " Th¸ng " & thang & Month(Today) & " N¨m " & Year(Today) & vbCrLf)
+        PrintLine(2, "                               Ngµy " & ngay & DateAndTime.Day(Today) & " Th¸ng " & thang & Month(Today) & " N¨m " & Year(Today) & vbCrLf)
         PrintLine(2, "        Ng­êi thiÕt kÕ l­íi :........................" & vbCrLf)
         PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & vbCrLf)
         PrintLine(2, "     ----------------------ooo0ooo -------------------------")
@@ -467,11 +467,11 @@ L0:     Coloi = True
         PrintLine(3, "\par      - SSTP ®é cao ®iÓm yÕu nhÊt : mH(" & RTrim(diem(imaxH).Ten) & ") = " & VB6.Format(mo * System.Math.Sqrt(maxH), "0.00") & "(mm).")
         PrintLine(3, "\par      - SSTP chªnh  cao  yÕu nhÊt : m(" & RTrim(trido(imaxhij).ds) & " -  " & RTrim(trido(imaxhij).dt) & ") = " & VB6.Format(mo * System.Math.Sqrt(maxhij), "0.00") & " (mm).")
         PrintLine(3, "\par       -----------------------------------------------------")
-        If Len(Str(Day(Today))) = 2 Then ngay = "0"
-        If Len(Str(Day(Today))) = 3 Then ngay = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then ngay = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then ngay = ""
         If Len(Str(Month(Today))) = 2 Then thang = "0"
         If Len(Str(Month(Today))) = 3 Then thang = ""
-        PrintLine(3, "\par                               Ngµy " & ngay & Day(Today) & " Th¸ng " & thang & Month(Today) & " N¨m " & Year(Today))
+        PrintLine(3, "\par                               Ngµy " & ngay & DateAndTime.Day(Today) & " Th¸ng " & thang & Month(Today) & " N¨m " & Year(Today))
         PrintLine(3, "\par        Ng­êi thiÕt kÕ l­íi:........................")
         PrintLine(3, "\par        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".")
         PrintLine(3, "\par     ----------------------ooo0ooo -------------------------")

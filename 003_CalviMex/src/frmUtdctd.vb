@@ -393,11 +393,11 @@ L2:
         PrintLine(2, "       -----------------------------------------------------" & vbCrLf)
         ' Str puts a leading space before a non-negative number, so a one-digit day has length 2
         ' and gets a '0' pad. Day 5 prints as 05.
-        If Len(Str(Day(Today))) = 2 Then ngay = "0"
-        If Len(Str(Day(Today))) = 3 Then ngay = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then ngay = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then ngay = ""
         If Len(Str(Month(Today))) = 2 Then thang = "0"
         If Len(Str(Month(Today))) = 3 Then thang = ""
-        PrintLine(2, "                               Ngµy " & ngay & Day(Today) & " Th¸ng " & thang & Month(Today) & " N¨m " & Year(Today) & vbCrLf)
+        PrintLine(2, "                               Ngµy " & ngay & DateAndTime.Day(Today) & " Th¸ng " & thang & Month(Today) & " N¨m " & Year(Today) & vbCrLf)
         PrintLine(2, "        Ng­êi thiÕt kÕ l­íi :........................" & vbCrLf)
         PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & vbCrLf)
         PrintLine(2, "     ----------------------ooo0ooo -------------------------")
@@ -510,11 +510,11 @@ L2:
         PrintLine(3, "\par      - SSTP chªnh  cao  yÕu nhÊt : m(" & RTrim(trido(imaxhij).ds) & " -  " & RTrim(trido(imaxhij).dt) & ") = " & VB6.Format(mo * Math.Sqrt(maxhij), "0.00") & " (mm).")
         PrintLine(3, "\par       -----------------------------------------------------")
         ' Same padding as the text report, with dong and ngay reused for day and month.
-        If Len(Str(Day(Today))) = 2 Then dong = "0"
-        If Len(Str(Day(Today))) = 3 Then dong = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then dong = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then dong = ""
         If Len(Str(Month(Today))) = 2 Then ngay = "0"
         If Len(Str(Month(Today))) = 3 Then ngay = ""
-        PrintLine(3, "\par                               Ngµy " & dong & Day(Today) & " Th¸ng " & ngay & Month(Today) & " N¨m " & Year(Today))
+        PrintLine(3, "\par                               Ngµy " & dong & DateAndTime.Day(Today) & " Th¸ng " & ngay & Month(Today) & " N¨m " & Year(Today))
         PrintLine(3, "\par        Ng­êi thiÕt kÕ l­íi:........................")
         PrintLine(3, "\par        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".")
         PrintLine(3, "\par     ----------------------ooo0ooo -------------------------")

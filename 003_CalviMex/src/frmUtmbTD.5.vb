@@ -253,13 +253,13 @@ Partial Friend Class frmUtmbtd
 		PrintLine(2, vbTab & "---------------------------------------------------------" & vbCrLf)
 		
 		' Str gives a leading space, so a length of 2 means one digit, which gets a "0" in front.
-		If Len(Str(Day(Today))) = 2 Then vita = "0"
-		If Len(Str(Day(Today))) = 3 Then vita = ""
+		If Len(Str(DateAndTime.Day(Today))) = 2 Then vita = "0"
+		If Len(Str(DateAndTime.Day(Today))) = 3 Then vita = ""
 
 		If Len(Str(Month(Today))) = 2 Then vite = "0"
 		If Len(Str(Month(Today))) = 3 Then vite = ""
 
-		PrintLine(2, "                               Ngµy " & vita & Day(Today) & " Th¸ng " & vite & Month(Today) & " N¨m " & Year(Today), vbCrLf)
+		PrintLine(2, "                               Ngµy " & vita & DateAndTime.Day(Today) & " Th¸ng " & vite & Month(Today) & " N¨m " & Year(Today), vbCrLf)
 		PrintLine(2, "        Ng­êi  thùc  hiÖn   ®o :........................" & vbCrLf)
 		PrintLine(2, "        Ng­êi tÝnh to¸n ghi sæ :........................" & vbCrLf)
 		PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & vbCrLf)

@@ -261,11 +261,11 @@ Partial Friend Class frmUtmbpt
 		PrintLine(2, vbTab & "---------------------------------------------------------" & vbCrLf)
 		' Str gives length 2 for a one-digit day, so day 5 prints as 05. The month is padded the
 		' same way.
-		If Len(Str(Day(Today))) = 2 Then Khoang = "0"
-		If Len(Str(Day(Today))) = 3 Then Khoang = ""
+		If Len(Str(DateAndTime.Day(Today))) = 2 Then Khoang = "0"
+		If Len(Str(DateAndTime.Day(Today))) = 3 Then Khoang = ""
 		If Len(Str(Month(Today))) = 2 Then Hoa = "0"
 		If Len(Str(Month(Today))) = 3 Then Hoa = ""
-		PrintLine(2, "                               Ngµy " & Khoang & Day(Today) & " Th¸ng " & Hoa & Month(Today) & " N¨m " & Year(Today), vbCrLf)
+		PrintLine(2, "                               Ngµy " & Khoang & DateAndTime.Day(Today) & " Th¸ng " & Hoa & Month(Today) & " N¨m " & Year(Today), vbCrLf)
 		PrintLine(2, "        Ng" & ChrW(173) & "êi  thùc  hiÖn   ®o :........................" & vbCrLf)
 		PrintLine(2, "        Ng" & ChrW(173) & "êi tÝnh to¸n ghi sæ :........................" & vbCrLf)
 		PrintLine(2, "        KÕt qu¶ ®" & ChrW(173) & "îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & vbCrLf)

@@ -190,7 +190,7 @@ Module mdTransfer
 
         XYZtoBLH = B & " " & L & " " & H
     End Function
-    Function XYZ_WGS84toXYZ_VN2000(ByVal X As Double, ByVal Y As Double, ByVal Z As Double, ByVal Geotools As Boolean) As String
+    Function XYZ_WGS84toXYZ_VN2000(ByVal X As Double, ByVal Y As Double, ByVal Z As Double, Optional ByVal Geotools As Boolean = False) As String
         ' Seven-parameter transform with shifts dtx..dtz, small rotations d1..d3 in radians and
         ' scale change ds as a fraction. Geotools picks one of two parameter sets. The form is X'
         ' = dtx + (1 + ds) X + d3 Y - d2 Z.
@@ -231,7 +231,7 @@ Module mdTransfer
         XYZ_WGS84toXYZ_VN2000 = XX & " " & YY & " " & ZZ
 
     End Function
-    Function XYZ_VN2000toXYZ_WGS84(ByVal X As Double, ByVal Y As Double, ByVal Z As Double, ByVal Geotools As Boolean) As String
+    Function XYZ_VN2000toXYZ_WGS84(ByVal X As Double, ByVal Y As Double, ByVal Z As Double, Optional ByVal Geotools As Boolean = False) As String
         ' Uses the same formula as above with its own parameter sets, where the translations and
         ' rotations carry the opposite signs.
         Dim dtx As Double

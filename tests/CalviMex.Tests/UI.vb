@@ -1,0 +1,41 @@
+' Helpers for driving the program's own forms in the tests: the main window as My.Forms holds it,
+' and modal dialogs closed by a timer so that a test can go on past them.
+Imports CalviMex
+
+Friend Module UI
+
+    ''' <summary>frmDocument, the start form, shown as the program shows it.</summary>
+    Friend Function Doc() As frmDocument
+        Dim f = CalviMex.My.MyProject.Forms.frmDocument
+        If Not f.Visible Then f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Runs an action; every modal form that opens meanwhile is recorded and closed.</summary>
+    Friend Function CloseDialogs(ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.Modal Then seen.Add(f.Text) : f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop() : t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Friend Function OpenForm(ByVal name As String) As Form
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = name)
+    End Function
+
+    Friend Sub Pump(Optional ByVal times As Integer = 5)
+        For i = 1 To times : Application.DoEvents() : Next
+    End Sub
+
+End Module
