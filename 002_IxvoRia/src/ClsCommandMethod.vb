@@ -1,5 +1,4 @@
 Imports System.Runtime.InteropServices
-Imports Microsoft.VisualBasic
 Imports System.Text
 Imports System.IO
 

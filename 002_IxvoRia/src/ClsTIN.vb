@@ -237,7 +237,7 @@ db.TransactionManager.StartTransaction
     <CommandMethod("palette")>
     Public Sub palette()
         ' create the palette set
-        If myPaletteSet = Nothing Then
+        If myPaletteSet Is Nothing Then
             Dim sName As String = "My Palette"
             Dim myGuid As New Guid("{D61D0875-A507-4b73-8B5F-9266BEACD596}")
             myPaletteSet = New PaletteSet(sName, myGuid)

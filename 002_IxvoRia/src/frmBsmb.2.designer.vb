@@ -75,26 +75,26 @@ Partial Class frmBsmb
         Me.Label1 = New System.Windows.Forms.Label()
         Me.SSTab1 = New System.Windows.Forms.TabControl()
         Me._SSTab1_TabPage0 = New System.Windows.Forms.TabPage()
-        Me.BangNhapdocao = New IxvoRia.Grid()
+        Me.BangNhapdocao = New CalviMex.Grid()
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.BangNhapdiemgoc = New IxvoRia.Grid()
+        Me.BangNhapdiemgoc = New CalviMex.Grid()
         Me.DataGridViewTextBoxColumn3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me._SSTab1_TabPage1 = New System.Windows.Forms.TabPage()
-        Me.BangNhappvigoc = New IxvoRia.Grid()
+        Me.BangNhappvigoc = New CalviMex.Grid()
         Me.DataGridViewTextBoxColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn7 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn8 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me._SSTab1_TabPage2 = New System.Windows.Forms.TabPage()
-        Me.BangNhapgocdo = New IxvoRia.Grid()
+        Me.BangNhapgocdo = New CalviMex.Grid()
         Me.DataGridViewTextBoxColumn9 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn10 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn11 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn12 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me._SSTab1_TabPage3 = New System.Windows.Forms.TabPage()
-        Me.BangNhapcanhdo = New IxvoRia.Grid()
+        Me.BangNhapcanhdo = New CalviMex.Grid()
         Me.DataGridViewTextBoxColumn13 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn14 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn15 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -103,7 +103,7 @@ Partial Class frmBsmb
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
         Me.CboCapluoi = New System.Windows.Forms.ComboBox()
         Me.cmdKiemtraTuyen = New System.Windows.Forms.Button()
-        Me.Bang3 = New IxvoRia.Grid()
+        Me.Bang3 = New CalviMex.Grid()
         Me.DataGridViewTextBoxColumn16 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn17 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Command2 = New System.Windows.Forms.Button()
@@ -575,7 +575,7 @@ Partial Class frmBsmb
         Me.BangNhapdocao.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.BangNhapdocao.Size = New System.Drawing.Size(492, 181)
         Me.BangNhapdocao.TabIndex = 45
-        Me.BangNhapdocao.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.BangNhapdocao.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         Me.BangNhapdocao.Visible = False
         '
         'DataGridViewTextBoxColumn1
@@ -634,7 +634,7 @@ Partial Class frmBsmb
         Me.BangNhapdiemgoc.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.BangNhapdiemgoc.Size = New System.Drawing.Size(492, 369)
         Me.BangNhapdiemgoc.TabIndex = 1
-        Me.BangNhapdiemgoc.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.BangNhapdiemgoc.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'DataGridViewTextBoxColumn3
         '
@@ -711,7 +711,7 @@ Partial Class frmBsmb
         Me.BangNhappvigoc.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.BangNhappvigoc.Size = New System.Drawing.Size(492, 369)
         Me.BangNhappvigoc.TabIndex = 45
-        Me.BangNhappvigoc.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.BangNhappvigoc.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'DataGridViewTextBoxColumn6
         '
@@ -786,7 +786,7 @@ Partial Class frmBsmb
         Me.BangNhapgocdo.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.BangNhapgocdo.Size = New System.Drawing.Size(492, 369)
         Me.BangNhapgocdo.TabIndex = 45
-        Me.BangNhapgocdo.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.BangNhapgocdo.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'DataGridViewTextBoxColumn9
         '
@@ -869,7 +869,7 @@ Partial Class frmBsmb
         Me.BangNhapcanhdo.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.BangNhapcanhdo.Size = New System.Drawing.Size(492, 369)
         Me.BangNhapcanhdo.TabIndex = 45
-        Me.BangNhapcanhdo.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.BangNhapcanhdo.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'DataGridViewTextBoxColumn13
         '
@@ -999,7 +999,7 @@ Partial Class frmBsmb
         Me.Bang3.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.Bang3.Size = New System.Drawing.Size(382, 364)
         Me.Bang3.TabIndex = 49
-        Me.Bang3.TypeMode = IxvoRia.Grid.TypeModeEnum.NextCol
+        Me.Bang3.TypeMode = CalviMex.Grid.TypeModeEnum.NextCol
         '
         'DataGridViewTextBoxColumn16
         '

@@ -658,10 +658,10 @@ Partial Friend Class frmBsmb
         PrintLine(2, "\par ---------------------------------------------------------")
         ' Str puts a leading space before a non-negative number, so a length of 2 means a single
         ' digit, which is padded with a zero. For example, day 5 gives " 5", which prints as 05.
-        If Len(Str(Day(Today))) = 2 Then
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then
             xau1 = "0"
         End If
-        If Len(Str(Day(Today))) = 3 Then
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then
             xau1 = ""
         End If
         If Len(Str(Month(Today))) = 2 Then
@@ -670,7 +670,7 @@ Partial Friend Class frmBsmb
         If Len(Str(Month(Today))) = 3 Then
             xau2 = ""
         End If
-        PrintLine(2, UnicodeToRTF("\par                                            Ngày " & xau1 & Day(Today) & " Tháng " & xau2 & Month(Today) & " Năm " & Year(Today)))
+        PrintLine(2, UnicodeToRTF("\par                                            Ngày " & xau1 & DateAndTime.Day(Today) & " Tháng " & xau2 & Month(Today) & " Năm " & Year(Today)))
         PrintLine(2, UnicodeToRTF("\par        Người  thực  hiện   đo :.................................."))
         PrintLine(2, UnicodeToRTF("\par        Người tính toán ghi sổ :................................."))
         PrintLine(2, UnicodeToRTF("\par        Kết quả được tính toán bằng phần mềm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "."))

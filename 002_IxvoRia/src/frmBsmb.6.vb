@@ -13,7 +13,7 @@ Partial Friend Class frmBsmb
         On Error Resume Next
         ' Output mode replaces any earlier report at this path. File number 2 is released by
         ' FileClose at the end.
-        FileOpen(2, System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\" & "KQBSMBPT.kq", OpenMode.Output)
+        FileOpen(2, System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\" & "KQBSMBPT.kq", Microsoft.VisualBasic.OpenMode.Output)
         PrintLine(2, "                   KÕt Qu¶ B×nh Sai L" & ChrW(173) & "íi MÆt B»ng Phô Thuéc")
         ' Centres the network name near column 38. For example, a 10-character name gets 33
         ' spaces.
@@ -233,11 +233,11 @@ Partial Friend Class frmBsmb
         PrintLine(2, vbTab & "5 . Sai sè trung ph" & ChrW(173) & "¬ng t" & ChrW(173) & "¬ng hç hai ®iÓm yÕu : (" & RTrim(diem(d3).Ten) & "-*-" & RTrim(diem(c3).Ten) & ")" & vbCrLf & vbCrLf & vbTab & vbTab & "M(th) = " & Format(max2, "0.000") & "(m)." & vbCrLf)
         PrintLine(2, vbTab & "---------------------------------------------------------" & vbCrLf)
         ' Str of a one-digit day or month has length 2, so a leading zero is added.
-        If Len(Str(Day(Today))) = 2 Then xau1 = "0"
-        If Len(Str(Day(Today))) = 3 Then xau1 = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then xau1 = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then xau1 = ""
         If Len(Str(Month(Today))) = 2 Then xau2 = "0"
         If Len(Str(Month(Today))) = 3 Then xau2 = ""
-        PrintLine(2, "                               Ngµy " & xau1 & Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today), vbCrLf)
+        PrintLine(2, "                               Ngµy " & xau1 & DateAndTime.Day(Today) & " Th¸ng " & xau2 & Month(Today) & " N¨m " & Year(Today), vbCrLf)
         PrintLine(2, "        Ng" & ChrW(173) & "êi  thùc  hiÖn   ®o :........................", vbCrLf)
         PrintLine(2, "        Ng" & ChrW(173) & "êi tÝnh to¸n ghi sæ :........................", vbCrLf)
         PrintLine(2, "        KÕt qu¶ ®" & ChrW(173) & "îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".", vbCrLf)

@@ -17,10 +17,10 @@ Partial Friend Class frmBsmb
         sf = txtXY.Text
         sfe = txtse.Text
         sfs = txtS.Text
-        ' OpenMode.Output replaces an existing report. The content is RTF despite the .doc name.
+        ' Microsoft.VisualBasic.OpenMode.Output replaces an existing report. The content is RTF despite the .doc name.
         ' File number 5 is used through the whole method and must not be open elsewhere at the
         ' same time.
-        FileOpen(5, Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQBSMBPT.doc", OpenMode.Output)
+        FileOpen(5, Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQBSMBPT.doc", Microsoft.VisualBasic.OpenMode.Output)
         ' Page size and margins are in twips, where 567 twips make 1 cm: 11907 x 16840 is 21 x
         ' 29.7 cm, and the margins are 2.5, 1.8, 2 and 2 cm. The outer \rtf group opened here is
         ' closed by the final "\par}}".
@@ -410,11 +410,11 @@ Partial Friend Class frmBsmb
         PrintLine(5, "\par ---------------------------------------------------------")
         ' Str puts a leading space before positive numbers, so day 5 gives " 5" (length 2) and
         ' gets a "0" prefix, while day 15 gives length 3 and none. Month works the same way.
-        If Len(Str(Day(Today))) = 2 Then xau1 = "0"
-        If Len(Str(Day(Today))) = 3 Then xau1 = ""
+        If Len(Str(DateAndTime.Day(Today))) = 2 Then xau1 = "0"
+        If Len(Str(DateAndTime.Day(Today))) = 3 Then xau1 = ""
         If Len(Str(Month(Today))) = 2 Then xau2 = "0"
         If Len(Str(Month(Today))) = 3 Then xau2 = ""
-        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & xau1 & CStr(Day(Today)) & " tháng " & xau2 & CStr(Month(Today)) & " năm " & CStr(Year(Today))))
+        PrintLine(5, UnicodeToRTF("\par                                            Ngày " & xau1 & CStr(DateAndTime.Day(Today)) & " tháng " & xau2 & CStr(Month(Today)) & " năm " & CStr(Year(Today))))
         PrintLine(5, UnicodeToRTF("\par        Người  thực  hiện   đo :.................................."))
         PrintLine(5, UnicodeToRTF("\par        Người tính toán ghi sổ :................................."))
         PrintLine(5, UnicodeToRTF("\par        Kết quả được tính toán bằng phần mềm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "."))

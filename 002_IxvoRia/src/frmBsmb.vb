@@ -3,7 +3,7 @@ Partial Friend Class frmBsmb
 
     Public WithEvents tbKhephinh As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents tbHelp As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents mruList As IxvoRia.CMRmedia.MRUMenu
+    Public WithEvents mruList As CalviMex.CMRmedia.MRUMenu
 
     Private Sub frmBsmbpt_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next

@@ -44,7 +44,7 @@ Partial Class frmCDWGS84VN2000
         Me.lbDocu = New System.Windows.Forms.Label()
         Me.cboHecu = New System.Windows.Forms.ComboBox()
         Me.txtDocu = New System.Windows.Forms.TextBox()
-        Me.Table1 = New IxvoRia.Grid()
+        Me.Table1 = New CalviMex.Grid()
         Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -394,7 +394,7 @@ Partial Class frmCDWGS84VN2000
         Me.Table1.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.Table1.Size = New System.Drawing.Size(576, 410)
         Me.Table1.TabIndex = 49
-        Me.Table1.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.Table1.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'Column1
         '

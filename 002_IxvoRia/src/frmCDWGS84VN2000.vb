@@ -14,7 +14,7 @@ Partial Friend Class frmCDWGS84VN2000
     Public WithEvents mnuHienThi As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents mruList As IxvoRia.BrariLio.MRUMenu
+    Public WithEvents mruList As CalviMex.CMRmedia.MRUMenu
 
     Private Sub frmWGS84VN2000_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Stores the recent-file list each time the form closes.
@@ -23,7 +23,7 @@ Partial Friend Class frmCDWGS84VN2000
     End Sub
     Private Sub frmWGS84VN2000_Load(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Load
         ' The recent-file menu must exist before its path, limit and stored entries are set.
-        mruList = New BrariLio.MRUMenu(RecentToolStripMenuItem, Me)
+        mruList = New CMRmedia.MRUMenu(RecentToolStripMenuItem, Me)
         mruList.FileName = Environment.GetFolderPath( _
                    Environment.SpecialFolder.Personal) _
                 + "\CalviMex\Chuyendoi.xml"

@@ -31,13 +31,13 @@ Partial Class frmChitiet
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Public WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents CboFormatAngle As System.Windows.Forms.ComboBox
-    Friend WithEvents BangDiemgoc As IxvoRia.Grid
+    Friend WithEvents BangDiemgoc As CalviMex.Grid
     Friend WithEvents OptInputStyle1 As System.Windows.Forms.RadioButton
     Friend WithEvents OptInputStyle4 As System.Windows.Forms.RadioButton
     Friend WithEvents OptInputStyle3 As System.Windows.Forms.RadioButton
     Friend WithEvents OptInputStyle2 As System.Windows.Forms.RadioButton
-    Friend WithEvents Bangdiemdo As IxvoRia.Grid
-    Friend WithEvents BangXYH As IxvoRia.Grid
+    Friend WithEvents Bangdiemdo As CalviMex.Grid
+    Friend WithEvents BangXYH As CalviMex.Grid
     Public WithEvents OptDeg As System.Windows.Forms.RadioButton
     Public WithEvents OptDegMiSe As System.Windows.Forms.RadioButton
     Public WithEvents mnuTaomoi As System.Windows.Forms.ToolStripMenuItem

@@ -19,7 +19,7 @@ Partial Friend Class frmChitiet
     ''' without checking for Nothing. It is declared WithEvents, so assigning a new instance moves
     ''' any Handles-bound handlers to that instance.
     ''' </summary>
-    Public WithEvents mruList As IxvoRia.CMRmedia.MRUMenu
+    Public WithEvents mruList As CalviMex.CMRmedia.MRUMenu
 
     ''' <summary>
     ''' This handler runs every time the window closes. It writes out the recent-files list from

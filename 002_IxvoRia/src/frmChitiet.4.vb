@@ -17,7 +17,7 @@ Partial Friend Class frmChitiet
             On Error Resume Next
 
             ' Both readers use file number 1, so they must not run at the same time.
-            FileOpen(1, FileName, OpenMode.Input)
+            FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
 
             ' The file is added to the recent list before parsing, so it stays listed even if
             ' parsing stops early.
@@ -186,7 +186,7 @@ Partial Friend Class frmChitiet
         ''' a target row. All other lines are ignored.
         ''' </summary>
         Public Sub OpenFileRAW(ByVal FileName As String)
-            FileOpen(1, FileName, OpenMode.Input)
+            FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
             mruList.AddItem(FileName)
 
             ndo = 0

@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports protobuf = ProtoBuf
 Imports System.IO
 Imports System.Resources
 Imports System.Windows.Forms
@@ -20,7 +19,7 @@ Partial Friend Class frmChitiet
         End With
         If Me.dlgCommonDialogOpen.FileName <> "" Then
 
-            FileOpen(1, Me.dlgCommonDialogOpen.FileName, OpenMode.Input)
+            FileOpen(1, Me.dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
             ndo = 0
             Xau = ""
             Do While Not EOF(1)
@@ -186,7 +185,7 @@ Partial Friend Class frmChitiet
     Public Sub OpenFileTOP(ByVal FileName As String)
         On Error Resume Next
 
-        FileOpen(1, FileName, OpenMode.Input)
+        FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
         ' The file goes into the recent list before parsing, even if nothing is read from it.
         mruList.AddItem(FileName)
         ndo = 0 : ngoc = 0
@@ -340,7 +339,7 @@ Partial Friend Class frmChitiet
     End Sub
     Public Sub OpenFileSDR(ByVal FileName As String)
         On Error Resume Next
-        FileOpen(1, FileName, OpenMode.Input)
+        FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
         mruList.AddItem(FileName)
         ndo = 0
         Do While Not EOF(1)

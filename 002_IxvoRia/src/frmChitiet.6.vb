@@ -35,7 +35,7 @@ Partial Friend Class frmChitiet
             .ShowDialog()
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
-            FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
             ' Giai ma ban 
             ndo = 0
             Xau = ""
@@ -208,7 +208,7 @@ Partial Friend Class frmChitiet
             .ShowDialog()
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
-            FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
             ' Giai ma ban 
             ndo = 0
             While Not EOF(1)
@@ -348,7 +348,7 @@ Partial Friend Class frmChitiet
         End With
         ' A cancelled dialog leaves FileName empty, so FileOpen fails and, with errors skipped, no
         ' file is written.
-        FileOpen(2, dlgCommonDialogSave.FileName, OpenMode.Output)
+        FileOpen(2, dlgCommonDialogSave.FileName, Microsoft.VisualBasic.OpenMode.Output)
         ' Cells are tab-separated with no trailing tab and each row ends in CR LF; RowCount
         ' includes the spare last row, so it is written too.
         For i = 0 To BangDiemgoc.RowCount - 1
@@ -369,7 +369,7 @@ Partial Friend Class frmChitiet
             .FileName = ""
             .ShowDialog()
         End With
-        FileOpen(2, dlgCommonDialogSave.FileName, OpenMode.Output)
+        FileOpen(2, dlgCommonDialogSave.FileName, Microsoft.VisualBasic.OpenMode.Output)
         ' Same layout as the control-point file; the .SL extension routes back to OpenFileSLD from
         ' the recent list.
         For i = 0 To Bangdiemdo.RowCount - 1

@@ -14,7 +14,7 @@ Partial Friend Class frmChitiet
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
-            FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
         Dim tenDiem As String
         Dim Caomay As String
         i = 0
@@ -60,7 +60,7 @@ Partial Friend Class frmChitiet
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
-            FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
         Dim chuoi As String
         Dim MangDiem() As String
 
@@ -132,7 +132,7 @@ Partial Friend Class frmChitiet
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
-            FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
         Dim chuoi As String
         Dim MangDiem() As String
 
@@ -191,7 +191,7 @@ Partial Friend Class frmChitiet
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
-            FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
         i = 0
         Do While Not EOF(1)
             dong = LineInput(1)
@@ -258,7 +258,7 @@ Partial Friend Class frmChitiet
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
-            FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
         i = 0
         ' The file holds the Grid1 section, then an "END" line, then the Grid2 section.
         Do While Not EOF(1)
@@ -314,7 +314,7 @@ Partial Friend Class frmChitiet
             .FileName = ""
             .ShowDialog()
         End With
-        FileOpen(2, dlgCommonDialogSave.FileName, OpenMode.Output)
+        FileOpen(2, dlgCommonDialogSave.FileName, Microsoft.VisualBasic.OpenMode.Output)
         For i = 0 To Grid1.RowCount - 1
             For j = 0 To Grid1.ColumnCount - 1
                 ' Cells are separated by tabs, with none after the last column, which matches the

@@ -95,13 +95,13 @@ Partial Class frmChitiet
         Me.SSTab1 = New System.Windows.Forms.TabControl
         Me.TabPage1 = New System.Windows.Forms.TabPage
         Me.splitContainer1 = New System.Windows.Forms.SplitContainer
-        Me.BangDiemgoc = New IxvoRia.Grid
+        Me.BangDiemgoc = New CalviMex.Grid
         Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Column2 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Column3 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Column4 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Column5 = New System.Windows.Forms.DataGridViewTextBoxColumn
-        Me.Bangdiemdo = New IxvoRia.Grid
+        Me.Bangdiemdo = New CalviMex.Grid
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn3 = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -109,7 +109,7 @@ Partial Class frmChitiet
         Me.DataGridViewTextBoxColumn5 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Column6 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.TabPage2 = New System.Windows.Forms.TabPage
-        Me.BangXYH = New IxvoRia.Grid
+        Me.BangXYH = New CalviMex.Grid
         Me.DataGridViewTextBoxColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn7 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn8 = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -122,13 +122,13 @@ Partial Class frmChitiet
         Me.btSave = New System.Windows.Forms.Button
         Me.btOpen = New System.Windows.Forms.Button
         Me.SplitContainer2 = New System.Windows.Forms.SplitContainer
-        Me.Grid1 = New IxvoRia.Grid
+        Me.Grid1 = New CalviMex.Grid
         Me.DataGridViewTextBoxColumn11 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn12 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn13 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn14 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn15 = New System.Windows.Forms.DataGridViewTextBoxColumn
-        Me.Grid2 = New IxvoRia.Grid
+        Me.Grid2 = New CalviMex.Grid
         Me.DataGridViewTextBoxColumn16 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn17 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn18 = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -573,7 +573,7 @@ Partial Class frmChitiet
         Me.BangDiemgoc.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.BangDiemgoc.Size = New System.Drawing.Size(689, 114)
         Me.BangDiemgoc.TabIndex = 0
-        Me.BangDiemgoc.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.BangDiemgoc.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'Column1
         '
@@ -658,7 +658,7 @@ Partial Class frmChitiet
         Me.Bangdiemdo.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.Bangdiemdo.Size = New System.Drawing.Size(689, 397)
         Me.Bangdiemdo.TabIndex = 1
-        Me.Bangdiemdo.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.Bangdiemdo.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'DataGridViewTextBoxColumn1
         '
@@ -761,7 +761,7 @@ Partial Class frmChitiet
         Me.BangXYH.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
         Me.BangXYH.Size = New System.Drawing.Size(689, 515)
         Me.BangXYH.TabIndex = 46
-        Me.BangXYH.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.BangXYH.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'DataGridViewTextBoxColumn6
         '
@@ -942,7 +942,7 @@ Partial Class frmChitiet
         Me.Grid1.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.Grid1.Size = New System.Drawing.Size(686, 104)
         Me.Grid1.TabIndex = 0
-        Me.Grid1.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.Grid1.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'DataGridViewTextBoxColumn11
         '
@@ -1027,7 +1027,7 @@ Partial Class frmChitiet
         Me.Grid2.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.Grid2.Size = New System.Drawing.Size(686, 367)
         Me.Grid2.TabIndex = 1
-        Me.Grid2.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.Grid2.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'DataGridViewTextBoxColumn16
         '

@@ -1,4 +1,4 @@
-Imports IxvoRia.CMRmedia
+Imports CalviMex.CMRmedia
 
 Partial Friend Class frmRaidiem
     Inherits System.Windows.Forms.Form

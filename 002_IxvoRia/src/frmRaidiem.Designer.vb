@@ -63,7 +63,7 @@ Partial Class frmRaidiem
         Me.PictureBox2 = New System.Windows.Forms.PictureBox
         Me.rdPointAttribute = New System.Windows.Forms.RadioButton
         Me.rdPointSingle = New System.Windows.Forms.RadioButton
-        Me.Grid = New IxvoRia.Grid
+        Me.Grid = New CalviMex.Grid
         Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Column2 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Column3 = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -565,7 +565,7 @@ Partial Class frmRaidiem
         Me.Grid.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(163, Byte))
         Me.Grid.Size = New System.Drawing.Size(591, 387)
         Me.Grid.TabIndex = 42
-        Me.Grid.TypeMode = IxvoRia.Grid.TypeModeEnum.NextRow
+        Me.Grid.TypeMode = CalviMex.Grid.TypeModeEnum.NextRow
         '
         'Column1
         '

@@ -52,7 +52,7 @@ Partial Friend Class frmRaidiem
     Friend WithEvents ChkTendiem As System.Windows.Forms.CheckBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents ChkDiem As System.Windows.Forms.CheckBox
-    Friend WithEvents Grid As IxvoRia.Grid
+    Friend WithEvents Grid As CalviMex.Grid
     Friend WithEvents mnuTopconXYZCoord As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuTopconXYZMeanGTS As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSokkiaXYZ As System.Windows.Forms.ToolStripMenuItem

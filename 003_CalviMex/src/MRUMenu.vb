@@ -19,6 +19,7 @@ Namespace CMRmedia
 
         Public Sub Load()
             Dim doc As XDocument
+            If Not IO.File.Exists(FileName) Then Return
             Using sr As New IO.StreamReader(FileName)
                 doc = XDocument.Load(sr)
             End Using
@@ -31,6 +32,7 @@ Namespace CMRmedia
 
         Public Sub Save()
             Dim doc As New XDocument(New XElement("mruList", From p In lstPath Select New XElement("item", p)))
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(FileName))
             Using sw As New IO.StreamWriter(FileName, False)
                 doc.Save(sw)
             End Using

@@ -39,3 +39,22 @@ Friend Module UI
     End Sub
 
 End Module
+
+' The IxvoRia example host, run as its users run it: command names and prompt answers on standard input.
+Friend Module Host
+
+    ''' <summary>Runs IxvoRiaHost.exe with these input lines; returns all it printed.</summary>
+    Friend Function RunHost(ParamArray lines() As String) As String
+        Dim dir = Path.GetDirectoryName(GetType(Host).Assembly.Location)
+        Dim psi As New Diagnostics.ProcessStartInfo("mono", """" & Path.Combine(dir, "IxvoRiaHost.exe") & """") With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .WorkingDirectory = dir}
+        Using p = Diagnostics.Process.Start(psi)
+            Dim output = p.StandardOutput.ReadToEndAsync()
+            p.StandardInput.Write(String.Join(vbLf, lines) & vbLf)
+            p.StandardInput.Close()
+            If Not p.WaitForExit(60000) Then p.Kill()
+            Return output.Result
+        End Using
+    End Function
+
+End Module
