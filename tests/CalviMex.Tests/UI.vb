@@ -12,13 +12,17 @@ Friend Module UI
         Return f
     End Function
 
-    ''' <summary>Runs an action; every modal form that opens meanwhile is recorded and closed.</summary>
+    ''' <summary>Runs an action; every modal form that opens meanwhile is closed and recorded as
+    ''' "caption: message" (the message of a message box; other dialogs give their caption alone).</summary>
     Friend Function CloseDialogs(ByVal action As Action) As List(Of String)
         Dim seen As New List(Of String)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Modal Then seen.Add(f.Text) : f.Close()
+                                   If Not f.Modal Then Continue For
+                                   Dim msg = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                   seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
+                                   f.Close()
                                Next
                            End Sub
         t.Start()
