@@ -1,4 +1,0 @@
-Partial Class frmChonmau
-    Inherits System.Windows.Forms.Form
-
-End Class
