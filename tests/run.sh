@@ -8,7 +8,7 @@ runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.conso
 export MONO_IOMAP=all HOME="${HOME:-/root}"
 status=0
 for dll in tests/*/bin/Release/net48/*.Tests.dll; do
-  out=$(xvfb-run -a mono "$runner" "$dll" -noshadow -noappdomain -parallel none 2>&1); rc=$?
+  out=$(timeout 1800 xvfb-run -a mono "$runner" "$dll" -noshadow -noappdomain -parallel none 2>&1); rc=$?
   echo "$out"
   [ $rc -eq 0 ] || status=1
   echo "$out" | sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' |

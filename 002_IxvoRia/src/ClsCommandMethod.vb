@@ -228,6 +228,8 @@ Public Class ClsCommandMethod
                 ' If an open boundary is found, designate it 
                 ' as the start segment of the boundary
                 For i = 0 To baseObjs.Count - 1
+                    ' The bound was fixed when the loop began; after removals it runs past the end.
+                    If i >= baseObjs.Count Then Exit For
                     curSegment = TryCast(baseObjs(i), Curve)
                     If curSegment Is Nothing Then
                         ' Non-curve object
@@ -655,11 +657,6 @@ Public Class ClsCommandMethod
             meshPoints.Add(New Point3d(0, 4, 20))
             meshPoints.Add(New Point3d(2, 4, 12))
             meshPoints.Add(New Point3d(34, 14, 20))
-
-
-            meshPoints.Add(New Point3d(0, 16, 0))
-            meshPoints.Add(New Point3d(22, 36, 1))
-            meshPoints.Add(New Point3d(4, 6, 0))
 
             For Each pt As Point3d In meshPoints
                 Dim vertex As New Autodesk.AutoCAD.DatabaseServices.PolygonMeshVertex(pt)
@@ -1345,7 +1342,7 @@ Public Class ClsCommandMethod
             opts.MessageForAdding = vbLf & "Chọn đối tượng: "
 
             'Request for objects to be selected in the drawing area
-            Dim res As PromptSelectionResult = acDoc.Editor.GetSelection(opts)
+            Dim res As PromptSelectionResult = acDoc.Editor.GetSelection(opts, filter)
 
             'If the prompt status is OK, objects were selected
             If res.Status = PromptStatus.OK Then
@@ -1602,7 +1599,7 @@ Public Class ClsCommandMethod
             opts.MessageForAdding = vbLf & "Chọn đối tượng: "
 
             'Request for objects to be selected in the drawing area
-            Dim res As PromptSelectionResult = acDoc.Editor.GetSelection(opts)
+            Dim res As PromptSelectionResult = acDoc.Editor.GetSelection(opts, filter)
 
             'If the prompt status is OK, objects were selected
             If res.Status = PromptStatus.OK Then

@@ -30,7 +30,7 @@ Partial Public Class frmGoogleMaps
     ''' Saves the map view, coordinate settings and window placement under a per-form key so that
     ''' Load can restore them in the next session.
     ''' </summary>
-    Private Sub frmGoogleMaps_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub frmGoogleMaps_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim regKey As Microsoft.Win32.RegistryKey
         regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\", True)
         ' CreateSubKey opens the key if it already exists, so repeated closes overwrite the same
@@ -55,7 +55,7 @@ Partial Public Class frmGoogleMaps
         regKey.Close()
     End Sub
 
-    Private Sub frmGoogleMaps_Load(sender As Object, e As EventArgs)
+    Private Sub frmGoogleMaps_Load(sender As Object, e As EventArgs) Handles Me.Load
         Table1.Clear()
         Table1.Columns(0).HeaderCell.Value = "Tên điểm"
         Dim regKey As Microsoft.Win32.RegistryKey
@@ -101,6 +101,7 @@ Partial Public Class frmGoogleMaps
         markerOverlay = New GMapOverlay(MARKERS)
         _GMapControl1.Overlays.Add(markerOverlay)
         _locations = New MyBindingList
+        AddHandler _locations.ItemRemoved, AddressOf ItemRemovedHandler
     End Sub
 
     Private Sub frmGoogleMaps_SizeChanged(sender As Object, e As EventArgs)
@@ -108,7 +109,7 @@ Partial Public Class frmGoogleMaps
         frmGoogleMaps_Resize(sender, e)
     End Sub
 
-    Private Sub frmGoogleMaps_Resize(sender As Object, e As EventArgs)
+    Private Sub frmGoogleMaps_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         GMapControl1.Top = 38
         GMapControl1.Left = 8
         ' Leaves 100 px of the form's height for the toolbars and status strip.

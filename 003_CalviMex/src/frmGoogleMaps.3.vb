@@ -147,6 +147,7 @@ Partial Public Class frmGoogleMaps
         ' is still added.
         _npoint += 1
         CreateMarker("P" & _npoint, lat, lng)
+        _locations.Add(New GeoLocation("P" & _npoint, lat, lng))
 
         s = TransfCoodinate(lat, lng)
         ' The ";" search starts at the ")" so that the ";" inside labels such as "WGS84(X;Y)" is
@@ -323,7 +324,10 @@ Partial Public Class frmGoogleMaps
 
     End Sub
     Private Sub Table1_UserDeletingRow(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles Table1.UserDeletingRow
-        Dim geoRow As GeoLocation = CType(e.Row.DataBoundItem, GeoLocation)
+        ' The table is not bound to _locations, so the row's location is found by its name.
+        Dim geoRow As GeoLocation = _locations.FirstOrDefault(Function(g) g.Name = e.Row.Cells(0).Value)
+        If geoRow Is Nothing Then Exit Sub
+        _locations.Remove(geoRow)
         'also remove from the GMapControl.
         Dim removeMarker As GMapMarker = Nothing
         ' Only the first marker at exactly this position is removed.

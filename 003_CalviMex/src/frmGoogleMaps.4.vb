@@ -97,6 +97,9 @@ Partial Public Class frmGoogleMaps
           B = Val(MangXau(0)) * 180 / 3.14159265358979
           L = Val(MangXau(1)) * 180 / 3.14159265358979
       End Select
+      ' The point's WGS84 B, L (degrees): the map centres on it and the status bar shows it.
+      GMapControl1.Position = New GMap.NET.PointLatLng(B, L)
+      stLabel1.Text = TransfCoodinate(B, L)
     End If
 
   End Sub
@@ -152,7 +155,6 @@ Partial Public Class frmGoogleMaps
         Table1.Columns(1).HeaderCell.Value = "B-VN2000 ( o ' """ & " )"
         Table1.Columns(2).HeaderCell.Value = "L-VN2000 ( o ' """ & " )"
         Table1.Columns(3).HeaderCell.Value = "Mã điểm"
-        Table1.Columns(4).HeaderCell.Value = "Xem điểm"
 
     End Select
 

@@ -182,11 +182,11 @@ Partial Public Class frmGoogleMaps
                         Table1.RowCount = sd + 1
                         Table1.Rows(sd - 1).Cells(0).Value = MangXau(0)
                         ' Lines in BL format need at least seven fields. Fields 1 to 3 fill cell 1
-                        ' and fields 4 to 6 fill cell 2, joined by spaces. Shorter lines raise an
-                        ' error that goes to the handler.
+                        ' and fields 4 to 6 fill cell 2, joined by spaces, and field 7 is the code.
+                        ' Shorter lines raise an error that goes to the handler.
                         Table1.Rows(sd - 1).Cells(1).Value = MangXau(1) & " " & MangXau(2) & " " & MangXau(3)
                         Table1.Rows(sd - 1).Cells(2).Value = MangXau(4) & " " & MangXau(5) & " " & MangXau(6)
-                        If UBound(MangXau) > 2 Then Table1.Rows(sd - 1).Cells(3).Value = MangXau(3)
+                        If UBound(MangXau) > 6 Then Table1.Rows(sd - 1).Cells(3).Value = MangXau(7)
                     End While
                 Case "VN2000(XY)"
                     tcboHetoado.Text = "VN2000 (XY)"
@@ -218,7 +218,7 @@ Partial Public Class frmGoogleMaps
                         Table1.Rows(sd - 1).Cells(0).Value = MangXau(0)
                         Table1.Rows(sd - 1).Cells(1).Value = MangXau(1) & " " & MangXau(2) & " " & MangXau(3)
                         Table1.Rows(sd - 1).Cells(2).Value = MangXau(4) & " " & MangXau(5) & " " & MangXau(6)
-                        If UBound(MangXau) > 2 Then Table1.Rows(sd - 1).Cells(3).Value = MangXau(3)
+                        If UBound(MangXau) > 6 Then Table1.Rows(sd - 1).Cells(3).Value = MangXau(7)
                     End While
                 ' An unrecognised header line is still used up as the header and not loaded as a
                 ' point. The data is read as VN2000 (XY), and the warning appears only after
@@ -243,6 +243,7 @@ Partial Public Class frmGoogleMaps
             End Select
             FileClose(1)
             tbTable.Checked = True
+            mnuViewGmaps_Click(sender, e)
         End If
         Exit Sub
 ErrFileOpen:

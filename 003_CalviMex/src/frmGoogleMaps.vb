@@ -73,13 +73,12 @@ Imports VECAD_OCXLib
     'Biến vẽ polyline
     Private _npoint As Integer
     ''' <summary>
-    ''' PointLatLng is a structure, so this holds 0,0 until set, and that is a real coordinate, not
-    ''' a "no start point" marker.
+    ''' NaN, NaN while no chain is in progress (0,0 would be a real coordinate).
     ''' </summary>
-    Private startPoint As PointLatLng
+    Private startPoint As New PointLatLng(Double.NaN, Double.NaN)
     Private _segment As Integer
     Private _polyline As Polyline
-    Private _lstPolyline As List(Of Polyline)
+    Private _lstPolyline As New List(Of Polyline)
     Private _tmpText As String
 #End Region
 

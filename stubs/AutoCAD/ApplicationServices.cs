@@ -20,7 +20,12 @@ namespace Autodesk.AutoCAD.ApplicationServices
         public static object AcadApplication { get; } = new AcadApplicationObject();
         public static object GetSystemVariable(string name) =>
             sysvars.TryGetValue(name, out var v) ? v : throw new ArgumentException("eInvalidInput: " + name);
-        public static void SetSystemVariable(string name, object value) => sysvars[name] = value;
+        /// <summary>TILEMODE 0 opens the layout in its paper space (CVPORT 1); 1 goes back to the model tab (CVPORT 2).</summary>
+        public static void SetSystemVariable(string name, object value)
+        {
+            sysvars[name] = value;
+            if (name.Equals("TILEMODE", StringComparison.OrdinalIgnoreCase)) sysvars["CVPORT"] = Convert.ToInt32(value) == 0 ? 1 : 2;
+        }
         /// <summary>Alerts go to standard output.</summary>
         public static void ShowAlertDialog(string message) => Console.WriteLine(message);
         public static void UpdateScreen() => System.Windows.Forms.Application.DoEvents();

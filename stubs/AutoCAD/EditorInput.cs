@@ -1,7 +1,7 @@
 // Stands in for Autodesk.AutoCAD.EditorInput: the command-line editor. Prompts are written to standard
 // output and answered one line each from Editor.Input (standard input unless the host sets another reader):
 //   point "x,y[,z]"; number; string; keyword; entity "last" or a handle (hex, as the host lists it);
-//   selection "all", "last" or handles separated by spaces; an empty line answers None/Error, end of input Cancel.
+//   selection "all", "last" or handles separated by spaces; an empty line answers the default keyword where one is set, else None/Error; end of input Cancel.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -156,6 +156,7 @@ namespace Autodesk.AutoCAD.EditorInput
         public PromptIntegerResult GetInteger(PromptIntegerOptions o)
         {
             string s = Ask(o.Message);
+            if (s == "" && o.Keywords.Default != null) return new PromptIntegerResult(PromptStatus.Keyword, o.Keywords.Default, 0);
             if (string.IsNullOrEmpty(s)) return new PromptIntegerResult(Empty(s, o), s, 0);
             if (o.Keywords.Match(s) != null) return new PromptIntegerResult(PromptStatus.Keyword, o.Keywords.Match(s), 0);
             if (!int.TryParse(s, out int v) || (v == 0 && !o.AllowZero) || (v < 0 && !o.AllowNegative)) return new PromptIntegerResult(PromptStatus.Error, s, 0);
