@@ -1,5 +1,6 @@
 #!/bin/bash
 # Builds everything and runs the xunit tests under Mono with a virtual display.
+# The verdict comes from the runner's XML results: Mono may crash while finalizing WinForms objects at exit.
 set -uo pipefail
 cd "$(dirname "$0")/.."
 dotnet build CalviMex.sln -c Release -v q -nologo 2>&1 | grep -E ' error |Build succeeded|Error\(s\)' | sort -u
@@ -8,10 +9,17 @@ runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.conso
 export MONO_IOMAP=all HOME="${HOME:-/root}"
 status=0
 for dll in tests/*/bin/Release/net48/*.Tests.dll; do
-  out=$(timeout 1800 xvfb-run -a mono "$runner" "$dll" -noshadow -noappdomain -parallel none 2>&1); rc=$?
-  echo "$out"
-  [ $rc -eq 0 ] || status=1
-  echo "$out" | sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' |
-    while read t e f s; do echo "$((t-f-s)) passed, $((f+e)) failed, $s skipped"; done
+  xml=$(mktemp)
+  timeout 1800 xvfb-run -a mono "$runner" "$dll" -noshadow -noappdomain -parallel none -xml "$xml" 2>&1
+  python3 - "$xml" <<'PY' || status=1
+import sys, xml.etree.ElementTree as ET
+try:
+    a = ET.parse(sys.argv[1]).getroot().find("assembly")
+except Exception:
+    print("0 passed, 1 failed (no test results)"); sys.exit(1)
+t, f, e, s = (int(a.get(k, 0)) for k in ("total", "failed", "errors", "skipped"))
+print(f"{t - f - s} passed, {f + e} failed, {s} skipped")
+sys.exit(1 if f + e or not t else 0)
+PY
 done
 exit $status

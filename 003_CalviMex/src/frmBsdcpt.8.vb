@@ -59,7 +59,7 @@ Partial Friend Class frmBsdcpt
             Next idiem
             ' HAB is the known height difference from the route's first point to its last point.
             HAB = diem(nd2).H - diem(nd1).H
-            For j = 0 To k - 1
+            For j = 1 To k - 1
                 chuoi = CStr(Bang3.Rows(j).Cells(i).Value)
                 chuoituyen = chuoituyen & ", " & Trim(chuoi)
                 For idiem = 0 To nd - 1 'tim toa do
@@ -406,10 +406,10 @@ Partial Friend Class frmBsdcpt
             i = i + 1
             ' The column count is kept one above the route count, so an empty column stays free
             ' for a new route.
-            If Bang3.ColumnCount < i Then Bang3.ColumnCount = i + 1
+            If Bang3.ColumnCount <= i Then Bang3.ColumnCount = i + 1
             ' Rows are sized to the longest route read so far plus one spare row.
             If Bang3.RowCount < UBound(MangXau) + 2 Then Bang3.RowCount = UBound(MangXau) + 2
-            Bang3.Columns(i).HeaderText = "Tuyến " & i
+            Bang3.Columns(i - 1).HeaderText = "Tuyến " & i
             For j = 0 To UBound(MangXau)
                 Bang3.Rows(j).Cells(i - 1).Value = MangXau(j)
             Next j
