@@ -137,6 +137,9 @@ Friend Class frmCDTDBV
                                 X = Val(MangXau(0))
                                 Y = Val(MangXau(1))
                         End Select
+                        ' The new X, Y go beside the old ones, in the table's next two numeric columns.
+                        Table1.Rows(i).Cells(3).Value = Format(X, "0.000")
+                        Table1.Rows(i).Cells(4).Value = Format(Y, "0.000")
                     End If
                 Next
             Case "VN2000"
@@ -193,6 +196,9 @@ Friend Class frmCDTDBV
                                 X = Val(MangXau(0))
                                 Y = Val(MangXau(1))
                         End Select
+                        ' The new X, Y go beside the old ones, in the table's next two numeric columns.
+                        Table1.Rows(i).Cells(3).Value = Format(X, "0.000")
+                        Table1.Rows(i).Cells(4).Value = Format(Y, "0.000")
                     End If
                 Next
         End Select

@@ -483,6 +483,10 @@ Partial Friend Class frmDrawing
                 frmSuadiem.ShowDialog()
                 zc = Val(frmSuadiem.txtZ.Text)
                 If Zdau <> zc Then
+                    ' The TIN vertex at the point takes the new height too, so the contours redrawn below use it.
+                    For i = 1 To tPoints
+                        If Math.Abs(dinh(i).X - Xpdd) < Du1 And Math.Abs(dinh(i).Y - Ypdd) < Du1 Then dinh(i).Z = zc
+                    Next
                     dClayer = Draw.GetFirstLayer()
                     Do Until dClayer = 0
                         ' DAVEDM becomes True when a DMCAI layer exists, and contours are redrawn
@@ -560,6 +564,50 @@ Partial Friend Class frmDrawing
                     If DAVEDM = True Then frmVeDmuc.VeBD(Zdau1, Zcuoi1)
                 End If
                 ' The drawing is refreshed even when Z is unchanged.
+                Draw.Update()
+            End If
+        End If
+
+        'Xoa diem
+        If LENH = 5 And e.bSelect = 1 Then
+            If Draw.EntityGetType(e.hEnt) = 5 Or Draw.EntityGetType(e.hEnt) = 1 Then
+                ' The picked name/height text or point gives the vertex, in the swapped order of dinh.
+                If Draw.EntityGetType(e.hEnt) = 5 Then
+                    Ypdd = Draw.TextGetX(e.hEnt) : Xpdd = Draw.TextGetY(e.hEnt)
+                Else
+                    Ypdd = Draw.PointGetX(e.hEnt) : Xpdd = Draw.PointGetY(e.hEnt)
+                End If
+                Du1 = 0.00001
+                zmin = 1.0E+300 : zmax = -1.0E+300
+                ' Every triangle with a corner at the point is removed; the span of their heights
+                ' is redrawn as for edge deletion.
+                For i = ntri To 1 Step -1
+                    For Each k In New Integer() {Tgiac(i).d1, Tgiac(i).d2, Tgiac(i).d3}
+                        If Math.Abs(dinh(k).X - Xpdd) < Du1 And Math.Abs(dinh(k).Y - Ypdd) < Du1 Then
+                            For Each Lop In New Integer() {Tgiac(i).d1, Tgiac(i).d2, Tgiac(i).d3}
+                                If zmin > dinh(Lop).Z Then zmin = dinh(Lop).Z
+                                If zmax < dinh(Lop).Z Then zmax = dinh(Lop).Z
+                            Next
+                            ntri = Xoa_Tgiac(i)
+                            Exit For
+                        End If
+                    Next
+                Next
+                ' The TIN edges ending at the point go with its triangles.
+                dClayer = GetIdLayer("TIN")
+                dEnt = Draw.LayerGetFirstEntity(dClayer)
+                Do Until dClayer = 0 Or dEnt = 0
+                    If Draw.EntityGetType(dEnt) = 2 Then
+                        If (Math.Abs(Draw.LineGetX1(dEnt) - Ypdd) < Du1 And Math.Abs(Draw.LineGetY1(dEnt) - Xpdd) < Du1) Or (Math.Abs(Draw.LineGetX2(dEnt) - Ypdd) < Du1 And Math.Abs(Draw.LineGetY2(dEnt) - Xpdd) < Du1) Then Draw.EntityErase(dEnt, 1)
+                    End If
+                    dEnt = Draw.LayerGetNextEntity(dClayer, dEnt)
+                Loop
+                If zmax >= zmin Then
+                    zmax = Math.Round(zmax)
+                    zmin = Int(zmin / Val(frmVeDmuc.txtHz.Text)) * Val(frmVeDmuc.txtHz.Text)
+                    If VELAI = True Then frmVeDmuc.VeBD(zmin, zmax)
+                End If
+                Draw.EntityErase(e.hEnt, 1)
                 Draw.Update()
             End If
         End If

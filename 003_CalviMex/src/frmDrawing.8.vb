@@ -495,6 +495,18 @@ Partial Friend Class frmDrawing
         Call Draw.Execute(201)
     End Sub
     Private Sub mnuXoadiem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuXoadiem.Click
+        ' Deleting a point removes the triangles at the picked point, as deleting an edge does.
+        LENH = 5
+        If DAVEDM = True Then
+            If MsgBox("Có vẽ lại đường đồng mức khi xóa điểm không?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Xóa điểm hỏi") = MsgBoxResult.Yes Then
+                VELAI = True
+            Else
+                VELAI = False
+            End If
+        Else
+            VELAI = False
+        End If
+        Call Draw.CmdUserSelect()
     End Sub
     Private Sub mnuSuadiem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSuadiem.Click
         ' Only text entities such as point name, height or code are meant to be picked, as the
@@ -692,7 +704,7 @@ Partial Friend Class frmDrawing
 
         ' The layer name carries the same "TIN." prefix as the block name.
         Draw.AddLayer("TIN." & fname, 7, 1, 1)
-        l_id_layer = mdCadApi3.GetIdLayer(fname)
+        l_id_layer = mdCadApi3.GetIdLayer("TIN." & fname)
 
         Dim blockid, id, m, l_id As Integer
 

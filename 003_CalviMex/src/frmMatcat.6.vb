@@ -18,6 +18,8 @@ Partial Class frmMatcat
 
     Private Sub BangTD_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles BangTD.RowsRemoved
         ' Rows are removed at the same index in all eight grids to keep them aligned with BangTD.
+        ' Mono's grid also removes its rows while the closing form is disposed: nothing to align then.
+        If Me.Disposing Then Exit Sub
         DataSTrai.Rows.RemoveAt(e.RowIndex)
         DataHTrai.Rows.RemoveAt(e.RowIndex)
         DataMaTrai.Rows.RemoveAt(e.RowIndex)

@@ -479,6 +479,8 @@ Public Class frmTIN
         ' 7. Tra ve ket qua
         Triangulate1 = ntri
         mdTopo.ntri = ntri
+        ' Tgiac ends at ntri, as the edge and point deletions (Xoa_Tgiac) take its upper bound for ntri.
+        ReDim Preserve Tgiac(ntri)
     End Function
     ''Purpose:     Xoa layer co ten CanhTG
     Private Sub XoaCanhTG()

@@ -20,6 +20,7 @@ namespace VECAD_OCXLib
         public double R, R2, A0, Sweep = 2 * Math.PI, Rot, H = 1, Scale = 1, Width, Lineweight;
         public string Text = "";
         public List<double[]> V = new List<double[]>();
+        public Ent Copy() { var c = (Ent)MemberwiseClone(); c.V = V.Select(v => (double[])v.Clone()).ToList(); return c; }
     }
 
     public class Blk { public int Handle; public string Name; public double X, Y, Z; }
@@ -198,8 +199,16 @@ namespace VECAD_OCXLib
             blocks.RemoveAll(b => b.Handle == h);
             Changed?.Invoke();
         }
-        /// <summary>Moves an entity of the drawing into the block.</summary>
-        public void BlockAddEntity(int b, int h) { if (B(b) != null) E(h).Block = b; Changed?.Invoke(); }
+        /// <summary>Adds a copy of a drawing entity to the block; the entity itself stays in the drawing, on its layer
+        /// (a model saved as a block is read back from its layer).</summary>
+        public void BlockAddEntity(int b, int h)
+        {
+            if (B(b) == null || !ents.ContainsKey(h)) return;
+            var c = E(h).Copy();
+            c.Handle = next++; c.Seq = all.Count; c.Block = b;
+            all.Add(c); ents[c.Handle] = c;
+            Changed?.Invoke();
+        }
         public int BlockCountEntities(int b) => all.Count(e => e.Block == b && !e.Erased);
         public int BlockGetFirstPtr(int b) => Scan(0, e => e.Block == b);
         public int BlockGetNextPtr(int b, int p) => ents.ContainsKey(p) ? Scan(E(p).Seq + 1, e => e.Block == b) : 0;

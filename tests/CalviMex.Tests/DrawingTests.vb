@@ -1,0 +1,562 @@
+' Issue 7: frmDrawing on the VeCAD stand-in and the forms that draw into it. Each test runs a job
+' through its form and reads the entities back through frmDrawing.Draw.
+Imports CalviMex
+
+Public Class DrawingTests
+
+    ''' <summary>frmDrawing opened from frmDocument's menu, with an empty drawing.</summary>
+    Private Function Drw() As frmDrawing
+        Doc().mnuDrawing.PerformClick()
+        Pump()
+        Dim f = CalviMex.My.MyProject.Forms.frmDrawing
+        f.Draw.FileNew()
+        ' The picked polyline (a route, a TIN boundary) is the program's shared state: none in a new drawing.
+        LENH = 0 : EntPolyline = 0
+        Return f
+    End Function
+
+    ''' <summary>Closes frmDrawing without its "save the drawing?" question.</summary>
+    Private Sub CloseDrw(ByVal f As frmDrawing)
+        f.GetType().GetField("DRAW_CHANGE", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, False)
+        f.Close() : Pump()
+    End Sub
+
+    ''' <summary>Entities (handles) on a layer of the drawing (Nothing: on every layer).</summary>
+    Private Function Ents(ByVal layer As String, Optional ByVal type As Integer = 0) As List(Of Integer)
+        Dim d = CalviMex.My.MyProject.Forms.frmDrawing.Draw
+        Dim r As New List(Of Integer)
+        Dim l = d.GetFirstLayer()
+        Do While l <> 0
+            If layer Is Nothing OrElse d.LayerGetName(l) = layer Then
+                Dim e = d.LayerGetFirstEntity(l)
+                Do While e <> 0
+                    If type = 0 OrElse d.EntityGetType(e) = type Then r.Add(e)
+                    e = d.LayerGetNextEntity(l, e)
+                Loop
+            End If
+            l = d.GetNextLayer(l)
+        Loop
+        Return r
+    End Function
+
+    Private Function Texts(ByVal layer As String) As List(Of String)
+        Dim d = CalviMex.My.MyProject.Forms.frmDrawing.Draw
+        Return Ents(layer, 5).Select(Function(e) d.TextGetText(e)).ToList()
+    End Function
+
+    ''' <summary>A left click of the user at drawing point (x, y), as the stand-in takes it.</summary>
+    Private Sub ClickAt(ByVal x As Double, ByVal y As Double)
+        Dim d = CalviMex.My.MyProject.Forms.frmDrawing.Draw
+        Dim eng = d.GetType().GetField("d", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d)
+        eng.GetType().GetMethod("Click").Invoke(eng, New Object() {x, y})
+        Pump()
+    End Sub
+
+    ''' <summary>Runs an action; each modal form that opens meanwhile is handed to answer (which closes it).</summary>
+    Private Function Answer(ByVal action As Action, ByVal respond As Action(Of Form)) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If Not f.Modal Then Continue For
+                                   Dim msg = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                   seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
+                                   respond(f)
+                                   If f.Visible Then f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop() : t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Private Function TempFile(ByVal name As String, ByVal ParamArray lines() As String) As String
+        Dim dir = Path.Combine(Path.GetTempPath(), "i7-drawing")
+        Directory.CreateDirectory(dir)
+        Dim p = Path.Combine(dir, name)
+        File.WriteAllLines(p, lines)
+        Return p
+    End Function
+
+    ''' <summary>Four height texts on layer "Cao" (2D text holding Z) and a TIN built from them by frmTIN.</summary>
+    Private Sub BuildTin(ByVal f As frmDrawing, Optional ByVal layer As String = "Cao", Optional ByVal dz As Double = 0)
+        f.Draw.AddLayer(layer, 3, 1, -1)
+        For Each p In {New Double() {0, 0, 10}, New Double() {10, 0, 11}, New Double() {12, 10, 12}, New Double() {0, 8, 13}}
+            f.Draw.AddText2((p(2) + dz).ToString(Globalization.CultureInfo.InvariantCulture), p(0), p(1), 0, 0, 1, 1, 0, 1)
+        Next
+        f.mnuTaoLuoiTamGiac.PerformClick()
+        Pump()
+        Dim t = CalviMex.My.MyProject.Forms.frmTIN
+        t.cboLop.Text = layer
+        t.cboKieuDT.Text = "Chữ 2D đọc Z từ chữ"
+        t.CmdDocXYH.PerformClick()
+        CloseDialogs(Sub() t.btMakeTriangle.PerformClick())
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub WindowOpensMenusReachDrawAndFlattenSetsZ0()
+        Dim f = Drw()
+        Assert.True(f.Visible)
+        ' Drafting, zoom and layer items only forward their command code: none may fail.
+        Dim dialogs = CloseDialogs(Sub()
+                                       f.mnuZoomE.PerformClick() : f.mnuZoomIn.PerformClick() : f.mnuArc3Points.PerformClick()
+                                       f.mnuLinear.PerformClick() : f.mnuViewTop.PerformClick() : f.mnuSelPoint.PerformClick()
+                                       f.mnuColor.PerformClick()
+                                   End Sub)
+        Assert.Empty(dialogs)
+        ' The line command makes a line from two clicks; the status bar shows survey X from drawing Y.
+        f.tbDraw_Line.PerformClick()
+        ClickAt(1, 2) : ClickAt(5, 7)
+        f.Draw.Execute(911)
+        Dim ln = Ents("0", 2).Single()
+        Assert.Equal(New Double() {1, 2, 5, 7}, {f.Draw.LineGetX1(ln), f.Draw.LineGetY1(ln), f.Draw.LineGetX2(ln), f.Draw.LineGetY2(ln)})
+        Dim onMove = GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        onMove.Invoke(f.Draw, New Object() {New MouseEventArgs(MouseButtons.None, 0, f.Draw.Width \ 2, f.Draw.Height \ 2, 0)})
+        Assert.StartsWith("X= ", f.ToolStripStatus.Text)
+        ' Flatten to 2D.
+        Dim pt = f.Draw.AddPoint(1, 1, 5), tx = f.Draw.AddText2("A", 2, 2, 7, 0, 1, 1, 0, 1), l3 = f.Draw.AddLine(0, 0, 1, 3, 3, 2)
+        f.Draw.ClearVertices() : f.Draw.AddVertex(0, 0, 3) : f.Draw.AddVertex(4, 0, 4) : Dim pl = f.Draw.AddPolyline(0, 0)
+        f.mnuConvert2D.PerformClick()
+        Assert.Equal(New Double() {0, 0, 0, 0, 0, 0, 1, 1}, {f.Draw.PointGetZ(pt), f.Draw.TextGetZ(tx), f.Draw.LineGetZ1(l3), f.Draw.LineGetZ2(l3),
+                     f.Draw.PlineGetZ(pl, 0), f.Draw.PlineGetZ(pl, 1), f.Draw.PointGetX(pt), f.Draw.PointGetY(pt)})
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub XyhFileAndTapdiemFormGiveTheSurfacePointSet()
+        Dim f = Drw()
+        Dim xyh = TempFile("diem.xyh", "1 100.0 200.0 10.0", "2 150.0 200.0 11.0", "3 125.0 250.0 12.0", "4 175.0 260.0 10.5")
+        f.dlgCommonDialogOpen.FileName = xyh
+        CloseDialogs(Sub() f.mnuDocToaDoTuTep.PerformClick())
+        ' Name column dropped: fields 1..3 are X Y Z.
+        Assert.Equal(4, tPoints)
+        Assert.Equal({175.0, 260.0, 10.5}, {dinh(4).X, dinh(4).Y, dinh(4).Z})
+        ' frmTapdiem takes points, texts and blocks of the chosen layer, drawing Y into X.
+        f.Draw.AddLayer("Diem", 2, 1, -1)
+        f.Draw.AddPoint(5, 6, 7) : f.Draw.AddText2("x", 8, 9, 10, 0, 1, 1, 0, 1) : f.Draw.AddPoint(1, 2, 3)
+        f.mnuTapdiem.PerformClick() : Pump()
+        Dim t = CalviMex.My.MyProject.Forms.frmTapdiem
+        Assert.Contains("Diem", t.cboLop.Items.Cast(Of String)())
+        t.cboLop.Text = "Diem"
+        Assert.Empty(CloseDialogs(Sub() t.btTao.PerformClick()))
+        Assert.Equal(3, tPoints)
+        Assert.Equal({9.0, 8.0, 10.0}, {dinh(2).X, dinh(2).Y, dinh(2).Z})
+        ' A layer with no points is refused.
+        t.cboLop.Text = "0"
+        Assert.Contains("Chưa có dữ liệu. Kiểm tra lại tên lớp đã chọn.", String.Join("|", CloseDialogs(Sub() t.btTao.PerformClick())))
+        t.Close()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub TinIsBuiltFromHeightTextsAndEdited()
+        Dim f = Drw()
+        BuildTin(f)
+        ' Four points, two triangles, five edges on layer TIN at the points' heights.
+        Assert.Equal(2, ntri)
+        Dim edges = Ents("TIN", 2)
+        Assert.Equal(5, edges.Count)
+        Dim ends = Function(l As Integer) String.Format(Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}-{3},{4},{5}",
+                       f.Draw.LineGetX1(l), f.Draw.LineGetY1(l), f.Draw.LineGetZ1(l), f.Draw.LineGetX2(l), f.Draw.LineGetY2(l), f.Draw.LineGetZ2(l))
+        Dim all = edges.Select(ends).ToList()
+        Assert.Contains(all, Function(x) x = "0,0,10-10,0,11" Or x = "10,0,11-0,0,10")
+        ' Delaunay takes the diagonal B(10,0)-D(0,8) (the circle through A, B, D leaves C outside).
+        Assert.Contains(all, Function(x) x = "10,0,11-0,8,13" Or x = "0,8,13-10,0,11")
+        ' Flip that edge: it becomes A(0,0)-C(12,10).
+        f.mnuLatcanh.PerformClick()
+        ClickAt(5, 4)
+        all = Ents("TIN", 2).Select(ends).ToList()
+        Assert.Contains(all, Function(x) x = "0,0,10-12,10,12" Or x = "12,10,12-0,0,10")
+        Assert.Equal(2, ntri)
+        ' Add a point at (8, 2): in triangle A B C, its height by the plane 10 + 0.1x + 0.08y... checked by hand:
+        ' plane through (0,0,10) (10,0,11) (12,10,12): z = 10 + 0.1x + 0.08y -> 10.96.
+        f.mnuThemdiem.PerformClick()
+        ClickAt(8, 2)
+        f.Draw.Execute(911)
+        Assert.Equal({"10.96"}, Texts("Docao"))
+        ' Contours every metre (levels 11, 12), then edit point C's height to 15 through frmSuadiem: the TIN
+        ' edges at C follow and the contours are redrawn up to 15.
+        Answer(Sub() f.mnuVeDuongDongMuc.PerformClick(), Sub(d)
+                                                             If TypeOf d Is frmVeDmuc Then CType(d, frmVeDmuc).btVe.PerformClick()
+                                                         End Sub)
+        Assert.DoesNotContain(Ents("DMCAI", 2), Function(l) f.Draw.LineGetZ1(l) = 14)
+        LENH = 0
+        Dim seen = Answer(Sub()
+                              f.mnuSuadiem.PerformClick()
+                              ClickAt(12, 10)
+                          End Sub, Sub(d)
+                                       If TypeOf d Is frmSuadiem Then
+                                           Assert.Equal("12", CType(d, frmSuadiem).txtText.Text)
+                                           CType(d, frmSuadiem).txtZ.Text = "15"
+                                           CType(d, frmSuadiem).cmdOK.PerformClick()
+                                       End If
+                                   End Sub)
+        Assert.Contains(Ents("TIN", 2).Select(ends), Function(x) x = "0,0,10-12,10,15" Or x = "12,10,15-0,0,10")
+        Assert.Contains(Ents("DMCAI", 2), Function(l) f.Draw.LineGetZ1(l) = 14)
+        ' Delete point D(0,8): the triangle at D and its edges go.
+        LENH = 0
+        CloseDialogs(Sub() f.mnuXoadiem.PerformClick())
+        ClickAt(0, 8)
+        Assert.Equal(1, ntri)
+        Assert.DoesNotContain(Ents("TIN", 2).Select(ends), Function(x) x.Contains("0,8,13"))
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub TinIsSavedAsBlockAndTriangleAreasLabelled()
+        Dim f = Drw()
+        BuildTin(f)
+        SaveTin(f, "Mau")
+        ' "Lưu mô hình ra tệp tin": vertices, then the triangles' vertex numbers.
+        Dim tin = Path.Combine(Path.GetTempPath(), "i7-drawing", "mau.tin")
+        If File.Exists(tin) Then File.Delete(tin)
+        Answer(Sub() f.mnuLuuMoHinhFile.PerformClick(), Sub(d)
+                                                             For Each c In AllControls(d).OfType(Of ComboBox)() : c.Text = tin : Next
+                                                             AllControls(d).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                                                         End Sub)
+        Dim lines = File.ReadAllLines(tin)
+        Assert.Equal(4 + 2, lines.Length)
+        Assert.Equal({"0", "0", "10"}, lines(0).Split(New Char() {" "c, vbTab(0)}, StringSplitOptions.RemoveEmptyEntries).Skip(1))
+        Dim blk = f.Draw.GetBlockByName("TIN.Mau")
+        Assert.NotEqual(0, blk)
+        Assert.Equal(2, f.Draw.BlockCountEntities(blk))
+        Assert.Single(Ents("TIN.Mau", 6))
+        ' Area labels: 3D area of each triangle, and the total. By hand, triangle A B D:
+        ' |AB x AD| / 2 with AB = (0,10,1), AD = (8,0,3) (dinh holds Y first) = |(30, 8, -80)| / 2 = 42.907.
+        f.ToolStripButton3.PerformClick()
+        Dim txt = Texts(Nothing)
+        Assert.Contains("42.907", txt)
+        Assert.Single(txt.Where(Function(x) x.StartsWith("S=")))
+        CloseDrw(f)
+    End Sub
+
+    ''' <summary>"Lưu mô hình trên bản vẽ" with this name typed in its input box.</summary>
+    Private Sub SaveTin(ByVal f As frmDrawing, ByVal name As String)
+        Answer(Sub() f.mnuLuuMoHinhDraw.PerformClick(), Sub(d)
+                                                             For Each c In AllControls(d).OfType(Of TextBox)() : c.Text = name : Next
+                                                             AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "OK" Or b.DialogResult = DialogResult.OK).PerformClick()
+                                                         End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EarthworkByGridSquaresBetweenTwoSavedModels()
+        Dim f = Drw()
+        BuildTin(f) : SaveTin(f, "TN")
+        BuildTin(f, "Cao2", 1) : SaveTin(f, "TK")
+        f.mnuKLOvuong.PerformClick() : Pump()
+        Dim k = CalviMex.My.MyProject.Forms.frmKhoiluong
+        k.CboTN.Text = "TIN.TN" : k.CboTK.Text = "TIN.TK"
+        k.txtXmin.Text = "1" : k.txtYmin.Text = "1" : k.txtdX.Text = "2" : k.txtdY.Text = "2" : k.txtndX.Text = "2" : k.txtndY.Text = "2" : k.txtalfa.Text = "0 00 00"
+        CloseDialogs(Sub() Press(k.CmdTinhKL))
+        ' Design 1 m above natural everywhere: each 2 x 2 square is 4 m3 of fill.
+        Assert.Equal(4, Texts("OV_ChenhCao").Where(Function(t) t = "4.00").Count())
+        k.Close() : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub GpsTablesFromCoordinatesStopAtTheLicenceGate()
+        Dim f = Drw()
+        CloseDialogs(Sub() Doc().mnuMakeGPS.PerformClick()) : Pump()
+        Dim g = CType(OpenForm("frmMakeGPS"), frmMakeGPS)
+        Assert.False(g.mnuCal.Enabled)
+        Assert.Empty(Ents(Nothing))
+        g.Close() : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub TinRefusesNoDataAndTrialLimit()
+        Dim f = Drw()
+        f.mnuTaoLuoiTamGiac.PerformClick() : Pump()
+        Dim t = CalviMex.My.MyProject.Forms.frmTIN
+        tPoints = 2 : ReDim dinh(2)
+        Assert.Contains("Chưa có dữ liệu", String.Join("|", CloseDialogs(Sub() t.btMakeTriangle.PerformClick())))
+        tPoints = 1001 : ReDim dinh(1001)
+        For i = 1 To 1001 : dinh(i).X = i Mod 37 : dinh(i).Y = i \ 37 : dinh(i).Z = 1 : Next
+        Dim msgs = String.Join("|", CloseDialogs(Sub() t.btMakeTriangle.PerformClick()))
+        Assert.Contains("Số lượng điểm không quá 1000 điểm", msgs)
+        Assert.Empty(Ents("TIN"))
+        If Not t.IsDisposed Then t.Close()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub ContoursAreTracedThroughTheTin()
+        Dim f = Drw()
+        BuildTin(f)
+        Answer(Sub() f.mnuVeDuongDongMuc.PerformClick(), Sub(d)
+                                                             If TypeOf d Is frmVeDmuc Then
+                                                                 CType(d, frmVeDmuc).txtHz.Text = "1"
+                                                                 CType(d, frmVeDmuc).btVe.PerformClick()
+                                                             End If
+                                                         End Sub)
+        Dim lines = Ents("DMCAI", 2)
+        Assert.NotEmpty(lines)
+        Assert.All(lines, Sub(l) Assert.Contains(f.Draw.LineGetZ1(l), {11.0, 12.0}))
+        ' Level 11 cuts edge A(0,0,10)-D(0,8,13) at a third: (0, 8/3).
+        Assert.Contains(lines, Function(l) Math.Abs(f.Draw.LineGetZ1(l) - 11) < 0.000001 And
+                            ((Math.Abs(f.Draw.LineGetX1(l)) < 0.000001 And Math.Abs(f.Draw.LineGetY1(l) - 8 / 3) < 0.000001) Or
+                             (Math.Abs(f.Draw.LineGetX2(l)) < 0.000001 And Math.Abs(f.Draw.LineGetY2(l) - 8 / 3) < 0.000001)))
+        CloseDrw(f)
+    End Sub
+
+    ''' <summary>Clicks a button as the user does: its tab page brought to the front first.</summary>
+    Private Sub Press(ByVal b As Button)
+        Dim c As Control = b
+        Do While c.Parent IsNot Nothing
+            If TypeOf c Is TabPage AndAlso TypeOf c.Parent Is TabControl Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        Loop
+        Pump()
+        b.PerformClick()
+    End Sub
+
+    Private Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Private Function Member(ByVal o As Object, ByVal name As String) As Object
+        Dim t = o.GetType()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase
+        Dim pr = t.GetProperty(name, flags)
+        If pr IsNot Nothing Then Return pr.GetValue(o)
+        Return t.GetField(name, flags).GetValue(o)
+    End Function
+
+    <Theory>
+    <InlineData("mnuPhundiem", "frmRaidiem")>
+    <InlineData("mnuFFFL", "frmFFFL")>
+    Public Sub CoordinateFilePointsArePlotted(ByVal item As String, ByVal form As String)
+        Dim f = Drw()
+        Dim menu = CType(Member(Doc(), item), ToolStripItem)
+        CloseDialogs(Sub() menu.PerformClick()) : Pump()
+        Dim r = OpenForm(form)
+        CType(Member(r, "dlgCommonDialogOpen"), FileDialog).FileName = TempFile("raidiem.txt", "1 2326000.000 589000.000 12.345 nha", "2 2326010.000 589005.000 12.500", "3 2326020.000 589010.000 12.800 cot")
+        CloseDialogs(Sub() CType(Member(r, "mnuCoordStandard"), ToolStripItem).PerformClick())
+        For Each c In {"ChkTendiem", "ChkDiem"} : CType(Member(r, c), CheckBox).Checked = True : Next
+        CloseDialogs(Sub() CType(Member(r, "cmdRaidiem"), Button).PerformClick())
+        Assert.Equal({"1", "2", "3"}, Texts("Tendiem"))
+        ' Drawing x is the survey Y, drawing y the survey X, z the height.
+        Dim pts = Ents("diem", 1)
+        Assert.Equal(3, pts.Count)
+        Assert.Equal({589005.0, 2326010.0, 12.5}, {f.Draw.PointGetX(pts(1)), f.Draw.PointGetY(pts(1)), f.Draw.PointGetZ(pts(1))})
+        r.Close() : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub DetailPointsComputedByChitietArePlotted()
+        Dim f = Drw()
+        CloseDialogs(Sub() Doc().mnuChitiet.PerformClick()) : Pump()
+        Dim c = CType(OpenForm("frmChitiet"), frmChitiet)
+        Fill(c.BangDiemgoc, {"KV1", "1000.000", "2000.000", "10.000", "MOC"}, {"KV2", "1100.000", "2000.000", "10.500"})
+        Fill(c.Bangdiemdo, {"TRAM", "KV1", "KV2", "0.0000", "1.450"}, {"1", "25.300", "45.3000", "90.1500", "1.500"}, {"2", "30.120", "120.1530", "89.4500", "1.500", "nha"})
+        CloseDialogs(Sub() c.CmdTinhXYH.PerformClick())
+        Dim rows = Enumerable.Range(0, c.BangXYH.RowCount).Where(Function(i) c.BangXYH.Item(0, i).Value IsNot Nothing AndAlso c.BangXYH.Item(0, i).Value.ToString <> "").ToList()
+        Assert.True(rows.Count >= 3, "Tính XYH gave " & rows.Count & " rows")
+        c.ChkTendiem.Checked = True : c.ChkDiem.Checked = True
+        CloseDialogs(Sub() c.CmdHienThi.PerformClick())
+        Dim pts = Ents("diem", 1)
+        Assert.Equal(rows.Count, pts.Count)
+        For Each i In rows
+            Dim x = Val(c.BangXYH.Item(1, i).Value), y = Val(c.BangXYH.Item(2, i).Value)
+            Assert.Contains(pts, Function(p) Math.Abs(f.Draw.PointGetX(p) - y) < 0.0005 And Math.Abs(f.Draw.PointGetY(p) - x) < 0.0005)
+        Next
+        Assert.Contains("KV1", Texts("Tendiem"))
+        ' No Block.dwg here: code MOC takes the form's own square symbol round KV1 (drawing (2000, 1000)).
+        Dim sq = Ents("CHUGIAI", 3).Single()
+        Dim h = Val(c.txtHeight.Text)
+        Assert.Equal({2000 + 0.4 * h, 1000 - 0.4 * h}, {f.Draw.PlineGetX(sq, 0), f.Draw.PlineGetY(sq, 0)})
+        c.Close() : Pump()
+        CloseDrw(f)
+    End Sub
+
+    Private Sub Fill(ByVal g As DataGridView, ByVal ParamArray rows()() As String)
+        If g.RowCount < rows.Length + 1 Then g.RowCount = rows.Length + 1
+        For i = 0 To rows.Length - 1
+            For j = 0 To rows(i).Length - 1 : g.Rows(i).Cells(j).Value = rows(i)(j) : Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PlanNetworkDiagramShowsPointsObservationsAndEllipses()
+        Dim f = Drw()
+        CloseDialogs(Sub() Doc().mnuUtmbpt.PerformClick()) : Pump()
+        Dim u = CType(OpenForm("frmUtmbpt"), frmUtmbpt)
+        u.dlgCommonDialogOpen.FileName = TempFile("luoi.sl", "LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "P 1100.000 1100.000", "A B P", "B P A", "B P", "A P")
+        CloseDialogs(Sub() u.mnuDocSLtutep.PerformClick())
+        CloseDialogs(Sub() u.Command1.PerformClick())
+        CloseDialogs(Sub() u.XemDoHinh())
+        f = CalviMex.My.MyProject.Forms.frmDrawing
+        Dim names = Ents("Tendiem", 5)
+        Assert.Equal({"A", "B", "P"}, names.Select(Function(t) f.Draw.TextGetText(t)).OrderBy(Function(t) t))
+        Dim p = names.Single(Function(t) f.Draw.TextGetText(t) = "P")
+        Assert.Equal({1100.0, 1100.0}, {f.Draw.TextGetX(p), f.Draw.TextGetY(p)})
+        ' Lines A-B, B-P, A-P of the observations.
+        Assert.Equal(3, Ents("Dohinh", 2).Count)
+        Assert.Equal(2, Ents("Trido", 4).Count)
+        Dim el = Ents("ElipSaiso", 4).Single()
+        Assert.Equal({1100.0, 1100.0}, {f.Draw.PointGetX(el), f.Draw.PointGetY(el)})
+        u.Close() : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub SettlementChartDrawsOneLinePerPoint()
+        Dim f = Drw()
+        CloseDialogs(Sub() Doc().mnuVeBieudolun.PerformClick()) : Pump()
+        Dim b = CType(OpenForm("frmBieudoLun"), frmBieudoLun)
+        b.DlgCommonDialogOpen.FileName = TempFile("lun.txt", "CongTrinh", "5/1/2020 5/4/2020 5/7/2020", "M1 10.000 9.995 9.990", "M2 12.000 11.997 11.993", "M3 11.500 11.496 11.491")
+        CloseDialogs(Sub() b.mnuDocsolieu.PerformClick())
+        CloseDialogs(Sub() b.tbRun.PerformClick())
+        f = CalviMex.My.MyProject.Forms.frmDrawing
+        Dim txt = Texts("BieudoLun")
+        For Each m In {"M1", "M2", "M3"} : Assert.Contains(m, txt) : Next
+        ' One line per point through its three cycles, left to right in time (the arrow heads are not).
+        Assert.Equal(3, Ents("BieudoLun", 3).Where(Function(l) f.Draw.PlineGetNumVers(l) = 3 AndAlso
+                         f.Draw.PlineGetX(l, 0) < f.Draw.PlineGetX(l, 1) AndAlso f.Draw.PlineGetX(l, 1) < f.Draw.PlineGetX(l, 2)).Count())
+        b.Close() : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Theory>
+    <InlineData("mnuUtmbtd", "frmUtmbtd", "mnunhaptutep", "SL")>
+    <InlineData("mnuBsmbpt", "frmBsmbpt", "OpenFileMB", "MB")>
+    <InlineData("mnuBsmbtd", "frmBsmbtd", "mnunhaptutep", "MBTD")>
+    <InlineData("mnuDanhgia_doondinh_mocCDngang", "frmCDNgang", "mnunhaptutep", "MBTD")>
+    Public Sub PlanNetworkFormsDrawTheirDiagram(ByVal item As String, ByVal form As String, ByVal open As String, ByVal kind As String)
+        Dim f = Drw()
+        CloseDialogs(Sub() CType(Member(Doc(), item), ToolStripItem).PerformClick()) : Pump()
+        Dim u = OpenForm(form)
+        Dim data As New Dictionary(Of String, String()) From {
+            {"SL", {"LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "P 1100.000 1100.000", "A B P", "B P A", "B P", "A P"}},
+            {"MB", {"LuoiMB", "2 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "A B P 90 00 00", "B P A 45 00 00", "B P 100.000", "A P 141.421"}},
+            {"MBTD", {"LuoiTD", "3 3 3 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1100.000", "A B C 90 00 00", "B C A 45 00 00", "C A B 45 00 00", "A B 100.000", "B C 100.000", "A C 141.421"}}}
+        Dim file = TempFile("luoi." & kind, data(kind))
+        If open = "OpenFileMB" Then
+            CloseDialogs(Sub() u.GetType().GetMethod(open).Invoke(u, New Object() {file}))
+        Else
+            CType(Member(u, "dlgCommonDialogOpen"), FileDialog).FileName = file
+            CloseDialogs(Sub() CType(Member(u, open), ToolStripItem).PerformClick())
+        End If
+        ' The run offers the diagram at its end ("Bạn có muốn xem đồ hình không?"); it is drawn here as that answer does.
+        Dim seen = CloseDialogs(Sub() CType(Member(u, "Command1"), Button).PerformClick())
+        seen.AddRange(CloseDialogs(Sub() u.GetType().GetMethod("XemDoHinh", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(u, Nothing)))
+        f = CalviMex.My.MyProject.Forms.frmDrawing
+        Dim names = Ents("Tendiem", 5)
+        Assert.True(names.Count >= 3, String.Join(" | ", seen))
+        Dim last = If(kind = "MBTD", "C", "P")
+        Dim p = names.First(Function(t) f.Draw.TextGetText(t) = last)
+        Assert.Equal(1100.0, f.Draw.TextGetX(p), 2)
+        Assert.Equal(1100.0, f.Draw.TextGetY(p), 2)
+        Assert.Equal(3, Ents("Dohinh", 2).Count)
+        Dim el = Ents("ElipSaiso", 4)
+        Assert.NotEmpty(el)
+        Assert.Contains(el, Function(e) Math.Abs(f.Draw.PointGetX(e) - 1100) < 0.01 And Math.Abs(f.Draw.PointGetY(e) - 1100) < 0.01)
+        u.Close() : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub ProfileDataFromNtdIsDrawnAsLongitudinalProfile()
+        Dim f = Drw()
+        f.mnuVematcat.PerformClick() : Pump()
+        Dim m = CalviMex.My.MyProject.Forms.frmMatcat
+        CloseDialogs(Sub() m.OpenNTD(TempFile("tuyen.ntd", "TDN", "TYPEINPUT 0 0 0 0 0", "POLE C1 0 10.50 900000 0 3.14159265358979",
+                                            "TARGETL 5 10.80 NOBLOCK*0*", "TARGETR 5 10.20 NOBLOCK*0*", "POLE C2 20 10.70 900000 0 3.14159265358979")))
+        ' "Vẽ trắc dọc" waits for the insertion point the user clicks.
+        CloseDialogs(Sub()
+                         Press(m.CmdVeTD)
+                         ClickAt(0, 0)
+                     End Sub)
+        Dim txt = Texts(Nothing)
+        Assert.True(txt.Count > 0, m.BangTD.RowCount & " rows, " & Ents(Nothing).Count & " entities, LENH " & LENH)
+        For Each t In {"C1", "C2", "10.50", "10.70"} : Assert.Contains(t, txt) : Next
+        Assert.NotEmpty(Ents(Nothing, 3))
+        ' The insertion point itself is not kept.
+        Assert.Empty(Ents(Nothing, 1))
+        ' "Vẽ trắc ngang": cross-sections at the point the user presses, on layer <route>_TN.
+        CloseDialogs(Sub()
+                         Press(m.CmdVeTN)
+                         For Each ev In {"OnMouseDown", "OnMouseUp"}
+                             GetType(Control).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Draw, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 50, 50, 0)})
+                         Next
+                         Pump()
+                     End Sub)
+        Dim tn = Texts(m.cboTuyen.Text & "_TN")
+        For Each t In {"10.80", "10.20"} : Assert.Contains(t, tn) : Next
+        m.WindowState = FormWindowState.Normal : CloseDialogs(Sub() m.Close()) : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub RouteLongerThanTrialLimitIsRefused()
+        Dim f = Drw()
+        f.Draw.ClearVertices() : f.Draw.AddVertex(0, 0, 0) : f.Draw.AddVertex(300, 0, 0) : f.Draw.AddVertex(300, 300, 0)
+        f.Draw.AddPolyline(0, 0)
+        f.mnuVematcat.PerformClick() : Pump()
+        Dim m = CalviMex.My.MyProject.Forms.frmMatcat
+        m.cboPlineName.Text = "Tuyen1"
+        Press(m.CmdChonPolyline)
+        ClickAt(150, 0)
+        Assert.Single(Ents("Tuyen1", 3))
+        ' The route's origin is the point clicked after "Gốc tuyến".
+        CloseDialogs(Sub()
+                         Press(m.CmdGoctuyen)
+                         ClickAt(0, 0)
+                     End Sub)
+        f.Draw.Execute(911)
+        m.WindowState = FormWindowState.Normal
+        CloseDialogs(Sub() Press(m.cmdPSCoctheoKC))
+        Assert.NotEmpty(Ents("Tuyen1_COC"))
+        Dim msgs = String.Join("|", CloseDialogs(Sub() Press(m.CmdCapnhat)))
+        Assert.Contains("Chiều dài tuyến không quá 500m", msgs)
+        CloseDialogs(Sub() m.Close()) : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub MapSheetFrameIsInserted()
+        Dim f = Drw()
+        f.mnuChenkhungBD.PerformClick() : Pump()
+        Dim k = CalviMex.My.MyProject.Forms.frmKhungBD
+        k.CboTyleBD.Text = "1/500"
+        k.txtXmin.Text = "2326000" : k.txtYmin.Text = "589000" : k.txtXmax.Text = "2326250" : k.txtYmax.Text = "589250"
+        CloseDialogs(Sub() k.Command1.PerformClick())
+        Dim frames = Ents("Khung", 3)
+        ' Inner frame at the corners (drawing x = Y), outer frame 12 mm (6 m at 1:500) outside it.
+        Assert.Contains(frames, Function(p) f.Draw.PlineGetX(p, 0) = 589000 And f.Draw.PlineGetY(p, 0) = 2326000 And f.Draw.PlineGetX(p, 2) = 589250 And f.Draw.PlineGetY(p, 2) = 2326250)
+        Assert.Contains(frames, Function(p) f.Draw.PlineGetX(p, 0) = 589000 - 6 And f.Draw.PlineGetY(p, 0) = 2326000 - 6)
+        Assert.NotEmpty(Texts("Khung"))
+        k.Close() : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub DrawingCoordinateConversionWritesItsResult()
+        Dim f = Drw()
+        f.mnuChuyendoi.PerformClick() : Pump()
+        Dim c = CalviMex.My.MyProject.Forms.frmCDTDBV
+        ' VN2000 zone 3°, meridian 105°00' to 105°30' and back gives the point again.
+        Fill(c.Table1, {"P1", "2326000.000", "589000.000"})
+        c.txtDocu.Text = "105" : c.txtPhutcu.Text = "00" : c.txtDomoi.Text = "105" : c.txtPhutmoi.Text = "30"
+        c.Command1.PerformClick()
+        Dim x = CStr(c.Table1.Rows(0).Cells(3).Value), y = CStr(c.Table1.Rows(0).Cells(4).Value)
+        Assert.NotEqual("2326000.000", x)
+        Assert.True(Val(y) < 589000 - 40000, y)
+        Fill(c.Table1, {"P1", x, y})
+        c.txtDocu.Text = "105" : c.txtPhutcu.Text = "30" : c.txtDomoi.Text = "105" : c.txtPhutmoi.Text = "00"
+        c.Command1.PerformClick()
+        Assert.Equal(2326000.0, Val(c.Table1.Rows(0).Cells(3).Value), 2)
+        Assert.Equal(589000.0, Val(c.Table1.Rows(0).Cells(4).Value), 2)
+        c.Close() : Pump()
+        CloseDrw(f)
+    End Sub
+
+End Class
