@@ -517,8 +517,8 @@ Friend Class frmCDXY
         txtMota.Text = Tenluoi
         Input(1, nst)
         Input(1, nxd)
-        If nst > 0 Then MFCTable1.RowCount = nst
-        If nxd > 0 Then MFCTable2.RowCount = nxd
+        If nst > 0 Then MFCTable1.RowCount = nst + 1
+        If nxd > 0 Then MFCTable2.RowCount = nxd + 1
         ' Tabs and commas become spaces, so any of the three separators works. TachXau then splits
         ' the line, and MangXau(0) to (2) hold name, X and Y.
         For i = 1 To nst Step 1

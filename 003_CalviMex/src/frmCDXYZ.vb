@@ -350,31 +350,32 @@ Friend Class frmCDXYZ
         'ThiÕt lËp cho ®iÓm song ®¼ng
 		For i = 0 To nst - 1
 			' Columns 0 to 6 hold the coefficients of dX, dY, dZ, ex, ey, ez and dm. Column 7
-			' holds the constant term, point 1 minus point 2.
+			' holds the constant term, point 2 minus point 1, so the parameters take system 2
+			' into system 1 as the report applies them to table 2.
 			a(3 * i, 0) = 1
 			a(3 * i, 1) = 0
 			a(3 * i, 2) = 0
             a(3 * i, 3) = 0
-            a(3 * i, 4) = -diem1(i).Z
-            a(3 * i, 5) = diem1(i).Y
-            a(3 * i, 6) = diem1(i).X
-            a(3 * i, 7) = diem1(i).X - diem2(i).X
+            a(3 * i, 4) = -diem2(i).Z
+            a(3 * i, 5) = diem2(i).Y
+            a(3 * i, 6) = diem2(i).X
+            a(3 * i, 7) = diem2(i).X - diem1(i).X
             a(3 * i + 1, 0) = 0
 			a(3 * i + 1, 1) = 1
 			a(3 * i + 1, 2) = 0
-            a(3 * i + 1, 3) = diem1(i).Z
+            a(3 * i + 1, 3) = diem2(i).Z
             a(3 * i + 1, 4) = 0
-            a(3 * i + 1, 5) = -diem1(i).X
-            a(3 * i + 1, 6) = diem1(i).Y
-            a(3 * i + 1, 7) = diem1(i).Y - diem2(i).Y
+            a(3 * i + 1, 5) = -diem2(i).X
+            a(3 * i + 1, 6) = diem2(i).Y
+            a(3 * i + 1, 7) = diem2(i).Y - diem1(i).Y
             a(3 * i + 2, 0) = 0
 			a(3 * i + 2, 1) = 0
 			a(3 * i + 2, 2) = 1
-            a(3 * i + 2, 3) = diem1(i).Y
-            a(3 * i + 2, 4) = diem1(i).X
+            a(3 * i + 2, 3) = -diem2(i).Y
+            a(3 * i + 2, 4) = diem2(i).X
             a(3 * i + 2, 5) = 0
-            a(3 * i + 2, 6) = diem1(i).Z
-            a(3 * i + 2, 7) = diem1(i).Z - diem2(i).Z
+            a(3 * i + 2, 6) = diem2(i).Z
+            a(3 * i + 2, 7) = diem2(i).Z - diem1(i).Z
         Next
 		ProgressBar1.Value = 30
 		'TÝnh ma trËn trung gian NA'*A
@@ -469,8 +470,8 @@ Friend Class frmCDXYZ
 			txtMota.Text = Tenluoi
 			Input(1, nst)
 			Input(1, nxd)
-			If nst > 0 Then MFCTable1.RowCount = nst
-			If nxd > 0 Then MFCTable2.RowCount = nxd
+			If nst > 0 Then MFCTable1.RowCount = nst + 1
+			If nxd > 0 Then MFCTable2.RowCount = nxd + 1
 			For i = 1 To nst
                 dong = LineInput(1)
                 ' Tabs and commas become spaces before TachXau splits the line, so a comma cannot

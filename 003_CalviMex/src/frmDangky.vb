@@ -53,7 +53,7 @@ Partial Class frmDangky
         ' Runs after the entered code is saved.
         If FindSerial() = True Then
             ' The dialog closes before the success message shows.
-            Me.Dispose()
+            Me.Close()
             MsgBox("Bạn đã đăng ký thành công.", MsgBoxStyle.Information, "Chào mừng đến với CalviMex")
         Else
             MsgBox("Mã nhận chưa đúng, đề nghị nhập lại.", MsgBoxStyle.Critical, "Thông báo")
@@ -62,7 +62,8 @@ Partial Class frmDangky
     End Sub
 
     Private Sub cmdBoqua_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBoqua.Click
-        Me.Dispose()
+        ' Close, not Dispose: disposing inside ShowDialog leaves the other windows disabled under Mono.
+        Me.Close()
     End Sub
 
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick

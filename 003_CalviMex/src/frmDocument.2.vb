@@ -232,7 +232,7 @@ Partial Friend Class frmDocument
                     If FormatFile = "RichTextFormat" Then
                         rtfText.LoadFile(fs, RichTextBoxStreamType.RichText)
                     End If
-                    Me.Text = "CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & " - Đang mở tệp " & sFile
+                    Me.Text = "CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & " - Đang mở tệp " & Filename
                     fs.Close()
 
             End Select

@@ -43,8 +43,8 @@ Partial Class frmDocument
                     If Dir(sFile) <> "" Then
                         If MsgBox("Tệp tin " & sFile & " đã tồn tại. Bạn có ghi đè không ?",
                                   MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or
-                                  MsgBoxStyle.Question, "Thông báo") = MsgBoxResult.Yes Then
-                            sFile = .FileName
+                                  MsgBoxStyle.Question, "Thông báo") <> MsgBoxResult.Yes Then
+                            Exit Sub
                         End If
                     End If
                 End If
@@ -100,10 +100,10 @@ Partial Class frmDocument
                 .Filter = "Tệp dữ liệu (*.SL,*.KQ)|*.SL;*.KQ|Tệp văn bản (*.TXT)|*.TXT|Tệp định dạng (*.DOC,*.RTF)|*.doc;*.rtf|Tất cả các tệp (*.*)|*.*"
                 .FilterIndex = 2
 
-                ' Sets the name shown in the dialog. A name that is only spaces counts as empty in
-                ' the check below.
+                ' Sets the name shown in the dialog. Cancel keeps that name, so the check below cannot
+                ' see a cancel: the dialog's answer ends it.
                 .FileName = "Tệp tin "
-                .ShowDialog()
+                If .ShowDialog() <> DialogResult.OK Then Exit Sub
 
                 'Chở thực hiện tiếp khi có tên tệp tin
                 If Len(Trim(.FileName)) = 0 Then
@@ -118,8 +118,8 @@ Partial Class frmDocument
                     If Dir(sFile) <> "" Then
                         If MsgBox("Tệp tin " & sFile & " đã tồn tại. Bạn có ghi đè không ?",
                                   MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or
-                                  MsgBoxStyle.Question, "Thông báo") = MsgBoxResult.Yes Then
-                            sFile = .FileName
+                                  MsgBoxStyle.Question, "Thông báo") <> MsgBoxResult.Yes Then
+                            Exit Sub
                         End If
                     End If
                 End If

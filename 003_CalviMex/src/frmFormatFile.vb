@@ -6,9 +6,10 @@ Imports Microsoft.VisualBasic.Compatibility
 Friend Class frmFormatFile
 
 	Private Sub cmdRTF_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRTF.Click
-		' The value is set before Dispose.
+		' The value is set before Close (FormClosing disposes the form; disposing it inside ShowDialog
+		' leaves the other windows disabled under Mono).
 		FormatFile = "RichTextFormat"
-		Me.Dispose()
+		Me.Close()
 	End Sub
 	
 	''' <summary>
@@ -24,7 +25,7 @@ Friend Class frmFormatFile
 	
 	Private Sub cmdText_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdText.Click
 		FormatFile = "Text"
-		Me.Dispose()
+		Me.Close()
 	End Sub
 	
 	Private Sub cmdText_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdText.Enter

@@ -10,6 +10,8 @@ Friend Class frmPageSetup
     ''' to "A4" selects the item shown with that text.
     ''' </summary>
     Private Sub frmPageSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' With no printer installed PaperSizes throws; the list then stays empty and the form still opens.
+        On Error Resume Next
         Dim i As Integer
         With cboPaperSize
             .DisplayMember = "PaperName"
@@ -56,7 +58,8 @@ Friend Class frmPageSetup
     End Sub
 
     Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
-        Me.Dispose()
+        ' Close, not Dispose: disposing inside ShowDialog leaves the other windows disabled under Mono.
+        Me.Close()
     End Sub
 
 

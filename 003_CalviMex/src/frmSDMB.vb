@@ -186,5 +186,45 @@ Friend Class frmSDMB
     Dim R As New Random
     ReDim tramdo(0)
     On Error Resume Next
+    ' Like frmSDTC's Tạo sổ đo: each angle of Bang1 (left, station, right, d m s) gives the two
+    ' directions of one round. The mean of each direction is random for the left point and the
+    ' left mean plus the angle for the right point; the left and right circle readings differ from
+    ' that mean by a random half 2C, so the book's means and angle return the loaded angle.
+    Grid2.RowCount = 1
+    ntr = 0
+    For i = 0 To Bang1.RowCount - 1
+      If Bang1.Rows(i).Cells(3).Value <> Nothing Then
+        mdString.TachXau(Bang1.Rows(i).Cells(3).Value.ToString)
+        ReDim Preserve tramdo(ntr + 2)
+        For j = 1 To 2
+          k = ntr + j
+          tramdo(k).Diem_May = Bang1.Rows(i).Cells(1).Value
+          tramdo(k).Diem_Huong = Bang1.Rows(i).Cells(If(j = 1, 0, 2)).Value
+          tramdo(k).gocdo = Val(mdString.MangXau(0)) * 3600 + Val(mdString.MangXau(1)) * 60 + Val(mdString.MangXau(2))
+          If j = 1 Then tramdo(k).H_TB = R.Next(0, 1296000) Else tramdo(k).H_TB = (tramdo(k - 1).H_TB + tramdo(k).gocdo) Mod 1296000
+          tramdo(k).H_quy0 = (tramdo(k).H_TB - tramdo(ntr + 1).H_TB + 1296000) Mod 1296000
+          tramdo(k).C2 = R.Next(-5, 6) * 2
+          tramdo(k).BD_Trai = (tramdo(k).H_TB + tramdo(k).C2 / 2 + 1296000) Mod 1296000
+          tramdo(k).BD_Phai = (tramdo(k).H_TB - tramdo(k).C2 / 2 + 648000 + 1296000) Mod 1296000
+          Grid2.RowCount = k + 1
+          If j = 1 Then Grid2.Rows(k - 1).HeaderCell.Value = tramdo(k).Diem_May
+          Grid2.Rows(k - 1).Cells(0).Value = tramdo(k).Diem_Huong
+          Grid2.Rows(k - 1).Cells(1).Value = GocDMS(tramdo(k).BD_Trai)
+          Grid2.Rows(k - 1).Cells(2).Value = GocDMS(tramdo(k).BD_Phai)
+          Grid2.Rows(k - 1).Cells(3).Value = tramdo(k).C2
+          Grid2.Rows(k - 1).Cells(4).Value = GocDMS(tramdo(k).H_TB)
+          Grid2.Rows(k - 1).Cells(5).Value = GocDMS(tramdo(k).H_quy0)
+          Grid2.Rows(k - 1).Cells(6).Value = GocDMS(tramdo(k).H_quy0)
+        Next j
+        Grid2.Rows(ntr + 1).Cells(7).Value = GocDMS(tramdo(ntr + 2).H_quy0)
+        ntr = ntr + 2
+      End If
+    Next i
+    SSTab1.SelectedIndex = SSTab1.TabCount - 1
   End Sub
+
+  ' Seconds of arc as "ddd mm ss".
+  Private Function GocDMS(ByVal giay As Integer) As String
+    GocDMS = Fix(giay / 3600) & " " & Format(Fix((giay Mod 3600) / 60), "00") & " " & Format(giay Mod 60, "00")
+  End Function
 End Class

@@ -500,7 +500,7 @@ Partial Class frmTrutsl
         '
         'cboPortName
         '
-        Me.cboPortName.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPortName.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
         Me.cboPortName.FormattingEnabled = True
         Me.cboPortName.Location = New System.Drawing.Point(97, 22)
         Me.cboPortName.Name = "cboPortName"

@@ -168,8 +168,8 @@ Friend Class frmTrutsl
             SerialPort1.ReadTimeout = 500
             SerialPort1.WriteTimeout = 500
             SerialPort1.Handshake = IO.Ports.Handshake.None
-            ' A threshold of 1 raises DataReceived as soon as any byte is in the buffer.
-            SerialPort1.ReceivedBytesThreshold = 1
+            ' ReceivedBytesThreshold keeps its default of 1 (DataReceived as soon as any byte is in the buffer):
+            ' setting it throws NotImplementedException under Mono, which gave the message below on every open.
         Catch ex As Exception
             MessageBox.Show("Chưa khởi tạo hết các thông số cho cổng COM", "Thông báo")
         End Try
@@ -228,7 +228,7 @@ Friend Class frmTrutsl
             Dim line As String = Mid(dong, 1, sPrint)
             If Not Trim(line) = "" Or Trim(line) = vbCrLf Then
                 SerialPort1.WriteLine(line)
-                dong = Mid(dong, sPrint + 1, Len(dong))
+                dong = Mid(dong, sPrint + 2, Len(dong))
                 txtTextBox.Text = dong
                 txtTextBox.ScrollToCaret()
                 PicUpload.Visible = True

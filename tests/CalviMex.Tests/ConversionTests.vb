@@ -1,0 +1,530 @@
+' Issue 6: coordinate conversions, GPS reports, field books, field data and point utilities,
+' each run through its form as frmDocument's menus open it.
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+Imports CalviMex
+
+Public Class ConversionTests
+
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i6-conv")
+    Private Shared ReadOnly Reports As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex")
+
+    Private Shared Function Tmp(ByVal name As String, ParamArray lines() As String) As String
+        Directory.CreateDirectory(Folder)
+        Dim p = Path.Combine(Folder, name)
+        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
+        Return p
+    End Function
+
+    ''' <summary>Opens a form by its menu item on frmDocument.</summary>
+    Private Shared Function ByMenu(ByVal item As ToolStripItem, ByVal name As String) As Form
+        CloseDialogs(Sub() item.PerformClick())
+        Pump()
+        Return OpenForm(name)
+    End Function
+
+    ''' <summary>Runs an action as CloseDialogs does, but a file dialog that opens meanwhile is
+    ''' closed and left with this file chosen (the reader then opens it), and is not recorded.</summary>
+    Private Shared Function Pick(ByVal dlg As FileDialog, ByVal file As String, ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If Not f.Modal Then Continue For
+                                   Dim msg = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                   If Not f.GetType().FullName.Contains("CommonDialog") Then seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
+                                   f.Close()
+                               Next
+                           End Sub
+        dlg.FileName = file
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop() : t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+
+    ''' <summary>Runs an action; a file dialog that opens meanwhile gets this file typed into its name box and
+    ''' its Open/Save button pressed, as a user does; other dialogs are closed and recorded.</summary>
+    Private Shared Function TypeIn(ByVal file As String, ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If Not f.Modal Then Continue For
+                                   If f.GetType().FullName.Contains("CommonDialog") Then
+                                       Dim kids = All(f)
+                                       Dim box = kids.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                       box.Text = file
+                                       kids.OfType(Of Button)().First(Function(b) b.Text.Contains("Open") OrElse b.Text.Contains("Save")).PerformClick()
+                                       Continue For
+                                   End If
+                                   Dim msg = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                   seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop() : t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Private Shared Function All(ByVal c As Control) As List(Of Control)
+        Dim l As New List(Of Control)
+        For Each x As Control In c.Controls
+            l.Add(x) : l.AddRange(All(x))
+        Next
+        Return l
+    End Function
+
+    ''' <summary>Clicks a button as a user does: its tab is brought to the front first.</summary>
+    Private Shared Sub Press(ByVal b As Button)
+        Dim c As Control = b
+        Do While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        Loop
+        Pump(2)
+        b.PerformClick()
+    End Sub
+
+    Private Shared Sub Done(ByVal f As Form)
+        If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
+        Pump()
+    End Sub
+
+    ''' <summary>The numbers on the report line that holds this text.</summary>
+    Private Shared Function Row(ByVal report As String, ByVal key As String) As Double()
+        Dim line = report.Split(ControlChars.Lf).First(Function(l) l.Contains(key))
+        Return Regex.Matches(line.Substring(line.IndexOf(key) + key.Length), "-?\d+\.\d+").Cast(Of Match)().Select(Function(m) Double.Parse(m.Value, CultureInfo.InvariantCulture)).ToArray()
+    End Function
+
+    ' ---- Chuyển đổi ----
+
+    <Fact>
+    Public Sub PlaneSimilarityTakesTableTwoIntoSystemOne()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuChuyendoiXY, "frmCDXY"), frmCDXY)
+        ' System 2 is system 1 shifted by (-500, -1500): P must land at (1050, 2050).
+        Dim p = Tmp("cdxy.sl", "CDXY", "3 4", "A 1000.000 2000.000", "B 1100.000 2000.000", "C 1000.000 2100.000",
+                    "A 500.000 500.000", "B 600.000 500.000", "C 500.000 600.000", "P 550.000 550.000")
+        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        Assert.Equal("P", f.MFCTable2.Rows(3).Cells(0).Value)
+        Dim msgs = CloseDialogs(Sub() f.Command1.PerformClick())
+        Dim t = d.rtfText.Text
+        Done(f)
+        Assert.Contains("1050.000", t)
+        Assert.Contains("2050.000", t)
+        Assert.Contains("Thông báo: Bạn có muốn xem kết quả trên nền phần mềm Word không?", msgs)
+    End Sub
+
+    <Fact>
+    Public Sub PlaneSimilarityRefusesAFileOfTheWrongShape()
+        Dim f = CType(ByMenu(Doc().mnuChuyendoiXY, "frmCDXY"), frmCDXY)
+        Dim p = Tmp("bad.sl", "CDXY", "3 4", "A 1000.000 2000.000")
+        Dim msgs = Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        Done(f)
+        Assert.Equal({"Thông báo lỗi: Tệp số liệu nhập không đúng định dạng."}, msgs.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SevenParametersTakeTableTwoIntoSystemOne()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuChuyendoiXYZ, "frmCDXYZ"), frmCDXYZ)
+        ' System 1 = system 2 + (100, 200, 300): P (15, 25, 35) must become (115, 225, 335).
+        Dim p = Tmp("cdxyz.sl", "CDXYZ", "4 5", "A 100.000 200.000 300.000", "B 110.000 200.000 300.000", "C 100.000 220.000 300.000", "D 100.000 200.000 340.000",
+                    "A 0.000 0.000 0.000", "B 10.000 0.000 0.000", "C 0.000 20.000 0.000", "D 0.000 0.000 40.000", "P 15.000 25.000 35.000")
+        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        CloseDialogs(Sub() f.Command1.PerformClick())
+        Dim t = d.rtfText.Text
+        Done(f)
+        Assert.Contains("115.000", t)
+        Assert.Contains("225.000", t)
+        Assert.Contains("335.000", t)
+    End Sub
+
+    <Fact>
+    Public Sub SevenParametersWithRotationReturnTheTargets()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuChuyendoiXYZ, "frmCDXYZ"), frmCDXYZ)
+        ' System 1 made from system 2 by shifts (100, 200, 300), small rotations (2, -3, 4)e-5 rad
+        ' about X, Y, Z and a scale of 1 + 1e-5, in the small-angle form the form's report uses.
+        Dim pts = {New Double() {0, 0, 0}, New Double() {1000, 0, 0}, New Double() {0, 1000, 0}, New Double() {0, 0, 1000}, New Double() {500, 300, 200}}
+        Dim ex = 0.00002, ey = -0.00003, ez = 0.00004, m = 0.00001
+        Dim one = pts.Select(Function(q) New Double() {100 + (1 + m) * (q(0) + ez * q(1) - ey * q(2)), 200 + (1 + m) * (-ez * q(0) + q(1) + ex * q(2)), 300 + (1 + m) * (ey * q(0) - ex * q(1) + q(2))}).ToArray()
+        Dim names = {"A", "B", "C", "D", "P"}
+        Dim fmt = Function(n As String, q As Double()) n & " " & String.Join(" ", q.Select(Function(v) v.ToString("0.000000", CultureInfo.InvariantCulture)))
+        Dim lines As New List(Of String) From {"CDXYZ", "4 5"}
+        For i = 0 To 3 : lines.Add(fmt(names(i), one(i))) : Next
+        For i = 0 To 4 : lines.Add(fmt(names(i), pts(i))) : Next
+        Pick(f.DlgCommonDialogOpen, Tmp("rot.sl", lines.ToArray()), Sub() f.mnudocsolieututep.PerformClick())
+        CloseDialogs(Sub() f.Command1.PerformClick())
+        Dim t = d.rtfText.Text
+        Done(f)
+        Dim got = Row(t, " P ").Skip(3).ToArray()
+        For k = 0 To 2
+            Assert.InRange(got(k), one(4)(k) - 0.002, one(4)(k) + 0.002)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub BLToGaussXYAndBackReturnsThePoint()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuChuyendoiBLXY, "frmCDBLXY"), frmCDBLXY)
+        Dim p = Tmp("bl.sl", "Test BL", "P1 21 01 30.1234 105 48 12.3456", "P2 21 02 00.0000 105 49 00.0000")
+        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        Assert.True(f.OptBLXY.Checked)
+        f.txtKinhdo.Text = "105 00"
+        mdString.FormatFile = "Text"
+        CloseDialogs(Sub() f.Command1.PerformClick())
+        Dim xy = Row(d.rtfText.Text, "|P1")
+        Assert.InRange(xy(0), 2320000, 2340000)
+        Assert.InRange(xy(1), 580000, 590000)
+        f.WindowState = FormWindowState.Normal
+        p = Tmp("xy.sl", "Test XY", "P1 " & xy(0).ToString(CultureInfo.InvariantCulture) & " " & xy(1).ToString(CultureInfo.InvariantCulture))
+        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        Assert.True(f.OptXYBL.Checked)
+        CloseDialogs(Sub() f.Command1.PerformClick())
+        Dim t = d.rtfText.Text
+        Done(f)
+        Dim bl = Row(t, "|P1")
+        Assert.Equal(30.1234, bl(0), 3)
+        Assert.Equal(12.3456, bl(1), 3)
+    End Sub
+
+    <Fact>
+    Public Sub BLHToXYZMatchesTheClosedFormula()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuChuyendoiBLHXYZ, "frmCDBLHXYZ"), frmCDBLHXYZ)
+        Dim p = Tmp("blh.sl", "Mo ta", "P1 21 01 30.1234 105 48 12.3456 25.123", "P2 20 00 00.0000 106 00 00.0000 100.000")
+        Pick(f.DlgCommonDialogOpen, p, Sub() f.tbOpenFile.PerformButtonClick())
+        f.CboEllips.Text = "WGS-84"
+        mdString.FormatFile = "RichTextFormat"
+        CloseDialogs(Sub() f.Command1.PerformClick())
+        Dim t = d.rtfText.Text
+        Done(f)
+        Dim got = Row(t, " P2 ").Skip(3).ToArray()
+        ' X = (N + h) cos B cos L, Y = (N + h) cos B sin L, Z = (N (1 - e²) + h) sin B on WGS-84, for P2.
+        Dim a = 6378137.0, e2 = 0.00669437999014, b = 20 * Math.PI / 180, l = 106 * Math.PI / 180
+        Dim n = a / Math.Sqrt(1 - e2 * Math.Sin(b) ^ 2)
+        Assert.InRange(got(0), (n + 100) * Math.Cos(b) * Math.Cos(l) - 0.002, (n + 100) * Math.Cos(b) * Math.Cos(l) + 0.002)
+        Assert.InRange(got(1), (n + 100) * Math.Cos(b) * Math.Sin(l) - 0.002, (n + 100) * Math.Cos(b) * Math.Sin(l) + 0.002)
+        Assert.InRange(got(2), (n * (1 - e2) + 100) * Math.Sin(b) - 0.002, (n * (1 - e2) + 100) * Math.Sin(b) + 0.002)
+    End Sub
+
+    <Fact>
+    Public Sub WGS84BLToVN2000XYAndBackReturnsThePoint()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
+        Dim p = Tmp("w.bl", "WGS84 (BL)", "P1 21 01 30.1234 105 48 12.3456", "P2 21 02 00.0000 105 49 00.0000")
+        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnuOpenFile.PerformButtonClick())
+        Assert.Equal("WGS84 (BL)", f.cboHecu.Text)
+        ' Choosing the zone converts at once, as "Chuyển đổi" does.
+        CloseDialogs(Sub()
+                         f.cboHemoi.Text = "VN2000 (XY)"
+                         f.txtDomoi.Text = "105" : f.txtPhutmoi.Text = "45" : f.CboMuichieumoi.Text = "3*"
+                         f.Command1.PerformClick()
+                     End Sub)
+        Dim x = CStr(f.Table1.Rows(0).Cells(3).Value), y = CStr(f.Table1.Rows(0).Cells(4).Value)
+        Assert.InRange(Val(x), 2320000, 2340000)
+        Assert.InRange(Val(y), 500000, 510000)
+        p = Tmp("v.xy", "VN2000 (XY)", "P1 " & x & " " & y)
+        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnuOpenFile.PerformButtonClick())
+        CloseDialogs(Sub()
+                         f.cboHemoi.Text = "WGS84 (BL)"
+                         f.txtDocu.Text = "105" : f.txtPhutcu.Text = "45" : f.CboMuichieucu.Text = "3*"
+                         f.Command1.PerformClick()
+                     End Sub)
+        Dim b = CStr(f.Table1.Rows(0).Cells(3).Value), l = CStr(f.Table1.Rows(0).Cells(4).Value)
+        Done(f)
+        Assert.Equal(210130.1234, Val(b.Replace(" ", "")), 3)
+        Assert.Equal(1054812.3456, Val(l.Replace(" ", "")), 3)
+    End Sub
+
+    <Fact>
+    Public Sub GarminWaypointsLoadAsWGS84BLHAndConvert()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
+        Dim p = Tmp("g.txt", "Grid" & vbTab & "Lat/Lon hddd°mm.mmm'", "",
+                    "Waypoint" & vbTab & "W1" & vbTab & "Moc" & vbTab & "User" & vbTab & "Waypoint" & vbTab & "Dot" & vbTab & "N21 01.500" & vbTab & "E105 48.250" & vbTab & "100 ft")
+        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnuOpenFile.PerformButtonClick())
+        Assert.Equal("WGS84 (BLH)", f.cboHecu.Text)
+        Assert.Equal("W1", f.Table1.Rows(0).Cells(0).Value)
+        Assert.Equal("21 1 30.00", f.Table1.Rows(0).Cells(1).Value)
+        Assert.Equal("105 48 15.00", f.Table1.Rows(0).Cells(2).Value)
+        Assert.Equal("30.480", f.Table1.Rows(0).Cells(3).Value)
+        CloseDialogs(Sub()
+                         f.cboHemoi.Text = "VN2000 (XYH)"
+                         f.txtDomoi.Text = "105" : f.txtPhutmoi.Text = "45" : f.CboMuichieumoi.Text = "3*"
+                         f.Command1.PerformClick()
+                     End Sub)
+        Dim x = Val(f.Table1.Rows(0).Cells(4).Value)
+        Done(f)
+        Assert.InRange(x, 2320000, 2340000)
+    End Sub
+
+    <Fact>
+    Public Sub WGS84VN2000SaysWhenTheHeaderIsUnknown()
+        Dim f = CType(ByMenu(Doc().mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
+        Dim p = Tmp("u.bl", "Toa do", "P1 21 01 30.1234 105 48 12.3456")
+        Dim msgs = Pick(f.DlgCommonDialogOpen, p, Sub() f.mnuOpenFile.PerformButtonClick())
+        Done(f)
+        Assert.Equal({"Thông báo: Không nhận ra dạng tọa độ, dòng đầu tiên phải định dạng tọa độ."}, msgs.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ZoneChangeOnOneMeridianOnlyRescales()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuChuyenXYgiuacacmuichieu, "frmCDMuichieu"), frmCDMuichieu)
+        Dim p = Tmp("mc.sl", "Mo ta", "P1 2326000.000 589000.000", "P2 2326500.000 589500.000")
+        Pick(f.DlgCommonDialogOpen, p, Sub() f.tbOpenFile.PerformButtonClick())
+        f.OptWGS84.Checked = True
+        f.txtL01.Text = "105" : f.txtL02.Text = "105"
+        f.CboMuichieucu.Text = "UTM 6*" : f.CboMuichieumoi.Text = "UTM 3*"
+        CloseDialogs(Sub() f.Command1.PerformClick())
+        Dim t = d.rtfText.Text
+        Done(f)
+        ' Same meridian: only the scale changes, by 0.9999 / 0.9996.
+        Assert.Contains("2326698.079", t)
+        Assert.Contains("589026.711", t)
+        Assert.Contains("2327198.229", t)
+    End Sub
+
+    ' ---- Xử lý lưới: field books, GPS ----
+
+    <Fact>
+    Public Sub LevellingFieldBookGoesToExcel()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuSodoTC, "frmSDTC"), frmSDTC)
+        Dim p = Tmp("tc.dc", "Test", "1 1", "A1 10.000", "A1 P1 0.512 0.2")
+        Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        Assert.Equal("P1", f.Bang1.Rows(0).Cells(1).Value)
+        Dim msgs = CloseDialogs(Sub()
+                                    Press(f.btTaotramdo)
+                                    Press(f.btTaosodo)
+                                End Sub)
+        Assert.Empty(msgs)
+        Dim cells = Path.Combine(Reports, "STC.xls.cells.txt")
+        File.Delete(cells)
+        CloseDialogs(Sub() f.ExportExcel.PerformClick())
+        Dim rows = f.Grid2.RowCount
+        Done(f)
+        Dim lines = File.ReadAllLines(cells)
+        Assert.True(rows > 4)
+        Assert.Contains(lines, Function(l) l.StartsWith("A6" & vbTab))
+        Assert.Contains(lines, Function(l) l.StartsWith("E6" & vbTab))
+    End Sub
+
+    <Fact>
+    Public Sub LevellingFieldBookKeepsItsTrialLimit()
+        Dim f = CType(ByMenu(Doc().mnuSodoTC, "frmSDTC"), frmSDTC)
+        Dim p = Tmp("tc2.dc", "Test", "1 1", "A1 10.000", "A1 P1 0.512 1.5")
+        Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        Dim msgs = CloseDialogs(Sub()
+                                    Press(f.btTaotramdo)
+                                    Press(f.btTaosodo)
+                                End Sub)
+        Done(f)
+        Assert.Contains(msgs, Function(m) m.Contains("Số lượng trị đo không quá 5 trị đo."))
+    End Sub
+
+    <Fact>
+    Public Sub AngleFieldBookReturnsTheLoadedAngles()
+        Dim f = CType(ByMenu(Doc().mnuSodoMB, "frmSDMB"), frmSDMB)
+        Dim p = Tmp("mb.mb", "Test MB", "0 2 0 0 1 1 1 0", "A B C 45 30 15", "B C D 120 00 00")
+        Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        Assert.Equal("45  30 15", f.Bang1.Rows(0).Cells(3).Value)
+        Press(f.btTaosodo)
+        Dim g = f.Grid2
+        Dim r = Enumerable.Range(0, 4).Select(Function(i) Enumerable.Range(0, 8).Select(Function(c) CStr(g.Rows(i).Cells(c).Value)).ToArray()).ToArray()
+        Done(f)
+        Assert.Equal({"A", "C", "B", "D"}, r.Select(Function(x) x(0)).ToArray())
+        Assert.Equal("45 30 15", r(1)(7))
+        Assert.Equal("120 00 00", r(3)(7))
+        ' Left and right circle readings differ by 180° plus 2C, and their mean is the direction.
+        For Each w As String() In r
+            Dim t = Sec(w(1)), pr = Sec(w(2)), c2 = CInt(w(3)), m = Sec(w(4))
+            Assert.Equal(0, (t - pr - 648000 - c2 + 2 * 1296000) Mod 1296000)
+            Assert.Equal(0, (t - c2 \ 2 - m + 1296000) Mod 1296000)
+        Next
+    End Sub
+
+    Private Shared Function Sec(ByVal dms As String) As Integer
+        Dim a = dms.Split(" "c)
+        Return CInt(a(0)) * 3600 + CInt(a(1)) * 60 + CInt(a(2))
+    End Function
+
+    <Fact>
+    Public Sub AngleFieldBookSaysWhichLineIsWrong()
+        Dim f = CType(ByMenu(Doc().mnuSodoMB, "frmSDMB"), frmSDMB)
+        Dim p = Tmp("mb2.mb", "Test MB", "0 1 0 0 1 1 1 0", "A B 45 30 15")
+        Dim msgs = Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        Done(f)
+        Assert.Equal({"Thông báo: Dòng nhập góc đo ""A B 45 30 15"" nhập sai định dạng"}, msgs.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub GpsTablesFromCoordinatesAreRefusedWithoutLicence()
+        Dim f = CType(ByMenu(Doc().mnuMakeGPS, "frmMakeGPS"), frmMakeGPS)
+        Dim p = Tmp("gps.sl", "3 3 0.005 0.010 5.0 0.010 0.010 0.020", "A 2300000.000 500000.000 10.000 12.500",
+                    "B 2301000.000 500000.000 11.000 13.500", "C 2300500.000 501000.000 12.000 14.500", "A B", "B C", "C A")
+        Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        Dim cal = f.mnuCal
+        Assert.False(cal.Enabled)
+        ' Past the disabled menu item, the handler itself refuses.
+        Dim m = f.GetType().GetMethod("mnuCal_Click", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim msgs = CloseDialogs(Sub() m.Invoke(f, {cal, EventArgs.Empty}))
+        Done(f)
+        Assert.Contains(msgs, Function(x) x.Contains("Phải đăng ký bản quyền mới xử dụng được module này."))
+    End Sub
+
+    <Fact>
+    Public Sub GpsReportFolderListsItsProjectFiles()
+        Dim f = CType(ByMenu(Doc().mnuBientapGPS, "frmBientapGPS"), frmBientapGPS)
+        Dim dir = Path.Combine(Folder, "compass")
+        Directory.CreateDirectory(dir)
+        File.WriteAllText(Path.Combine(dir, "luoi.isb"), "")
+        File.WriteAllText(Path.Combine(dir, "ghichu.txt"), "")
+        f.cboPatternCompass.Text = "*.isb"
+        f.Dir1Compass.Path = dir
+        Dim files = f.FileListBoxCompass.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray()
+        Done(f)
+        Assert.Equal({"luoi.isb"}, files)
+    End Sub
+
+    ' ---- Tiện ích ----
+
+    <Fact>
+    Public Sub FileFormatConversionOpensEditsAndSaves()
+        Dim f = CType(ByMenu(Doc().mnuChuyendoiCot, "frmBangTinh"), frmBangTinh)
+        Dim p = Tmp("cot.txt", "1 2326000.000 589000.000 12.345", "2 2326010.000 589005.000 12.500")
+        TypeIn(p, Sub() f.mnuMo.PerformClick())
+        Assert.Equal("589005.000", f.Bang1.Grid(3, 1).Value)
+        f.Bang1.Grid(4, 0).Value = "13.000"
+        Dim o = Path.Combine(Folder, "cot-" & Guid.NewGuid().ToString("N") & ".txt")
+        TypeIn(o, Sub() f.mnuLuu.PerformClick())
+        Done(f)
+        Assert.Equal({"1 2326000.000 589000.000 13.000", "2 2326010.000 589005.000 12.500"}, File.ReadAllLines(o))
+    End Sub
+
+    <Fact>
+    Public Sub AutoCadLoaderKeysAreWrittenAndRemoved()
+        Dim f = CType(ByMenu(Doc().mnuCalviMexforCAD, "frmRegisterAutocad"), frmRegisterAutocad)
+        f.cboAutoCADversion.Text = "AutoCAD2010"
+        Const key = "Software\Autodesk\AutoCAD\R18.0\ACAD-8001:409\Applications\dpsfc"
+        Dim made = CloseDialogs(Sub() f.btLoadAssemblies.PerformClick())
+        Dim k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(key)
+        Dim loader = CStr(k.GetValue("LOADER")), ctrls = k.GetValue("LOADCTRLS"), managed = k.GetValue("MANAGED")
+        k.Close()
+        Dim gone = CloseDialogs(Sub() f.btUnloadAssemblies.PerformClick())
+        Dim again = CloseDialogs(Sub() f.btUnloadAssemblies.PerformClick())
+        Done(f)
+        Assert.Equal({"Thành công: Đã khởi tạo thành công!"}, made.ToArray())
+        Assert.EndsWith("dpsfc.dll", loader)
+        Assert.Equal(2, CInt(ctrls))
+        Assert.Equal(1, CInt(managed))
+        Assert.Equal({"Hủy thành công: Đã hủy khởi tạo thành công!"}, gone.ToArray())
+        Assert.Null(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(key))
+        Assert.Equal({"Lỗi: Đã khởi tạo đâu mà hủy!"}, again.ToArray())
+    End Sub
+
+    <Theory>
+    <InlineData("mnuPhundiem", "frmRaidiem")>
+    <InlineData("mnuFFFL", "frmFFFL")>
+    Public Sub PointTableGoesToExcel(ByVal item As String, ByVal form As String)
+        Dim d = Doc()
+        Dim menu = CType(d.GetType().GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(d), ToolStripItem)
+        Dim f = ByMenu(menu, form)
+        Dim p = Tmp("pts.txt", "1 2326000.000 589000.000 12.345 nha", "2 2326010.000 589005.000 12.500", "3 2326020.000 589010.000 12.800 cot")
+        Dim ty = f.GetType()
+        Pick(CType(ty.GetField("dlgCommonDialogOpen").GetValue(f), FileDialog), p, Sub() CType(ty.GetProperty("mnuCoordStandard", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolStripItem).PerformClick())
+        Dim cells = Path.Combine(Reports, "Excel.xls.cells.txt")
+        File.Delete(cells)
+        CloseDialogs(Sub() CType(ty.GetProperty("ExportExcel").GetValue(f), ToolStripItem).PerformClick())
+        Done(f)
+        Dim lines = File.ReadAllLines(cells)
+        ' Row 1 is the template's heading; point n goes to row n + 1 as name, X, Y, H, code.
+        For Each c In {"A2" & vbTab & "1", "B2" & vbTab & "2326000.000", "C2" & vbTab & "589000.000", "D2" & vbTab & "12.345", "E2" & vbTab & "nha", "A4" & vbTab & "3", "E4" & vbTab & "cot"}
+            Assert.Contains(c, lines)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DetailPointsFromFieldBookMatchAHandComputation()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuChitiet, "frmChitiet"), frmChitiet)
+        Dim g = Tmp("goc.txt", "KV1 1000.000 2000.000 10.000", "KV2 1100.000 2000.000 10.500")
+        Pick(f.dlgCommonDialogOpen, g, Sub() f.mnuCoordStandard.PerformClick())
+        Dim o = Tmp("do.sl", "TRAM KV1 KV2 0.0000 1.450", "1 25.300 45.3000 90.1500 1.500", "2 30.120 120.1530 89.4500 1.500 nha", "3 18.750 200.0000 91.0000 1.500")
+        Pick(f.dlgCommonDialogOpen, o, Sub() f.mnuTheodolite.PerformClick())
+        Dim msgs = CloseDialogs(Sub() Press(f.CmdTinhXYH))
+        Dim r = Enumerable.Range(0, f.BangXYH.RowCount).Select(Function(i) Enumerable.Range(0, 4).Select(Function(c) CStr(f.BangXYH.Rows(i).Cells(c).Value)).ToArray()).ToArray()
+        Done(f)
+        ' Point 1: KV1 to KV2 points north (azimuth 0), so its azimuth is the reading 45°30'; slope
+        ' 25.300 at zenith 90°15'.
+        Dim z = (90 + 15 / 60) * Math.PI / 180, a = 45.5 * Math.PI / 180, hd = 25.3 * Math.Sin(z)
+        Dim p1 = r.First(Function(x) x(0) = "1")
+        Assert.Equal(1000 + hd * Math.Cos(a), Val(p1(1)), 3)
+        Assert.Equal(2000 + hd * Math.Sin(a), Val(p1(2)), 3)
+        Assert.Equal(10 + 25.3 * Math.Cos(z) + 1.45 - 1.5, Val(p1(3)), 2)
+        Assert.Contains(r, Function(x) x(0) = "3")
+    End Sub
+
+    <Fact>
+    Public Sub CoordinatesBecomeATopconRawFile()
+        Dim d = Doc()
+        Dim f = CType(ByMenu(d.mnuChitiet, "frmChitiet"), frmChitiet)
+        Dim p = Tmp("cv.slc", "KV1 1000.000 2000.000 10.000", "KV2 1100.000 2000.000 10.500", "P1 1010.000 2010.000 11.000 nha", "END", "TRAM KV1 KV2 1.450 1.500", "P1 1010.000 2010.000 11.000 1.500 nha")
+        Pick(f.dlgCommonDialogOpen, p, Sub() Press(f.btOpen))
+        f.cboFormat.Text = "Topcon SSS"
+        CloseDialogs(Sub() Press(f.btConvert))
+        Done(f)
+        Dim t = File.ReadAllText(Path.Combine(Reports, "Convert.txt"))
+        Assert.Contains("STN     KV1,", t)
+        Assert.Contains("BS      KV2,", t)
+        Assert.Contains("SS      P1,1.500,nha", t)
+        ' KV1 to KV2 is the zero direction (north); P1 lies at 45°, 14.142 m away and 1.05 m up with the
+        ' instrument and target heights: slope 14.181 at zenith 85°45'14".
+        Assert.Contains("SD      45.0000,85.4514,14.181", t)
+    End Sub
+
+    <Fact>
+    Public Sub DetailPointsNeedKnownPoints()
+        Dim f = CType(ByMenu(Doc().mnuChitiet, "frmChitiet"), frmChitiet)
+        Dim msgs = CloseDialogs(Sub() Press(f.CmdTinhXYH))
+        Done(f)
+        Assert.Equal({"Thông báo: Chưa nhập số liệu gốc"}, msgs.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub TotalStationTextGoesToConvertTxtAndDriversAreMissing()
+        Dim f = CType(ByMenu(Doc().mnuTrutsolieu, "frmTrutsl"), frmTrutsl)
+        f.txtTextBox.Text = "PT1,100.000,200.000" & vbCrLf & "PT2,110.000,205.000"
+        f.mnuRaidiem.PerformClick()
+        Dim drivers = CloseDialogs(Sub()
+                                       f.mnuTypePL2303.PerformClick()
+                                       f.TypeCH34USB20.PerformClick()
+                                   End Sub)
+        Done(f)
+        Assert.Equal(f.txtTextBox.Text, File.ReadAllText(Path.Combine(Reports, "Convert.txt")))
+        Assert.Equal({"CalviMex thong bao: Không tìm thấy Driver trong máy", "CalviMex thong bao: Không tìm thấy Driver trong máy"}, drivers.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub TotalStationSaysWhenThePortIsWrong()
+        Dim f = CType(ByMenu(Doc().mnuTrutsolieu, "frmTrutsl"), frmTrutsl)
+        f.cboPortName.Text = Path.Combine(Folder, "no-such-port")
+        Dim msgs = CloseDialogs(Sub() Press(f.cmdDownload))
+        Done(f)
+        Assert.Contains("Kết quả mở cổng COM: Địa chỉ cổng COM không đúng", msgs)
+    End Sub
+
+End Class

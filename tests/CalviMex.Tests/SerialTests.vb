@@ -1,0 +1,69 @@
+' Issue 6 item 5: frmTrutsl, the total-station transfer form: the typed port name, open and save of the text,
+' and "Kết nối rải điểm". (Download and upload over a port can't run here: Debian's Mono 6.8 cannot open a
+' pseudo-terminal as a serial port and its SerialPort never raises DataReceived.)
+Imports CalviMex
+
+Public Class SerialTests
+
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i6t-serial")
+
+    ''' <summary>frmTrutsl as the menu "Trút số liệu đo từ máy toàn đạc" opens it.</summary>
+    Private Shared Function Trutsl() As frmTrutsl
+        CloseDialogs(Sub() Doc().mnuTrutsolieu.PerformClick())
+        Pump()
+        Return CType(OpenForm("frmTrutsl"), frmTrutsl)
+    End Function
+
+    Private Shared Sub Done(ByVal f As Form)
+        If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
+        Pump()
+    End Sub
+
+
+    <Fact>
+    Public Sub APortNameThatDoesNotExistGivesTheFormsMessage()
+        Dim f = Trutsl()
+        Try
+            f.cboPortName.Text = Path.Combine(Folder, "no-such-port")
+            Dim msgs = CloseDialogs(Sub() f.cmdDownload.PerformClick())
+            Assert.Equal("Kết quả mở cổng COM: Địa chỉ cổng COM không đúng", String.Join("|", msgs))
+            Assert.False(f.SerialPort1.IsOpen)
+        Finally
+            Done(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OpenAndSaveTheText()
+        Directory.CreateDirectory(Folder)
+        Dim src = Path.Combine(Folder, "in.txt"), dst = Path.Combine(Folder, "out.txt")
+        File.WriteAllText(src, "1,100.000,200.000" & vbLf & "2,110.000,205.000")
+        File.Delete(dst)
+        Dim f = Trutsl()
+        Try
+            f.dlgCommonDialogOpen.FileName = src
+            CloseDialogs(Sub() f.mnuOpen.PerformClick())
+            ' Each line gets CRLF, the last one too, so that Timer1 can send it.
+            Assert.Equal("1,100.000,200.000" & vbCrLf & "2,110.000,205.000" & vbCrLf, f.txtTextBox.Text)
+            f.dlgCommonDialogSave.FileName = dst
+            CloseDialogs(Sub() f.mnuSave.PerformClick())
+            Assert.Equal(f.txtTextBox.Text & vbCrLf, File.ReadAllText(dst))
+        Finally
+            Done(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RaidiemWritesTheTextToConvertTxt()
+        Dim f = Trutsl()
+        Try
+            f.txtTextBox.Text = "1,100.000,200.000,5.000" & vbCrLf & "2,110.000,205.000,5.500"
+            f.mnuRaidiem.PerformClick()
+            Dim conv = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex", "Convert.txt")
+            Assert.Equal(f.txtTextBox.Text, File.ReadAllText(conv))
+        Finally
+            Done(f)
+        End Try
+    End Sub
+
+End Class
