@@ -26,6 +26,7 @@ Public Class ClsTIN
         If myPaletteSet Is Nothing Then
             myPaletteSet = New PaletteSet("XÂY DỰNG LƯỚI TAM GIÁC")
             m_Container1 = New UserControlTIN
+            myPalette = m_Container1
             myPaletteSet.Add("Tạo lưới tam giác", m_Container1)
             m_Container2 = New UserControlTranferZoneDraw
             myPaletteSet.Add("Sửa lưới tam giác", m_Container2)
@@ -112,8 +113,9 @@ Public Class ClsTIN
         Dim reportOnly As Boolean = ((objType And OutputObjectType.Solid3d) > 0)
         Dim ar(1) As TypedValue
         ar.SetValue(New TypedValue(CInt(DxfCode.Start), "POINT"), 0)
-        ' Only POINT entities on layer SOLROTIA-DIEM can be picked.
-        ar.SetValue(New TypedValue(CInt(DxfCode.LayerName), "SOLROTIA-DIEM"), 1)
+        ' Only POINT entities on the layers the plotting forms draw points on (frmChitiet DIEM,
+        ' frmRaidiem DPS-DIEM) can be picked.
+        ar.SetValue(New TypedValue(CInt(DxfCode.LayerName), "DIEM,DPS-DIEM"), 1)
         Dim sf As New SelectionFilter(ar)
         Dim pso As New PromptSelectionOptions()
         pso.MessageForAdding = vbLf & "Select points:"
@@ -254,6 +256,8 @@ db.TransactionManager.StartTransaction
     Public Sub addDBEvents()
         ' Handlers attach to the database of the document active when the command runs.
         Dim db As Database = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Database
+        ' The callbacks write into the palette's tree, so the palette is shown first.
+        If myPalette Is Nothing Then palette()
 
         ' Hook into Add and Erase events
         AddHandler db.ObjectAppended, AddressOf callback_ObjectAppended

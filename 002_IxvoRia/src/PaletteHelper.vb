@@ -254,8 +254,8 @@ Public Class PaletteHelper
         Next
         Try
             ' The database is written from a palette or document event, not from inside a command,
-            ' so the document has to be locked first.
-            doc.LockDocument()
+            ' so the document has to be locked first, and the lock released when done.
+            Using doclck As DocumentLock = doc.LockDocument()
             Using tr As Transaction = db.TransactionManager.StartTransaction()
                 Dim names As DBDictionary = CType(tr.GetObject(db.NamedObjectsDictionaryId, OpenMode.ForWrite, True), DBDictionary)
                 ' SetAt replaces the previous name list, so only the names passed in this call are
@@ -271,12 +271,11 @@ Public Class PaletteHelper
 
                 tr.Commit()
             End Using
+            End Using
 
         Catch ex As Autodesk.AutoCAD.Runtime.Exception
 
             ed.WriteMessage(ex.ToString())
-        Finally
-            db.Dispose()
         End Try
     End Sub
 
@@ -340,8 +339,6 @@ Public Class PaletteHelper
         Catch ex As Autodesk.AutoCAD.Runtime.Exception
 
             ed.WriteMessage(ex.ToString())
-        Finally
-            db.Dispose()
         End Try
     End Sub
 
@@ -375,8 +372,6 @@ Public Class PaletteHelper
             ' empty list, not an error.
             ed.WriteMessage(ex.ToString())
             Return retList
-        Finally
-            db.Dispose()
         End Try
     End Function
     Public Shared Function GetObjectNamesFromDwg(path As String, doc As Document) As List(Of String)
@@ -412,8 +407,6 @@ Public Class PaletteHelper
             End Using
         Catch ex As Autodesk.AutoCAD.Runtime.Exception
             ed.WriteMessage(ex.ToString())
-        Finally
-            db.Dispose()
         End Try
         Return result
     End Function

@@ -129,12 +129,12 @@ Partial Friend Class frmBsmb
                 Do
                     c = c + 1
                     For j = 0 To ngoc - 1
-                        If goc(j).it = f And goc(j).ig = g Then
+                        If goc(j).it = f And goc(j).ig = g And f <> i3 Then
                             w1 = w1 + goc(j).rad
                             f = goc(j).ip
                         End If
                     Next
-                Loop Until goc(j).ip = i3 Or c > ngoc
+                Loop Until f = i3 Or c > ngoc
                 ' A sum of zero is taken as no chain found, and no triangle is added.
                 If w1 <> 0 Then
                     For l = 1 To tk
@@ -162,12 +162,12 @@ tt:
                 Do
                     c = c + 1
                     For j = 0 To ngoc - 1
-                        If goc(j).it = f And goc(j).ig = g Then
+                        If goc(j).it = f And goc(j).ig = g And f <> i3 Then
                             w2 = w2 + goc(j).rad
                             f = goc(j).ip
                         End If
                     Next
-                Loop Until goc(j).ip = i3 Or c > ngoc
+                Loop Until f = i3 Or c > ngoc
                 If w2 <> 0 Then
                     For l = 1 To tk
                         If TriangleInfo(l).Dinh1 = goc(i).it And TriangleInfo(l).Dinh2 = goc(i).ig And TriangleInfo(l).Dinh3 = goc(i).ip Or TriangleInfo(l).Dinh1 = goc(i).ig And TriangleInfo(l).Dinh2 = goc(i).ip And TriangleInfo(l).Dinh3 = goc(i).it Or TriangleInfo(l).Dinh1 = goc(i).ip And TriangleInfo(l).Dinh2 = goc(i).it And TriangleInfo(l).Dinh3 = goc(i).ig Or TriangleInfo(l).Dinh1 = goc(i).it And TriangleInfo(l).Dinh2 = goc(i).ip And TriangleInfo(l).Dinh3 = goc(i).ig Or TriangleInfo(l).Dinh1 = goc(i).ig And TriangleInfo(l).Dinh2 = goc(i).it And TriangleInfo(l).Dinh3 = goc(i).ip Or TriangleInfo(l).Dinh1 = goc(i).ip And TriangleInfo(l).Dinh2 = goc(i).ig And TriangleInfo(l).Dinh3 = goc(i).it Then GoTo tt1

@@ -133,7 +133,7 @@ Partial Friend Class frmBsmb
     ''' with index ≥ sdm and returns True only if that point is cc.
     ''' </summary>
     Public Function Timtuyen(ByRef dd As Short, ByRef cc As Short) As Boolean
-        Dim n1, n2 As Short
+        Dim n1, n2, n3 As Short
         Dim it, ig, ip As Short
         For i = 0 To ncanh - 1
             id = canh(i).id
@@ -157,6 +157,7 @@ Partial Friend Class frmBsmb
             End If
         Next
         Do While n2 < sdm
+            n3 = n2
             For i = 0 To ncanh - 1
                 id = canh(i).id
                 ic = canh(i).ic
@@ -193,6 +194,8 @@ Partial Friend Class frmBsmb
                     Next
                 End If
             Next
+            ' A pass that adds no leg ends the search: the route goes no further.
+            If n2 = n3 Then Exit Do
         Loop
         If n2 = cc Then Return True Else Return False
     End Function

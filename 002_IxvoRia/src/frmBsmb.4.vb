@@ -252,12 +252,13 @@ Partial Friend Class frmBsmb
         Dim ViTrai As New frmTraiPhai
         ViTrai.Text = "Đứng tại điểm " + Trim(ten1) + " nhìn về điểm " + Trim(ten2) + " điểm " + Trim(Ten3) + " ở bên trái hay bên phải?"
         ViTrai.ShowDialog()
-        ' If TraiPhai is neither 1 nor 2, xi and yi keep their previous values.
-        If TraiPhai = 1 Then
+        ' If TraiPhai is neither 1 nor 2, xi and yi keep their previous values. The dialog is CalviMex's
+        ' and sets CalviMex's TraiPhai.
+        If CalviMex.mdString.TraiPhai = 1 Then
             xi = xa + l * Math.Cos(al) + e * Math.Sin(al)
             yi = ya + l * Math.Sin(al) - e * Math.Cos(al)
         End If
-        If TraiPhai = 2 Then
+        If CalviMex.mdString.TraiPhai = 2 Then
             xi = xa + l * Math.Cos(al) - e * Math.Sin(al)
             yi = ya + l * Math.Sin(al) + e * Math.Cos(al)
         End If

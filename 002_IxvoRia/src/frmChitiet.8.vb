@@ -108,6 +108,10 @@ Partial Friend Class frmChitiet
                                             OpenMode.ForWrite)
 
                 Dim acTxtStyTblRec As TextStyleTableRecord
+                ' A drawing plotted into before already has the style; adding it again would fail.
+                If acTxtStyTbl.Has("CalviMex-Diemdo") Then
+                    acTxtStyTblRec = myT.GetObject(acTxtStyTbl("CalviMex-Diemdo"), OpenMode.ForRead)
+                Else
                 acTxtStyTblRec = New TextStyleTableRecord()
 
                 ' Set the new TextStyleTable entry
@@ -117,6 +121,7 @@ Partial Friend Class frmChitiet
                 acTxtStyTbl.Add(acTxtStyTblRec)
                 acTxtStyTblRec.Font = New GraphicsInterface.FontDescriptor("Arial", False, False, 0, 0)
                 myT.AddNewlyCreatedDBObject(acTxtStyTblRec, True)
+                End If
 
 
                 ' Making the style current is what carries it to the texts. DBText picks it up

@@ -276,7 +276,7 @@ Partial Friend Class frmChitiet
             Grid1.Rows(i - 1).Cells(2).Value = MangXau(2)
             Grid1.Rows(i - 1).Cells(3).Value = MangXau(3)
             If UBound(MangXau) = 4 Then
-                Grid2.Rows(i - 1).Cells(4).Value = MangXau(4)
+                Grid1.Rows(i - 1).Cells(4).Value = MangXau(4)
             End If
         Loop
         i = 0

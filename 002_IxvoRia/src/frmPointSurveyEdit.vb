@@ -14,6 +14,9 @@ Imports Autodesk.AutoCAD.EditorInput.PromptEntityResult
 ''' text boxes.
 ''' </summary>
 Public Class frmPointSurveyEdit
+    ' The picked block, whose attributes Update writes back.
+    Private pointId As ObjectId
+
     Private Sub btPointSelect_Click(sender As Object, e As EventArgs) Handles btPointSelect.Click
 
         Dim i As Integer = 0
@@ -34,7 +37,7 @@ Public Class frmPointSurveyEdit
         ' Any status other than OK, including None when Enter is pressed, ends in the message
         ' below.
         If prmEntity.Status = PromptStatus.OK Then
-            Dim acTrans As Transaction = acDoc.TransactionManager.StartTransaction()
+            Using acTrans As Transaction = acDoc.TransactionManager.StartTransaction()
             Dim acEnt As Object = acTrans.GetObject(prmEntity.ObjectId, OpenMode.ForRead)
 
             If TypeOf (acEnt) Is BlockReference Then
@@ -75,6 +78,7 @@ Public Class frmPointSurveyEdit
 
                 ' Holds only the first picked id, so the loop below runs once.
                 Dim oidcl As ObjectIdCollection = New ObjectIdCollection(New ObjectId() {prmEntity.ObjectId})
+                pointId = prmEntity.ObjectId
 
                 Dim PID As ObjectId
 
@@ -112,13 +116,34 @@ Public Class frmPointSurveyEdit
                 Next
             End If
             acEnt.Dispose()
+                acTrans.Commit()
+            End Using
         Else
             acDoc.Editor.WriteMessage("Chưa chọn được đối tượng.")
         End If
+        Me.Visible = True
     End Sub
 
     Private Sub btPointUpdate_Click(sender As Object, e As EventArgs) Handles btPointUpdate.Click
+        If pointId.IsNull Then Exit Sub
+        Dim acDoc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
+        ' A form is outside any command, so the drawing is locked for the change.
+        Using acLck As DocumentLock = acDoc.LockDocument
+            Using acTrans As Transaction = acDoc.TransactionManager.StartTransaction()
+                Dim mybl As BlockReference = acTrans.GetObject(pointId, OpenMode.ForWrite)
+                For Each atID As ObjectId In mybl.AttributeCollection
+                    Dim At As AttributeReference = acTrans.GetObject(atID, OpenMode.ForWrite)
+                    If At.Tag = "Point" Then At.TextString = txtPointName.Text
+                    If At.Tag = "Elev" Then At.TextString = txtPointHeight.Text
+                    If At.Tag = "Desc" Then At.TextString = txtPointPcode.Text
+                Next
+                acTrans.Commit()
+            End Using
+        End Using
+    End Sub
 
+    Private Sub btPointExit_Click(sender As Object, e As EventArgs) Handles btPointExit.Click
+        Me.Close()
     End Sub
 
 End Class

@@ -235,6 +235,12 @@ ThoatNGS09:
         Loop
         FileClose(1)
     End Sub
+    ' Only OpenFileTOP adds to the recent list, so a clicked item is opened with it.
+    Private Sub MruFileClicked(ByVal mruPath As String) Handles mruList.mruItemClick
+        On Error Resume Next
+        Call OpenFileTOP(mruPath)
+        Me.Select()
+    End Sub
 #Region "Menu Topcon"
 
     Private Sub mnuTopconXYZMeanSSS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTopconXYZMeanSSS.Click

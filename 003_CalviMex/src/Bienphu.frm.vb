@@ -258,7 +258,7 @@ Partial Friend Class frmCDNgang
                     TachXau(dong)
                     i = i + 1
                     ' Columns are added so that one column beyond the current route always exists.
-                    If Me.Bang3.ColumnCount < i Then
+                    If Me.Bang3.ColumnCount <= i Then
                         Me.Bang3.ColumnCount = i + 1
                     End If
                     ' Rows grow to the longest route plus one. They never shrink for shorter
@@ -267,7 +267,7 @@ Partial Friend Class frmCDNgang
                         Me.Bang3.RowCount = UBound(MangXau) + 2
                     End If
                     For j = 0 To UBound(MangXau)
-                        Me.Bang3.Columns(i).HeaderText = "Tuyến " & i
+                        Me.Bang3.Columns(i - 1).HeaderText = "Tuyến " & i
                         Me.Bang3.Rows(j).Cells(i - 1).Value = MangXau(j)
                     Next
                 End If

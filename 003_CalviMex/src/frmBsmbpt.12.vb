@@ -174,12 +174,12 @@ Partial Class frmBsmbpt
             If dong = "" Then Exit Do
             TachXau(dong)
             i = i + 1
-            If Bang3.ColumnCount < i Then Bang3.ColumnCount = i + 1
+            If Bang3.ColumnCount <= i Then Bang3.ColumnCount = i + 1
             If Bang3.RowCount < UBound(MangXau) + 1 Then
                 Bang3.RowCount = UBound(MangXau) + 2
             End If
             For j = 0 To UBound(MangXau)
-                Bang3.Columns(i).HeaderText = "Tuyến " & i
+                Bang3.Columns(i - 1).HeaderText = "Tuyến " & i
                 Bang3.Rows(j).Cells(i - 1).Value = MangXau(j)
             Next j
         Loop

@@ -97,7 +97,7 @@ Partial Friend Class frmBsmbpt
     ''' only if it ends at cc.
     ''' </summary>
     Public Function Timtuyen(ByRef dd As Short, ByRef cc As Short) As Boolean
-        Dim b, d As Short
+        Dim b, d, b0 As Short
         Dim it, ig, ip As Short
         For i = 0 To ncanh - 1
             id = canh(i).id : ic = canh(i).ic
@@ -112,6 +112,7 @@ Partial Friend Class frmBsmbpt
             End If
         Next
         Do While b < sdm
+            b0 = b
             For i = 0 To ncanh - 1 'Timj tuyen cho den khi gap toa do
                 id = canh(i).id : ic = canh(i).ic
                 If id = b Then
@@ -135,6 +136,8 @@ Partial Friend Class frmBsmbpt
                     Next
                 End If
             Next
+            ' A pass that adds no edge would repeat for ever: the route ends here, unclosed.
+            If b = b0 Then Exit Do
         Loop
         If b = cc Then Return True Else Return False
     End Function

@@ -18,8 +18,9 @@ Partial Friend Class frmBsmbpt
         sss = txtS.Text
         Dim x As Integer
         ' The text is RTF even though the file name ends in .doc, so Word opens it as a formatted
-        ' document. File number 5 must not be open elsewhere until the FileClose at the end.
-        FileOpen(5, Environment.GetFolderPath(Environment.SpecialFolder.Windows) & "\KQBSMBPT.doc", OpenMode.Output)
+        ' document. File number 5 must not be open elsewhere until the FileClose at the end. It is
+        ' the file Command1_Click loads (Documents\CalviMex), as the English report writes it.
+        FileOpen(5, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQBSMBPT.doc", OpenMode.Output)
         ' The page size and margins are in twips (1440 per inch). 11907 x 16840 is 210 x 297 mm,
         ' 1418 is 25 mm, 1021 is 18 mm and 1134 is 20 mm. The footer centres a PAGE field.
         PrintLine(5, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} " & "\paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 " & "{\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -")

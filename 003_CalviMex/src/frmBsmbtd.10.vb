@@ -233,11 +233,11 @@ Partial Friend Class frmBsmbtd
                 If dong = "" Then Exit Do
                 Call TachXau(dong)
                 i = i + 1
-                If Bang3.ColumnCount < i Then Bang3.ColumnCount = CInt(i + 1)
+                If Bang3.ColumnCount <= i Then Bang3.ColumnCount = CInt(i + 1)
                 ' Rows only grow, to one more than the longest route read so far.
                 If Bang3.RowCount < UBound(MangXau) + 1 Then Bang3.RowCount = UBound(MangXau) + 2
                 For j = 0 To UBound(MangXau)
-                    Bang3.Columns(i).HeaderText = "Tuyến " & CStr(i)
+                    Bang3.Columns(i - 1).HeaderText = "Tuyến " & CStr(i)
                     Bang3.Rows(j).Cells(i - 1).Value = MangXau(j)
                 Next
             Loop

@@ -97,7 +97,8 @@ Partial Friend Class frmBsmbtd
             For i = 0 To ngoc - 1
                 ' jj is the angle standing at goc(i).dp, with the same two neighbours, and 0 marks
                 ' "not found".
-                jj = 0
+                ' 0 is a valid angle index, so -1 marks an angle not found.
+                jj = -1
                 For j = 0 To ngoc - 1
                     If goc(j).dt = goc(i).dg And goc(j).dg = goc(i).dp And goc(j).dp = goc(i).dt Then
                         ' Setting j past its limit ends the search at the first match.
@@ -106,17 +107,17 @@ Partial Friend Class frmBsmbtd
                 Next j
                 ' kk is the angle standing at goc(i).dt, which closes the triangle together with i
                 ' and jj.
-                kk = 0
+                kk = -1
                 For k = 0 To ngoc - 1
                     If goc(k).dt = goc(i).dp And goc(k).dg = goc(i).dt And goc(k).dp = goc(i).dg Then
                         kk = k : k = ngoc
                     End If
                 Next k
                 '--------------------------------------------------------
-                m = 0 : t = 0
+                m = -1 : t = -1
                 ' If the angle at goc(i).dp is missing, look for two adjacent angles m and t at
                 ' that station whose sum spans from goc(i).dg to goc(i).dt.
-                If jj = 0 And kk <> 0 Then
+                If jj = -1 And kk <> -1 Then
                     For j = 0 To ngoc - 1
                         If goc(j).dt = goc(i).dg And goc(j).dg = goc(i).dp Then
                             For k = 0 To ngoc - 1
@@ -126,7 +127,7 @@ Partial Friend Class frmBsmbtd
                             Next k
                         End If
                     Next j
-                    If m <> 0 And t <> 0 Then
+                    If m <> -1 And t <> -1 Then
                         For t1 = 1 To dem
                             ' And binds tighter than Or, so this tests all six vertex orders and
                             ' skips a triangle already stored.
@@ -144,10 +145,10 @@ Partial Friend Class frmBsmbtd
                 End If
 BoQua1:
                 '---------------------------------------------------------------------------
-                m = 0 : t = 0
+                m = -1 : t = -1
                 ' This is the mirror case. The angle at goc(i).dt is missing and is rebuilt from
                 ' two adjacent angles there, running from goc(i).dp to goc(i).dg.
-                If jj <> 0 And kk = 0 Then
+                If jj <> -1 And kk = -1 Then
                     For j = 0 To ngoc - 1
                         If goc(j).dt = goc(i).dp And goc(j).dg = goc(i).dt Then
                             For k = 0 To ngoc - 1
@@ -157,7 +158,7 @@ BoQua1:
                             Next k
                         End If
                     Next j
-                    If m <> 0 And t <> 0 Then
+                    If m <> -1 And t <> -1 Then
                         For t1 = 1 To dem
                             If tg(t1).Dinh1 = goc(i).dt And tg(t1).Dinh2 = goc(i).dg And tg(t1).Dinh3 = goc(i).dp Or tg(t1).Dinh1 = goc(i).dg And tg(t1).Dinh2 = goc(i).dp And tg(t1).Dinh3 = goc(i).dt Or tg(t1).Dinh1 = goc(i).dp And tg(t1).Dinh2 = goc(i).dt And tg(t1).Dinh3 = goc(i).dg Or tg(t1).Dinh1 = goc(i).dt And tg(t1).Dinh2 = goc(i).dp And tg(t1).Dinh3 = goc(i).dg Or tg(t1).Dinh1 = goc(i).dg And tg(t1).Dinh2 = goc(i).dt And tg(t1).Dinh3 = goc(i).dp Or tg(t1).Dinh1 = goc(i).dp And tg(t1).Dinh2 = goc(i).dg And tg(t1).Dinh3 = goc(i).dt Then GoTo BoQua2
                         Next t1
@@ -170,7 +171,7 @@ BoQua1:
                 End If
 BoQua2:
                 '---------------------------------------------------------------------------
-                If i <> 0 And jj <> 0 And kk <> 0 Then
+                If i <> 0 And jj <> -1 And kk <> -1 Then
                     For t1 = 1 To dem
                         If tg(t1).Dinh1 = goc(i).dt And tg(t1).Dinh2 = goc(i).dg And tg(t1).Dinh3 = goc(i).dp Or tg(t1).Dinh1 = goc(i).dg And tg(t1).Dinh2 = goc(i).dp And tg(t1).Dinh3 = goc(i).dt Or tg(t1).Dinh1 = goc(i).dp And tg(t1).Dinh2 = goc(i).dt And tg(t1).Dinh3 = goc(i).dg Or tg(t1).Dinh1 = goc(i).dt And tg(t1).Dinh2 = goc(i).dp And tg(t1).Dinh3 = goc(i).dg Or tg(t1).Dinh1 = goc(i).dg And tg(t1).Dinh2 = goc(i).dt And tg(t1).Dinh3 = goc(i).dp Or tg(t1).Dinh1 = goc(i).dp And tg(t1).Dinh2 = goc(i).dg And tg(t1).Dinh3 = goc(i).dt Then GoTo BoQua3
                     Next t1

@@ -136,7 +136,7 @@ vtchm:
         Next
 
     End Sub
-    Private Sub cmdKiemtra_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdKiemtra_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKiemtra.Click, mnuKiemTraTuyen.Click
         On Error Resume Next
         Dim fm, fsgh, ph, ps As Double
         Dim kt As String

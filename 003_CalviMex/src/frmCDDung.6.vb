@@ -192,6 +192,8 @@ Partial Friend Class frmCDDung
             Exit Sub
         End If
 
+        ' The text report is the KQQTLun.kq that the "Text" choice below loads.
+        VietKetQuaRaTep()
         VietKetQuaRaTepWordUNi()
         If Coloi Then
             ProgressBar1.Visible = False
@@ -275,10 +277,10 @@ Partial Friend Class frmCDDung
                 TachXau(dong)
                 i = i + 1
                 ' The grid only grows here and is never shrunk to fit a shorter file.
-                If Bang3.ColumnCount < i Then Bang3.ColumnCount = i + 1
+                If Bang3.ColumnCount <= i Then Bang3.ColumnCount = i + 1
                 If Bang3.RowCount < UBound(MangXau) + 1 Then Bang3.RowCount = UBound(MangXau) + 2
                 For j = 0 To UBound(MangXau)
-                    Bang3.Columns(i).HeaderText = "Tuyến " & i
+                    Bang3.Columns(i - 1).HeaderText = "Tuyến " & i
                     Bang3.Rows(j).Cells(i - 1).Value = MangXau(j)
                 Next j
             Loop

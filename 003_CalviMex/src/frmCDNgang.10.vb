@@ -7,9 +7,9 @@ Partial Friend Class frmCDNgang
         ' Any runtime error skips only the failing statement. Writing continues, and FileClose
         ' still runs at the end.
         On Error Resume Next
-        ' Output mode creates or overwrites the report file in the current directory. File number
-        ' 2 must not be open anywhere else when this runs.
-        FileOpen(2, "KQCDNgang.kq", OpenMode.Output)
+        ' Output mode creates or overwrites the report file in Documents\CalviMex, where the "Text"
+        ' choice of Command1_Click loads it. File number 2 must not be open anywhere else.
+        FileOpen(2, System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDNgang.kq", OpenMode.Output)
         PrintLine(2, "                KÕt Qu¶ §¸nh Gi¸ §é æn §Þnh Mèc C¬ Së MÆt B»ng ")
         ' This centres the network name on column 38. A 10-character name gets 33 spaces.
         PrintLine(2, Space(38 - Fix(Len(Tenluoi) / 2)) & Tenluoi)

@@ -94,7 +94,8 @@ Partial Friend Class frmCDNgang
                 ' Angle i sits at vertex dg, from dt to dp. jj is the angle at vertex dp, from
                 ' dg to dt, and kk is the angle at vertex dt, from dp to dg. With angle i,
                 ' these close the triangle dt-dg-dp.
-                jj = 0
+                ' 0 is a valid angle index, so -1 marks an angle not found.
+                jj = -1
                 For j = 0 To ngoc - 1
                     If goc(j).dt = goc(i).dg And goc(j).dg = goc(i).dp And goc(j).dp = goc(i).dt Then
                         jj = j
@@ -103,19 +104,19 @@ Partial Friend Class frmCDNgang
                         j = ngoc
                     End If
                 Next j
-                kk = 0
+                kk = -1
                 For k = 0 To ngoc - 1
                     If goc(k).dt = goc(i).dp And goc(k).dg = goc(i).dt And goc(k).dp = goc(i).dg Then
                         kk = k
                         k = ngoc
                     End If
                 Next k
-                o = 0
-                r = 0
+                o = -1
+                r = -1
                 ' The angle at vertex dp is missing, so two angles at that vertex are sought
                 ' that split it through a third point X: dg to X, then X to dt. Their sum
                 ' stands in for jj.
-                If jj = 0 And kk <> 0 Then
+                If jj = -1 And kk <> -1 Then
                     For j = 0 To ngoc - 1
                         If goc(j).dt = goc(i).dg And goc(j).dg = goc(i).dp Then
                             For k = 0 To ngoc - 1
@@ -128,7 +129,7 @@ Partial Friend Class frmCDNgang
                             Next k
                         End If
                     Next j
-                    If o = 0 Or r = 0 Then
+                    If o = -1 Or r = -1 Then
                         GoTo B15
                     End If   'Trường hợp vòng tròn lớn
                     For q1 = 1 To w
@@ -147,11 +148,11 @@ Partial Friend Class frmCDNgang
                     tgS(w).W = (goc(i).rad + goc(o).rad + goc(r).rad + goc(kk).rad - 3.14159265358979) * 648000 / 3.14159265358979
                 End If
 B15:
-                o = 0
-                r = 0
+                o = -1
+                r = -1
                 ' This mirrors the case above: the angle at vertex dt is missing and is
                 ' replaced by two angles at dt, dp to X and then X to dg.
-                If jj <> 0 And kk = 0 Then
+                If jj <> -1 And kk = -1 Then
                     For j = 0 To ngoc - 1
                         If goc(j).dt = goc(i).dp And goc(j).dg = goc(i).dt Then
                             For k = 0 To ngoc - 1
@@ -164,7 +165,7 @@ B15:
                             Next k
                         End If
                     Next j
-                    If o = 0 Or r = 0 Then
+                    If o = -1 Or r = -1 Then
                         GoTo B20
                     End If   'Trường hợp vòng tròn lớn
                     For q1 = 1 To w
@@ -180,7 +181,7 @@ B15:
                 End If
 B20:
                 ' All three angles were found directly, so the misclosure uses them alone.
-                If i <> 0 And jj <> 0 And kk <> 0 Then
+                If i <> 0 And jj <> -1 And kk <> -1 Then
                     For q1 = 1 To w
                         If tgS(q1).Dinh1 = goc(i).dt And tgS(q1).Dinh2 = goc(i).dg And tgS(q1).Dinh3 = goc(i).dp Or tgS(q1).Dinh1 = goc(i).dg And tgS(q1).Dinh2 = goc(i).dp And tgS(q1).Dinh3 = goc(i).dt Or tgS(q1).Dinh1 = goc(i).dp And tgS(q1).Dinh2 = goc(i).dt And tgS(q1).Dinh3 = goc(i).dg Or tgS(q1).Dinh1 = goc(i).dt And tgS(q1).Dinh2 = goc(i).dp And tgS(q1).Dinh3 = goc(i).dg Or tgS(q1).Dinh1 = goc(i).dg And tgS(q1).Dinh2 = goc(i).dt And tgS(q1).Dinh3 = goc(i).dp Or tgS(q1).Dinh1 = goc(i).dp And tgS(q1).Dinh2 = goc(i).dg And tgS(q1).Dinh3 = goc(i).dt Then GoTo B25
                     Next q1

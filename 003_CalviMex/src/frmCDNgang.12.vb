@@ -60,10 +60,10 @@ Partial Friend Class frmCDNgang
         frmDrawing.Draw.Update()
         frmDrawing.Draw.Execute(102)
     End Sub
-    Private Sub txtHo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtHo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHo.Click
         txtHo.SelectAll()
     End Sub
-    Private Sub txtHo_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHo.Enter
         txtHo.SelectAll()
     End Sub
     ''' <summary>
@@ -71,7 +71,7 @@ Partial Friend Class frmCDNgang
     ''' Backspace and accented letters still pass, so the text still needs numeric checking when it
     ''' is read.
     ''' </summary>
-    Private Sub txtHo_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHo_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtHo.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         Dim loaikhongchophepnhap As String = "`~!@#$%^&*()_={}[]/\<>,:;qwertyuiopasdfghjklzxcvbnmQWERTYUIOPASDFGHJKLZXCVBNM"
         If InStr(1, loaikhongchophepnhap, Chr(KeyAscii)) > 0 Then
@@ -183,16 +183,16 @@ Partial Friend Class frmCDNgang
     Private Sub txtmQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmQ.Click
         txtmQ.SelectAll()
     End Sub
-    Private Sub txtHm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtHm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHm.Click
         txtHm.SelectAll()
         ' Typing a mean height selects the mean option, which hides the per-point height grid.
         OptTrungbinh.Checked = True
     End Sub
-    Private Sub txtHm_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHm_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHm.Enter
         txtHm.SelectAll()
         OptTrungbinh.Checked = True
     End Sub
-    Private Sub txtHm_KeyPress(ByVal sender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHm_KeyPress(ByVal sender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtHm.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         If KeyAscii = 13 Then
             txtHo.Focus()
@@ -205,7 +205,7 @@ Partial Friend Class frmCDNgang
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
-    Private Sub OptTrungbinh_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OptTrungbinh_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OptTrungbinh.CheckedChanged
         If OptTrungbinh.Checked = True Then
             BangNhapdocao.Visible = False
             txtHm.Focus()

@@ -68,8 +68,8 @@ Partial Friend Class frmCDNgang
         ' offset across it. With sa = 5, sb = 5 and s = 8, h = 4 and a = 3.
         Dim h As Double = (sa * sa - sb * sb + s * s) / (2 * s)
         a = Sqrt(sa * sa - h * h)
-        frmTraiPhai.ShowDialog()
         frmTraiPhai.Label1.Text = "Đứng tại điểm " & Trim(ten1) & " nhìn về điêm " & Trim(ten2) & " điểm " & Trim(Ten3) & " ở bên trái hay bên phải?"
+        frmTraiPhai.ShowDialog()
         frmTraiPhai.Update()
         ' A TraiPhai other than 1 or 2 leaves xi and yi unchanged from the previous computation.
         If TraiPhai = 1 Then
@@ -154,7 +154,7 @@ Bao:
     End Sub
 #End Region
 
-    Private Sub cmdKiemtra_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdKiemtra_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKiemtra.Click, mnuKiemTraTuyen.Click
         On Error Resume Next
         Dim fh, fw, fp As Double
         Dim st As String = ""

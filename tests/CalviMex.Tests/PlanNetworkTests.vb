@@ -1,0 +1,345 @@
+' Issue 5 (plan networks and monitoring): pre-analysis and adjustment of plan networks, closure checks,
+' stability of settlement and horizontal-displacement marks, displacement along a direction.
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+Imports CalviMex
+
+Public Class PlanNetworkTests
+
+    Private Shared ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "i5b-tests")
+
+    ' X north, Y east; an angle "L S R" is clockwise at S from L to R. A(1000,1000), B(1000,1100), P(1100,1100):
+    ' at B 90°, at P 45°, BP = 100, AP = 141.421.
+    Private Shared ReadOnly MB() As String = {"LuoiMB", "2 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000",
+        "A B P 90 00 00", "B P A 45 00 00", "B P 100.000", "A P 141.421"}
+    ' The same triangle with C for P, all three angles (closure +6") and sides: the free and monitoring networks.
+    Private Shared ReadOnly TD() As String = {"LuoiTD", "3 3 3 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000",
+        "C 1100.000 1100.000", "A B C 90 00 00", "B C A 45 00 00", "C A B 45 00 06", "A B 100.000", "B C 100.000", "A C 141.421"}
+    ' Traverse A B P C D between the known sides A-B and C-D (all on X = 1000), P(1100,1100); side P-C is 2 cm long,
+    ' so fx = (141.421 - 141.441)·cos 45° = -1.41 cm. Two route lines.
+    Private Shared ReadOnly TT() As String = {"LuoiTT", "4 3 2 0", "5 2 3 0.01", "A 1000.000 900.000", "B 1000.000 1000.000",
+        "C 1000.000 1200.000", "D 1000.000 1300.000", "A B P 135 00 00", "B P C 270 00 00", "P C D 135 00 00",
+        "B P 141.421", "P C 141.441", "A B P C D", "D C P B A"}
+
+    Private Shared Function Tep(ByVal name As String, ByVal ParamArray lines() As String) As String
+        Directory.CreateDirectory(Tmp)
+        Dim p = Path.Combine(Tmp, name)
+        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
+        Return p
+    End Function
+
+    ''' <summary>Clicks a frmDocument menu item, as the user does, and returns the form it opened.</summary>
+    Private Shared Function Mo(Of T As Form)(ByVal item As String) As T
+        Dim f = Doc()
+        f.rtfText.Text = ""
+        Dim menu = CType(f.GetType().GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolStripItem)
+        CloseDialogs(Sub() menu.PerformClick())
+        Pump()
+        Return CType(OpenForm(GetType(T).Name), T)
+    End Function
+
+    ''' <summary>Runs an action and answers the dialogs it opens, recording "caption: message": questions get
+    ''' Yes (No for Word, the diagram and registration), frmFormatFile gets the format, frmTraiPhai "left".</summary>
+    Private Shared Function Tra(ByVal action As Action, Optional ByVal dinhDang As String = "RTF") As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If Not f.Modal OrElse Not f.Visible Then Continue For
+                                   Dim fi = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                   Dim msg = If(fi Is Nothing, "", CStr(fi.GetValue(f)))
+                                   seen.Add(f.Text & If(fi Is Nothing, "", ": " & msg))
+                                   If TypeOf f Is frmFormatFile Then
+                                       If dinhDang = "Text" Then CType(f, frmFormatFile).cmdText.PerformClick() Else CType(f, frmFormatFile).cmdRTF.PerformClick()
+                                   ElseIf TypeOf f Is frmTraiPhai Then
+                                       seen.Add(CType(f, frmTraiPhai).Label1.Text)
+                                       CType(f, frmTraiPhai).CmdTrai.PerformClick()
+                                   ElseIf fi IsNot Nothing AndAlso (msg.Contains("?") OrElse msg.Contains("từ tệp")) AndAlso Not (msg.Contains("Word") OrElse msg.Contains("đồ hình") OrElse msg.Contains("đăng ký")) Then
+                                       f.DialogResult = DialogResult.Yes
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop() : t.Dispose()
+        End Try
+        Pump()
+        Return seen
+    End Function
+
+    ''' <summary>A form's open item with its file dialog preset to the file (the dialog itself is closed).</summary>
+    Private Shared Function DocTep(ByVal dlg As FileDialog, ByVal p As String, ByVal click As Action) As List(Of String)
+        dlg.FileName = p
+        Return Tra(click)
+    End Function
+
+    Private Shared Function BaoCao() As String
+        Return Doc().rtfText.Text
+    End Function
+
+    Private Shared Sub BoMuc(ByVal items As ToolStripItemCollection)
+        For Each muc As ToolStripItem In items.Cast(Of ToolStripItem)().ToList()
+            If TypeOf muc Is ToolStripControlHost Then muc.Dispose()
+            If TypeOf muc Is ToolStripDropDownItem Then BoMuc(CType(muc, ToolStripDropDownItem).DropDownItems)
+        Next
+    End Sub
+
+    Private Shared Sub BoHop(ByVal c As Control)
+        If TypeOf c Is ToolStrip Then BoMuc(CType(c, ToolStrip).Items)
+        For Each con As Control In c.Controls.Cast(Of Control)().ToList() : BoHop(con) : Next
+    End Sub
+
+    Private Shared Sub Dong(ByVal ParamArray f() As Form)
+        ' Also the default frmBsmbpt that code may have made again after it closed, never shown.
+        Dim macDinh = GetType(CalviMex.My.MyProject.MyForms).GetField("m_frmBsmbpt", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Dim du = If(macDinh Is Nothing, Nothing, CType(macDinh.GetValue(CalviMex.My.MyProject.Forms), Form))
+        For Each g As Form In f.Concat(Application.OpenForms.Cast(Of Form)().Where(Function(o) o.GetType().Name = "frmDrawing")).Concat({du}).ToList()
+            If g Is Nothing OrElse g.IsDisposed Then Continue For
+            ' Under Mono a form's Dispose leaves its toolstrip-hosted combo boxes to the finalizer, which
+            ' fails at unload: they are disposed here, on the form's thread.
+            BoHop(g)
+            g.Close()
+        Next
+        Pump()
+    End Sub
+
+    ' Pre-analysis: the design's mutual-position table gives each side's length and azimuth (A→P 45°, P→Q 270°).
+    <Theory>
+    <InlineData("mnuUtmbpt", "2 1 2 2 0|A 1000 1000|B 1000 1100|P 1100 1100|A B P|B P A|B P|A P", "A\s*\|P\s*\|\s*141\.421.*\|\s*45 00 00\.00\|")>
+    <InlineData("mnuUtmbpt", "2 2 0 5 0|A 1000 1000|B 1000 1100|P 1100 1100|Q 1100 1000|A Q|B P|P Q|A P|B Q", "P\s*\|Q\s*\|\s*100\.000.*\|270 00 00\.00\|")>
+    <InlineData("mnuUtmbtd", "2 1 2 2 0|A 1000 1000|B 1000 1100|P 1100 1100|A B P|B P A|B P|A P", "A\s*\|P\s*\|\s*141\.421.*\|\s*45 00 00\.00\|")>
+    <InlineData("mnuUtmbtd", "2 2 0 5 0|A 1000 1000|B 1000 1100|P 1100 1100|Q 1100 1000|A Q|B P|P Q|A P|B Q", "P\s*\|Q\s*\|\s*100\.000.*\|270 00 00\.00\|")>
+    Public Sub UocTinhLuoiMatBang(ByVal item As String, ByVal data As String, ByVal mau As String)
+        Dim lines = {"LuoiUT"}.Concat({data.Split("|"c)(0), "5 2 3 0.01"}).Concat(data.Split("|"c).Skip(1)).ToArray()
+        Dim f As Form, seen As List(Of String)
+        If item = "mnuUtmbpt" Then
+            Dim u = Mo(Of frmUtmbpt)(item) : f = u
+            DocTep(u.dlgCommonDialogOpen, Tep("ut.SL", lines), Sub() u.mnuDocSLtutep.PerformClick())
+            seen = Tra(Sub() u.Command1.PerformClick())
+        Else
+            Dim u = Mo(Of frmUtmbtd)(item) : f = u
+            DocTep(u.dlgCommonDialogOpen, Tep("ut.SL", lines), Sub() u.mnunhaptutep.PerformClick())
+            seen = Tra(Sub() u.Command1.PerformClick())
+        End If
+        Dong(f)
+        Assert.Contains(If(item = "mnuUtmbpt", "KQUTMBPT.KQ", "KQUTMBTD.KQ"), Doc().Text)
+        Assert.Matches(mau, BaoCao())
+    End Sub
+
+    ' Adjustment of the dependent net, from Xử lý lưới (Vietnamese report) and from Quan trắc (English): P comes out
+    ' where the consistent angles and sides put it.
+    <Theory>
+    <InlineData("mnuBsmbpt", "KẾT QUẢ BÌNH SAI LƯỚI MẶT BẰNG PHỤ THUỘC")>
+    <InlineData("mnuBSQTCDN", "CONSTRAINED NETWORK ADJUSTMENT REPORT")>
+    Public Sub BinhSaiLuoiMatBangPhuThuoc(ByVal item As String, ByVal tieuDe As String)
+        Dim f = Mo(Of frmBsmbpt)(item)
+        If item = "mnuBSQTCDN" Then Assert.Equal("Chương trình bình sai lưới quan trắc chuyển dịch ngang", f.Text)
+        f.optEn.Checked = (item = "mnuBSQTCDN")
+        DocTep(f.dlgCommonDialogOpen, Tep("bs.MB", MB), Sub() f.tbOpenFile.PerformButtonClick())
+        Dim seen = Tra(Sub() f.Command1.PerformClick())
+        Dong(f)
+        Dim r = BaoCao()
+        Assert.Contains(tieuDe, r)
+        Assert.Matches("P\s+1100\.000\s+1100\.000", r)
+    End Sub
+
+    ' Sides measured at 637 m height reduce by s·H/R = s/10000 (Gauss, on the central meridian): with the heights
+    ' file P lands exactly at (1300, 500400) of the 300-400-500 triangle; its bad line is reported and skipped.
+    <Fact>
+    Public Sub BinhSaiVoiDoCaoCaiChinhCanh()
+        Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
+        DocTep(f.dlgCommonDialogOpen, Tep("hc.MB", "LuoiHC", "2 1 2 0", "5 2 3 0.01", "A 1000.000 500000.000", "B 1000.000 500400.000",
+                                          "A B P 90 00 00", "B P 300.030", "A P 500.050"), Sub() f.tbOpenFile.PerformButtonClick())
+        f.Check1.Checked = True
+        f.OptTungdiem.Checked = True
+        f.CboPhepchieu.Text = "GAUSS"
+        Dim seen = DocTep(f.dlgCommonDialogOpen, Tep("hc.H", "DoCao", "A 637", "B 637", "P 637", "Q 1 2"), Sub() f.CmdNhapdocao.PerformClick())
+        Assert.Contains("Thông báo: Dòng có chuỗi ""Q 1 2"" nhập sai định dạng", seen)
+        Assert.Equal("637", CStr(f.BangNhapdocao.Rows(2).Cells(1).Value))
+        Tra(Sub() f.Command1.PerformClick())
+        Dong(f)
+        Assert.Matches("P\s+1300\.000\s+500400\.000", BaoCao())
+    End Sub
+
+    ' P seen only from itself (angles B P A and C P D) and one side: no chaining method fits, so the program asks for
+    ' an approximate-coordinates file; with three known points and three sides it asks on which side P lies.
+    <Theory>
+    <InlineData("LuoiGD|4 2 1 0|D 1200.000 1000.000|B P A 45 00 00|C P D 45 00 00|A P 141.421", "Chương trình không thể tính toạ độ gần đúng")>
+    <InlineData("LuoiTP|3 0 3 0|A P 141.421|B P 100.000|C P 100.000", "Đứng tại điểm A nhìn về điểm B điểm P ở bên trái hay bên phải?")>
+    Public Sub ToaDoGanDung(ByVal data As String, ByVal hoi As String)
+        Dim d = data.Split("|"c)
+        Dim lines = {d(0), d(1), "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1000.000"}.Concat(d.Skip(2)).ToArray()
+        Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
+        DocTep(f.dlgCommonDialogOpen, Tep("gd.MB", lines), Sub() f.tbOpenFile.PerformButtonClick())
+        f.dlgCommonDialogOpen.FileName = Tep("gd.XY", "1", "P 1100.02 1099.98")
+        Dim seen = Tra(Sub() f.Command1.PerformClick())
+        Dong(f)
+        Assert.Contains(seen, Function(s) s.Contains(hoi))
+        Assert.Matches("P\s+1100\.000\s+1100\.000", BaoCao())
+    End Sub
+
+    ' Free net: the Text report, then "Xuất tọa độ ra tệp" lists the adjusted coordinates.
+    <Fact>
+    Public Sub BinhSaiLuoiMatBangTuDo()
+        Dim f = Mo(Of frmBsmbtd)("mnuBsmbtd")
+        DocTep(f.dlgCommonDialogOpen, Tep("td.MB", TD.Take(8).Concat({"C A B 45 00 00"}).Concat(TD.Skip(9)).ToArray()), Sub() f.mnunhaptutep.PerformClick())
+        Tra(Sub() f.Command1.PerformClick(), "Text")
+        Assert.Contains("KQBSMBTD.kq", Doc().Text)
+        Assert.Matches("\|\s*3\s*\|C\s*\|\s*1100\.000\|\s*1100\.000\|", BaoCao())
+        Tra(Sub() f.mnuXuattoado.PerformClick())
+        Dong(f)
+        Assert.Matches("3\s+C\s+1(099\.999|100\.000)\d\s+1(099\.999|100\.000)\d", BaoCao())
+    End Sub
+
+    ' Triangle closure before adjustment: 90° + 45° + 45°00'06" - 180° = 6".
+    <Theory>
+    <InlineData("mnuBsmbpt")>
+    <InlineData("mnuBsmbtd")>
+    <InlineData("mnuDanhgia_doondinh_mocCDngang")>
+    Public Sub KiemTraKhepHinh(ByVal item As String)
+        Dim p = Tep("kh.MB", TD)
+        Select Case item
+            Case "mnuBsmbpt"
+                Dim f = Mo(Of frmBsmbpt)(item)
+                DocTep(f.dlgCommonDialogOpen, p, Sub() f.tbOpenFile.PerformButtonClick())
+                Tra(Sub() f.tbKhephinh.PerformClick()) : Dong(f)
+            Case "mnuBsmbtd"
+                Dim f = Mo(Of frmBsmbtd)(item)
+                DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
+                Tra(Sub() f.mnuKiemtrakhephinh.PerformClick()) : Dong(f)
+            Case Else
+                Dim f = Mo(Of frmCDNgang)(item)
+                DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
+                Tra(Sub() f.mnuKiemtrakhep.PerformClick()) : Dong(f)
+        End Select
+        Assert.Matches("[ABC]\s+-\s+[ABC]\s+-\s+[ABC]\s+6\.00", BaoCao())
+    End Sub
+
+    ' Traverse check over the two routes read from the file (grade Cấp 2).
+    <Theory>
+    <InlineData("mnuBsmbpt")>
+    <InlineData("mnuBsmbtd")>
+    <InlineData("mnuDanhgia_doondinh_mocCDngang")>
+    Public Sub KiemTraTuyen(ByVal item As String)
+        Dim p = Tep("tt.MB", TT)
+        Dim seen As List(Of String)
+        Select Case item
+            Case "mnuBsmbpt"
+                Dim f = Mo(Of frmBsmbpt)(item)
+                seen = DocTep(f.dlgCommonDialogOpen, p, Sub() f.tbOpenFile.PerformButtonClick())
+                Assert.Equal("D", CStr(f.Bang3.Rows(0).Cells(1).Value))
+                f.SSTab1.SelectedIndex = 4
+                Tra(Sub() f.cmdKiemtraTuyen.PerformClick()) : Dong(f)
+            Case "mnuBsmbtd"
+                Dim f = Mo(Of frmBsmbtd)(item)
+                seen = DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
+                f.SSTab1.SelectedIndex = 4
+                Tra(Sub() f.mnuKiemTraTuyen.PerformClick()) : Dong(f)
+            Case Else
+                Dim f = Mo(Of frmCDNgang)(item)
+                seen = DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
+                f.SSTab1.SelectedIndex = 4
+                Tra(Sub() f.mnuKiemTraTuyen.PerformClick()) : Dong(f)
+        End Select
+        Assert.Empty(seen.Where(Function(s) s.Contains("định dạng")))
+        Assert.Matches("fx = -(1\.41 \(cm\)|0\.014 \(m\))", BaoCao())
+    End Sub
+
+    ' Settlement marks: loop misclosure 1.0003 + 0.9998 - 2.0002 = -0.1 mm, spread by length (1, 1, 2 km) gives
+    ' v(M1-M3) = -0.05 mm; moving M2 by 5 mm marks it unstable (mt = 1 mm).
+    <Theory>
+    <InlineData("Text", "M1 M2 1.0003 1|M2 M3 0.9998 1|M1 M3 2.0002 2", "M1\s+-\s+M3\|\s+2\.0002\s+\|\s+-0\.05")>
+    <InlineData("RTF", "M1 M2 1.0000 1|M2 M3 0.9950 1|M3 M4 1.0050 1|M1 M4 3.0000 3|M1 M3 1.9950 2", "M3\s*11\.9950\s*-5\.0.*Không ổn định")>
+    Public Sub DanhGiaOnDinhMocLun(ByVal dinhDang As String, ByVal data As String, ByVal mau As String)
+        Dim f = Mo(Of frmCDDung)("mnuDanhgia_doondinh_moclun")
+        Dim d = data.Split("|"c)
+        Dim moc = {"M1 10.000", "M2 11.000", "M3 12.000", "M4 13.000"}.Take(If(data.Contains("M4"), 4, 3)).ToArray()
+        Dim p = Tep("lun.SL", {"MocLun", moc.Length & " " & d.Length}.Concat(moc).Concat(d).ToArray())
+        DocTep(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        Dim seen = Tra(Sub() f.Command1.PerformClick(), dinhDang)
+        Dong(f)
+        Assert.Contains(If(dinhDang = "Text", "KQQTLun.kq", "KQQTLun.doc"), Doc().Text)
+        Assert.Matches(mau, BaoCao())
+    End Sub
+
+    ' Horizontal marks: old coordinates and the new cycle's observations. In the second net C moved 2 cm north
+    ' (sides of the new cycle), beyond mQ = 5 mm.
+    <Theory>
+    <InlineData("Text", "3 3 3 0|A B C 90 00 00|B C A 45 00 00|C A B 45 00 00|A B 100.000|B C 100.000|A C 141.421", "\|\s*3\s*\|\s*C\s*\|.*\|\s+æn ®Þnh")>
+    <InlineData("RTF", "4 0 6 0|D 1100.000 1000.000|A B 100.000|B C 100.020|C D 100.000|D A 100.000|A C 141.435|B D 141.421", "C\s+19\.\d\d\s+-?0\.\d\d\s+19\.\d\dKh«ng æn ®Þnh")>
+    Public Sub DanhGiaOnDinhMocChuyenDichNgang(ByVal dinhDang As String, ByVal data As String, ByVal mau As String)
+        Dim d = data.Split("|"c)
+        Dim f = Mo(Of frmCDNgang)("mnuDanhgia_doondinh_mocCDngang")
+        Dim p = Tep("cdn.MB", {"LuoiQT", d(0), "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1100.000"}.Concat(d.Skip(1)).ToArray())
+        DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
+        Dim seen = Tra(Sub() f.Command1.PerformClick(), dinhDang)
+        Dong(f)
+        Assert.Contains(If(dinhDang = "Text", "KQCDNgang.kq", "KQCDNgang.doc"), Doc().Text)
+        Assert.Matches(mau, BaoCao())
+    End Sub
+
+    ' M1 moves dX = 3, dY = 4 mm: Q = 5 mm at 53°07'48.4"; along 90° that is dY, along 0° dX.
+    <Theory>
+    <InlineData("90 00 00", "4.0")>
+    <InlineData("0", "3.0")>
+    Public Sub TinhChuyenDichTheoHuong(ByVal huong As String, ByVal theoHuong As String)
+        Dim f = Mo(Of frmCDTheoHuong)("mnuTinhcacthongso_chuyendichngan")
+        f.txtTep1.Text = Tep("c1.MB", "CK1", "2 0 0 0", "5 2 3 0.01", "M1 1000.000 1000.000", "M2 1100.000 1000.000")
+        f.txtTep2.Text = Tep("c2.MB", "CK2", "2 0 0 0", "5 2 3 0.01", "M1 1000.003 1000.004", "M2 1100.000 999.998")
+        f.txtPhuongvi.Text = huong
+        Tra(Sub() f.btTinh.PerformClick())
+        Dong(f)
+        Assert.Contains("KQCDTheoHuong.kq", Doc().Text)
+        Assert.Matches("1\s+M1\s+3\.0\s+4\.0\s+5\.0\s+53° 07' 48\.4""\s+" & Regex.Escape(theoHuong), BaoCao())
+    End Sub
+
+    ' Mistakes the code checks for give their message and stop the job.
+    <Theory>
+    <InlineData("mo", "Dòng nhập góc đo ""A B P 90 00"" nhập sai định dạng")>
+    <InlineData("mb", "Bạn chưa nhập sai số đo góc")>
+    <InlineData("ten", "Điểm Q nhập sai tên, đề nghị kiểm tra lại")>
+    <InlineData("chuky", "Hai chu kỳ không có điểm chung")>
+    Public Sub LoiSoLieu(ByVal loi As String, ByVal thongBao As String)
+        Dim seen As List(Of String)
+        Select Case loi
+            Case "mo", "mb"
+                Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
+                Dim lines = MB.ToArray()
+                If loi = "mo" Then lines(5) = "A B P 90 00"
+                seen = DocTep(f.dlgCommonDialogOpen, Tep("loi.MB", lines), Sub() f.tbOpenFile.PerformButtonClick())
+                If loi = "mb" Then f.txtmb.Text = "" : seen = Tra(Sub() f.Command1.PerformClick())
+                Dong(f)
+            Case "ten"
+                Dim f = Mo(Of frmUtmbpt)("mnuUtmbpt")
+                DocTep(f.dlgCommonDialogOpen, Tep("loi.SL", "LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000 1000", "B 1000 1100", "P 1100 1100",
+                                                 "A B P", "B P A", "B P", "A Q"), Sub() f.mnuDocSLtutep.PerformClick())
+                seen = Tra(Sub() f.Command1.PerformClick())
+                Dong(f)
+            Case Else
+                Dim f = Mo(Of frmCDTheoHuong)("mnuTinhcacthongso_chuyendichngan")
+                f.txtTep1.Text = Tep("c1.MB", "CK1", "1 0 0 0", "5 2 3 0.01", "M1 1000.000 1000.000")
+                f.txtTep2.Text = Tep("c2.MB", "CK2", "1 0 0 0", "5 2 3 0.01", "M9 1000.003 1000.004")
+                seen = Tra(Sub() f.btTinh.PerformClick())
+                Dong(f)
+        End Select
+        Assert.Contains(seen, Function(s) s.EndsWith(thongBao))
+    End Sub
+
+    ' Trial mode: more than 40 new points in a plan network is refused before any computation.
+    <Fact>
+    Public Sub GioiHanDungThu()
+        Dim lines As New List(Of String)({"LuoiLon", "2 0 41 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000"})
+        For i = 1 To 41 : lines.Add("A P" & i & " " & (100 + i) & ".000") : Next
+        Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
+        DocTep(f.dlgCommonDialogOpen, Tep("lon.MB", lines.ToArray()), Sub() f.tbOpenFile.PerformButtonClick())
+        Dim seen = Tra(Sub() f.Command1.PerformClick())
+        Dong(f)
+        Assert.Contains(seen, Function(s) s.Contains("Bạn đang dùng ở chế độ dùng thử."))
+        Assert.DoesNotContain(seen, Function(s) s.Contains("Word"))
+    End Sub
+
+End Class
