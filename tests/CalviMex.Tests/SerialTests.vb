@@ -1,6 +1,6 @@
-' Issue 6 item 5: frmTrutsl, the total-station transfer form: the typed port name, open and save of the text,
-' and "Kết nối rải điểm". (Download and upload over a port can't run here: Debian's Mono 6.8 cannot open a
-' pseudo-terminal as a serial port and its SerialPort never raises DataReceived.)
+' Issue 6 item 5: frmTrutsl, open and save of the downloaded text (its port-name message and "Kết nối rải điểm"
+' are tested in ConversionTests). Download and upload over a port can't run here: Debian's Mono 6.8 cannot
+' open a pseudo-terminal as a serial port and its SerialPort never raises DataReceived.
 Imports CalviMex
 
 Public Class SerialTests
@@ -19,20 +19,6 @@ Public Class SerialTests
         Pump()
     End Sub
 
-
-    <Fact>
-    Public Sub APortNameThatDoesNotExistGivesTheFormsMessage()
-        Dim f = Trutsl()
-        Try
-            f.cboPortName.Text = Path.Combine(Folder, "no-such-port")
-            Dim msgs = CloseDialogs(Sub() f.cmdDownload.PerformClick())
-            Assert.Equal("Kết quả mở cổng COM: Địa chỉ cổng COM không đúng", String.Join("|", msgs))
-            Assert.False(f.SerialPort1.IsOpen)
-        Finally
-            Done(f)
-        End Try
-    End Sub
-
     <Fact>
     Public Sub OpenAndSaveTheText()
         Directory.CreateDirectory(Folder)
@@ -48,19 +34,6 @@ Public Class SerialTests
             f.dlgCommonDialogSave.FileName = dst
             CloseDialogs(Sub() f.mnuSave.PerformClick())
             Assert.Equal(f.txtTextBox.Text & vbCrLf, File.ReadAllText(dst))
-        Finally
-            Done(f)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub RaidiemWritesTheTextToConvertTxt()
-        Dim f = Trutsl()
-        Try
-            f.txtTextBox.Text = "1,100.000,200.000,5.000" & vbCrLf & "2,110.000,205.000,5.500"
-            f.mnuRaidiem.PerformClick()
-            Dim conv = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex", "Convert.txt")
-            Assert.Equal(f.txtTextBox.Text, File.ReadAllText(conv))
         Finally
             Done(f)
         End Try
