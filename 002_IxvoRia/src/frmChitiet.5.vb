@@ -12,14 +12,9 @@ Partial Friend Class frmChitiet
 
     Public Sub OpenFileGT6(ByVal FileName As String)
         On Error Resume Next
-        With dlgCommonDialogOpen
-            .Title = "Mở tệp số liệu đo toàn đạc Topcon (GT6) hoặc South (txt)"
-            .FilterIndex = 1
-            .ShowDialog()
-        End With
-        If Me.dlgCommonDialogOpen.FileName <> "" Then
+        If FileName <> "" Then
 
-            FileOpen(1, Me.dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
+            FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
             ndo = 0
             Xau = ""
             Do While Not EOF(1)
