@@ -423,7 +423,7 @@ Partial Public Class frmBientapGPS
             FileListBoxCompass.Path = Path.GetDirectoryName(DlgCommonDialogOpen.FileName)
             FileListBoxCompass.Pattern = "*.isb"
             'Lấy đường dẫn báo cáo bình sai
-            FileListBoxCompass.Path = gLeft(File1.Path, File1.Path.LastIndexOf("\")) & "\Res"
+            FileListBoxCompass.Path = Path.GetDirectoryName(File1.Path) & "\Res"
             Dir1Compass.Path = FileListBoxCompass.Path
             txtPathReportCompass.Text = Path.GetDirectoryName(DlgCommonDialogOpen.FileName)
         End If
