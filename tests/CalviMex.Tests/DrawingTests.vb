@@ -559,4 +559,40 @@ Public Class DrawingTests
         CloseDrw(f)
     End Sub
 
+    <Fact>
+    Public Sub ProfileDataIsSavedAsNtdAndDat()
+        Dim f = Drw()
+        f.mnuVematcat.PerformClick() : Pump()
+        Dim m = CalviMex.My.MyProject.Forms.frmMatcat
+        CloseDialogs(Sub() m.OpenNTD(TempFile("luu.ntd", "TDN", "TYPEINPUT 0 0 0 0 0", "POLE C1 0 10.50 900000 0 3.14159265358979",
+                                            "TARGETL 5 10.80 NOBLOCK*0*", "TARGETR 6 10.20 K1*0*", "POLE C2 20 10.70 900000 0 0.5")))
+        ' "Lưu tệp": the file name typed and the file type (1 .dat, 3 .ntd) chosen in its dialog.
+        Dim saved = Function(kind As Integer) Path.Combine(Path.GetTempPath(), "i7-drawing", "luu-ra." & If(kind = 3, "ntd", "dat"))
+        For Each kind In {3, 1}
+            If File.Exists(saved(kind)) Then File.Delete(saved(kind))
+            Answer(Sub() m.tbSaveFile.PerformButtonClick(), Sub(d)
+                                                                 For Each c In AllControls(d).OfType(Of ComboBox)()
+                                                                     If c.Items.Count = 4 AndAlso CStr(c.Items(0).ToString).Contains("*.dat") Then c.SelectedIndex = kind - 1
+                                                                 Next
+                                                                 For Each c In AllControls(d).OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList) : c.Text = saved(kind) : Next
+                                                                 AllControls(d).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")?.PerformClick()
+                                                             End Sub)
+        Next
+        ' .dat: name, distance, height each padded to 15, then 1; an angle other than 180° follows as
+        ' "d m  s" (C2: 0.5 rad = 28°38'52").
+        Assert.Equal({"C1" & Space(13) & "0.00" & Space(11) & "10.50" & Space(10) & "1",
+                      "C2" & Space(13) & "20.00" & Space(10) & "10.70" & Space(10) & "1" & Space(4) & "28 38  52"}, File.ReadAllLines(saved(1)))
+        m.WindowState = FormWindowState.Normal : CloseDialogs(Sub() m.Close()) : Pump()
+        ' The .ntd reads back into a fresh form with the same stakes, heights and side points.
+        f.mnuVematcat.PerformClick() : Pump()
+        m = CalviMex.My.MyProject.Forms.frmMatcat
+        CloseDialogs(Sub() m.OpenNTD(saved(3)))
+        Assert.Equal({"C1", "0.00", "10.50", "180 00 00", "C2", "20.00", "10.70", "28 38 52"},
+                     {0, 1}.SelectMany(Function(r) {0, 1, 2, 3}.Select(Function(c) CStr(m.BangTD.Rows(r).Cells(c).Value))))
+        Assert.Equal({5.0, 10.8, 6.0, 10.2}, {m.DataSTrai, m.DataHTrai, m.DataSPhai, m.DataHPhai}.Select(Function(g) CDbl(g.Rows(0).Cells(0).Value)))
+        Assert.Equal("K1", CStr(m.DataMaPhai.Rows(0).Cells(0).Value))
+        m.WindowState = FormWindowState.Normal : CloseDialogs(Sub() m.Close()) : Pump()
+        CloseDrw(f)
+    End Sub
+
 End Class
