@@ -57,7 +57,7 @@ Public Class ConversionTests
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                    If Not f.Modal Then Continue For
                                    If f.GetType().FullName.Contains("CommonDialog") Then
-                                       Dim kids = All(f)
+                                       Dim kids = AllControls(f)
                                        Dim box = kids.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
                                        box.Text = file
                                        kids.OfType(Of Button)().First(Function(b) b.Text.Contains("Open") OrElse b.Text.Contains("Save")).PerformClick()
@@ -77,30 +77,7 @@ Public Class ConversionTests
         Return seen
     End Function
 
-    Private Shared Function All(ByVal c As Control) As List(Of Control)
-        Dim l As New List(Of Control)
-        For Each x As Control In c.Controls
-            l.Add(x) : l.AddRange(All(x))
-        Next
-        Return l
-    End Function
-
     ''' <summary>Clicks a button as a user does: its tab is brought to the front first.</summary>
-    Private Shared Sub Press(ByVal b As Button)
-        Dim c As Control = b
-        Do While c IsNot Nothing
-            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-            c = c.Parent
-        Loop
-        Pump(2)
-        b.PerformClick()
-    End Sub
-
-    Private Shared Sub Done(ByVal f As Form)
-        If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
-        Pump()
-    End Sub
-
     ''' <summary>The numbers on the report line that holds this text.</summary>
     Private Shared Function Row(ByVal report As String, ByVal key As String) As Double()
         Dim line = report.Split(ControlChars.Lf).First(Function(l) l.Contains(key))

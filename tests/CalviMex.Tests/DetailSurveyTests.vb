@@ -51,7 +51,7 @@ Public Class DetailSurveyTests
                                For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                    If Not m.Modal Then Continue For
                                    If m.GetType().FullName.Contains("CommonDialog") Then
-                                       Dim kids = All(m)
+                                       Dim kids = AllControls(m)
                                        kids.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                        kids.OfType(Of Button)().First(Function(b) b.Text.Contains("Open") OrElse b.Text.Contains("Save")).PerformClick()
                                    Else
@@ -66,14 +66,6 @@ Public Class DetailSurveyTests
             t.Stop() : t.Dispose()
         End Try
     End Sub
-
-    Private Shared Function All(ByVal c As Control) As List(Of Control)
-        Dim l As New List(Of Control)
-        For Each x As Control In c.Controls
-            l.Add(x) : l.AddRange(All(x))
-        Next
-        Return l
-    End Function
 
     ''' <summary>The known points KV1 and KV2 (KV2 due north of KV1, 100 m) loaded from a text file.</summary>
     Private Shared Sub Known(ByVal f As frmChitiet)
@@ -91,11 +83,6 @@ Public Class DetailSurveyTests
         msgs = CloseDialogs(Sub() f.CmdTinhXYH.PerformClick())
         Return Enumerable.Range(0, f.BangXYH.RowCount).Select(Function(i) Enumerable.Range(0, 4).Select(Function(k) CStr(f.BangXYH.Rows(i).Cells(k).Value)).ToArray()).ToArray()
     End Function
-
-    Private Shared Sub Done(ByVal f As Form)
-        If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
-        Pump()
-    End Sub
 
     ''' <summary>Checks P1 against a hand computation. Every file below holds the same sight: station KV1
     ''' (instrument 1.450), backsight KV2 read 0°, P1 read 45°30' horizontally at zenith 90°15', slope

@@ -52,13 +52,9 @@ Public Class DocumentTests
         Return seen
     End Function
 
-    Private Shared Function Controls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Controls(x)))
-    End Function
-
     ''' <summary>Clicks the button of a message box or dialog whose text (without the accelerator) is one of these.</summary>
     Private Shared Function Click(ByVal f As Form, ParamArray texts() As String) As Boolean
-        Dim b = Controls(f).OfType(Of Button)().FirstOrDefault(Function(x) texts.Contains(x.Text.Replace("&", "")))
+        Dim b = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(x) texts.Contains(x.Text.Replace("&", "")))
         If b Is Nothing Then Return False
         b.PerformClick()
         Return True
@@ -66,7 +62,7 @@ Public Class DocumentTests
 
     ''' <summary>Types a path into a file dialog and presses its Open/Save button.</summary>
     Private Shared Function PickFile(ByVal f As Form, ByVal fileName As String) As Boolean
-        Dim box = Controls(f).OfType(Of ComboBox)().FirstOrDefault(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown)
+        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown)
         If box Is Nothing Then Return False
         box.Text = fileName
         Return Click(f, "Open", "Save")

@@ -307,20 +307,6 @@ Public Class DrawingTests
     End Sub
 
     ''' <summary>Clicks a button as the user does: its tab page brought to the front first.</summary>
-    Private Sub Press(ByVal b As Button)
-        Dim c As Control = b
-        Do While c.Parent IsNot Nothing
-            If TypeOf c Is TabPage AndAlso TypeOf c.Parent Is TabControl Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-            c = c.Parent
-        Loop
-        Pump()
-        b.PerformClick()
-    End Sub
-
-    Private Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
-
     Private Function Member(ByVal o As Object, ByVal name As String) As Object
         Dim t = o.GetType()
         Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase

@@ -31,7 +31,7 @@ Public Class GpsReportTests
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                    If Not f.Modal Then Continue For
                                    If f.GetType().FullName.Contains("CommonDialog") Then
-                                       Dim kids = All(f)
+                                       Dim kids = AllControls(f)
                                        kids.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                        kids.OfType(Of Button)().First(Function(b) b.Text.Contains("Open")).PerformClick()
                                    Else
@@ -47,25 +47,7 @@ Public Class GpsReportTests
         End Try
     End Sub
 
-    Private Shared Function All(ByVal c As Control) As List(Of Control)
-        Dim l As New List(Of Control)
-        For Each x As Control In c.Controls
-            l.Add(x) : l.AddRange(All(x))
-        Next
-        Return l
-    End Function
-
     ''' <summary>Clicks a button as a user does: its tab is brought to the front first.</summary>
-    Private Shared Sub Press(ByVal b As Button)
-        Dim c As Control = b
-        Do While c IsNot Nothing
-            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-            c = c.Parent
-        Loop
-        Pump(2)
-        b.PerformClick()
-    End Sub
-
     ''' <summary>A table row of upper-case tags, as the Compass page has them.</summary>
     Private Shared Function Row(ParamArray c() As String) As String
         Return "<TR><TD><FONT>" & String.Join("</FONT></TD><TD><FONT>", c) & "</FONT></TD></TR>"

@@ -67,10 +67,6 @@ Public Class LevellingTests
         Return Answer(Sub() b.PerformClick(), answers)
     End Function
 
-    Private Shared Sub Done(ByVal f As Form)
-        f.Close() : Pump()
-    End Sub
-
     Private Shared Function Report() As String
         Return Doc().rtfText.Text
     End Function

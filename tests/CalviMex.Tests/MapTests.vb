@@ -38,11 +38,6 @@ Public Class MapTests
         GetType(Control).GetMethod(name, Flags).Invoke(f.GMapControl1, {New MouseEventArgs(button, 1, x, y, 0)})
     End Sub
 
-    Private Sub Done(ByVal f As Form)
-        f.Close()
-        Pump()
-    End Sub
-
     <Theory>
     <InlineData("VN2000 (XY)", "A 2326000.000 589000.000 nha", "VN2000 (XY)", "2326000.000", "nha", 21.0267, 105.8572)>
     <InlineData("WGS84 (XY)", "A 2326000.000 589000.000", "WGS84 (XY)", "2326000.000", "", 21.0267, 105.8572)>

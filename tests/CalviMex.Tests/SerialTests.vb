@@ -14,11 +14,6 @@ Public Class SerialTests
         Return CType(OpenForm("frmTrutsl"), frmTrutsl)
     End Function
 
-    Private Shared Sub Done(ByVal f As Form)
-        If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
-        Pump()
-    End Sub
-
     <Fact>
     Public Sub OpenAndSaveTheText()
         Directory.CreateDirectory(Folder)

@@ -38,6 +38,32 @@ Friend Module UI
         Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = name)
     End Function
 
+    ''' <summary>Every control inside c, at any depth.</summary>
+    Friend Function AllControls(ByVal c As Control) As List(Of Control)
+        Dim l As New List(Of Control)
+        For Each x As Control In c.Controls
+            l.Add(x) : l.AddRange(AllControls(x))
+        Next
+        Return l
+    End Function
+
+    ''' <summary>Clicks a button as a user does: the tab pages it sits on are brought to the front first.</summary>
+    Friend Sub Press(ByVal b As Button)
+        Dim c As Control = b
+        Do While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        Loop
+        Pump(2)
+        b.PerformClick()
+    End Sub
+
+    ''' <summary>Closes a form a test opened, if it is still open.</summary>
+    Friend Sub Done(ByVal f As Form)
+        If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
+        Pump()
+    End Sub
+
     Friend Sub Pump(Optional ByVal times As Integer = 5)
         For i = 1 To times : Application.DoEvents() : Next
     End Sub
