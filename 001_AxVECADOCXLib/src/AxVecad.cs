@@ -201,6 +201,8 @@ namespace AxVECAD_OCXLib {
         public double PlineGetX(int hEnt, int index) => d.Coord(hEnt, index, 0);
         public double PlineGetY(int hEnt, int index) => d.Coord(hEnt, index, 1);
         public double PlineGetZ(int hEnt, int index) => d.Coord(hEnt, index, 2);
+        public void PlinePutX(int hEnt, int index, double x) => d.PutCoord(hEnt, index, 0, x);
+        public void PlinePutY(int hEnt, int index, double y) => d.PutCoord(hEnt, index, 1, y);
         public void PlinePutZ(int hEnt, int index, double z) => d.PutCoord(hEnt, index, 2, z);
         public double PlineGetLength(int hEnt) => d.PlineGetLength(hEnt);
         public void PlinePutWidth(int hEnt, double width) => d.PlinePutWidth(hEnt, width);
@@ -223,7 +225,7 @@ namespace AxVECAD_OCXLib {
         /// <summary>No command line here: every request reads as cancelled (2).</summary>
         public int CmdUserInput() => 2;
         public string CmdGetInputStr() => "";
-        public void CmdPrompt(string prompt, string defaultValue) => d.Keep("prompt", prompt);
+        public void CmdPrompt(string prompt, string defaultValue) { }
         public void CmdGetInputPoint(ref double x, ref double y, ref double z) => d.GetInputPoint(out x, out y, out z);
         public void CmdGetPoint(ref int cursorType, ref double x, ref double y, ref double z) => d.GetBasePoint(out x, out y, out z);
         public void CmdAddPoint(double x, double y, double z) => d.SetBasePoint(x, y, z);
@@ -237,18 +239,18 @@ namespace AxVECAD_OCXLib {
             x = v[0]; y = v[1]; z = v[2];
             return true;
         }
-        public void Registration(int code) => d.Keep("registration", code);
-        public void SetParam(int id, int value) => d.Keep("param" + id, value);
-        public void SetString(int id, string text) => d.Keep("string" + id, text);
-        public void MenuClear(int menu) => d.Keep("menu" + menu, "");
-        public void MenuAdd(int menu, string text, int command) => d.Keep("menu" + menu + "." + command, text);
-        public void CboxCreate(int id, int hWndParent, int x, int y, int w, int h, int style) => d.Keep("cbox" + id, style);
-        public void CWCreate(int hWndParent, int x, int y, int w, int h) => d.Keep("cw", hWndParent);
-        public void CWResize(int x, int y, int w, int h) => d.Keep("cwsize", new[] { x, y, w, h });
-        public void NavCreate(int hWndParent, int x, int y, int w, int h, int style) => d.Keep("nav", style);
-        public void PutLwDisplay(int on) => d.Keep("lwdisplay", on);
-        public void PutPointMode(int mode) => d.Keep("pointmode", mode);
-        public void PutPointSize(double size) => d.Keep("pointsize", size);
+        public void Registration(int code) { }
+        public void SetParam(int id, int value) { }
+        public void SetString(int id, string text) { }
+        public void MenuClear(int menu) { }
+        public void MenuAdd(int menu, string text, int command) { }
+        public void CboxCreate(int id, int hWndParent, int x, int y, int w, int h, int style) { }
+        public void CWCreate(int hWndParent, int x, int y, int w, int h) { }
+        public void CWResize(int x, int y, int w, int h) { }
+        public void NavCreate(int hWndParent, int x, int y, int w, int h, int style) { }
+        public void PutLwDisplay(int on) { }
+        public void PutPointMode(int mode) { }
+        public void PutPointSize(double size) { }
         public void FontsList() { }
         public void SHX2VCF() { }
         public void TTF2VCF() { }

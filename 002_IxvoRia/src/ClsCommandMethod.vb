@@ -1487,7 +1487,7 @@ Public Class ClsCommandMethod
                         If pline3d IsNot Nothing Then
                             For Each vId As ObjectId In pline3d
                                 Dim v3d As PolylineVertex3d = DirectCast(tr.GetObject(vId, OpenMode.ForRead), PolylineVertex3d)
-                                ed.WriteMessage(vbLf & v3d.Position.X.ToString())
+                                ed.WriteMessage(vbLf & v3d.Position.ToString())
                             Next
                         End If
                     End If

@@ -17,7 +17,7 @@ Partial Friend Class frmBsmb
         sf = txtXY.Text
         sfe = txtse.Text
         sfs = txtS.Text
-        ' Microsoft.VisualBasic.OpenMode.Output replaces an existing report. The content is RTF despite the .doc name.
+        ' OpenMode.Output replaces an existing report. The content is RTF despite the .doc name.
         ' File number 5 is used through the whole method and must not be open elsewhere at the
         ' same time.
         FileOpen(5, Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQBSMBPT.doc", Microsoft.VisualBasic.OpenMode.Output)

@@ -85,11 +85,11 @@ Partial Friend Class frmBsmb
         Bang3.Columns(e.Column.Index).SortMode = DataGridViewColumnSortMode.NotSortable
     End Sub
 
-    Private Sub txtma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtma.Click
         txtma.SelectAll()
     End Sub
 
-    Private Sub txtma_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtma_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtma.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar) : Dim KyTuChuoi As String
         If KeyAscii = 13 Then
             ' Enter moves through the error fields in the order ma, mb, msa, msb, then the
@@ -109,11 +109,11 @@ Partial Friend Class frmBsmb
         If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
-    Private Sub txtmb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtmb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmb.Click
         txtmb.SelectAll()
     End Sub
 
-    Private Sub txtmb_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtmb_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtmb.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar) : Dim KyTuChuoi As String
         If KeyAscii = 13 Then
             txtmsa.Focus()
@@ -127,15 +127,15 @@ Partial Friend Class frmBsmb
         If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
-    Private Sub txtmsa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtmsa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmsa.Click
         txtmsa.SelectAll()
     End Sub
 
-    Private Sub txtmsa_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtmsa_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtmsa.Enter
         txtmsa.SelectAll()
     End Sub
 
-    Private Sub txtmsa_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtmsa_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtmsa.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar) : Dim KyTuChuoi As String
         If KeyAscii = 13 Then
             txtmsb.Focus()
@@ -149,15 +149,15 @@ Partial Friend Class frmBsmb
         If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
-    Private Sub txtmsb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtmsb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmsb.Click
         txtmsb.SelectAll()
     End Sub
 
-    Private Sub txtmsb_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtmsb_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtmsb.Enter
         txtmsb.SelectAll()
     End Sub
 
-    Private Sub txtmsb_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtmsb_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtmsb.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar) : Dim KyTuChuoi As String
         If KeyAscii = 13 Then
             CboSSCanh.Focus()

@@ -337,6 +337,7 @@ Partial Friend Class frmChitiet
                             Bangdiemdo.Rows(ndo - 1).Cells(0).Value = "TRAM"
                             Bangdiemdo.Rows(ndo - 1).Cells(1).Value = Tentram
                             Bangdiemdo.Rows(ndo - 1).Cells(2).Value = TenDH
+                            Gquy0 = 0
                             Bangdiemdo.Rows(ndo - 1).Cells(3).Value = Format((Gquy0), "0.0000")
                             ' The instrument height is scaled by 1000 here, not when it is read.
                             Bangdiemdo.Rows(ndo - 1).Cells(4).Value = Format((Cmay / 1000), "0.000")

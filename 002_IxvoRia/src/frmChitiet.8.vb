@@ -589,10 +589,7 @@ Partial Friend Class frmChitiet
 
                     ProgressBar1.Value = i
 
-                    ' Only this block reads the row, but the drawing steps below run for every
-                    ' row. A row missing its name, x or y leaves PToaDo, strTDiem, x, y and H
-                    ' holding the values from the last row that passed. Here a null cell and an
-                    ' empty string both compare equal to Nothing.
+                    ' A null cell and an empty string both compare equal to Nothing.
                     If (BangXYH.Rows(i - 1).Cells(0).Value <> Nothing) And (BangXYH.Rows(i - 1).Cells(1).Value <> Nothing) And (BangXYH.Rows(i - 1).Cells(2).Value <> Nothing) Then
                         If BangXYH.Rows(i - 1).Cells(3).Value <> Nothing Then
                             ' Column 2 becomes drawing X and column 1 drawing Y, and every
@@ -611,6 +608,8 @@ Partial Friend Class frmChitiet
                         H = Val(BangXYH.Rows(i - 1).Cells(3).Value)
                         scGhichu = Trim(BangXYH.Rows(i - 1).Cells(4).Value)
 
+                    Else
+                        Continue For
                     End If
 
                     If rdPointAttribute.Checked = True Then

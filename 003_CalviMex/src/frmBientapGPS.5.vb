@@ -299,6 +299,7 @@ Partial Public Class frmBientapGPS
                         End If
                     Loop
                 End If
+            End If
 
                 If dong = "Altitude Calculation" Then  'Read file txt
                     LineInput(1)
@@ -321,7 +322,6 @@ Partial Public Class frmBientapGPS
                         End If
                     Loop
                 End If
-            End If
         Loop
 
         'Sắp xếp điểm theo A,B,C...

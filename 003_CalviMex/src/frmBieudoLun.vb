@@ -386,10 +386,10 @@ Partial Friend Class frmBieudoLun
             For i = 0 To nChuky - 1
 
                 If tbCboTypeInput.Text = "Độ cao (H)" Then
-                    ' Congdon is the change from cycle 1 to the last cycle in height mode, or the
-                    ' last settlement column in settlement mode. It sets the depth of each point
-                    ' panel, the vertical arrow and the tick range below.
-                    Congdon = Val(Bangdiem.Rows(ii).Cells(nChuky).Value) - (Val(Bangdiem.Rows(ii).Cells(1).Value)) : Kcachle = Val(Bangdiem.Rows(ii).Cells(i).Value) - Val(Bangdiem.Rows(ii).Cells(1).Value)
+                    ' Congdon is the change in mm from cycle 1 (column 1) to the last cycle in height
+                    ' mode, or the last settlement column in settlement mode. It sets the depth of
+                    ' each point panel, the vertical arrow and the tick range below.
+                    Congdon = (Val(Bangdiem.Rows(ii).Cells(nChuky).Value) - Val(Bangdiem.Rows(ii).Cells(1).Value)) * 1000 : Kcachle = (Val(Bangdiem.Rows(ii).Cells(i + 1).Value) - Val(Bangdiem.Rows(ii).Cells(1).Value)) * 1000
                 Else
                     Congdon = Val(Bangdiem.Rows(ii).Cells(nChuky - 1).Value) : Kcachle = Val(Bangdiem.Rows(ii).Cells(i).Value)
                 End If

@@ -6,12 +6,12 @@ Partial Friend Class frmBsmbtd
 #Region "Windows Form Designer generated code "
 
 #End Region
-    Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
         Me.Dispose()
     End Sub
 
 
-    Public Sub mnughisolieuratep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnughisolieuratep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnughisolieuratep.Click
         On Error Resume Next
         Dim xau1 As String
         With dlgCommonDialogSave

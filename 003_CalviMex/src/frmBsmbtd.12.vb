@@ -282,18 +282,18 @@ Partial Friend Class frmBsmbtd
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then eventArgs.Handled = True
 	End Sub
-	Private Sub CmdNhapdocao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub CmdNhapdocao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdNhapdocao.Click
 		
 	End Sub
 	Private Sub txtHm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHm.Click
 		txtHm.SelectAll()
 		OptTrungbinh.Checked = True
 	End Sub
-	Private Sub txtHm_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub txtHm_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHm.Enter
 		txtHm.SelectAll()
 		OptTrungbinh.Checked = True
 	End Sub
-    Private Sub txtHm_KeyPress(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHm_KeyPress(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtHm.KeyPress
         Dim KeyAscii As Short
         Dim so As String
 
@@ -308,13 +308,13 @@ Partial Friend Class frmBsmbtd
         If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
     
-    Private Sub txtHo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHo.Click
         txtHo.SelectAll()
     End Sub
-    Private Sub txtHo_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHo.Enter
         txtHo.SelectAll()
     End Sub
-    Private Sub txtHo_KeyPress(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHo_KeyPress(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtHo.KeyPress
         Dim KeyAscii As Short
         Dim so As String
 
@@ -329,7 +329,7 @@ Partial Friend Class frmBsmbtd
         If KeyAscii = 0 Then eventArgs.Handled = True
 
     End Sub
-	Private Sub OptTrungbinh_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OptTrungbinh_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptTrungbinh.CheckedChanged
 		
 		If OptTrungbinh.Checked = True Then
 			' Choosing the average option hides the per-point table.

@@ -34,7 +34,7 @@ Partial Class frmBsmbtd
     ''' <summary>
     ''' Gives the document window back its full size once this form is gone.
     ''' </summary>
-    Private Sub frmBsmbtd_Disposed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmBsmbtd_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         frmDocument.WindowState = FormWindowState.Maximized
     End Sub
 
@@ -42,7 +42,7 @@ Partial Class frmBsmbtd
     ''' Disposing here raises Disposed, which maximizes the document window. Closing this form
     ''' always leaves the document maximized.
     ''' </summary>
-    Private Sub frmBsmbtd_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    Private Sub frmBsmbtd_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         Me.Dispose()
     End Sub
 
@@ -51,7 +51,7 @@ Partial Class frmBsmbtd
     ''' bad heading or default therefore never stops the remaining ones, and any failure here is
     ''' silent.
     ''' </summary>
-    Private Sub frmBsmbtd_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub frmBsmbtd_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
 
         BangNhapdiemgoc.Clear()
@@ -92,7 +92,7 @@ Partial Class frmBsmbtd
     ''' document is maximized and this form stays on top. In every other state the document is set
     ''' back to Normal.
     ''' </summary>
-    Private Sub frmBsmbtd_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmBsmbtd_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.WindowState = FormWindowState.Minimized Then
             TopMost = True
             frmDocument.WindowState = FormWindowState.Maximized

@@ -108,7 +108,7 @@ CuuVe2:
         ' Dropping a datum point restarts the whole solution at CuuVe2; heights are only applied
         ' once no datum correction reaches mt.
         If (maxH >= mt And C(imaxH) = 1) Then C(imaxH) = 0 : kt = 1
-        If (dem <= 2 And kt = 1) Then Beep() : MsgBox(" Lưới có sở không đảm bảo kỹ thuật ", MsgBoxStyle.Information, Me.Text) : Exit Sub
+        If (dem <= 2 And kt = 1) Then Beep() : MsgBox(" Lưới có sở không đảm bảo kỹ thuật ", MsgBoxStyle.Information, Me.Text) : Coloi = True : Exit Sub
 
         If (kt <> 0) Then GoTo CuuVe2
 

@@ -392,7 +392,7 @@ Err_Renamed:
         End If
     End Sub
 
-    Private Sub txtmo_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtmo_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtmo.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         ' Only the listed letters and symbols are blocked. Digits, '.', '-' and '+' get through.
         Dim strKyTu As String = "`~!@#$%^&*()_={}[]/\<>,:;qwertyuiopasdfghjklzxcvbnmQWERTYUIOPASDFGHJKLZXCVBNM"

@@ -213,7 +213,7 @@ Partial Friend Class frmCDNgang
             BangNhapdocao.Visible = True
         End If
     End Sub
-    Private Sub CmdNhapdocao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdNhapdocao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdNhapdocao.Click
     End Sub
     Private Sub SSTab1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
                                             Handles SSTab1.SelectedIndexChanged

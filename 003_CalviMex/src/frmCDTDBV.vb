@@ -47,24 +47,11 @@ Friend Class frmCDTDBV
         On Error Resume Next
         Dim nLayer As Integer
         Dim nEntity As Integer
-        nLayer = frmDrawing.Draw.GetFirstLayer
-        While nLayer <> 0
-            nEntity = frmDrawing.Draw.LayerGetFirstEntity(nLayer)
-            While nEntity <> 0
-                If frmDrawing.Draw.EntityGetType(nEntity) = 3 Then
-                    nEntity = frmDrawing.Draw.LayerGetNextEntity(nLayer, nEntity)
-                Else
-                    nEntity = frmDrawing.Draw.LayerGetNextEntity(nLayer, nEntity)
-                End If
-            End While
-            nLayer = frmDrawing.Draw.GetNextLayer(nLayer)
-        End While
-
         ' Semi-major and semi-minor axes of the WGS84 ellipsoid. Both WGS84 and VN2000 use them
         ' here, so the change between systems happens only in the geocentric XYZ step.
         aa = 6378137
         bb = 6356752.31424783
-        Dim KVD, KVDmoi, M0 As Double
+        Dim KVD, M0 As Double
         ' Any zone text other than "3*" gives the 0.9996 scale factor, so "6*" is the fallback.
         If CboMuichieucu.Text = "3*" Then
             M0 = 0.9999
@@ -76,131 +63,152 @@ Friend Class frmCDTDBV
         ' convert implicitly.
         KVD = txtDocu.Text + txtPhutcu.Text / 60
         KVD = KVD * 3.14159265358979 / 180
-        Dim M0moi As Double
+        For i = 0 To Table1.RowCount - 1
+            ' A row is converted only when both column 1 (X) and column 2 (Y) hold values.
+            ' Other rows are left as they are.
+            If (Table1.Rows(i).Cells(1).Value <> Nothing) And (Table1.Rows(i).Cells(2).Value <> Nothing) Then
+                X = Val(Table1.Rows(i).Cells(1).Value)
+                Y = Val(Table1.Rows(i).Cells(2).Value)
+                DoiXY(M0, KVD)
+                ' The new X, Y go beside the old ones, in the table's next two numeric columns.
+                Table1.Rows(i).Cells(3).Value = Format(X, "0.000")
+                Table1.Rows(i).Cells(4).Value = Format(Y, "0.000")
+            End If
+        Next
+        ' The drawing's polyline vertices go the same way, drawing x being Y and drawing y X. Only the
+        ' button does this: the list handlers rerun the table alone, which must not convert the drawing twice.
+        If sender Is Command1 Then
+            nLayer = frmDrawing.Draw.GetFirstLayer
+            While nLayer <> 0
+                nEntity = frmDrawing.Draw.LayerGetFirstEntity(nLayer)
+                While nEntity <> 0
+                    If frmDrawing.Draw.EntityGetType(nEntity) = 3 Then
+                        For k = 0 To frmDrawing.Draw.PlineGetNumVers(nEntity) - 1
+                            X = frmDrawing.Draw.PlineGetY(nEntity, k)
+                            Y = frmDrawing.Draw.PlineGetX(nEntity, k)
+                            DoiXY(M0, KVD)
+                            frmDrawing.Draw.PlinePutX(nEntity, k, Y)
+                            frmDrawing.Draw.PlinePutY(nEntity, k, X)
+                        Next
+                    End If
+                    nEntity = frmDrawing.Draw.LayerGetNextEntity(nLayer, nEntity)
+                End While
+                nLayer = frmDrawing.Draw.GetNextLayer(nLayer)
+            End While
+            frmDrawing.Draw.Update()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Converts module X, Y from the old system, zone and meridian (M0, KVD) to the new ones, in place.
+    ''' </summary>
+    Private Sub DoiXY(ByVal M0 As Double, ByVal KVD As Double)
+        On Error Resume Next
+        Dim KVDmoi, M0moi As Double
         Select Case cboHecu.Text
             Case "WGS84"
-                For i = 0 To Table1.RowCount - 1
-                    ' A row is converted only when both column 1 (X) and column 2 (Y) hold values.
-                    ' Other rows are left as they are.
-                    If (Table1.Rows(i).Cells(1).Value <> Nothing) And (Table1.Rows(i).Cells(2).Value <> Nothing) Then
-                        X = Val(Table1.Rows(i).Cells(1).Value)
-                        Y = Val(Table1.Rows(i).Cells(2).Value)
-                        XYtoBL(aa, bb, M0, X, Y, KVD)
-                        ' The helpers return space-separated numbers. Val reads them with a "."
-                        ' decimal point whatever the system locale.
-                        MangXau = Split(XYtoBL(aa, bb, M0, X, Y, KVD), " ")
+                XYtoBL(aa, bb, M0, X, Y, KVD)
+                ' The helpers return space-separated numbers. Val reads them with a "."
+                ' decimal point whatever the system locale.
+                MangXau = Split(XYtoBL(aa, bb, M0, X, Y, KVD), " ")
+                B = Val(MangXau(0))
+                L = Val(MangXau(1))
+                Select Case cboHemoi.Text
+                    Case "WGS84"
+                        If CboMuichieumoi.Text = "3*" Then
+                            M0moi = 0.9999
+                        Else
+                            M0moi = 0.9996
+                        End If
+                        KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
+                        KVDmoi = KVDmoi * 3.14159265358979 / 180
+                        MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
+                        X = Val(MangXau(0))
+                        Y = Val(MangXau(1))
+                    Case "VN2000"
+
+                        ' Change of system goes plane to geodetic, then to geocentric XYZ
+                        ' at height 0. After the datum shift it goes back to geodetic and
+                        ' then to plane on the target meridian and zone.
+                        MangXau = Split(BLHtoXYZ(aa, bb, B, L, 0), " ")
+                        X = Val(MangXau(0))
+                        Y = Val(MangXau(1))
+                        Z = Val(MangXau(2))
+
+                        ' This direction always passes False. optTSBTNMT only affects the
+                        ' VN2000 to WGS84 direction below.
+                        MangXau = Split(XYZ_WGS84toXYZ_VN2000(X, Y, Z, False), " ")
+                        X = Val(MangXau(0))
+                        Y = Val(MangXau(1))
+                        Z = Val(MangXau(2))
+
+                        MangXau = Split(XYZtoBLH(aa, bb, X, Y, Z), " ")
                         B = Val(MangXau(0))
                         L = Val(MangXau(1))
-                        Select Case cboHemoi.Text
-                            Case "WGS84"
-                                If CboMuichieumoi.Text = "3*" Then
-                                    M0moi = 0.9999
-                                Else
-                                    M0moi = 0.9996
-                                End If
-                                KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
-                                KVDmoi = KVDmoi * 3.14159265358979 / 180
-                                MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
-                                X = Val(MangXau(0))
-                                Y = Val(MangXau(1))
-                            Case "VN2000"
+                        H = Val(MangXau(2))
 
-                                ' Change of system goes plane to geodetic, then to geocentric XYZ
-                                ' at height 0. After the datum shift it goes back to geodetic and
-                                ' then to plane on the target meridian and zone.
-                                MangXau = Split(BLHtoXYZ(aa, bb, B, L, 0), " ")
-                                X = Val(MangXau(0))
-                                Y = Val(MangXau(1))
-                                Z = Val(MangXau(2))
+                        If CboMuichieumoi.Text = "3*" Then
+                            M0moi = 0.9999
+                        Else
+                            M0moi = 0.9996
+                        End If
+                        KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
+                        KVDmoi = KVDmoi * 3.14159265358979 / 180
 
-                                ' This direction always passes False. optTSBTNMT only affects the
-                                ' VN2000 to WGS84 direction below.
-                                MangXau = Split(XYZ_WGS84toXYZ_VN2000(X, Y, Z, False), " ")
-                                X = Val(MangXau(0))
-                                Y = Val(MangXau(1))
-                                Z = Val(MangXau(2))
-
-                                MangXau = Split(XYZtoBLH(aa, bb, X, Y, Z), " ")
-                                B = Val(MangXau(0))
-                                L = Val(MangXau(1))
-                                H = Val(MangXau(2))
-
-                                If CboMuichieumoi.Text = "3*" Then
-                                    M0moi = 0.9999
-                                Else
-                                    M0moi = 0.9996
-                                End If
-                                KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
-                                KVDmoi = KVDmoi * 3.14159265358979 / 180
-
-                                MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
-                                X = Val(MangXau(0))
-                                Y = Val(MangXau(1))
-                        End Select
-                        ' The new X, Y go beside the old ones, in the table's next two numeric columns.
-                        Table1.Rows(i).Cells(3).Value = Format(X, "0.000")
-                        Table1.Rows(i).Cells(4).Value = Format(Y, "0.000")
-                    End If
-                Next
+                        MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
+                        X = Val(MangXau(0))
+                        Y = Val(MangXau(1))
+                End Select
             Case "VN2000"
-                For i = 0 To Table1.RowCount - 1
-                    If (Table1.Rows(i).Cells(1).Value <> Nothing) And (Table1.Rows(i).Cells(2).Value <> Nothing) Then
-                        X = Val(Table1.Rows(i).Cells(1).Value)
-                        Y = Val(Table1.Rows(i).Cells(2).Value)
-                        XYtoBL(aa, bb, M0, X, Y, KVD)
-                        MangXau = Split(XYtoBL(aa, bb, M0, X, Y, KVD), " ")
+                XYtoBL(aa, bb, M0, X, Y, KVD)
+                MangXau = Split(XYtoBL(aa, bb, M0, X, Y, KVD), " ")
+                B = Val(MangXau(0))
+                L = Val(MangXau(1))
+                Select Case cboHemoi.Text
+                    Case "WGS84"
+                        MangXau = Split(BLHtoXYZ(aa, bb, B, L, 0), " ")
+                        X = Val(MangXau(0))
+                        Y = Val(MangXau(1))
+                        Z = Val(MangXau(2))
+
+                        ' optTSBTNMT.Checked picks which official parameter set the shift
+                        ' uses.
+                        MangXau = Split(XYZ_VN2000toXYZ_WGS84(X, Y, Z, optTSBTNMT.Checked), " ")
+                        X = Val(MangXau(0))
+                        Y = Val(MangXau(1))
+                        Z = Val(MangXau(2))
+
+                        MangXau = Split(XYZtoBLH(aa, bb, X, Y, Z), " ")
                         B = Val(MangXau(0))
                         L = Val(MangXau(1))
-                        Select Case cboHemoi.Text
-                            Case "WGS84"
-                                MangXau = Split(BLHtoXYZ(aa, bb, B, L, 0), " ")
-                                X = Val(MangXau(0))
-                                Y = Val(MangXau(1))
-                                Z = Val(MangXau(2))
+                        H = Val(MangXau(2))
 
-                                ' optTSBTNMT.Checked picks which official parameter set the shift
-                                ' uses.
-                                MangXau = Split(XYZ_VN2000toXYZ_WGS84(X, Y, Z, optTSBTNMT.Checked), " ")
-                                X = Val(MangXau(0))
-                                Y = Val(MangXau(1))
-                                Z = Val(MangXau(2))
+                        If CboMuichieumoi.Text = "3*" Then
+                            M0moi = 0.9999
+                        Else
+                            M0moi = 0.9996
+                        End If
+                        KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
+                        KVDmoi = KVDmoi * 3.14159265358979 / 180
 
-                                MangXau = Split(XYZtoBLH(aa, bb, X, Y, Z), " ")
-                                B = Val(MangXau(0))
-                                L = Val(MangXau(1))
-                                H = Val(MangXau(2))
+                        MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
+                        X = Val(MangXau(0))
+                        Y = Val(MangXau(1))
+                    ' Same system on both sides, so only the meridian and zone change. No
+                    ' datum shift is applied.
+                    Case "VN2000"
+                        If CboMuichieumoi.Text = "3*" Then
+                            M0moi = 0.9999
+                        Else
+                            M0moi = 0.9996
+                        End If
+                        KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
+                        KVDmoi = KVDmoi * 3.14159265358979 / 180
 
-                                If CboMuichieumoi.Text = "3*" Then
-                                    M0moi = 0.9999
-                                Else
-                                    M0moi = 0.9996
-                                End If
-                                KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
-                                KVDmoi = KVDmoi * 3.14159265358979 / 180
-
-                                MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
-                                X = Val(MangXau(0))
-                                Y = Val(MangXau(1))
-                            ' Same system on both sides, so only the meridian and zone change. No
-                            ' datum shift is applied.
-                            Case "VN2000"
-                                If CboMuichieumoi.Text = "3*" Then
-                                    M0moi = 0.9999
-                                Else
-                                    M0moi = 0.9996
-                                End If
-                                KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
-                                KVDmoi = KVDmoi * 3.14159265358979 / 180
-
-                                MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
-                                X = Val(MangXau(0))
-                                Y = Val(MangXau(1))
-                        End Select
-                        ' The new X, Y go beside the old ones, in the table's next two numeric columns.
-                        Table1.Rows(i).Cells(3).Value = Format(X, "0.000")
-                        Table1.Rows(i).Cells(4).Value = Format(Y, "0.000")
-                    End If
-                Next
+                        MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
+                        X = Val(MangXau(0))
+                        Y = Val(MangXau(1))
+                End Select
         End Select
     End Sub
 

@@ -188,9 +188,7 @@ Partial Friend Class frmCDWGS84VN2000
                     Table1.RowCount = i + 1
                     Table1.Rows(i - 1).HeaderCell.Value = CStr(i)
                     Table1.Rows(i - 1).Cells(0).Value = mangxau(0)
-                    ' Field 2 goes to column 1 and field 1 to column 2, so the two angles swap
-                    ' places.
-                    deg = Val(mangxau(2))
+                    deg = Val(mangxau(1))
                     de = Fix(deg)
                     mi = Fix((deg - de) * 60)
                     se = ((deg - de) * 60 - mi) * 60
@@ -199,7 +197,7 @@ Partial Friend Class frmCDWGS84VN2000
                     deg = de * 10000 + mi * 100 + se
                     Table1.Rows(i - 1).Cells(1).Value = Format(deg, cboFomatAngle.Text)
 
-                    deg = Val(mangxau(1))
+                    deg = Val(mangxau(2))
                     de = Fix(deg)
                     mi = Fix((deg - de) * 60)
                     se = ((deg - de) * 60 - mi) * 60

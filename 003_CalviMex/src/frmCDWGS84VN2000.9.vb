@@ -212,7 +212,7 @@ Partial Friend Class frmCDWGS84VN2000
 
 #End Region
 
-    Private Structure Point
+    Friend Structure Point
         Public Ten As String
         Public X As Double
         Public Y As Double

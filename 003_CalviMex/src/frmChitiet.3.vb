@@ -276,8 +276,7 @@ Partial Class frmChitiet
                         Bangdiemdo.Rows(ndo - 1).Cells(0).Value = "TRAM"
                         Bangdiemdo.Rows(ndo - 1).Cells(1).Value = Tentram
                         Bangdiemdo.Rows(ndo - 1).Cells(2).Value = TenDH
-                        ' Gquy0 is not read anywhere in this method, so this cell shows whatever
-                        ' value the field already holds.
+                        Gquy0 = 0
                         Bangdiemdo.Rows(ndo - 1).Cells(3).Value = VB6.Format(Gquy0, "0.0000")
                         Bangdiemdo.Rows(ndo - 1).Cells(4).Value = VB6.Format(Cmay / 1000, "0.000")
 

@@ -250,7 +250,8 @@ Partial Friend Class frmChitiet
 					Else
 						Gbang = Val(Bangdiemdo.Rows(i - 1).Cells(3).Value) * Pi / 180
 					End If
-					' Unlike styles 1–4, Gquy0 is not subtracted here; only al is added.
+					Gbang = Gbang - Gquy0
+					If Gbang < 0 Then Gbang = Gbang + 2 * Pi
 					Gbang = Gbang + al
 					
 					If OptDegMiSe.Checked Then

@@ -62,7 +62,6 @@ Partial Class frmDangky
     End Sub
 
     Private Sub cmdBoqua_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBoqua.Click
-        ' Close, not Dispose: disposing inside ShowDialog leaves the other windows disabled under Mono.
         Me.Close()
     End Sub
 

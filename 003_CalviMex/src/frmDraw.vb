@@ -76,11 +76,11 @@ Public Class frmDraw
 
     End Sub
 
-    Private Sub Grid1_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub Grid1_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid1.CellContentClick
 
     End Sub
 
-    Private Sub Grid1_CellMouseDown(sender As System.Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub Grid1_CellMouseDown(sender As System.Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles Grid1.CellMouseDown
 
     End Sub
 

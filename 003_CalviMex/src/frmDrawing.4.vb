@@ -99,6 +99,20 @@ Partial Friend Class frmDrawing
         Return UBound(Tgiac)
     End Function
 
+    Private Function CoCanh(p As Integer, q As Integer, lop As Integer) As Boolean
+        ' True when a line on layer lop joins vertices p and q either way round; dinh keeps drawing
+        ' Y in X, and the match is exact, as for deleting an edge.
+        Dim h As Integer = Draw.LayerGetFirstEntity(lop)
+        Do Until lop = 0 Or h = 0
+            If Draw.EntityGetType(h) = 2 Then
+                If Draw.LineGetX1(h) = dinh(p).Y And Draw.LineGetY1(h) = dinh(p).X And Draw.LineGetX2(h) = dinh(q).Y And Draw.LineGetY2(h) = dinh(q).X Then Return True
+                If Draw.LineGetX1(h) = dinh(q).Y And Draw.LineGetY1(h) = dinh(q).X And Draw.LineGetX2(h) = dinh(p).Y And Draw.LineGetY2(h) = dinh(p).X Then Return True
+            End If
+            h = Draw.LayerGetNextEntity(lop, h)
+        Loop
+        Return False
+    End Function
+
     Private Sub Draw_EntCreate(sender As Object, e As AxVECAD_OCXLib._DVecadEvents_EntCreateEvent) Handles Draw.EntCreate
         ' Any new entity marks the drawing changed, including helper points erased just below, so
         ' closing will still prompt.
@@ -111,6 +125,47 @@ Partial Friend Class frmDrawing
         If LENH = 49 Then frmMatcat.VeTracDoc(Draw.PointGetX(e.hEnt), Draw.PointGetY(e.hEnt)) : Draw.EntityErase(e.hEnt, 1)
         If LENH = 50 Then Draw.EntityErase(e.hEnt, 1)
         If LENH = 30 Then Draw.EntityErase(e.hEnt, 1) : Draw.Update()
+        If LENH = 1 And Draw.EntityGetType(e.hEnt) = 2 Then
+            ' Adding an edge, the reverse of deleting one: the line's ends go to their nearest model
+            ' vertices and it joins the edges on layer TIN.
+            Dim dau(1), ben(1), k, lopTIN As Integer, d, dmin(1) As Double
+            For k = 0 To 1
+                dmin(k) = 1.0E+300
+                For i = 1 To tPoints
+                    d = (dinh(i).Y - If(k = 0, Draw.LineGetX1(e.hEnt), Draw.LineGetX2(e.hEnt))) ^ 2 + (dinh(i).X - If(k = 0, Draw.LineGetY1(e.hEnt), Draw.LineGetY2(e.hEnt))) ^ 2
+                    If d < dmin(k) Then dmin(k) = d : dau(k) = i
+                Next
+            Next
+            Draw.LinePutX1(e.hEnt, dinh(dau(0)).Y) : Draw.LinePutY1(e.hEnt, dinh(dau(0)).X) : Draw.LinePutZ1(e.hEnt, dinh(dau(0)).Z)
+            Draw.LinePutX2(e.hEnt, dinh(dau(1)).Y) : Draw.LinePutY2(e.hEnt, dinh(dau(1)).X) : Draw.LinePutZ2(e.hEnt, dinh(dau(1)).Z)
+            lopTIN = GetIdLayer("TIN")
+            Draw.EntityPutLayerID(e.hEnt, lopTIN)
+            ' On each side of the edge (the sign of d, twice the signed area) the vertex joined to both
+            ' ends by TIN edges and nearest the edge closes a triangle: any other such vertex lies
+            ' outside that triangle.
+            dmin(0) = 1.0E+300 : dmin(1) = 1.0E+300
+            For i = 1 To tPoints
+                d = (dinh(dau(1)).X - dinh(dau(0)).X) * (dinh(i).Y - dinh(dau(0)).Y) - (dinh(dau(1)).Y - dinh(dau(0)).Y) * (dinh(i).X - dinh(dau(0)).X)
+                k = If(d > 0, 0, 1)
+                If d <> 0 And Math.Abs(d) < dmin(k) Then
+                    If CoCanh(i, dau(0), lopTIN) And CoCanh(i, dau(1), lopTIN) Then dmin(k) = Math.Abs(d) : ben(k) = i
+                End If
+            Next
+            For k = 0 To 1
+                ' A triangle already in the model is not added again.
+                For i = 1 To ntri
+                    If {Tgiac(i).d1, Tgiac(i).d2, Tgiac(i).d3}.Except({CLng(dau(0)), dau(1), ben(k)}).Count = 0 Then ben(k) = 0
+                Next
+                If ben(k) <> 0 Then
+                    ntri = ntri + 1
+                    ReDim Preserve Tgiac(ntri)
+                    Tgiac(ntri).d1 = dau(0) : Tgiac(ntri).d2 = dau(1) : Tgiac(ntri).d3 = ben(k)
+                    ' The contours over the new triangle's span of heights are redrawn, as for deleting.
+                    If VELAI = True Then frmVeDmuc.VeBD(Math.Min(dinh(dau(0)).Z, Math.Min(dinh(dau(1)).Z, dinh(ben(k)).Z)), Math.Max(dinh(dau(0)).Z, Math.Max(dinh(dau(1)).Z, dinh(ben(k)).Z)))
+                End If
+            Next
+            Draw.Update()
+        End If
         If LENH = 51 Then
             Dim Z As Double = -10000, x As Integer
             Draw.AddLayer("Docao", 22, 1, 1)

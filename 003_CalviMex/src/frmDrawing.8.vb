@@ -496,17 +496,8 @@ Partial Friend Class frmDrawing
     End Sub
     Private Sub mnuXoadiem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuXoadiem.Click
         ' Deleting a point removes the triangles at the picked point, as deleting an edge does.
+        mnuXoacanh_Click(sender, e)
         LENH = 5
-        If DAVEDM = True Then
-            If MsgBox("Có vẽ lại đường đồng mức khi xóa điểm không?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Xóa điểm hỏi") = MsgBoxResult.Yes Then
-                VELAI = True
-            Else
-                VELAI = False
-            End If
-        Else
-            VELAI = False
-        End If
-        Call Draw.CmdUserSelect()
     End Sub
     Private Sub mnuSuadiem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSuadiem.Click
         ' Only text entities such as point name, height or code are meant to be picked, as the

@@ -512,8 +512,8 @@ Partial Friend Class frmFFFL
         System.Windows.Forms.Application.DoEvents()
         For i = 1 To ndiem
             ProgressBar1.Value = i
-            ' A code ending in "+" opens a line at that point, and the scan starts at this row
-            ' itself. Later rows with the bare code add vertices in grid order. The first row
+            ' A code ending in "+" opens a line at that point, and the scan starts at the next
+            ' row. Later rows with the bare code add vertices in grid order. The first row
             ' coded with "-" in place of "+" adds the last vertex, emits the polyline and stops.
             ' Reaching the last row, or a row with the "+" code, emits the polyline built so far
             ' without stopping. Example: A+, A, B, A, A- joins A+, the two A points and A-,
@@ -522,7 +522,7 @@ Partial Friend Class frmFFFL
                 frmDrawing.Draw.ClearVertices()
                 frmDrawing.Draw.AddVertex2(diem(i).Y, diem(i).X, 0, 0, 1, 1)
                 str = gLeft(diem(i).ma, Len(diem(i).ma) - 1)
-                For j = i To ndiem
+                For j = i + 1 To ndiem
                     If diem(j).ma = str Then
                         frmDrawing.Draw.AddVertex2(diem(j).Y, diem(j).X, 0, 0, 1, 1)
                     End If

@@ -6,8 +6,7 @@ Imports Microsoft.VisualBasic.Compatibility
 Friend Class frmFormatFile
 
 	Private Sub cmdRTF_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRTF.Click
-		' The value is set before Close (FormClosing disposes the form; disposing it inside ShowDialog
-		' leaves the other windows disabled under Mono).
+		' The value is set before Close.
 		FormatFile = "RichTextFormat"
 		Me.Close()
 	End Sub

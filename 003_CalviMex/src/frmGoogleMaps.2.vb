@@ -104,7 +104,7 @@ Partial Public Class frmGoogleMaps
         AddHandler _locations.ItemRemoved, AddressOf ItemRemovedHandler
     End Sub
 
-    Private Sub frmGoogleMaps_SizeChanged(sender As Object, e As EventArgs)
+    Private Sub frmGoogleMaps_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' Both events run the same layout code.
         frmGoogleMaps_Resize(sender, e)
     End Sub

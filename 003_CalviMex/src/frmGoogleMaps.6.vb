@@ -105,17 +105,4 @@ Partial Public Class frmGoogleMaps
         tbTable.Checked = Not tbTable.Checked
         frmGoogleMaps_Resize(sender, e)
     End Sub
-
-    ''' <summary>
-    ''' A point of the table: name, plane coordinates and geographic B, L, H.
-    ''' </summary>
-    Private Structure Point
-        Public Ten As String
-        Public X As Double
-        Public Y As Double
-        Public Z As Double
-        Public B As Double
-        Public L As Double
-        Public H As Double
-    End Structure
 End Class

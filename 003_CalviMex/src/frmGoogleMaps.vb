@@ -63,7 +63,7 @@ Imports VECAD_OCXLib
     ''' Dim at class level declares Private fields, and diem stays Nothing until it is allocated, so
     ''' indexing it before then throws.
     ''' </summary>
-    Dim diem() As Point, nd As Integer
+    Dim diem() As frmCDWGS84VN2000.Point, nd As Integer
     ''' <summary>
     ''' In VB both names take the As clause, so madiemj is a String too.
     ''' </summary>

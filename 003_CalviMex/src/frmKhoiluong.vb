@@ -482,8 +482,8 @@ Public Class frmKhoiluong
 
                 mEnt = frmDrawing.Draw.AddText2(" " & Format(OV(ii).Htk1 - OV(ii).Htn1, "0.00"), OV(ii).y1, OV(ii).x1, 0, 6, htG / 30, 1, -a, 1)
                 frmDrawing.Draw.EntityPutLayerID(mEnt, Lay_Id_DC)
-                ' Each cell labels only corner 1. The last column adds corner 2 and the last row
-                ' adds corner 4, so shared nodes are not labelled twice.
+                ' Each cell labels only corner 1. The last column adds corner 2, the last row
+                ' adds corner 4 and the last cell corner 3, so shared nodes are not labelled twice.
                 If i = ndX Then
                     mEnt = frmDrawing.Draw.AddText2(" " & Format(OV(ii).Htn2, "0.00"), OV(ii).y2, OV(ii).x2, 0, 0, htG / 30, 1, -a, 1)
                     frmDrawing.Draw.EntityPutLayerID(mEnt, Lay_Id_TN)
@@ -502,6 +502,16 @@ Public Class frmKhoiluong
                     frmDrawing.Draw.EntityPutLayerID(mEnt, Lay_Id_TK)
 
                     mEnt = frmDrawing.Draw.AddText2(" " & Format(OV(ii).Htk4 - OV(ii).Htn4, "0.00"), OV(ii).y4, OV(ii).x4, 0, 6, htG / 30, 1, -a, 1)
+                    frmDrawing.Draw.EntityPutLayerID(mEnt, Lay_Id_DC)
+                End If
+                If i = ndX And j = ndY Then
+                    mEnt = frmDrawing.Draw.AddText2(" " & Format(OV(ii).Htn3, "0.00"), OV(ii).y3, OV(ii).x3, 0, 0, htG / 30, 1, -a, 1)
+                    frmDrawing.Draw.EntityPutLayerID(mEnt, Lay_Id_TN)
+
+                    mEnt = frmDrawing.Draw.AddText2(Format(OV(ii).Htk3, "0.00"), OV(ii).y3, OV(ii).x3, 0, 2, htG / 30, 1, -a, 1)
+                    frmDrawing.Draw.EntityPutLayerID(mEnt, Lay_Id_TK)
+
+                    mEnt = frmDrawing.Draw.AddText2(" " & Format(OV(ii).Htk3 - OV(ii).Htn3, "0.00"), OV(ii).y3, OV(ii).x3, 0, 6, htG / 30, 1, -a, 1)
                     frmDrawing.Draw.EntityPutLayerID(mEnt, Lay_Id_DC)
                 End If
                 '*** Ve khoi luong

@@ -644,7 +644,7 @@ Partial Friend Class frmMakeGPS
         stb = 0
         tam = 0
         For i = 0 To ncanh - 1
-            dtim(canh(i).dd, canh(i).dc)
+            Me.dc(canh(i).dd, canh(i).dc)
 
             ' An edge is only listed when at least one end point has a nonzero mp2D. Edges between
             ' two points with mp2D = 0 produce no row and take no part in any of the min/max

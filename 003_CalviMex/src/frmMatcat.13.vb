@@ -6,11 +6,12 @@ Partial Friend Class frmMatcat
 
     ''' <summary>
     ''' Twin of mdTopo.ReadTINtoDraw for the cross-sections: each triangle of the block named in cboLayerBlockTN
-    ''' goes into lstLine3D as its three edges, from slot 1, with drawing Y in x and drawing X in y as the
-    ''' section code reads them. If no block matches, lstLine3D is left as it is.
+    ''' goes into lstLine3D as its three edges, from slot 1, an edge two triangles share once, with drawing Y in
+    ''' x and drawing X in y as the section code reads them. Returns the number of edges stored; if no block
+    ''' matches, lstLine3D is left as it is and 0 returned.
     ''' </summary>
-    Private Sub ReadTINtoMem()
-        Dim i, k As Integer
+    Private Function ReadTINtoMem() As Integer
+        Dim i, j, k As Integer
         Dim pEnt, Tent, sEnt As Integer
         pEnt = frmDrawing.Draw.GetFirstBlock
         Do While pEnt <> 0
@@ -28,12 +29,16 @@ Partial Friend Class frmMatcat
                         lstLine3D(i).y2 = frmDrawing.Draw.PlineGetX(sEnt, (k + 1) Mod 3)
                         lstLine3D(i).z2 = frmDrawing.Draw.PlineGetZ(sEnt, (k + 1) Mod 3)
                         lstLine3D(i).Code = 0
+                        For j = 1 To i - 1
+                            If (lstLine3D(j).x1 = lstLine3D(i).x2 And lstLine3D(j).y1 = lstLine3D(i).y2 And lstLine3D(j).x2 = lstLine3D(i).x1 And lstLine3D(j).y2 = lstLine3D(i).y1) Or
+                               (lstLine3D(j).x1 = lstLine3D(i).x1 And lstLine3D(j).y1 = lstLine3D(i).y1 And lstLine3D(j).x2 = lstLine3D(i).x2 And lstLine3D(j).y2 = lstLine3D(i).y2) Then i = i - 1 : Exit For
+                        Next
                     Next
                     Tent = frmDrawing.Draw.BlockGetNextPtr(pEnt, Tent)
                 Loop
-                Return
+                Return i
             End If
             pEnt = frmDrawing.Draw.GetNextBlock(pEnt)
         Loop
-    End Sub
+    End Function
 End Class

@@ -664,7 +664,7 @@ tt1:            If i = nCoc Then Coc(i).H = frmDrawing.Draw.PlineGetZ(EntPolylin
         Hmax = Val(txtHmax.Text)
         Dmax = Val(txtDmax.Text)
 
-        ReadTINtoMem()
+        If optTNtoTIN.Checked = True Then nLine = ReadTINtoMem()
 
         ProgressBar1.Visible = True
         lbTiendo.Text = "Cập nhật vào bảng TN"
@@ -687,34 +687,10 @@ tt1:            If i = nCoc Then Coc(i).H = frmDrawing.Draw.PlineGetZ(EntPolylin
             ReDim hCTrai(0)
             ReDim hCPhai(0)
             ProgressBar1.Value = i
-            If optTNtoTIN.Checked = True Then
-                hLayer = frmDrawing.Draw.GetFirstLayer()
-                Do While hLayer <> 0
-                    If frmDrawing.Draw.LayerGetName(hLayer) = cboLayerBlockTN.Text Then
-                        ReDim lstLine3D(frmDrawing.Draw.LayerCountEntities(hLayer))
-                        hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
-                        Do While hEnt <> 0
-                            If frmDrawing.Draw.EntityGetType(hEnt) = 2 Then
-                                lstLine3D(nLine).x1 = frmDrawing.Draw.LineGetY1(hEnt)
-                                lstLine3D(nLine).y1 = frmDrawing.Draw.LineGetX1(hEnt)
-                                lstLine3D(nLine).z1 = frmDrawing.Draw.LineGetZ1(hEnt)
-                                lstLine3D(nLine).x2 = frmDrawing.Draw.LineGetY2(hEnt)
-                                lstLine3D(nLine).y2 = frmDrawing.Draw.LineGetX2(hEnt)
-                                lstLine3D(nLine).z2 = frmDrawing.Draw.LineGetZ2(hEnt)
-                                lstLine3D(nLine).Code = 0
-                                hEnt = frmDrawing.Draw.LayerGetNextEntity(hLayer, hEnt)
-                            Else
-                                hEnt = frmDrawing.Draw.LayerGetNextEntity(hLayer, hEnt)
-                            End If
-                        Loop
-                        Exit Do
-                    End If
-                    hLayer = frmDrawing.Draw.GetNextLayer(hLayer)
-                Loop
-            End If
-
-            If optTNtoEnt3D.Checked = True Then
-                If i = 1 Then
+            ' The TIN option crosses the chosen model's edges, read above, as the 3D option crosses
+            ' the drawing's lines.
+            If optTNtoEnt3D.Checked = True Or optTNtoTIN.Checked = True Then
+                If i = 1 And optTNtoEnt3D.Checked = True Then
                     hLayer = frmDrawing.Draw.GetFirstLayer()
                     Do While hLayer <> 0
                         If frmDrawing.Draw.LayerGetVisible(hLayer) = 1 Then

@@ -58,7 +58,6 @@ Friend Class frmPageSetup
     End Sub
 
     Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
-        ' Close, not Dispose: disposing inside ShowDialog leaves the other windows disabled under Mono.
         Me.Close()
     End Sub
 

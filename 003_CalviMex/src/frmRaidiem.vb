@@ -627,9 +627,7 @@ Friend Class frmRaidiem
                 Call frmDrawing.Draw.ClearVertices()
                 Call frmDrawing.Draw.AddVertex2(diem(i).Y, diem(i).X, 0.0#, 0.0#, 1.0#, 1.0#)
                 ma = gLeft(diem(i).ma, (Len(diem(i).ma) - 1))
-                ' The scan starts at j = i, so the starting point's own code is also tested
-                ' against the cases below.
-                For j = i To ndiem
+                For j = i + 1 To ndiem
                     If diem(j).ma = ma Then
                         Call frmDrawing.Draw.AddVertex2(diem(j).Y, diem(j).X, 0.0#, 0.0#, 1.0#, 1.0#)
                     End If

@@ -3,7 +3,6 @@ Friend Class frmTraiPhai
     Private Sub CmdPhai_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdPhai.Click
         ' TraiPhai uses 2 for right and 1 for left.
         TraiPhai = 2
-        ' Close, not Dispose: disposing inside ShowDialog leaves the other windows disabled under Mono.
         Me.Close()
     End Sub
     Private Sub CmdTrai_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdTrai.Click

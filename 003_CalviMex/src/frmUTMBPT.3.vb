@@ -404,6 +404,7 @@ Partial Friend Class frmUtmbpt
         End If
 
         Call TinhToanMaTran()
+        If Coloi = True Then ProgressBar1.Visible = False : Exit Sub
         ProgressBar1.Value = 60
         Call GhiKetQuaRaTep()
         ProgressBar1.Value = 100

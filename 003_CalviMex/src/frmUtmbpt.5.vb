@@ -274,7 +274,7 @@ ErrorHandler:
         frmDrawing.Draw.Execute(102)
     End Sub
 
-    Private Sub SSTab1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSTab1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSTab1.SelectedIndexChanged
         Static ctTab As Short = SSTab1.SelectedIndex
         If SSTab1.SelectedIndex = 0 Then BangNhapdiemgoc.Focus()
         If SSTab1.SelectedIndex = 1 Then BangNhapdiemmoi.Focus()

@@ -137,7 +137,7 @@ Partial Friend Class frmUtmbtd
         On Error Resume Next
         ProgressBar1.Visible = True
         ProgressBar1.Value = 0
-        ' Coloi is cleared on each click, so only this run's name check can stop the computation.
+        ' Coloi is cleared on each click, so only this run's checks can stop the computation.
         Coloi = False
         Tenluoi = txttenluoi.Text
         mb = Val(txtmb.Text)
@@ -186,6 +186,7 @@ Partial Friend Class frmUtmbtd
             Exit Sub
         End If
         Call TinhToanMaTran()
+        If Coloi = True Then ProgressBar1.Visible = False : Exit Sub
         ProgressBar1.Value = 60
         'Ghi kết quả tính toán ra tệp
         Call GhiKetQuaRaTep()

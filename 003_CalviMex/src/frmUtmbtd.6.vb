@@ -227,7 +227,7 @@ ErrHandler:
         Me.Dispose()
     End Sub
 
-    Private Sub SSTab1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSTab1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSTab1.SelectedIndexChanged
         Static g As Short = Me.SSTab1.SelectedIndex
 
         If Me.SSTab1.SelectedIndex = 0 Then Me.BangNhapdiemgoc.Focus()

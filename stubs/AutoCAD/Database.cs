@@ -284,7 +284,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
             Table<BlockTable>().Add(new BlockTableRecord { Name = BlockTableRecord.ModelSpace });
             Table<BlockTable>().Add(new BlockTableRecord { Name = BlockTableRecord.PaperSpace });
             Table<LayerTable>().Add(new LayerTableRecord { Name = "0" });
-            Textstyle = Table<TextStyleTable>().Add(new TextStyleTableRecord { Name = "Standard", Font = new GraphicsInterface.FontDescriptor("Arial", false, false, 0, 0) });
+            Textstyle = Table<TextStyleTable>().Add(new TextStyleTableRecord { Name = "Standard" });
         }
 
         internal T Table<T>() where T : DBObject => (T)all.First(o => o is T);

@@ -45,22 +45,8 @@ namespace System.Management
                 var parts = Directory.GetDirectories(disks[disk]).Where(p => File.Exists(Path.Combine(p, "partition")))
                                      .OrderBy(p => Read(p, "partition")).ToList();
                 if (parts.Count == 0) parts.Add(disks[disk]);
-                for (int index = 0; index < parts.Count; index++)
-                {
-                    ulong size = Read(parts[index], "size") * 512;
-                    string name = "Disk #" + disk + ", Partition #" + index;
-                    list.Add(new ManagementObject(new[]
-                    {
-                        new PropertyData("BlockSize", blockSize),
-                        new PropertyData("DeviceID", name),
-                        new PropertyData("DiskIndex", (uint)disk),
-                        new PropertyData("Index", (uint)index),
-                        new PropertyData("Name", name),
-                        new PropertyData("NumberOfBlocks", size / blockSize),
-                        new PropertyData("Size", size),
-                        new PropertyData("StartingOffset", parts[index] == disks[disk] ? 0 : Read(parts[index], "start") * 512),
-                    }));
-                }
+                foreach (string part in parts)
+                    list.Add(new ManagementObject(new[] { new PropertyData("NumberOfBlocks", Read(part, "size") * 512 / blockSize) }));
             }
             return list;
         }
@@ -87,11 +73,6 @@ namespace System.Management
         }
 
         public PropertyDataCollection Properties { get; private set; }
-
-        public object this[string propertyName]
-        {
-            get { return Properties.First(p => p.Name == propertyName).Value; }
-        }
     }
 
     public class PropertyDataCollection : ReadOnlyCollection<PropertyData>

@@ -10,15 +10,14 @@ namespace VECAD_OCXLib
     public static class CadApi
     {
         static readonly List<Engine> drawings = new List<Engine>();
-        static readonly Dictionary<string, object> kept = new Dictionary<string, object>();
 
-        public static void CadRegistration(short code) => kept["registration"] = code;
-        public static void CadAccelSetDefault() => kept["accel"] = "default";
-        public static void CadRecentLoad(string fileName) => kept["recent"] = fileName;
-        public static void CadSetShowCross(short show) => kept["cross"] = show;
-        public static void CadSetShowSysCursor(short show) => kept["syscursor"] = show;
-        public static void CadCboxCreate(int id, int hParent, int x, int y, int width, int height, int style) => kept["cbox" + id] = style;
-        public static int CadCWCreate(int hParent, int left, int top, int width, int height) { kept["cw"] = hParent; return 0; }
+        public static void CadRegistration(short code) { }
+        public static void CadAccelSetDefault() { }
+        public static void CadRecentLoad(string fileName) { }
+        public static void CadSetShowCross(short show) { }
+        public static void CadSetShowSysCursor(short show) { }
+        public static void CadCboxCreate(int id, int hParent, int x, int y, int width, int height, int style) { }
+        public static int CadCWCreate(int hParent, int left, int top, int width, int height) => 0;
 
         /// <summary>A new empty drawing; its handle counts from 1.</summary>
         public static int CadCreate() { drawings.Add(new Engine()); return drawings.Count; }

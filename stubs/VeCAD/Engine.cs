@@ -36,7 +36,6 @@ namespace VECAD_OCXLib
         readonly List<Ent> all = new List<Ent>();
         readonly Dictionary<int, Ent> ents = new Dictionary<int, Ent>();
         readonly List<double[]> verts = new List<double[]>();
-        readonly Dictionary<string, object> kept = new Dictionary<string, object>();
         readonly List<string> recent = new List<string>();
         static readonly Ent None = new Ent();
         int next = 1, curLayer = 1, command, lineStart;
@@ -58,7 +57,6 @@ namespace VECAD_OCXLib
         Ent E(int h) => ents.TryGetValue(h, out var e) ? e : None;
         static double Get(Ent e, int i, int c) => i >= 0 && i < e.V.Count ? e.V[i][c] : 0;
         void Put(Ent e, int i, int c, double v) { if (i >= 0 && i < e.V.Count) { e.V[i][c] = v; Changed?.Invoke(); } }
-        public void Keep(string key, object value) => kept[key] = value;
 
         Ent Add(int type, params double[] xyz)
         {

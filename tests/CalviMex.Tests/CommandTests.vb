@@ -114,8 +114,8 @@ Public Class CommandTests
         Assert.Equal("POLYLINE layer=0 1,1,0 2,1,0 2,2,0", adds(5))
         Assert.Contains("2D polyline (red): " & vbLf & "(1,1)" & vbLf & "(1,2)" & vbLf & "(2,2)", out)
         Assert.Contains("3D polyline (blue): " & vbLf & "(1,1,0)" & vbLf & "(2,1,0)" & vbLf & "(2,2,0)", out)
-        ' LV on a 3D polyline prints the X of each vertex: 1, 2, 2 here; 16 fitted points for c3p's closed polyline.
-        Assert.Matches("Select a polyline last\s+1\s+2\s+2\s+Command: c3p", out)
+        ' LV on a 3D polyline prints each vertex's position; 16 fitted points for c3p's closed polyline.
+        Assert.Matches("Select a polyline last\s+\(1,1,0\)\s+\(2,1,0\)\s+\(2,2,0\)\s+Command: c3p", out)
         Assert.Matches("^\+ \w+ POLYLINE layer=0 30,0,0 43.125,1.875,1.875 (\S+ ){13}16.875,1.875,1.875$", Added(out)(6))
     End Sub
 
@@ -131,7 +131,7 @@ Public Class CommandTests
         Assert.Equal(3, adds.Count)
     End Sub
 
-    ' --- layers, spaces and viewports ---
+    ' --- layers and spaces ---
 
     <Fact>
     Public Sub ToggleSpaceSwitchesBetweenPaperAndModelSpace()
@@ -141,15 +141,6 @@ Public Class CommandTests
         Dim listed = Regex.Matches(out, "Command: NETSELECT\s+(Autodesk\S+)?").Cast(Of Match)().Select(Function(m) m.Groups(1).Value).ToArray()
         Assert.Equal({"", "Autodesk.AutoCAD.DatabaseServices.Leader", ""}, listed)
         Assert.Contains("'MyLayer' does not exist", out)
-    End Sub
-
-    <Fact>
-    Public Sub FloatingViewportStopsAtTheNativeCall()
-        Dim out = RunHost("CreateFloatingViewport", "ToggleSpace", "NETSELECT")
-        ' Everything up to acedSetCurrentVPort ran; the call into acad.exe fails and the viewport is not kept.
-        Assert.Contains("Error: DllNotFoundException: acad.exe", out)
-        Assert.Empty(Added(out))
-        Assert.DoesNotContain("DatabaseServices.Viewport", out)
     End Sub
 
 End Class

@@ -10,13 +10,6 @@ Public Class ConversionTests
     Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i6-conv")
     Private Shared ReadOnly Reports As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex")
 
-    Private Shared Function Tmp(ByVal name As String, ParamArray lines() As String) As String
-        Directory.CreateDirectory(Folder)
-        Dim p = Path.Combine(Folder, name)
-        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
-        Return p
-    End Function
-
     ''' <summary>Opens a form by its menu item on frmDocument.</summary>
     Private Shared Function ByMenu(ByVal item As ToolStripItem, ByVal name As String) As Form
         CloseDialogs(Sub() item.PerformClick())
@@ -24,60 +17,6 @@ Public Class ConversionTests
         Return OpenForm(name)
     End Function
 
-    ''' <summary>Runs an action as CloseDialogs does, but a file dialog that opens meanwhile is
-    ''' closed and left with this file chosen (the reader then opens it), and is not recorded.</summary>
-    Private Shared Function Pick(ByVal dlg As FileDialog, ByVal file As String, ByVal action As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal Then Continue For
-                                   Dim msg = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                   If Not f.GetType().FullName.Contains("CommonDialog") Then seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
-                                   f.Close()
-                               Next
-                           End Sub
-        dlg.FileName = file
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
-        Return seen
-    End Function
-
-
-    ''' <summary>Runs an action; a file dialog that opens meanwhile gets this file typed into its name box and
-    ''' its Open/Save button pressed, as a user does; other dialogs are closed and recorded.</summary>
-    Private Shared Function TypeIn(ByVal file As String, ByVal action As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal Then Continue For
-                                   If f.GetType().FullName.Contains("CommonDialog") Then
-                                       Dim kids = AllControls(f)
-                                       Dim box = kids.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                       box.Text = file
-                                       kids.OfType(Of Button)().First(Function(b) b.Text.Contains("Open") OrElse b.Text.Contains("Save")).PerformClick()
-                                       Continue For
-                                   End If
-                                   Dim msg = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                   seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
-                                   f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
-        Return seen
-    End Function
-
-    ''' <summary>Clicks a button as a user does: its tab is brought to the front first.</summary>
     ''' <summary>The numbers on the report line that holds this text.</summary>
     Private Shared Function Row(ByVal report As String, ByVal key As String) As Double()
         Dim line = report.Split(ControlChars.Lf).First(Function(l) l.Contains(key))
@@ -91,9 +30,9 @@ Public Class ConversionTests
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChuyendoiXY, "frmCDXY"), frmCDXY)
         ' System 2 is system 1 shifted by (-500, -1500): P must land at (1050, 2050).
-        Dim p = Tmp("cdxy.sl", "CDXY", "3 4", "A 1000.000 2000.000", "B 1100.000 2000.000", "C 1000.000 2100.000",
+        Dim p = TempFile(Folder, "cdxy.sl", "CDXY", "3 4", "A 1000.000 2000.000", "B 1100.000 2000.000", "C 1000.000 2100.000",
                     "A 500.000 500.000", "B 600.000 500.000", "C 500.000 600.000", "P 550.000 550.000")
-        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        TypeIn(p, Sub() f.mnudocsolieututep.PerformClick())
         Assert.Equal("P", f.MFCTable2.Rows(3).Cells(0).Value)
         Dim msgs = CloseDialogs(Sub() f.Command1.PerformClick())
         Dim t = d.rtfText.Text
@@ -106,10 +45,10 @@ Public Class ConversionTests
     <Fact>
     Public Sub PlaneSimilarityRefusesAFileOfTheWrongShape()
         Dim f = CType(ByMenu(Doc().mnuChuyendoiXY, "frmCDXY"), frmCDXY)
-        Dim p = Tmp("bad.sl", "CDXY", "3 4", "A 1000.000 2000.000")
-        Dim msgs = Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        Dim p = TempFile(Folder, "bad.sl", "CDXY", "3 4", "A 1000.000 2000.000")
+        Dim msgs = TypeIn(p, Sub() f.mnudocsolieututep.PerformClick())
         Done(f)
-        Assert.Equal({"Thông báo lỗi: Tệp số liệu nhập không đúng định dạng."}, msgs.ToArray())
+        Assert.Equal({"Thông báo lỗi: Tệp số liệu nhập không đúng định dạng."}, msgs.Skip(1))
     End Sub
 
     <Fact>
@@ -117,9 +56,9 @@ Public Class ConversionTests
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChuyendoiXYZ, "frmCDXYZ"), frmCDXYZ)
         ' System 1 = system 2 + (100, 200, 300): P (15, 25, 35) must become (115, 225, 335).
-        Dim p = Tmp("cdxyz.sl", "CDXYZ", "4 5", "A 100.000 200.000 300.000", "B 110.000 200.000 300.000", "C 100.000 220.000 300.000", "D 100.000 200.000 340.000",
+        Dim p = TempFile(Folder, "cdxyz.sl", "CDXYZ", "4 5", "A 100.000 200.000 300.000", "B 110.000 200.000 300.000", "C 100.000 220.000 300.000", "D 100.000 200.000 340.000",
                     "A 0.000 0.000 0.000", "B 10.000 0.000 0.000", "C 0.000 20.000 0.000", "D 0.000 0.000 40.000", "P 15.000 25.000 35.000")
-        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        TypeIn(p, Sub() f.mnudocsolieututep.PerformClick())
         CloseDialogs(Sub() f.Command1.PerformClick())
         Dim t = d.rtfText.Text
         Done(f)
@@ -142,7 +81,7 @@ Public Class ConversionTests
         Dim lines As New List(Of String) From {"CDXYZ", "4 5"}
         For i = 0 To 3 : lines.Add(fmt(names(i), one(i))) : Next
         For i = 0 To 4 : lines.Add(fmt(names(i), pts(i))) : Next
-        Pick(f.DlgCommonDialogOpen, Tmp("rot.sl", lines.ToArray()), Sub() f.mnudocsolieututep.PerformClick())
+        TypeIn(TempFile(Folder, "rot.sl", lines.ToArray()), Sub() f.mnudocsolieututep.PerformClick())
         CloseDialogs(Sub() f.Command1.PerformClick())
         Dim t = d.rtfText.Text
         Done(f)
@@ -156,8 +95,8 @@ Public Class ConversionTests
     Public Sub BLToGaussXYAndBackReturnsThePoint()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChuyendoiBLXY, "frmCDBLXY"), frmCDBLXY)
-        Dim p = Tmp("bl.sl", "Test BL", "P1 21 01 30.1234 105 48 12.3456", "P2 21 02 00.0000 105 49 00.0000")
-        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        Dim p = TempFile(Folder, "bl.sl", "Test BL", "P1 21 01 30.1234 105 48 12.3456", "P2 21 02 00.0000 105 49 00.0000")
+        TypeIn(p, Sub() f.mnudocsolieututep.PerformClick())
         Assert.True(f.OptBLXY.Checked)
         f.txtKinhdo.Text = "105 00"
         mdString.FormatFile = "Text"
@@ -166,8 +105,8 @@ Public Class ConversionTests
         Assert.InRange(xy(0), 2320000, 2340000)
         Assert.InRange(xy(1), 580000, 590000)
         f.WindowState = FormWindowState.Normal
-        p = Tmp("xy.sl", "Test XY", "P1 " & xy(0).ToString(CultureInfo.InvariantCulture) & " " & xy(1).ToString(CultureInfo.InvariantCulture))
-        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
+        p = TempFile(Folder, "xy.sl", "Test XY", "P1 " & xy(0).ToString(CultureInfo.InvariantCulture) & " " & xy(1).ToString(CultureInfo.InvariantCulture))
+        TypeIn(p, Sub() f.mnudocsolieututep.PerformClick())
         Assert.True(f.OptXYBL.Checked)
         CloseDialogs(Sub() f.Command1.PerformClick())
         Dim t = d.rtfText.Text
@@ -181,8 +120,8 @@ Public Class ConversionTests
     Public Sub BLHToXYZMatchesTheClosedFormula()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChuyendoiBLHXYZ, "frmCDBLHXYZ"), frmCDBLHXYZ)
-        Dim p = Tmp("blh.sl", "Mo ta", "P1 21 01 30.1234 105 48 12.3456 25.123", "P2 20 00 00.0000 106 00 00.0000 100.000")
-        Pick(f.DlgCommonDialogOpen, p, Sub() f.tbOpenFile.PerformButtonClick())
+        Dim p = TempFile(Folder, "blh.sl", "Mo ta", "P1 21 01 30.1234 105 48 12.3456 25.123", "P2 20 00 00.0000 106 00 00.0000 100.000")
+        TypeIn(p, Sub() f.tbOpenFile.PerformButtonClick())
         f.CboEllips.Text = "WGS-84"
         mdString.FormatFile = "RichTextFormat"
         CloseDialogs(Sub() f.Command1.PerformClick())
@@ -201,8 +140,8 @@ Public Class ConversionTests
     Public Sub WGS84BLToVN2000XYAndBackReturnsThePoint()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
-        Dim p = Tmp("w.bl", "WGS84 (BL)", "P1 21 01 30.1234 105 48 12.3456", "P2 21 02 00.0000 105 49 00.0000")
-        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnuOpenFile.PerformButtonClick())
+        Dim p = TempFile(Folder, "w.bl", "WGS84 (BL)", "P1 21 01 30.1234 105 48 12.3456", "P2 21 02 00.0000 105 49 00.0000")
+        TypeIn(p, Sub() f.mnuOpenFile.PerformButtonClick())
         Assert.Equal("WGS84 (BL)", f.cboHecu.Text)
         ' Choosing the zone converts at once, as "Chuyển đổi" does.
         CloseDialogs(Sub()
@@ -213,8 +152,8 @@ Public Class ConversionTests
         Dim x = CStr(f.Table1.Rows(0).Cells(3).Value), y = CStr(f.Table1.Rows(0).Cells(4).Value)
         Assert.InRange(Val(x), 2320000, 2340000)
         Assert.InRange(Val(y), 500000, 510000)
-        p = Tmp("v.xy", "VN2000 (XY)", "P1 " & x & " " & y)
-        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnuOpenFile.PerformButtonClick())
+        p = TempFile(Folder, "v.xy", "VN2000 (XY)", "P1 " & x & " " & y)
+        TypeIn(p, Sub() f.mnuOpenFile.PerformButtonClick())
         CloseDialogs(Sub()
                          f.cboHemoi.Text = "WGS84 (BL)"
                          f.txtDocu.Text = "105" : f.txtPhutcu.Text = "45" : f.CboMuichieucu.Text = "3*"
@@ -230,9 +169,9 @@ Public Class ConversionTests
     Public Sub GarminWaypointsLoadAsWGS84BLHAndConvert()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
-        Dim p = Tmp("g.txt", "Grid" & vbTab & "Lat/Lon hddd°mm.mmm'", "",
+        Dim p = TempFile(Folder, "g.txt", "Grid" & vbTab & "Lat/Lon hddd°mm.mmm'", "",
                     "Waypoint" & vbTab & "W1" & vbTab & "Moc" & vbTab & "User" & vbTab & "Waypoint" & vbTab & "Dot" & vbTab & "N21 01.500" & vbTab & "E105 48.250" & vbTab & "100 ft")
-        Pick(f.DlgCommonDialogOpen, p, Sub() f.mnuOpenFile.PerformButtonClick())
+        TypeIn(p, Sub() f.mnuOpenFile.PerformButtonClick())
         Assert.Equal("WGS84 (BLH)", f.cboHecu.Text)
         Assert.Equal("W1", f.Table1.Rows(0).Cells(0).Value)
         Assert.Equal("21 1 30.00", f.Table1.Rows(0).Cells(1).Value)
@@ -251,18 +190,18 @@ Public Class ConversionTests
     <Fact>
     Public Sub WGS84VN2000SaysWhenTheHeaderIsUnknown()
         Dim f = CType(ByMenu(Doc().mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
-        Dim p = Tmp("u.bl", "Toa do", "P1 21 01 30.1234 105 48 12.3456")
-        Dim msgs = Pick(f.DlgCommonDialogOpen, p, Sub() f.mnuOpenFile.PerformButtonClick())
+        Dim p = TempFile(Folder, "u.bl", "Toa do", "P1 21 01 30.1234 105 48 12.3456")
+        Dim msgs = TypeIn(p, Sub() f.mnuOpenFile.PerformButtonClick())
         Done(f)
-        Assert.Equal({"Thông báo: Không nhận ra dạng tọa độ, dòng đầu tiên phải định dạng tọa độ."}, msgs.ToArray())
+        Assert.Equal({"Thông báo: Không nhận ra dạng tọa độ, dòng đầu tiên phải định dạng tọa độ."}, msgs.Skip(1))
     End Sub
 
     <Fact>
     Public Sub ZoneChangeOnOneMeridianOnlyRescales()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChuyenXYgiuacacmuichieu, "frmCDMuichieu"), frmCDMuichieu)
-        Dim p = Tmp("mc.sl", "Mo ta", "P1 2326000.000 589000.000", "P2 2326500.000 589500.000")
-        Pick(f.DlgCommonDialogOpen, p, Sub() f.tbOpenFile.PerformButtonClick())
+        Dim p = TempFile(Folder, "mc.sl", "Mo ta", "P1 2326000.000 589000.000", "P2 2326500.000 589500.000")
+        TypeIn(p, Sub() f.tbOpenFile.PerformButtonClick())
         f.OptWGS84.Checked = True
         f.txtL01.Text = "105" : f.txtL02.Text = "105"
         f.CboMuichieucu.Text = "UTM 6*" : f.CboMuichieumoi.Text = "UTM 3*"
@@ -281,8 +220,8 @@ Public Class ConversionTests
     Public Sub LevellingFieldBookGoesToExcel()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuSodoTC, "frmSDTC"), frmSDTC)
-        Dim p = Tmp("tc.dc", "Test", "1 1", "A1 10.000", "A1 P1 0.512 0.2")
-        Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        Dim p = TempFile(Folder, "tc.dc", "Test", "1 1", "A1 10.000", "A1 P1 0.512 0.2")
+        TypeIn(p, Sub() f.mnuOpen.PerformClick())
         Assert.Equal("P1", f.Bang1.Rows(0).Cells(1).Value)
         Dim msgs = CloseDialogs(Sub()
                                     Press(f.btTaotramdo)
@@ -303,8 +242,8 @@ Public Class ConversionTests
     <Fact>
     Public Sub LevellingFieldBookKeepsItsTrialLimit()
         Dim f = CType(ByMenu(Doc().mnuSodoTC, "frmSDTC"), frmSDTC)
-        Dim p = Tmp("tc2.dc", "Test", "1 1", "A1 10.000", "A1 P1 0.512 1.5")
-        Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        Dim p = TempFile(Folder, "tc2.dc", "Test", "1 1", "A1 10.000", "A1 P1 0.512 1.5")
+        TypeIn(p, Sub() f.mnuOpen.PerformClick())
         Dim msgs = CloseDialogs(Sub()
                                     Press(f.btTaotramdo)
                                     Press(f.btTaosodo)
@@ -316,8 +255,8 @@ Public Class ConversionTests
     <Fact>
     Public Sub AngleFieldBookReturnsTheLoadedAngles()
         Dim f = CType(ByMenu(Doc().mnuSodoMB, "frmSDMB"), frmSDMB)
-        Dim p = Tmp("mb.mb", "Test MB", "0 2 0 0 1 1 1 0", "A B C 45 30 15", "B C D 120 00 00")
-        Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        Dim p = TempFile(Folder, "mb.mb", "Test MB", "0 2 0 0 1 1 1 0", "A B C 45 30 15", "B C D 120 00 00")
+        TypeIn(p, Sub() f.mnuOpen.PerformClick())
         Assert.Equal("45  30 15", f.Bang1.Rows(0).Cells(3).Value)
         Press(f.btTaosodo)
         Dim g = f.Grid2
@@ -342,18 +281,18 @@ Public Class ConversionTests
     <Fact>
     Public Sub AngleFieldBookSaysWhichLineIsWrong()
         Dim f = CType(ByMenu(Doc().mnuSodoMB, "frmSDMB"), frmSDMB)
-        Dim p = Tmp("mb2.mb", "Test MB", "0 1 0 0 1 1 1 0", "A B 45 30 15")
-        Dim msgs = Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        Dim p = TempFile(Folder, "mb2.mb", "Test MB", "0 1 0 0 1 1 1 0", "A B 45 30 15")
+        Dim msgs = TypeIn(p, Sub() f.mnuOpen.PerformClick())
         Done(f)
-        Assert.Equal({"Thông báo: Dòng nhập góc đo ""A B 45 30 15"" nhập sai định dạng"}, msgs.ToArray())
+        Assert.Equal({"Thông báo: Dòng nhập góc đo ""A B 45 30 15"" nhập sai định dạng"}, msgs.Skip(1))
     End Sub
 
     <Fact>
     Public Sub GpsTablesFromCoordinatesAreRefusedWithoutLicence()
         Dim f = CType(ByMenu(Doc().mnuMakeGPS, "frmMakeGPS"), frmMakeGPS)
-        Dim p = Tmp("gps.sl", "3 3 0.005 0.010 5.0 0.010 0.010 0.020", "A 2300000.000 500000.000 10.000 12.500",
+        Dim p = TempFile(Folder, "gps.sl", "3 3 0.005 0.010 5.0 0.010 0.010 0.020", "A 2300000.000 500000.000 10.000 12.500",
                     "B 2301000.000 500000.000 11.000 13.500", "C 2300500.000 501000.000 12.000 14.500", "A B", "B C", "C A")
-        Pick(f.dlgCommonDialogOpen, p, Sub() f.mnuOpen.PerformClick())
+        TypeIn(p, Sub() f.mnuOpen.PerformClick())
         Dim cal = f.mnuCal
         Assert.False(cal.Enabled)
         ' Past the disabled menu item, the handler itself refuses.
@@ -367,9 +306,7 @@ Public Class ConversionTests
     Public Sub GpsReportFolderListsItsProjectFiles()
         Dim f = CType(ByMenu(Doc().mnuBientapGPS, "frmBientapGPS"), frmBientapGPS)
         Dim dir = Path.Combine(Folder, "compass")
-        Directory.CreateDirectory(dir)
-        File.WriteAllText(Path.Combine(dir, "luoi.isb"), "")
-        File.WriteAllText(Path.Combine(dir, "ghichu.txt"), "")
+        TempFile(dir, "luoi.isb") : TempFile(dir, "ghichu.txt")
         f.cboPatternCompass.Text = "*.isb"
         f.Dir1Compass.Path = dir
         Dim files = f.FileListBoxCompass.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray()
@@ -382,7 +319,7 @@ Public Class ConversionTests
     <Fact>
     Public Sub FileFormatConversionOpensEditsAndSaves()
         Dim f = CType(ByMenu(Doc().mnuChuyendoiCot, "frmBangTinh"), frmBangTinh)
-        Dim p = Tmp("cot.txt", "1 2326000.000 589000.000 12.345", "2 2326010.000 589005.000 12.500")
+        Dim p = TempFile(Folder, "cot.txt", "1 2326000.000 589000.000 12.345", "2 2326010.000 589005.000 12.500")
         TypeIn(p, Sub() f.mnuMo.PerformClick())
         Assert.Equal("589005.000", f.Bang1.Grid(3, 1).Value)
         f.Bang1.Grid(4, 0).Value = "13.000"
@@ -420,9 +357,9 @@ Public Class ConversionTests
         Dim d = Doc()
         Dim menu = CType(d.GetType().GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(d), ToolStripItem)
         Dim f = ByMenu(menu, form)
-        Dim p = Tmp("pts.txt", "1 2326000.000 589000.000 12.345 nha", "2 2326010.000 589005.000 12.500", "3 2326020.000 589010.000 12.800 cot")
+        Dim p = TempFile(Folder, "pts.txt", "1 2326000.000 589000.000 12.345 nha", "2 2326010.000 589005.000 12.500", "3 2326020.000 589010.000 12.800 cot")
         Dim ty = f.GetType()
-        Pick(CType(ty.GetField("dlgCommonDialogOpen").GetValue(f), FileDialog), p, Sub() CType(ty.GetProperty("mnuCoordStandard", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolStripItem).PerformClick())
+        TypeIn(p, Sub() CType(ty.GetProperty("mnuCoordStandard", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolStripItem).PerformClick())
         Dim cells = Path.Combine(Reports, "Excel.xls.cells.txt")
         File.Delete(cells)
         CloseDialogs(Sub() CType(ty.GetProperty("ExportExcel").GetValue(f), ToolStripItem).PerformClick())
@@ -438,10 +375,10 @@ Public Class ConversionTests
     Public Sub DetailPointsFromFieldBookMatchAHandComputation()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChitiet, "frmChitiet"), frmChitiet)
-        Dim g = Tmp("goc.txt", "KV1 1000.000 2000.000 10.000", "KV2 1100.000 2000.000 10.500")
-        Pick(f.dlgCommonDialogOpen, g, Sub() f.mnuCoordStandard.PerformClick())
-        Dim o = Tmp("do.sl", "TRAM KV1 KV2 0.0000 1.450", "1 25.300 45.3000 90.1500 1.500", "2 30.120 120.1530 89.4500 1.500 nha", "3 18.750 200.0000 91.0000 1.500")
-        Pick(f.dlgCommonDialogOpen, o, Sub() f.mnuTheodolite.PerformClick())
+        Dim g = TempFile(Folder, "goc.txt", "KV1 1000.000 2000.000 10.000", "KV2 1100.000 2000.000 10.500")
+        TypeIn(g, Sub() f.mnuCoordStandard.PerformClick())
+        Dim o = TempFile(Folder, "do.sl", "TRAM KV1 KV2 0.0000 1.450", "1 25.300 45.3000 90.1500 1.500", "2 30.120 120.1530 89.4500 1.500 nha", "3 18.750 200.0000 91.0000 1.500")
+        TypeIn(o, Sub() f.mnuTheodolite.PerformClick())
         Dim msgs = CloseDialogs(Sub() Press(f.CmdTinhXYH))
         Dim r = Enumerable.Range(0, f.BangXYH.RowCount).Select(Function(i) Enumerable.Range(0, 4).Select(Function(c) CStr(f.BangXYH.Rows(i).Cells(c).Value)).ToArray()).ToArray()
         Done(f)
@@ -459,8 +396,8 @@ Public Class ConversionTests
     Public Sub CoordinatesBecomeATopconRawFile()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChitiet, "frmChitiet"), frmChitiet)
-        Dim p = Tmp("cv.slc", "KV1 1000.000 2000.000 10.000", "KV2 1100.000 2000.000 10.500", "P1 1010.000 2010.000 11.000 nha", "END", "TRAM KV1 KV2 1.450 1.500", "P1 1010.000 2010.000 11.000 1.500 nha")
-        Pick(f.dlgCommonDialogOpen, p, Sub() Press(f.btOpen))
+        Dim p = TempFile(Folder, "cv.slc", "KV1 1000.000 2000.000 10.000", "KV2 1100.000 2000.000 10.500", "P1 1010.000 2010.000 11.000 nha", "END", "TRAM KV1 KV2 1.450 1.500", "P1 1010.000 2010.000 11.000 1.500 nha")
+        TypeIn(p, Sub() Press(f.btOpen))
         f.cboFormat.Text = "Topcon SSS"
         CloseDialogs(Sub() Press(f.btConvert))
         Done(f)

@@ -1,18 +1,10 @@
 ' Issue 6 item 4: the detail survey form (frmChitiet) reads known points and observations in each
 ' instrument format its menus offer, computes X, Y, H ("Tính XYH") and writes its tables out.
-Imports System.Reflection
 Imports CalviMex
 
 Public Class DetailSurveyTests
 
     Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i6-detail")
-
-    Private Shared Function Tmp(ByVal name As String, ParamArray lines() As String) As String
-        Directory.CreateDirectory(Folder)
-        Dim p = Path.Combine(Folder, name)
-        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
-        Return p
-    End Function
 
     ''' <summary>Opens frmChitiet by its menu item on frmDocument.</summary>
     Private Shared Function Open() As frmChitiet
@@ -21,66 +13,14 @@ Public Class DetailSurveyTests
         Return CType(OpenForm("frmChitiet"), frmChitiet)
     End Function
 
-    ''' <summary>Runs a menu item whose handler opens dlgCommonDialogOpen: the dialog is closed and left
-    ''' with this file chosen; other dialogs are closed and returned.</summary>
-    Private Shared Function Pick(ByVal f As frmChitiet, ByVal file As String, ByVal item As ToolStripItem) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not m.Modal Then Continue For
-                                   If Not m.GetType().FullName.Contains("CommonDialog") Then seen.Add(m.Text)
-                                   m.Close()
-                               Next
-                           End Sub
-        f.dlgCommonDialogOpen.FileName = file
-        t.Start()
-        Try
-            item.PerformClick()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
-        Return seen
-    End Function
-
-    ''' <summary>Runs a menu item whose handler clears the file dialog's name before opening it: this file is
-    ''' typed into its name box and Open/Save pressed, as a user does.</summary>
-    Private Shared Sub TypeIn(ByVal file As String, ByVal item As ToolStripItem)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not m.Modal Then Continue For
-                                   If m.GetType().FullName.Contains("CommonDialog") Then
-                                       Dim kids = AllControls(m)
-                                       kids.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                       kids.OfType(Of Button)().First(Function(b) b.Text.Contains("Open") OrElse b.Text.Contains("Save")).PerformClick()
-                                   Else
-                                       m.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            item.PerformClick()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
-    End Sub
-
     ''' <summary>The known points KV1 and KV2 (KV2 due north of KV1, 100 m) loaded from a text file.</summary>
     Private Shared Sub Known(ByVal f As frmChitiet)
-        Pick(f, Tmp("goc.txt", "KV1 1000.000 2000.000 10.000", "KV2 1100.000 2000.000 10.500"), f.mnuCoordStandard)
+        TypeIn(TempFile(Folder, "goc.txt", "KV1 1000.000 2000.000 10.000", "KV2 1100.000 2000.000 10.500"), Sub() f.mnuCoordStandard.PerformClick())
     End Sub
 
     ''' <summary>Presses "Tính XYH" and returns the messages shown and the result table's rows.</summary>
     Private Shared Function Compute(ByVal f As frmChitiet, ByRef msgs As List(Of String)) As String()()
-        Dim c As Control = f.CmdTinhXYH
-        Do While c IsNot Nothing
-            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-            c = c.Parent
-        Loop
-        Pump(2)
-        msgs = CloseDialogs(Sub() f.CmdTinhXYH.PerformClick())
+        msgs = CloseDialogs(Sub() Press(f.CmdTinhXYH))
         Return Enumerable.Range(0, f.BangXYH.RowCount).Select(Function(i) Enumerable.Range(0, 4).Select(Function(k) CStr(f.BangXYH.Rows(i).Cells(k).Value)).ToArray()).ToArray()
     End Function
 
@@ -100,10 +40,10 @@ Public Class DetailSurveyTests
     Public Sub LeicaGsiComputesAsByHand()
         Dim f = Open()
         Known(f)
-        Pick(f, Tmp("do.gsi", "41....+OCUPAR 42....+00000KV1 88....+00001450",
+        TypeIn(TempFile(Folder, "do.gsi", "41....+OCUPAR 42....+00000KV1 88....+00001450",
                               "41....+RE 42....+00000KV2 ",
                               "110003+000000P1 21.324+04530000 22.324+09015000 31..00+00025300 87..10+00001500 ",
-                              "410004+nha "), f.mnuLeicaGSI)
+                              "410004+nha "), Sub() f.mnuLeicaGSI.PerformClick())
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
         Done(f)
@@ -115,7 +55,7 @@ Public Class DetailSurveyTests
         Dim f = Open()
         Known(f)
         ' The IDX and RAW menu handlers clear the dialog's name first; the routine they call is called here.
-        f.OpenFileIDX(Tmp("do.idx", "SETUP", "  STN_ID", "  STATION ""KV1""", "  INST_HT 1.450;", "  SLOPE", "  (ID, PT, TIME, HZ, V, SD, TH)",
+        f.OpenFileIDX(TempFile(Folder, "do.idx", "SETUP", "  STN_ID", "  STATION ""KV1""", "  INST_HT 1.450;", "  SLOPE", "  (ID, PT, TIME, HZ, V, SD, TH)",
                               "  0, ""KV2"", 0, 0.0000, 90.0000, 100.000, 1.500;", "  1, ""P1"", 0, 45.3000, 90.1500, 25.300, 1.500;", "END SLOPE"))
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
@@ -126,7 +66,7 @@ Public Class DetailSurveyTests
     <Fact>
     Public Sub NikonRawReadsKnownPointsAndComputesAsByHand()
         Dim f = Open()
-        f.OpenFileRAW(Tmp("do.raw", "CO,Nikon RAW", "MP,KV1,,1000.000,2000.000,10.000,KV", "MP,KV2,,1100.000,2000.000,10.500,KV",
+        f.OpenFileRAW(TempFile(Folder, "do.raw", "CO,Nikon RAW", "MP,KV1,,1000.000,2000.000,10.000,KV", "MP,KV2,,1100.000,2000.000,10.500,KV",
                               "ST,KV1,,KV2,,1.450,0.0000,0.0000", "SS,P1,1.500,25.300,45.3000,90.1500,10:00:00,nha"))
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
@@ -137,8 +77,8 @@ Public Class DetailSurveyTests
     <Fact>
     Public Sub TopconTopReadsKnownPointsAndComputesAsByHand()
         Dim f = Open()
-        Pick(f, Tmp("do.top", "STN,KV2,1.500", "XYZ,1100.000,2000.000,10.500", "", "STN,KV1,1.450", "XYZ,1000.000,2000.000,10.000",
-                              "BKB,KV2,0.0000,0.0000", "SS,P1,1.500,nha", "SD,45.3000,90.1500,25.300"), f.mnuTopconTOP)
+        TypeIn(TempFile(Folder, "do.top", "STN,KV2,1.500", "XYZ,1100.000,2000.000,10.500", "", "STN,KV1,1.450", "XYZ,1000.000,2000.000,10.000",
+                              "BKB,KV2,0.0000,0.0000", "SS,P1,1.500,nha", "SD,45.3000,90.1500,25.300"), Sub() f.mnuTopconTOP.PerformClick())
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
         Done(f)
@@ -149,7 +89,7 @@ Public Class DetailSurveyTests
     Public Sub SouthTopComputesAsByHand()
         Dim f = Open()
         Known(f)
-        Pick(f, Tmp("south.top", "STN,KV1,1.450", "BKB,KV2,0.0000,0.0000", "SS,P1,1.500,nha", "SD,90.1500,45.3000,25.300"), f.mnuSouthTOP)
+        TypeIn(TempFile(Folder, "south.top", "STN,KV1,1.450", "BKB,KV2,0.0000,0.0000", "SS,P1,1.500,nha", "SD,90.1500,45.3000,25.300"), Sub() f.mnuSouthTOP.PerformClick())
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
         Done(f)
@@ -160,10 +100,10 @@ Public Class DetailSurveyTests
     Public Sub SokkiaSdrComputesAsByHandOnceTheBacksightIsTyped()
         Dim f = Open()
         Known(f)
-        Pick(f, Tmp("do.sdr", "00NMSDR33",
+        TypeIn(TempFile(Folder, "do.sdr", "00NMSDR33",
                               "02TP" & "KV1".PadRight(64) & "1.450".PadRight(8) & "KV ",
                               "03NM1.500",
-                              "09F1" & "KV1".PadRight(16) & "P1".PadRight(16) & "25.300".PadRight(16) & "90.1500".PadRight(16) & "45.3000".PadRight(9) & "nha "), f.mnuSokkiaSDR)
+                              "09F1" & "KV1".PadRight(16) & "P1".PadRight(16) & "25.300".PadRight(16) & "90.1500".PadRight(16) & "45.3000".PadRight(9) & "nha "), Sub() f.mnuSokkiaSDR.PerformClick())
         ' SDR station records name no backsight: the user types it into the station row.
         Assert.Equal("KV1", CStr(f.Bangdiemdo.Rows(0).Cells(1).Value))
         f.Bangdiemdo.Rows(0).Cells(2).Value = "KV2"
@@ -179,8 +119,8 @@ Public Class DetailSurveyTests
     Public Sub GT6TextComputesAsByHand(ByVal menu As String)
         Dim f = Open()
         Known(f)
-        Pick(f, Tmp("gt6.txt", "@_'KV1_(S)1.45012345", "@_+KV2_ +100000m0900000+0000000d_*bs_,1.50012345",
-                               "@_+P1_ +25300m0901500+0453000d_*nha_,1.50012345"), If(menu = "South", f.mnuSouthGT6, f.mnuTopconGT6))
+        TypeIn(TempFile(Folder, "gt6.txt", "@_'KV1_(S)1.45012345", "@_+KV2_ +100000m0900000+0000000d_*bs_,1.50012345",
+                               "@_+P1_ +25300m0901500+0453000d_*nha_,1.50012345"), Sub() Call If(menu = "South", f.mnuSouthGT6, f.mnuTopconGT6).PerformClick())
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
         Done(f)
@@ -191,16 +131,16 @@ Public Class DetailSurveyTests
     Public Sub ResultsKnownAndMeasuredDataAreWrittenOut()
         Dim f = Open()
         Known(f)
-        Pick(f, Tmp("do.sl", "TRAM KV1 KV2 0.0000 1.450", "P1 25.300 45.3000 90.1500 1.500 nha"), f.mnuTheodolite)
+        TypeIn(TempFile(Folder, "do.sl", "TRAM KV1 KV2 0.0000 1.450", "P1 25.300 45.3000 90.1500 1.500 nha"), Sub() f.mnuTheodolite.PerformClick())
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
         Dim xyh = Path.Combine(Folder, "out.dat"), slg = Path.Combine(Folder, "out.slg"), sl = Path.Combine(Folder, "out.sl")
         For Each p In {xyh, slg, sl}
             If File.Exists(p) Then File.Delete(p)
         Next
-        TypeIn(xyh, f.mnuXuattepXYH)
-        TypeIn(slg, f.mnuGhisolieugocratep)
-        TypeIn(sl, f.mnuGhisolieudoratep)
+        TypeIn(xyh, Sub() f.mnuXuattepXYH.PerformClick())
+        TypeIn(slg, Sub() f.mnuGhisolieugocratep.PerformClick())
+        TypeIn(sl, Sub() f.mnuGhisolieudoratep.PerformClick())
         Done(f)
         Dim p1 = r.First(Function(x) x(0) = "P1")
         Assert.Contains("P1" & vbTab & p1(1) & vbTab & p1(2) & vbTab & p1(3) & vbTab & "nha", File.ReadAllText(xyh))

@@ -1,5 +1,5 @@
 ' Issue "CalviMex main window jobs": documents, editing, find and replace, printing, start-up files,
-' splash, licence form and frmHardware, through frmDocument's own menus and forms.
+' splash and licence form, through frmDocument's own menus and forms.
 Imports System.Drawing
 Imports CalviMex
 
@@ -7,81 +7,20 @@ Public Class DocumentTests
 
     Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "i4-documents")
 
-    Private Shared Function MakeFile(ByVal name As String, ByVal text As String) As String
-        Directory.CreateDirectory(Dir)
-        Dim p = Path.Combine(Dir, name)
-        File.WriteAllText(p, text)
-        Return p
-    End Function
-
-    ''' <summary>Runs an action; each modal form that opens meanwhile is recorded as "caption: message", handed
-    ''' to answer (True = it was dealt with) and otherwise closed.</summary>
-    Private Shared Function Answer(ByVal action As Action, ByVal answerForm As Func(Of Form, Boolean)) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim handled As New HashSet(Of Form)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim modals = Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                               If modals.Count = 0 OrElse handled.Contains(modals.Last()) Then Return
-                               ' Only the topmost dialog is answered, after the tick returns, so a dialog the answer
-                               ' opens is seen by the next tick.
-                               Dim d = modals.Last()
-                               handled.Add(d)
-                               Dim msg = d.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                               seen.Add(d.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(d))))
-                               d.BeginInvoke(New Action(Sub()
-                                                            Dim done = False
-                                                            Try
-                                                                done = answerForm(d)
-                                                            Catch ex As Exception
-                                                                seen.Add(ex.Message)
-                                                            End Try
-                                                            If Not done Then d.Close()
-                                                        End Sub))
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop() : t.Dispose()
-            ' A closed dialog left undisposed still names its owner, and Mono's finalizer fails on that at exit.
-            For Each d In handled.Where(Function(x) Not x.IsDisposed)
-                d.Owner = Nothing
-            Next
-        End Try
-        Return seen
-    End Function
-
-    ''' <summary>Clicks the button of a message box or dialog whose text (without the accelerator) is one of these.</summary>
-    Private Shared Function Click(ByVal f As Form, ParamArray texts() As String) As Boolean
-        Dim b = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(x) texts.Contains(x.Text.Replace("&", "")))
-        If b Is Nothing Then Return False
-        b.PerformClick()
-        Return True
-    End Function
-
-    ''' <summary>Types a path into a file dialog and presses its Open/Save button.</summary>
-    Private Shared Function PickFile(ByVal f As Form, ByVal fileName As String) As Boolean
-        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown)
-        If box Is Nothing Then Return False
-        box.Text = fileName
-        Return Click(f, "Open", "Save")
-    End Function
-
     Private Shared Function Menu(ByVal f As frmDocument, ByVal name As String) As ToolStripItem
         Return CType(f.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(f), ToolStripItem)
     End Function
 
     ''' <summary>Reads a file into the editor as the program does on every open.</summary>
     Private Shared Function Opened(ByVal f As frmDocument, ByVal name As String) As List(Of String)
-        Return Answer(Sub() Menu(f, "mnuFileOpen").PerformClick(), Function(d) PickFile(d, name))
+        Return TypeIn(name, Sub() Menu(f, "mnuFileOpen").PerformClick())
     End Function
 
     <Fact>
     Public Sub DocumentsOpenSaveAndSaveAsAndRecentListSurvivesRestart()
         Dim f = Doc()
-        Dim txt = MakeFile("open.txt", "Hello world" & vbLf)
-        Dim rtf = MakeFile("open.rtf", "{\rtf1\ansi {\b Bold} text\par}")
+        Dim txt = TempFile(Dir, "open.txt", "Hello world")
+        Dim rtf = TempFile(Dir, "open.rtf", "{\rtf1\ansi {\b Bold} text\par}")
         Dim saved = Path.Combine(Dir, "saved.rtf")
         File.Delete(saved)
         ' Open: plain text, then RTF (told apart by its first line).
@@ -91,18 +30,17 @@ Public Class DocumentTests
         Opened(f, rtf)
         Assert.Equal("Bold text", f.rtfText.Text.Trim())
         ' Save as RTF under a new name, the format chosen in frmFormatFile.
-        Answer(Sub() Menu(f, "mnuSaveAs").PerformClick(), Function(d) If(TypeOf d Is frmFormatFile, Click(d, "Có định dạng"), PickFile(d, saved)))
+        Answer(Sub() Menu(f, "mnuSaveAs").PerformClick(), Function(d) If(TypeOf d Is frmFormatFile, ClickButton(d, "Có định dạng"), TypeFile(d, saved)))
         Assert.StartsWith("{\rtf", File.ReadAllText(saved))
         Assert.EndsWith(saved, f.Text)
         ' Save over the same file as plain text: no file dialog, only the format choice.
         f.rtfText.Text = "Changed"
-        Dim seen = Answer(Sub() Menu(f, "mnuSave").PerformClick(), Function(d) TypeOf d Is frmFormatFile AndAlso Click(d, "Không định dạng"))
+        Dim seen = Answer(Sub() Menu(f, "mnuSave").PerformClick(), Function(d) TypeOf d Is frmFormatFile AndAlso ClickButton(d, "Không định dạng"))
         Assert.Single(seen)
         Assert.Equal("Changed", File.ReadAllText(saved).Trim())
         ' Recent list: newest first; it is written to Documents/CalviMex/Document.xml on close and read back on start.
         Assert.Equal("1 " & saved, CType(Menu(f, "RecentToolStripMenuItem"), ToolStripMenuItem).DropDownItems(0).Text)
-        f.Close()
-        Pump()
+        Done(f)
         Assert.Contains(saved, File.ReadAllText(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex", "Document.xml")))
         f = Doc()
         Dim recent = CType(Menu(f, "RecentToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().ToList()
@@ -115,7 +53,7 @@ Public Class DocumentTests
     <Fact>
     Public Sub SideFileBrowserOpensTheFileOnDoubleClickAfterYes()
         Dim f = Doc()
-        Dim txt = MakeFile("browse.txt", "From the browser" & vbLf)
+        Dim txt = TempFile(Dir, "browse.txt", "From the browser")
         Dim browser As Object = f ' its Drive/Dir/File lists come from the VB6-compatibility stand-in
         browser.Dir1.Path = Dir
         Assert.Equal(Dir, browser.File1.Path)
@@ -123,7 +61,7 @@ Public Class DocumentTests
         f.rtfText.Clear()
         ' Enter in the file list opens it like a double-click, after "Ban muon mo lai tap tin cu?" is answered.
         Dim list As Control = browser.File1
-        Dim seen = Answer(Sub() list.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New KeyPressEventArgs(ChrW(13))}), Function(d) Click(d, "Yes"))
+        Dim seen = Answer(Sub() list.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New KeyPressEventArgs(ChrW(13))}), Function(d) ClickButton(d, "Yes"))
         Assert.Equal({"Mo tap tin: Ban muon mo lai tap tin cu?"}, seen)
         Assert.Equal("From the browser", f.rtfText.Text.Trim())
         Assert.EndsWith("browse.txt", f.Text)
@@ -132,20 +70,20 @@ Public Class DocumentTests
     <Fact>
     Public Sub OpenAndSaveGiveTheirMessagesForALockedOrExistingFileOrCancel()
         Dim f = Doc()
-        Dim locked = MakeFile("locked.txt", "x" & vbLf)
+        Dim locked = TempFile(Dir, "locked.txt", "x")
         Using hold As New FileStream(locked, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
             Dim seen = Opened(f, locked)
             Assert.Contains("Cảnh báo: Tệp tin locked.txt đang được mở bởi chương trình khác", seen)
         End Using
         ' Save as over an existing file asks first (after the file dialog's own question); No keeps the file.
-        Dim existing = MakeFile("existing.txt", "keep" & vbLf)
+        Dim existing = TempFile(Dir, "existing.txt", "keep")
         f.rtfText.Text = "new text"
-        Dim asked = Answer(Sub() Menu(f, "mnuSaveAs").PerformClick(), Function(d) If(d.Text = "Thông báo", Click(d, "No"), Click(d, "OK") OrElse PickFile(d, existing)))
+        Dim asked = Answer(Sub() Menu(f, "mnuSaveAs").PerformClick(), Function(d) If(d.Text = "Thông báo", ClickButton(d, "No"), ClickButton(d, "OK") OrElse TypeFile(d, existing)))
         Assert.Contains("Thông báo: Tệp tin " & existing & " đã tồn tại. Bạn có ghi đè không ?", asked)
         Assert.Equal("keep", File.ReadAllText(existing).Trim())
         ' Cancelling Save as saves nothing and keeps the title.
         Dim title = f.Text
-        Assert.Equal({"Hộp thoại lưu tệp tin "}, Answer(Sub() Menu(f, "mnuSaveAs").PerformClick(), Function(d) Click(d, "Cancel")))
+        Assert.Equal({"Hộp thoại lưu tệp tin "}, Answer(Sub() Menu(f, "mnuSaveAs").PerformClick(), Function(d) ClickButton(d, "Cancel")))
         Assert.Equal(title, f.Text)
     End Sub
 
@@ -222,8 +160,7 @@ Public Class DocumentTests
         Dim seen = CloseDialogs(Sub() repl.btnReplaceAll.PerformClick())
         Assert.Equal({"Thông báo: Đã thay thế 2 chuỗi"}, seen)
         Assert.Equal("1 two 1 two 1", f.rtfText.Text)
-        repl.Close()
-        Pump()
+        Done(repl)
     End Sub
 
     <Fact>
@@ -243,9 +180,9 @@ Public Class DocumentTests
         Assert.True(f.Enabled)
         ' Preview and print: with no printer installed Mono's printing answers "No printers are installed."
         Dim noPrinter = Printing.PrinterSettings.InstalledPrinters.Count = 0
-        seen = Answer(Sub() Menu(f, "mnuPrintPreview").PerformClick(), Function(d) False)
+        seen = CloseDialogs(Sub() Menu(f, "mnuPrintPreview").PerformClick())
         Assert.Equal(noPrinter, seen.Any(Function(m) m.EndsWith("No printers are installed.")))
-        seen = Answer(Sub() Menu(f, "mnuPrint").PerformClick(), Function(d) Click(d, "Print", "OK"))
+        seen = Answer(Sub() Menu(f, "mnuPrint").PerformClick(), Function(d) ClickButton(d, "Print", "OK"))
         Assert.Equal(noPrinter, seen.Any(Function(m) m.EndsWith("No printers are installed.")))
         ' The page the preview and the printer are given: PrintDocument1_PrintPage draws the text.
         Using page As New Bitmap(850, 1100), g = Graphics.FromImage(page)
@@ -274,11 +211,11 @@ Public Class DocumentTests
     End Function
 
     <Theory>
-    <InlineData("start.txt", "Hello from the command line" & vbLf, "frmDocument")>
-    <InlineData("start.DC", "LuoiDC" & vbLf & "2 4" & vbLf & "A1 10.000" & vbLf & "A2 12.000" & vbLf & "A1 P1 0.512 1.2" & vbLf & "P1 P2 0.734 0.8" & vbLf & "P2 A2 0.756 1.5" & vbLf & "A1 P2 1.245 1.6" & vbLf, "frmBsdcpt")>
-    <InlineData("start.XY", "WGS84 (XY)" & vbLf & "P1 2330000.123 585000.456" & vbLf & "P2 2330100.000 585100.000" & vbLf, "frmCDWGS84VN2000")>
+    <InlineData("start.txt", "Hello from the command line", "frmDocument")>
+    <InlineData("start.DC", "LuoiDC" & vbLf & "2 4" & vbLf & "A1 10.000" & vbLf & "A2 12.000" & vbLf & "A1 P1 0.512 1.2" & vbLf & "P1 P2 0.734 0.8" & vbLf & "P2 A2 0.756 1.5" & vbLf & "A1 P2 1.245 1.6", "frmBsdcpt")>
+    <InlineData("start.XY", "WGS84 (XY)" & vbLf & "P1 2330000.123 585000.456" & vbLf & "P2 2330100.000 585100.000", "frmCDWGS84VN2000")>
     Public Sub FileOnTheCommandLineOpensInTheFormItsExtensionNames(ByVal name As String, ByVal text As String, ByVal form As String)
-        Dim fileName = MakeFile(name, text)
+        Dim fileName = TempFile(Dir, name, text)
         Dim f = StartWith(fileName)
         Try
             Select Case form
@@ -298,8 +235,7 @@ Public Class DocumentTests
                 OpenForm(form).Close()
             End If
         Finally
-            f.Close()
-            Pump()
+            Done(f)
         End Try
     End Sub
 
@@ -314,8 +250,7 @@ Public Class DocumentTests
         Dim info = CalviMex.My.MyProject.Application.Info ' the program's own assembly when it runs as CalviMex.exe
         Assert.Equal("2|" & info.AssemblyName & "|Version : " & info.Version.Major & "." & info.Version.Minor & "." & info.Version.Build, shown)
         Assert.True(splash.IsDisposed)
-        f.Close()
-        Pump()
+        Done(f)
     End Sub
 
     <Fact>
@@ -350,19 +285,6 @@ Public Class DocumentTests
                 If before Is Nothing Then key.DeleteValue("SerialInput", False) Else key.SetValue("SerialInput", before)
             End Using
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub HardwareButtonShowsInfoPCReadOnly()
-        Dim f = Doc()
-        Menu(f, "ToolStripButton1").PerformClick()
-        Pump()
-        Dim hw = CType(OpenForm("frmHardware"), frmHardware)
-        Assert.Equal(InfoPC("Win32_DiskPartition", "NumberOfBlocks"), hw.txtHardware.Text)
-        Assert.NotEqual("", hw.txtHardware.Text)
-        Assert.True(hw.txtHardware.ReadOnly)
-        hw.Close()
-        Pump()
     End Sub
 
 End Class

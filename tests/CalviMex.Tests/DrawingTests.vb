@@ -4,6 +4,8 @@ Imports CalviMex
 
 Public Class DrawingTests
 
+    Private Const Dir = "i7-drawing"
+
     ''' <summary>frmDrawing opened from frmDocument's menu, with an empty drawing.</summary>
     Private Function Drw() As frmDrawing
         Doc().mnuDrawing.PerformClick()
@@ -18,7 +20,7 @@ Public Class DrawingTests
     ''' <summary>Closes frmDrawing without its "save the drawing?" question.</summary>
     Private Sub CloseDrw(ByVal f As frmDrawing)
         f.GetType().GetField("DRAW_CHANGE", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, False)
-        f.Close() : Pump()
+        Done(f)
     End Sub
 
     ''' <summary>Entities (handles) on a layer of the drawing (Nothing: on every layer).</summary>
@@ -51,36 +53,6 @@ Public Class DrawingTests
         eng.GetType().GetMethod("Click").Invoke(eng, New Object() {x, y})
         Pump()
     End Sub
-
-    ''' <summary>Runs an action; each modal form that opens meanwhile is handed to answer (which closes it).</summary>
-    Private Function Answer(ByVal action As Action, ByVal respond As Action(Of Form)) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal Then Continue For
-                                   Dim msg = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                   seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
-                                   respond(f)
-                                   If f.Visible Then f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
-        Return seen
-    End Function
-
-    Private Function TempFile(ByVal name As String, ByVal ParamArray lines() As String) As String
-        Dim dir = Path.Combine(Path.GetTempPath(), "i7-drawing")
-        Directory.CreateDirectory(dir)
-        Dim p = Path.Combine(dir, name)
-        File.WriteAllLines(p, lines)
-        Return p
-    End Function
 
     ''' <summary>Four height texts on layer "Cao" (2D text holding Z) and a TIN built from them by frmTIN.</summary>
     Private Sub BuildTin(ByVal f As frmDrawing, Optional ByVal layer As String = "Cao", Optional ByVal dz As Double = 0)
@@ -130,9 +102,8 @@ Public Class DrawingTests
     <Fact>
     Public Sub XyhFileAndTapdiemFormGiveTheSurfacePointSet()
         Dim f = Drw()
-        Dim xyh = TempFile("diem.xyh", "1 100.0 200.0 10.0", "2 150.0 200.0 11.0", "3 125.0 250.0 12.0", "4 175.0 260.0 10.5")
-        f.dlgCommonDialogOpen.FileName = xyh
-        CloseDialogs(Sub() f.mnuDocToaDoTuTep.PerformClick())
+        Dim xyh = TempFile(Dir, "diem.xyh", "1 100.0 200.0 10.0", "2 150.0 200.0 11.0", "3 125.0 250.0 12.0", "4 175.0 260.0 10.5")
+        TypeIn(xyh, Sub() f.mnuDocToaDoTuTep.PerformClick())
         ' Name column dropped: fields 1..3 are X Y Z.
         Assert.Equal(4, tPoints)
         Assert.Equal({175.0, 260.0, 10.5}, {dinh(4).X, dinh(4).Y, dinh(4).Z})
@@ -181,21 +152,19 @@ Public Class DrawingTests
         Assert.Equal({"10.96"}, Texts("Docao"))
         ' Contours every metre (levels 11, 12), then edit point C's height to 15 through frmSuadiem: the TIN
         ' edges at C follow and the contours are redrawn up to 15.
-        Answer(Sub() f.mnuVeDuongDongMuc.PerformClick(), Sub(d)
-                                                             If TypeOf d Is frmVeDmuc Then CType(d, frmVeDmuc).btVe.PerformClick()
-                                                         End Sub)
+        Answer(Sub() f.mnuVeDuongDongMuc.PerformClick(), Function(d) ClickButton(d, "Vẽ"))
         Assert.DoesNotContain(Ents("DMCAI", 2), Function(l) f.Draw.LineGetZ1(l) = 14)
         LENH = 0
-        Dim seen = Answer(Sub()
-                              f.mnuSuadiem.PerformClick()
-                              ClickAt(12, 10)
-                          End Sub, Sub(d)
-                                       If TypeOf d Is frmSuadiem Then
-                                           Assert.Equal("12", CType(d, frmSuadiem).txtText.Text)
-                                           CType(d, frmSuadiem).txtZ.Text = "15"
-                                           CType(d, frmSuadiem).cmdOK.PerformClick()
-                                       End If
-                                   End Sub)
+        Dim shown = ""
+        Answer(Sub()
+                   f.mnuSuadiem.PerformClick()
+                   ClickAt(12, 10)
+               End Sub, Function(d)
+                            shown = CType(d, frmSuadiem).txtText.Text
+                            CType(d, frmSuadiem).txtZ.Text = "15"
+                            Return ClickButton(d, "Đồng ý")
+                        End Function)
+        Assert.Equal("12", shown)
         Assert.Contains(Ents("TIN", 2).Select(ends), Function(x) x = "0,0,10-12,10,15" Or x = "12,10,15-0,0,10")
         Assert.Contains(Ents("DMCAI", 2), Function(l) f.Draw.LineGetZ1(l) = 14)
         ' Delete point D(0,8): the triangle at D and its edges go.
@@ -213,12 +182,9 @@ Public Class DrawingTests
         BuildTin(f)
         SaveTin(f, "Mau")
         ' "Lưu mô hình ra tệp tin": vertices, then the triangles' vertex numbers.
-        Dim tin = Path.Combine(Path.GetTempPath(), "i7-drawing", "mau.tin")
+        Dim tin = Path.Combine(Path.GetTempPath(), Dir, "mau.tin")
         If File.Exists(tin) Then File.Delete(tin)
-        Answer(Sub() f.mnuLuuMoHinhFile.PerformClick(), Sub(d)
-                                                             For Each c In AllControls(d).OfType(Of ComboBox)() : c.Text = tin : Next
-                                                             AllControls(d).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-                                                         End Sub)
+        TypeIn(tin, Sub() f.mnuLuuMoHinhFile.PerformClick())
         Dim lines = File.ReadAllLines(tin)
         Assert.Equal(4 + 2, lines.Length)
         Assert.Equal({"0", "0", "10"}, lines(0).Split(New Char() {" "c, vbTab(0)}, StringSplitOptions.RemoveEmptyEntries).Skip(1))
@@ -237,10 +203,10 @@ Public Class DrawingTests
 
     ''' <summary>"Lưu mô hình trên bản vẽ" with this name typed in its input box.</summary>
     Private Sub SaveTin(ByVal f As frmDrawing, ByVal name As String)
-        Answer(Sub() f.mnuLuuMoHinhDraw.PerformClick(), Sub(d)
+        Answer(Sub() f.mnuLuuMoHinhDraw.PerformClick(), Function(d)
                                                              For Each c In AllControls(d).OfType(Of TextBox)() : c.Text = name : Next
-                                                             AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "OK" Or b.DialogResult = DialogResult.OK).PerformClick()
-                                                         End Sub)
+                                                             Return ClickButton(d, "OK")
+                                                         End Function)
     End Sub
 
     <Fact>
@@ -255,18 +221,7 @@ Public Class DrawingTests
         CloseDialogs(Sub() Press(k.CmdTinhKL))
         ' Design 1 m above natural everywhere: each 2 x 2 square is 4 m3 of fill.
         Assert.Equal(4, Texts("OV_ChenhCao").Where(Function(t) t = "4.00").Count())
-        k.Close() : Pump()
-        CloseDrw(f)
-    End Sub
-
-    <Fact>
-    Public Sub GpsTablesFromCoordinatesStopAtTheLicenceGate()
-        Dim f = Drw()
-        CloseDialogs(Sub() Doc().mnuMakeGPS.PerformClick()) : Pump()
-        Dim g = CType(OpenForm("frmMakeGPS"), frmMakeGPS)
-        Assert.False(g.mnuCal.Enabled)
-        Assert.Empty(Ents(Nothing))
-        g.Close() : Pump()
+        Done(k)
         CloseDrw(f)
     End Sub
 
@@ -282,7 +237,7 @@ Public Class DrawingTests
         Dim msgs = String.Join("|", CloseDialogs(Sub() t.btMakeTriangle.PerformClick()))
         Assert.Contains("Số lượng điểm không quá 1000 điểm", msgs)
         Assert.Empty(Ents("TIN"))
-        If Not t.IsDisposed Then t.Close()
+        Done(t)
         CloseDrw(f)
     End Sub
 
@@ -290,12 +245,10 @@ Public Class DrawingTests
     Public Sub ContoursAreTracedThroughTheTin()
         Dim f = Drw()
         BuildTin(f)
-        Answer(Sub() f.mnuVeDuongDongMuc.PerformClick(), Sub(d)
-                                                             If TypeOf d Is frmVeDmuc Then
-                                                                 CType(d, frmVeDmuc).txtHz.Text = "1"
-                                                                 CType(d, frmVeDmuc).btVe.PerformClick()
-                                                             End If
-                                                         End Sub)
+        Answer(Sub() f.mnuVeDuongDongMuc.PerformClick(), Function(d)
+                                                             CType(d, frmVeDmuc).txtHz.Text = "1"
+                                                             Return ClickButton(d, "Vẽ")
+                                                         End Function)
         Dim lines = Ents("DMCAI", 2)
         Assert.NotEmpty(lines)
         Assert.All(lines, Sub(l) Assert.Contains(f.Draw.LineGetZ1(l), {11.0, 12.0}))
@@ -323,8 +276,7 @@ Public Class DrawingTests
         Dim menu = CType(Member(Doc(), item), ToolStripItem)
         CloseDialogs(Sub() menu.PerformClick()) : Pump()
         Dim r = OpenForm(form)
-        CType(Member(r, "dlgCommonDialogOpen"), FileDialog).FileName = TempFile("raidiem.txt", "1 2326000.000 589000.000 12.345 nha", "2 2326010.000 589005.000 12.500", "3 2326020.000 589010.000 12.800 cot")
-        CloseDialogs(Sub() CType(Member(r, "mnuCoordStandard"), ToolStripItem).PerformClick())
+        TypeIn(TempFile(Dir, "raidiem.txt", "1 2326000.000 589000.000 12.345 nha", "2 2326010.000 589005.000 12.500", "3 2326020.000 589010.000 12.800 cot"), Sub() CType(Member(r, "mnuCoordStandard"), ToolStripItem).PerformClick())
         For Each c In {"ChkTendiem", "ChkDiem"} : CType(Member(r, c), CheckBox).Checked = True : Next
         CloseDialogs(Sub() CType(Member(r, "cmdRaidiem"), Button).PerformClick())
         Assert.Equal({"1", "2", "3"}, Texts("Tendiem"))
@@ -332,7 +284,7 @@ Public Class DrawingTests
         Dim pts = Ents("diem", 1)
         Assert.Equal(3, pts.Count)
         Assert.Equal({589005.0, 2326010.0, 12.5}, {f.Draw.PointGetX(pts(1)), f.Draw.PointGetY(pts(1)), f.Draw.PointGetZ(pts(1))})
-        r.Close() : Pump()
+        Done(r)
         CloseDrw(f)
     End Sub
 
@@ -359,7 +311,7 @@ Public Class DrawingTests
         Dim sq = Ents("CHUGIAI", 3).Single()
         Dim h = Val(c.txtHeight.Text)
         Assert.Equal({2000 + 0.4 * h, 1000 - 0.4 * h}, {f.Draw.PlineGetX(sq, 0), f.Draw.PlineGetY(sq, 0)})
-        c.Close() : Pump()
+        Done(c)
         CloseDrw(f)
     End Sub
 
@@ -375,8 +327,7 @@ Public Class DrawingTests
         Dim f = Drw()
         CloseDialogs(Sub() Doc().mnuUtmbpt.PerformClick()) : Pump()
         Dim u = CType(OpenForm("frmUtmbpt"), frmUtmbpt)
-        u.dlgCommonDialogOpen.FileName = TempFile("luoi.sl", "LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "P 1100.000 1100.000", "A B P", "B P A", "B P", "A P")
-        CloseDialogs(Sub() u.mnuDocSLtutep.PerformClick())
+        TypeIn(TempFile(Dir, "luoi.sl", "LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "P 1100.000 1100.000", "A B P", "B P A", "B P", "A P"), Sub() u.mnuDocSLtutep.PerformClick())
         CloseDialogs(Sub() u.Command1.PerformClick())
         CloseDialogs(Sub() u.XemDoHinh())
         f = CalviMex.My.MyProject.Forms.frmDrawing
@@ -389,7 +340,7 @@ Public Class DrawingTests
         Assert.Equal(2, Ents("Trido", 4).Count)
         Dim el = Ents("ElipSaiso", 4).Single()
         Assert.Equal({1100.0, 1100.0}, {f.Draw.PointGetX(el), f.Draw.PointGetY(el)})
-        u.Close() : Pump()
+        Done(u)
         CloseDrw(f)
     End Sub
 
@@ -398,8 +349,7 @@ Public Class DrawingTests
         Dim f = Drw()
         CloseDialogs(Sub() Doc().mnuVeBieudolun.PerformClick()) : Pump()
         Dim b = CType(OpenForm("frmBieudoLun"), frmBieudoLun)
-        b.DlgCommonDialogOpen.FileName = TempFile("lun.txt", "CongTrinh", "5/1/2020 5/4/2020 5/7/2020", "M1 10.000 9.995 9.990", "M2 12.000 11.997 11.993", "M3 11.500 11.496 11.491")
-        CloseDialogs(Sub() b.mnuDocsolieu.PerformClick())
+        TypeIn(TempFile(Dir, "lun.txt", "CongTrinh", "5/1/2020 5/4/2020 5/7/2020", "M1 10.000 9.995 9.990", "M2 12.000 11.997 11.993", "M3 11.500 11.496 11.491"), Sub() b.mnuDocsolieu.PerformClick())
         CloseDialogs(Sub() b.tbRun.PerformClick())
         f = CalviMex.My.MyProject.Forms.frmDrawing
         Dim txt = Texts("BieudoLun")
@@ -407,7 +357,7 @@ Public Class DrawingTests
         ' One line per point through its three cycles, left to right in time (the arrow heads are not).
         Assert.Equal(3, Ents("BieudoLun", 3).Where(Function(l) f.Draw.PlineGetNumVers(l) = 3 AndAlso
                          f.Draw.PlineGetX(l, 0) < f.Draw.PlineGetX(l, 1) AndAlso f.Draw.PlineGetX(l, 1) < f.Draw.PlineGetX(l, 2)).Count())
-        b.Close() : Pump()
+        Done(b)
         CloseDrw(f)
     End Sub
 
@@ -424,12 +374,11 @@ Public Class DrawingTests
             {"SL", {"LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "P 1100.000 1100.000", "A B P", "B P A", "B P", "A P"}},
             {"MB", {"LuoiMB", "2 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "A B P 90 00 00", "B P A 45 00 00", "B P 100.000", "A P 141.421"}},
             {"MBTD", {"LuoiTD", "3 3 3 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1100.000", "A B C 90 00 00", "B C A 45 00 00", "C A B 45 00 00", "A B 100.000", "B C 100.000", "A C 141.421"}}}
-        Dim file = TempFile("luoi." & kind, data(kind))
+        Dim file = TempFile(Dir, "luoi." & kind, data(kind))
         If open = "OpenFileMB" Then
             CloseDialogs(Sub() u.GetType().GetMethod(open).Invoke(u, New Object() {file}))
         Else
-            CType(Member(u, "dlgCommonDialogOpen"), FileDialog).FileName = file
-            CloseDialogs(Sub() CType(Member(u, open), ToolStripItem).PerformClick())
+            TypeIn(file, Sub() CType(Member(u, open), ToolStripItem).PerformClick())
         End If
         ' The run offers the diagram at its end ("Bạn có muốn xem đồ hình không?"); it is drawn here as that answer does.
         Dim seen = CloseDialogs(Sub() CType(Member(u, "Command1"), Button).PerformClick())
@@ -445,7 +394,7 @@ Public Class DrawingTests
         Dim el = Ents("ElipSaiso", 4)
         Assert.NotEmpty(el)
         Assert.Contains(el, Function(e) Math.Abs(f.Draw.PointGetX(e) - 1100) < 0.01 And Math.Abs(f.Draw.PointGetY(e) - 1100) < 0.01)
-        u.Close() : Pump()
+        Done(u)
         CloseDrw(f)
     End Sub
 
@@ -454,7 +403,7 @@ Public Class DrawingTests
         Dim f = Drw()
         f.mnuVematcat.PerformClick() : Pump()
         Dim m = CalviMex.My.MyProject.Forms.frmMatcat
-        CloseDialogs(Sub() m.OpenNTD(TempFile("tuyen.ntd", "TDN", "TYPEINPUT 0 0 0 0 0", "POLE C1 0 10.50 900000 0 3.14159265358979",
+        CloseDialogs(Sub() m.OpenNTD(TempFile(Dir, "tuyen.ntd", "TDN", "TYPEINPUT 0 0 0 0 0", "POLE C1 0 10.50 900000 0 3.14159265358979",
                                             "TARGETL 5 10.80 NOBLOCK*0*", "TARGETR 5 10.20 NOBLOCK*0*", "POLE C2 20 10.70 900000 0 3.14159265358979")))
         ' "Vẽ trắc dọc" waits for the insertion point the user clicks.
         CloseDialogs(Sub()
@@ -520,7 +469,7 @@ Public Class DrawingTests
         Assert.Contains(frames, Function(p) f.Draw.PlineGetX(p, 0) = 589000 And f.Draw.PlineGetY(p, 0) = 2326000 And f.Draw.PlineGetX(p, 2) = 589250 And f.Draw.PlineGetY(p, 2) = 2326250)
         Assert.Contains(frames, Function(p) f.Draw.PlineGetX(p, 0) = 589000 - 6 And f.Draw.PlineGetY(p, 0) = 2326000 - 6)
         Assert.NotEmpty(Texts("Khung"))
-        k.Close() : Pump()
+        Done(k)
         CloseDrw(f)
     End Sub
 
@@ -541,7 +490,7 @@ Public Class DrawingTests
         c.Command1.PerformClick()
         Assert.Equal(2326000.0, Val(c.Table1.Rows(0).Cells(3).Value), 2)
         Assert.Equal(589000.0, Val(c.Table1.Rows(0).Cells(4).Value), 2)
-        c.Close() : Pump()
+        Done(c)
         CloseDrw(f)
     End Sub
 
@@ -550,19 +499,18 @@ Public Class DrawingTests
         Dim f = Drw()
         f.mnuVematcat.PerformClick() : Pump()
         Dim m = CalviMex.My.MyProject.Forms.frmMatcat
-        CloseDialogs(Sub() m.OpenNTD(TempFile("luu.ntd", "TDN", "TYPEINPUT 0 0 0 0 0", "POLE C1 0 10.50 900000 0 3.14159265358979",
+        CloseDialogs(Sub() m.OpenNTD(TempFile(Dir, "luu.ntd", "TDN", "TYPEINPUT 0 0 0 0 0", "POLE C1 0 10.50 900000 0 3.14159265358979",
                                             "TARGETL 5 10.80 NOBLOCK*0*", "TARGETR 6 10.20 K1*0*", "POLE C2 20 10.70 900000 0 0.5")))
         ' "Lưu tệp": the file name typed and the file type (1 .dat, 3 .ntd) chosen in its dialog.
-        Dim saved = Function(kind As Integer) Path.Combine(Path.GetTempPath(), "i7-drawing", "luu-ra." & If(kind = 3, "ntd", "dat"))
+        Dim saved = Function(kind As Integer) Path.Combine(Path.GetTempPath(), Dir, "luu-ra." & If(kind = 3, "ntd", "dat"))
         For Each kind In {3, 1}
             If File.Exists(saved(kind)) Then File.Delete(saved(kind))
-            Answer(Sub() m.tbSaveFile.PerformButtonClick(), Sub(d)
+            Answer(Sub() m.tbSaveFile.PerformButtonClick(), Function(d)
                                                                  For Each c In AllControls(d).OfType(Of ComboBox)()
-                                                                     If c.Items.Count = 4 AndAlso CStr(c.Items(0).ToString).Contains("*.dat") Then c.SelectedIndex = kind - 1
+                                                                     If c.Items.Count = 4 AndAlso c.Items(0).ToString.Contains("*.dat") Then c.SelectedIndex = kind - 1
                                                                  Next
-                                                                 For Each c In AllControls(d).OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList) : c.Text = saved(kind) : Next
-                                                                 AllControls(d).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")?.PerformClick()
-                                                             End Sub)
+                                                                 Return TypeFile(d, saved(kind))
+                                                             End Function)
         Next
         ' .dat: name, distance, height each padded to 15, then 1; an angle other than 180° follows as
         ' "d m  s" (C2: 0.5 rad = 28°38'52").

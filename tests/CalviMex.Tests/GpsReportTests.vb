@@ -1,20 +1,11 @@
 ' Issue 6 item 2: frmBientapGPS, the 7-table GPS report built from the reports of third-party GPS
 ' processing programs (one tab each), loaded into frmDocument's editor; and the network diagram it
 ' draws into frmDrawing (issue 7 item 8).
-Imports System.IO
-Imports System.Reflection
 Imports CalviMex
 
 Public Class GpsReportTests
 
     Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "GpsReportTests-" & Guid.NewGuid().ToString("N"))
-
-    Private Shared Function Tmp(ByVal name As String, ParamArray lines() As String) As String
-        Directory.CreateDirectory(Folder)
-        Dim p = Path.Combine(Folder, name)
-        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
-        Return p
-    End Function
 
     ''' <summary>frmBientapGPS opened by frmDocument's menu.</summary>
     Private Shared Function Gps() As frmBientapGPS
@@ -23,48 +14,14 @@ Public Class GpsReportTests
         Return CalviMex.My.MyProject.Forms.frmBientapGPS
     End Function
 
-    ''' <summary>Runs an action; a file dialog that opens meanwhile gets this file typed into its name box and
-    ''' its Open button pressed, as a user does; other dialogs are closed.</summary>
-    Private Shared Sub TypeIn(ByVal file As String, ByVal action As Action)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal Then Continue For
-                                   If f.GetType().FullName.Contains("CommonDialog") Then
-                                       Dim kids = AllControls(f)
-                                       kids.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                       kids.OfType(Of Button)().First(Function(b) b.Text.Contains("Open")).PerformClick()
-                                   Else
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
-    End Sub
-
-    ''' <summary>Clicks a button as a user does: its tab is brought to the front first.</summary>
     ''' <summary>A table row of upper-case tags, as the Compass page has them.</summary>
     Private Shared Function Row(ParamArray c() As String) As String
         Return "<TR><TD><FONT>" & String.Join("</FONT></TD><TD><FONT>", c) & "</FONT></TD></TR>"
     End Function
 
-    Private Shared Sub Done(ByVal f As Form)
-        f.Close() : Pump()
-        Dim d = CalviMex.My.MyProject.Forms.frmDrawing
-        If d.Visible Then
-            d.GetType().GetField("DRAW_CHANGE", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(d, False)
-            d.Close() : Pump()
-        End If
-    End Sub
-
-    ''' <summary>Lines of the drawing as "x1,y1-x2,y2" (any layer).</summary>
+    ''' <summary>Lines of the drawing as "x1,y1-x2,y2" (any layer); the drawing is then closed unsaved.</summary>
     Private Shared Function Lines() As List(Of String)
-        Dim d = CalviMex.My.MyProject.Forms.frmDrawing.Draw
+        Dim f = CalviMex.My.MyProject.Forms.frmDrawing, d = f.Draw
         Dim r As New List(Of String)
         Dim l = d.GetFirstLayer()
         Do While l <> 0
@@ -75,13 +32,14 @@ Public Class GpsReportTests
             Loop
             l = d.GetNextLayer(l)
         Loop
+        Answer(Sub() Done(f), Function(m) ClickButton(m, "No"))
         Return r
     End Function
 
     <Fact>
     Public Sub GpsProReportGivesTheSevenTables()
         ' Two points 500 m apart (dX 300, dY 400), mx = my = 10 mm each; one baseline A001-B001; one loop.
-        Dim p = Tmp("gpspro.txt", "PROJ1 GPSPro",
+        Dim p = TempFile(Folder, "gpspro.txt", "PROJ1 GPSPro",
                     "A001-B001 Obs Fixed", "-", "-", "1 5.2 0.010 100.000 200.000 300.000",
                     "1 1500.0 Ppm 3 4 0 5", "Loop: A001 B001 C001",
                     "Baselines and Its Correction", "Baseline DX DY DZ VX VY VZ Ratio",
@@ -125,9 +83,7 @@ Public Class GpsReportTests
         ' The network adjustment page (zone, grid and geodetic coordinates, adjusted observations) and one
         ' baseline page A001-B001 beside it; the same two points as above.
         Dim sub1 = Path.Combine(Folder, "tbc")
-        Directory.CreateDirectory(sub1)
-        Dim adj = Path.Combine(sub1, "adj.html")
-        File.WriteAllText(adj, String.Join(vbCrLf,
+        Dim adj = TempFile(sub1, "adj.html",
             "<html><body><h1>Network Adjustment Report</h1>",
             "<table><tr><td>Zone:</td><td>VN2000 105 45</td></tr></table>",
             "<h2>Adjusted Grid Coordinates</h2><table>",
@@ -141,12 +97,12 @@ Public Class GpsReportTests
             "<tr><td><a>A001 --&gt; B001 (PV1)</a></td><td>Az. 53°07'48""</td><td>1.5 sec</td><td>0.2 sec</td></tr>",
             "<tr><td></td><td>Ht. 1.000m</td><td>0.010m</td><td>0.001m</td></tr>",
             "<tr><td></td><td>Dist. 500.000m</td><td>0.005m</td><td>0.002m</td></tr>",
-            "</table><h2>Covariance Terms</h2><table><tr><td><a>A001</a></td></tr></table></body></html>") & vbCrLf)
-        File.WriteAllText(Path.Combine(sub1, "bl1.html"), String.Join(vbCrLf,
+            "</table><h2>Covariance Terms</h2><table><tr><td><a>A001</a></td></tr></table></body></html>")
+        TempFile(sub1, "bl1.html",
             "<html>", "<body>", "<h1>Baseline Observation</h1>",
             "<p>From: A001 Grid 1000.000</p>", "<p>To: B001 Grid 1300.000</p>",
             "<p>Horizontal precision: 0.005 m RMS: 0.010 m Ratio: 5.200 x</p>",
-            "<p>DX 100.000 m DY 200.000 m DZ 300.000 m</p></body></html>") & vbCrLf)
+            "<p>DX 100.000 m DY 200.000 m DZ 300.000 m</p></body></html>")
         Dim f = Gps()
         TypeIn(adj, Sub() Press(f.btAdjustmentTBC))
         Assert.Equal(sub1, f.txtPathReportTBC.Text)
@@ -166,10 +122,7 @@ Public Class GpsReportTests
         ' The adjustment page (title, central meridian, baselines with their corrections, 2D coordinates,
         ' heights) and the baseline solution file A001-B001 in the project's Res folder; the same two points.
         Dim sub1 = Path.Combine(Folder, "compass", "Report")
-        Directory.CreateDirectory(sub1)
-        Directory.CreateDirectory(Path.Combine(Folder, "compass", "Res"))
-        Dim adj = Path.Combine(sub1, "adj.html")
-        File.WriteAllText(adj, String.Join(vbCrLf,
+        Dim adj = TempFile(sub1, "adj.html",
             "<HTML><HEAD><TITLE>PROJ2 Adjustment Report</TITLE></HEAD>", "<BODY><P>Error Ellipse</P><TABLE>",
             Row("L0", "=", "105:45", "Central meridian"), "</TABLE><P>RMS/Relative error</P><TABLE>",
             Row("A001->B001", "100.003", "200.004", "300.005", "374.173", "0.002", "1/200000"),
@@ -177,8 +130,8 @@ Public Class GpsReportTests
             Row("A001", "1000.000", "0.010", "2000.000", "0.010", "0.014"),
             Row("B001", "1300.000", "0.010", "2400.000", "0.010", "0.014"), "</TABLE><P>Go to top</P>",
             "<P>Height fitting Coordinate</P><TABLE>", Row("A001", "10.000", "0.020"), Row("B001", "11.000", "0.020"),
-            "</TABLE><P>Go to top</P></BODY></HTML>") & vbCrLf)
-        File.WriteAllText(Path.Combine(Folder, "compass", "Res", "a001b001.isb"), String.Join(vbCrLf, "Station: A001 B001", "Ratio = 5.2 *", "RMS : 0.010", "") & vbCrLf)
+            "</TABLE><P>Go to top</P></BODY></HTML>")
+        TempFile(Path.Combine(Folder, "compass", "Res"), "a001b001.isb", "Station: A001 B001", "Ratio = 5.2 *", "RMS : 0.010", "")
         Dim f = Gps()
         TypeIn(adj, Sub() Press(f.btAdjustmentCompass))
         Assert.Equal(sub1, f.txtPathReportCompass.Text)
@@ -197,14 +150,12 @@ Public Class GpsReportTests
         ' The baseline processing page and the 3D network adjustment page in one folder (the same two
         ' points and baseline as above); picking the first finds the second.
         Dim sub1 = Path.Combine(Folder, "ttc")
-        Directory.CreateDirectory(sub1)
-        Dim vec = Path.Combine(sub1, "vector.htm")
-        File.WriteAllText(vec, String.Join(vbCrLf, "<html>", "<body><p>Postprocessing Report <br></p>", "<table>",
+        Dim vec = TempFile(sub1, "vector.htm", "<html>", "<body><p>Postprocessing Report <br></p>", "<table>",
             "<tr><td></td><td><a>A001</a></td><td><a>B001</a></td></tr>",
             "<tr><td>Baseline Vector</td><td>100.000 m / 200.000 m / 300.000 m</td></tr>",
-            "<tr><td>Ratio 5.2&nbsp;RMS: 10&nbsp;</td></tr>", "</table></body></html>") & vbCrLf)
+            "<tr><td>Ratio 5.2&nbsp;RMS: 10&nbsp;</td></tr>", "</table></body></html>")
         Dim tr = Function(c As String) "<tr><td>" & c.Replace("|", "</td><td>") & "</td></tr>"
-        File.WriteAllText(Path.Combine(sub1, "adjust.htm"), String.Join(vbCrLf, "<html>", "<body><p>3D Network Adjustment<br></p>", "<table>",
+        TempFile(sub1, "adjust.htm", "<html>", "<body><p>3D Network Adjustment<br></p>", "<table>",
             "<tr><td><b>Zone</b></td>  <td>VN2000 105 45</td></tr>",
             "<tr><td>Number of GPS Baselines</td>" & vbTab & "<td>1</td></tr>",
             "<tr><td>Number of Control Points in National System</td>" & vbTab & "<td>1</td></tr>",
@@ -221,7 +172,7 @@ Public Class GpsReportTests
             tr("<a>B001</a>|N 21°30'55.00000""|1 mm|E 105°45'10.00000""|1 mm|13.345 m|2 mm"), "</table>",
             "<p>Adjusted Points (Plane Coord. and Std.Dev.)</p><table>",
             tr("<a>A001</a>|1000.000 m|10 mm|2000.000 m|10 mm|10.000 m|20 mm"),
-            tr("<a>B001</a>|1300.000 m|10 mm|2400.000 m|10 mm|11.000 m|20 mm"), "</table></body></html>") & vbCrLf)
+            tr("<a>B001</a>|1300.000 m|10 mm|2400.000 m|10 mm|11.000 m|20 mm"), "</table></body></html>")
         Dim f = Gps()
         TypeIn(vec, Sub() Press(f.btVectorProcessTTC))
         Assert.Equal(Path.Combine(sub1, "adjust.htm"), f.txtPath3DAdjustmentTTC.Text.Replace("\", "/"))

@@ -12,13 +12,6 @@ Public Class IxvoRiaFormTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Shared ReadOnly MyDocs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex")
 
-    Private Shared Function Tep(ByVal name As String, ByVal ParamArray lines() As String) As String
-        Directory.CreateDirectory(Tmp)
-        Dim p = Path.Combine(Tmp, name)
-        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
-        Return p
-    End Function
-
     ''' <summary>Runs a command method of the plug-in (as the host does) and returns the IxvoRia form it opened.</summary>
     Private Shared Function Lenh(ByVal run As Action, ByVal form As String) As Form
         Dim before = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
@@ -40,60 +33,18 @@ Public Class IxvoRiaFormTests
         Return CloseDialogs(Sub() m.Invoke(o, args))
     End Function
 
-    ''' <summary>Clicks a button or menu item of a form (its tab page brought to the front first, as the
-    ''' user must), answering the dialogs it opens as TraLoi does.</summary>
-    Private Shared Function Bam(ByVal f As Object, ByVal name As String, Optional ByVal nut() As String = Nothing, Optional ByVal dlg As FileDialog = Nothing, Optional ByVal tep As String = Nothing, Optional ByVal loai As Integer = 0) As List(Of String)
+    ''' <summary>Clicks a button (its tab page brought to the front first, as the user must) or menu item of a form;
+    ''' a file dialog it opens gets this file typed in, other dialogs are closed.</summary>
+    Private Shared Function Bam(ByVal f As Object, ByVal name As String, Optional ByVal tep As String = Nothing) As List(Of String)
         Dim c = Ctl(f, name)
-        If TypeOf c Is Control Then
-            Dim p As Control = c
-            Do While p IsNot Nothing
-                If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = p
-                p = p.Parent
-            Loop
-        End If
-        If dlg IsNot Nothing Then dlg.FileName = tep
-        Return TraLoi(Sub() c.PerformClick(), If(nut, {}), dlg, tep, loai)
+        Return Answer(Sub() If TypeOf c Is Button Then Press(c) Else c.PerformClick(), Function(d) tep IsNot Nothing AndAlso TypeFile(d, tep))
     End Function
-
-    Private Shared Sub Dong(ByVal f As Form)
-        f.Close()
-        f.Dispose()
-        Pump()
-    End Sub
 
     Private Shared Function DocRtf(ByVal p As String) As String
         Using r As New RichTextBox
             r.Rtf = File.ReadAllText(p)
             Return r.Text
         End Using
-    End Function
-
-    ''' <summary>Like CloseDialogs, but a modal form with a button of one of these texts gets that button
-    ''' clicked (the first text found, in order); a file dialog open meanwhile is given the file.</summary>
-    Private Shared Function TraLoi(ByVal action As Action, ByVal nut() As String, Optional ByVal dlg As FileDialog = Nothing, Optional ByVal tep As String = Nothing, Optional ByVal loai As Integer = 0) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal Then Continue For
-                                   Dim msg = f.GetType().GetField("msgbox_text", Flags)
-                                   seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
-                                   Dim b = CacNut(f).FirstOrDefault(Function(x) nut.Contains(x.Text.Replace("&", "")))
-                                   If dlg IsNot Nothing AndAlso msg Is Nothing AndAlso b Is Nothing Then dlg.FileName = tep : If loai > 0 Then dlg.FilterIndex = loai
-                                   If b IsNot Nothing Then b.PerformClick() Else f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
-        Return seen
-    End Function
-
-    Private Shared Function CacNut(ByVal c As Control) As IEnumerable(Of Button)
-        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control)().SelectMany(Function(x) CacNut(x)))
     End Function
 
     ' Plane network: known A, B; new P (1400, 1300), Q (1350, 1700); six angles and four sides, exact.
@@ -105,7 +56,7 @@ Public Class IxvoRiaFormTests
     Private Shared ReadOnly Traverse() As String = {"A P Q 240 15 18.4", "P Q B 292 37 11.5", "A P 500.000", "P Q 403.113", "Q B 403.113"}
 
     Private Shared Function Luoi(ByVal name As String, ByVal dau As String, ByVal ParamArray dong() As String) As String
-        Return Tep(name, {"LUOI I9", dau, "5 2 3 0.01"}.Concat(Goc2).Concat(dong).ToArray())
+        Return TempFile(Tmp, name, {"LUOI I9", dau, "5 2 3 0.01"}.Concat(Goc2).Concat(dong).ToArray())
     End Function
 
     Private Shared Function MoBsmb(ByVal tep As String) As Form
@@ -118,7 +69,7 @@ Public Class IxvoRiaFormTests
 
     Private Shared Function BinhSai(ByVal f As Form, ByVal ParamArray nut() As String) As List(Of String)
         If File.Exists(KetQua) Then File.Delete(KetQua)
-        Return TraLoi(Sub() Ctl(f, "Command1").PerformClick(), nut)
+        Return Answer(Sub() Ctl(f, "Command1").PerformClick(), Function(d) ClickButton(d, nut))
     End Function
 
     <Theory>
@@ -136,20 +87,20 @@ Public Class IxvoRiaFormTests
         Assert.Contains(heading, r)
         Assert.Matches("P\s+1400\.000\s+1300\.000", r)
         Assert.Matches("Q\s+1350\.000\s+1700\.000", r)
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
     Public Sub BsmbAsksForApproximateCoordinatesWhenItCannotChain()
         ' Angles at the new points only, and the side between them: nothing to start a chain from.
         Dim f = MoBsmb(Luoi("gd.MB", "2 4 1 0", "A P B 296 33 54.2", "B P Q 303 41 24.2", "A Q B 326 18 35.8", "P Q A 326 18 35.8", "P Q 403.113"))
-        Dim xy = Tep("gandung.SL", "2", "P 1400.5 1299.6", "Q 1350.4 1700.3")
+        Dim xy = TempFile(Tmp, "gandung.SL", "2", "P 1400.5 1299.6", "Q 1350.4 1700.3")
         If File.Exists(KetQua) Then File.Delete(KetQua)
-        Dim seen = TraLoi(Sub() Ctl(f, "Command1").PerformClick(), {"Yes"}, Ctl(f, "dlgCommonDialogOpen"), xy)
+        Dim seen = Answer(Sub() Ctl(f, "Command1").PerformClick(), Function(d) ClickButton(d, "Yes") OrElse TypeFile(d, xy))
         Assert.Contains(seen, Function(s) s.Contains("không thể tính toạ độ gần đúng"))
         Dim r = DocRtf(KetQua)
         Assert.Matches("P\s+1400\.000\s+1300\.000", r)
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
@@ -160,7 +111,7 @@ Public Class IxvoRiaFormTests
         Assert.Contains(seen, Function(s) s.StartsWith("Đứng tại điểm"))
         Dim r = DocRtf(KetQua)
         Assert.Matches("P\s+1400\.000\s+1300\.000", r)
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
@@ -170,7 +121,7 @@ Public Class IxvoRiaFormTests
         Dim seen = BinhSai(f)
         Assert.Contains(seen, Function(s) s.Contains("chế độ dùng thử"))
         Assert.False(File.Exists(KetQua))
-        Dong(f)
+        Done(f)
     End Sub
 
     <Theory>
@@ -178,11 +129,11 @@ Public Class IxvoRiaFormTests
     <InlineData("2 6 4 0", "0 2 3 0.01", "P", "Bạn chưa nhập sai số đo góc")>
     Public Sub BsmbChecksItsDataBeforeAdjusting(ByVal dau As String, ByVal sai As String, ByVal ten As String, ByVal message As String)
         Dim lines = {"LUOI I9", dau, sai}.Concat(Goc2).Concat(Goc).Concat(Canh.Select(Function(s) s.Replace("A P", "A " & ten))).ToArray()
-        Dim f = MoBsmb(Tep("loi.MB", lines))
+        Dim f = MoBsmb(TempFile(Tmp, "loi.MB", lines))
         Dim seen = BinhSai(f)
         Assert.Contains(seen, Function(s) s.Contains(message))
         Assert.False(File.Exists(KetQua))
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
@@ -190,21 +141,21 @@ Public Class IxvoRiaFormTests
         Dim f = MoBsmb(Luoi("luu.MB", "2 6 4 0", Goc.Concat(Canh).ToArray()))
         Dim out = Path.Combine(Tmp, "saved.MB")
         If File.Exists(out) Then File.Delete(out)
-        Bam(f, "tbSaveFile", Nothing, Ctl(f, "dlgCommonDialogSave"), out)
+        Bam(f, "tbSaveFile", out)
         Dim saved = File.ReadAllText(out)
         Assert.Contains("LUOI I9", saved)
         Assert.Matches("B\s+Q\s+56\s+18\s+35", saved)
         ' Heights of the points, used to reduce the sides: per point, from a file.
         Ctl(f, "Check1").Checked = True
         Ctl(f, "OptTungdiem").Checked = True
-        Dim h = Tep("cao.H", "DO CAO", "A 12.345", "P 15.20", "Q 1 2", "", "B 9")
-        Dim seen = Bam(f, "CmdNhapdocao", Nothing, Ctl(f, "dlgCommonDialogOpen"), h)
+        Dim h = TempFile(Tmp, "cao.H", "DO CAO", "A 12.345", "P 15.20", "Q 1 2", "", "B 9")
+        Dim seen = Bam(f, "CmdNhapdocao", h)
         Dim g As DataGridView = Ctl(f, "BangNhapdocao")
         Assert.Equal("P", g.Rows(1).Cells(0).Value)
         Assert.Equal("15.20", g.Rows(1).Cells(1).Value)
         Assert.Contains(seen, Function(s) s.Contains("""Q 1 2"" nhập sai định dạng"))
         Assert.Equal(3, g.RowCount)
-        Dong(f)
+        Done(f)
     End Sub
 
     <Theory>
@@ -223,7 +174,7 @@ Public Class IxvoRiaFormTests
         End Try
         Dim r = DocRtf(Path.Combine(Tmp, "Khailuoc.doc"))
         Assert.Matches("P\s+-\s+A\s+-\s+B\s+0\.00", r)
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
@@ -238,7 +189,7 @@ Public Class IxvoRiaFormTests
         Assert.Contains("LUOI I9", r)
         Assert.Contains("Tuyến 1: , A, P, Q, B", r)
         Assert.Matches("fx = 0\.000", r)
-        Dong(f)
+        Done(f)
     End Sub
 
     ' ---- sld (frmChitiet) ----
@@ -264,7 +215,7 @@ Public Class IxvoRiaFormTests
     Private Shared Function MoChitiet() As Form
         Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
         ' Known points: T2 due east of T1.
-        Bam(f, "mnuCoordStandard", Nothing, Ctl(f, "dlgCommonDialogOpen"), Tep("goc.TXT", "T1 1000.000 1000.000 10.000", "T2,1000.000,1100.000,10.000"))
+        Bam(f, "mnuCoordStandard", TempFile(Tmp, "goc.TXT", "T1 1000.000 1000.000 10.000", "T2,1000.000,1100.000,10.000"))
         Return f
     End Function
 
@@ -274,25 +225,25 @@ Public Class IxvoRiaFormTests
         Dim g As DataGridView = Ctl(f, "BangDiemgoc")
         Assert.Equal("T2", g.Rows(1).Cells(0).Value)
         ' Station T1 oriented on T2 (0°); point 1 at 90° 100 m, point 2 at 0° 50 m, zenith 90°.
-        Goi(f, "OpenFileSLD", Tep("do.SL", "tram T1 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450 NHA", "2 50.000 0.0000 90.0000 1.500"))
+        Goi(f, "OpenFileSLD", TempFile(Tmp, "do.SL", "tram T1 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450 NHA", "2 50.000 0.0000 90.0000 1.500"))
         Bam(f, "mnuTinhXYH")
         Dim out = Path.Combine(Tmp, "xyh.DAT")
         If File.Exists(out) Then File.Delete(out)
-        Bam(f, "mnuXuattepXYH", Nothing, Ctl(f, "dlgCommonDialogSave"), out)
+        Bam(f, "mnuXuattepXYH", out)
         Dim t = File.ReadAllLines(out)
         ' Azimuth T1->T2 is 90°: point 1 lies 100 m south of T1, point 2 50 m east, 5 cm lower.
         Assert.Equal("1" & vbTab & "900.000" & vbTab & "1000.000" & vbTab & "10.000" & vbTab & "NHA", t(2))
         Assert.Equal("2" & vbTab & "1000.000" & vbTab & "1050.000" & vbTab & "9.950" & vbTab, t(3))
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
     Public Sub SldNeedsTheStationAmongTheKnownPoints()
         Dim f = MoChitiet()
-        Goi(f, "OpenFileSLD", Tep("do2.SL", "tram T9 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450"))
+        Goi(f, "OpenFileSLD", TempFile(Tmp, "do2.SL", "tram T9 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450"))
         Dim seen = Bam(f, "mnuTinhXYH")
         Assert.Contains(seen, Function(m) m.EndsWith("Điểm đặt máy T9 chưa có toạ độ"))
-        Dong(f)
+        Done(f)
     End Sub
 
     <Theory>
@@ -300,13 +251,13 @@ Public Class IxvoRiaFormTests
     <InlineData(True, "POINT layer=DIEM 1000,900,10")>
     Public Sub SldPlotsThePointsIntoTheDrawing(ByVal rieng As Boolean, ByVal expected As String)
         Dim f = MoChitiet()
-        Goi(f, "OpenFileSLD", Tep("do.SL", "tram T1 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450 NHA", "2 50.000 0.0000 90.0000 1.500"))
+        Goi(f, "OpenFileSLD", TempFile(Tmp, "do.SL", "tram T1 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450 NHA", "2 50.000 0.0000 90.0000 1.500"))
         Bam(f, "mnuTinhXYH")
         If rieng Then Ctl(f, "rdPointSingle").Checked = True : Ctl(f, "ChkDiem").Checked = True
         Dim ents = Them(Sub() Bam(f, "mnuHienThi"))
         Assert.Contains(expected, ents)
         Ctl(f, "rdPointAttribute").Checked = True
-        Dong(f)
+        Done(f)
     End Sub
 
     <Theory>
@@ -314,8 +265,8 @@ Public Class IxvoRiaFormTests
     <InlineData("Leica GSI 8")>
     Public Sub SldConvertsCoordinatesBackToRawObservations(ByVal may As String)
         Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
-        Dim slc = Tep("conv.SLC", "T1 1000.000 1000.000 10.000 MOC", "T2 1000.000 1100.000 10.000", "END", "TRAM T1 T2 1.450 1.500", "1 900.000 1000.000 10.000 1.450 NHA")
-        Bam(f, "btOpen", Nothing, Ctl(f, "dlgCommonDialogOpen"), slc)
+        Dim slc = TempFile(Tmp, "conv.SLC", "T1 1000.000 1000.000 10.000 MOC", "T2 1000.000 1100.000 10.000", "END", "TRAM T1 T2 1.450 1.500", "1 900.000 1000.000 10.000 1.450 NHA")
+        Bam(f, "btOpen", slc)
         Dim g1 As DataGridView = Ctl(f, "Grid1")
         Assert.Equal("MOC", g1.Rows(0).Cells(4).Value)
         Dim conv = Path.Combine(MyDocs, "Convert.txt")
@@ -329,7 +280,7 @@ Public Class IxvoRiaFormTests
         Else
             Assert.Contains("110001+00000001 21.024+09000000 22.024+09000000 31...0+00100000", t)
         End If
-        Dong(f)
+        Done(f)
     End Sub
 
     ' ---- rd (frmRaidiem) ----
@@ -338,7 +289,7 @@ Public Class IxvoRiaFormTests
         ' rd keeps its plotting style in the registry: each test starts from the defaults (attribute blocks).
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\App\dpfc-frmRaidiem", False)
         Dim f = Lenh(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
-        Bam(f, "mnuCoordStandard", Nothing, Ctl(f, "dlgCommonDialogOpen"), Tep("toado.TXT", lines))
+        Bam(f, "mnuCoordStandard", TempFile(Tmp, "toado.TXT", lines))
         Return f
     End Function
 
@@ -350,7 +301,7 @@ Public Class IxvoRiaFormTests
         Dim ents = Them(Sub() Bam(f, "cmdRaidiem"))
         Assert.Equal({"INSERT layer=0 567890.456,2345678.123,12.345 text=""Diem do Point=P1 Elev=12.35 Desc=NHA""",
                       "INSERT layer=0 567900,2345700,13 text=""Diem do Point=P2 Elev=13.00 Desc="""}, ents.ToArray())
-        Dong(f)
+        Done(f)
     End Sub
 
     <Theory>
@@ -363,9 +314,12 @@ Public Class IxvoRiaFormTests
         For Each old In Directory.GetFiles(Tmp, "save.*")
             File.Delete(old)
         Next
-        Bam(f, "mnuSave", Nothing, Ctl(f, "dlgCommonDialogSave"), out, loai)
+        Answer(Sub() Ctl(f, "mnuSave").PerformClick(), Function(d)
+                                                          AllControls(d).OfType(Of ComboBox)().First(Function(c) c.Text.Contains("(*.TXT)")).SelectedIndex = loai - 1
+                                                          Return TypeFile(d, out)
+                                                      End Function)
         Assert.Matches(expected, File.ReadAllText(Path.Combine(Tmp, written)))
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
@@ -375,13 +329,13 @@ Public Class IxvoRiaFormTests
         If File.Exists(cells) Then File.Delete(cells)
         Bam(f, "ExportExcel")
         Assert.Matches("A2\tP1\r?\nB2\t2345678\.123\r?\nC2\t567890\.456\r?\nD2\t12\.345\r?\nE2\tNHA", File.ReadAllText(cells))
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
     Public Sub RdOpensARecentFile()
         Dim f = Lenh(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
-        Dim sss = Tep("moi.SSS", "STN,T1,1.450,MOC", "XYZ,567890.456,2345678.123,12.345", "SS,P9,1.500,NHA", "XYZ,567900.000,2345700.000,13.000")
+        Dim sss = TempFile(Tmp, "moi.SSS", "STN,T1,1.450,MOC", "XYZ,567890.456,2345678.123,12.345", "SS,P9,1.500,NHA", "XYZ,567900.000,2345700.000,13.000")
         Goi(f, "OpenFileTOP", sss)
         Dim g As DataGridView = Ctl(f, "Grid")
         Bam(f, "mnuNew")
@@ -391,7 +345,7 @@ Public Class IxvoRiaFormTests
         CloseDialogs(Sub() item.PerformClick())
         Assert.Equal("P9", g.Rows(1).Cells(0).Value)
         Assert.Equal("2345700.000", g.Rows(1).Cells(1).Value)
-        Dong(f)
+        Done(f)
     End Sub
 
     ' ---- sd, ncd, TIN, vdm: on points plotted by rd ----
@@ -401,7 +355,7 @@ Public Class IxvoRiaFormTests
         Dim f = MoRaidiem(lines)
         If rieng Then Ctl(f, "rdPointSingle").Checked = True : Ctl(f, "ChkDiem").Checked = True
         Dim ents = ThemE(Sub() Bam(f, "cmdRaidiem"))
-        Dong(f)
+        Done(f)
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\App\dpfc-frmRaidiem", False)
         Return ents
     End Function
@@ -450,7 +404,7 @@ Public Class IxvoRiaFormTests
         Assert.Equal({"INSERT layer=0 2000,1000,10.5 text=""Diem do Point=Z1 Elev=10.50 Desc=""",
                       "INSERT layer=0 2000,1010,11.75 text=""Diem do Point=Z2 Elev=11.75 Desc="""},
                      ents.OfType(Of BlockReference)().Select(Function(br) br.ToString()).ToArray())
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
@@ -467,7 +421,7 @@ Public Class IxvoRiaFormTests
         Dim dm = Them(Sub() Ctl(f, "btVe").PerformClick())
         ' Levels 11 and 12 cross the two triangles (12 only touches the first at a vertex).
         Assert.Equal({"LINE layer=DUONGDONGMUC 0,10,11 5,5,11", "LINE layer=DUONGDONGMUC 5,5,11 3.333,0,11", "LINE layer=DUONGDONGMUC 10,10,12 6.667,0,12"}, dm.ToArray())
-        Dong(f)
+        Done(f)
     End Sub
 
     ' ---- TD / palette / addDBEvents, DLDH: palette sets (forms in the stand-in) ----
@@ -563,7 +517,7 @@ Public Class IxvoRiaFormTests
             Ctl(p2, "btSave").PerformClick()
             Dim diemdo As MyTreeNode = tree.Nodes(PaletteConstants.Be_mat_dia_hinh_M).Nodes("M1").Nodes(PaletteConstants.Diem_do)
             Assert.Equal(6, diemdo.Parent.Nodes.Count)
-            Dim ntd = Tep("diem.ntd", "HEADER", "POLE" & vbTab & "P1" & vbTab & "2345678.123" & vbTab & "567890.456" & vbTab & "12.345" & vbTab & "TREE",
+            Dim ntd = TempFile(Tmp, "diem.ntd", "HEADER", "POLE" & vbTab & "P1" & vbTab & "2345678.123" & vbTab & "567890.456" & vbTab & "12.345" & vbTab & "TREE",
                           "POLE" & vbTab & "P2" & vbTab & "2345700.000" & vbTab & "567900.000" & vbTab & "13.000" & vbTab & "NHA")
             ' What mnuNhapNtd does with the file its dialog gives.
             For Each p As PointSurvey In PaletteHelper.ImportDataFromNtdFile(ntd)
@@ -601,7 +555,7 @@ Public Class IxvoRiaFormTests
         Ctl(f, "cboPortName").Text = "COM99"
         Dim seen = Bam(f, "cmdDownload")
         Assert.Contains(seen, Function(m) m.Contains("cổng COM"))
-        Dong(f)
+        Done(f)
     End Sub
 
     <Theory>

@@ -8,13 +8,6 @@ Public Class IxvoRiaFormatTests
     Private Shared ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "w3ix-tests")
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    Private Shared Function Tep(ByVal name As String, ByVal ParamArray lines() As String) As String
-        Directory.CreateDirectory(Tmp)
-        Dim p = Path.Combine(Tmp, name)
-        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
-        Return p
-    End Function
-
     Private Shared Function Lenh(ByVal run As Action, ByVal form As String) As Form
         Dim before = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
         CloseDialogs(run)
@@ -28,35 +21,10 @@ Public Class IxvoRiaFormatTests
         Return o.GetType().GetField(name, Flags).GetValue(o)
     End Function
 
-    ''' <summary>Clicks a menu item; a file dialog it opens is given this file, a message box is closed.</summary>
-    Private Shared Function Bam(ByVal f As Object, ByVal name As String, Optional ByVal tep As String = Nothing, Optional ByVal dlgName As String = "dlgCommonDialogOpen") As List(Of String)
-        Dim seen As New List(Of String)
-        Dim dlg As FileDialog = If(tep Is Nothing, Nothing, Ctl(f, dlgName))
-        If dlg IsNot Nothing Then dlg.FileName = tep
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each m As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not m.Modal Then Continue For
-                                   Dim msg = m.GetType().GetField("msgbox_text", Flags)
-                                   seen.Add(m.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(m))))
-                                   If dlg IsNot Nothing AndAlso msg Is Nothing Then dlg.FileName = tep
-                                   m.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            Ctl(f, name).PerformClick()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
-        Return seen
+    ''' <summary>Clicks a menu item; a file dialog it opens gets this file typed in, a message box is closed.</summary>
+    Private Shared Function Bam(ByVal f As Object, ByVal name As String, Optional ByVal tep As String = Nothing) As List(Of String)
+        Return Answer(Sub() Ctl(f, name).PerformClick(), Function(d) tep IsNot Nothing AndAlso TypeFile(d, tep))
     End Function
-
-    Private Shared Sub Dong(ByVal f As Form)
-        f.Close()
-        f.Dispose()
-        Pump()
-    End Sub
 
     ' ---- sld: observations. Known T1 (1000, 1000, 10) and T2 due east (1000, 1100, 10); station T1
     ' oriented on T2 (0°), point 1 at 90°, 100 m, zenith 90°, instrument and target 1.450: azimuth
@@ -89,11 +57,11 @@ Public Class IxvoRiaFormatTests
         "STN,T1,1.450", "XYZ,1000.000,1000.000,10.000", "BKB,T2,90.0000,0.0000", "SS,1,1.450,NHA", "SD,90.0000,180.0000,100.000")>
     Public Sub SldReadsObservationsAndComputesXyh(ByVal reader As String, ByVal name As String, ByVal xyh As String, ByVal ParamArray lines() As String)
         Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
-        Dim p = Tep(name, lines)
+        Dim p = TempFile(Tmp, name, lines)
         If reader.StartsWith("mnu") Then Bam(f, reader, p) Else CloseDialogs(Sub() f.GetType().GetMethod(reader, Flags).Invoke(f, {p}))
         ' RAW files carry their known points (MP records); TOP's station coordinates (XYZ) go to the
         ' known table too, which the known-points file then fills from its first row.
-        If reader <> "OpenFileRAW" Then Bam(f, "mnuCoordStandard", Tep("goc.TXT", "T1 1000.000 1000.000 10.000", "T2 1000.000 1100.000 10.000"))
+        If reader <> "OpenFileRAW" Then Bam(f, "mnuCoordStandard", TempFile(Tmp, "goc.TXT", "T1 1000.000 1000.000 10.000", "T2 1000.000 1100.000 10.000"))
         Dim d As DataGridView = Ctl(f, "Bangdiemdo")
         Assert.Equal("TRAM", UCase(d.Rows(0).Cells(0).Value))
         Assert.Equal("T1", Trim(d.Rows(0).Cells(1).Value))
@@ -104,7 +72,7 @@ Public Class IxvoRiaFormatTests
         Dim g As DataGridView = Ctl(f, "BangXYH")
         Dim r = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells(0).Value) = "1")
         Assert.Equal(xyh, String.Join(" ", r.Cells(1).Value, r.Cells(2).Value, r.Cells(3).Value))
-        Dong(f)
+        Done(f)
     End Sub
 
     <Theory>
@@ -113,26 +81,26 @@ Public Class IxvoRiaFormatTests
     <InlineData("mnuTopconXYZMean", "gmean.TXT", "P1 2345678.123 567890.456 12.345 NHA", "0_+P1_ U+2345678123m+567890456m+12345m_*0_*NHA_,1A2B3", "0_+P2_ U+2345700000m+567900000m+13000m_*0_*MOC_,3C4D5")>
     Public Sub SldReadsKnownPointFormats(ByVal menu As String, ByVal name As String, ByVal row As String, ByVal ParamArray lines() As String)
         Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
-        Bam(f, menu, Tep(name, lines))
+        Bam(f, menu, TempFile(Tmp, name, lines))
         Dim g As DataGridView = Ctl(f, "BangDiemgoc")
         Dim r = g.Rows(0).Cells
         Assert.Equal(row, String.Join(" ", r(0).Value, r(1).Value, r(2).Value, r(3).Value, r(4).Value))
         Assert.Equal("P2", g.Rows(1).Cells(0).Value)
-        Dong(f)
+        Done(f)
     End Sub
 
     <Fact>
     Public Sub SldSavesKnownAndMeasuredDataThatItReadsBack()
         Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
-        Bam(f, "mnuCoordStandard", Tep("goc.TXT", "T1 1000.000 1000.000 10.000 MOC", "T2 1000.000 1100.000 10.000"))
-        f.GetType().GetMethod("OpenFileSLD", Flags).Invoke(f, {Tep("do.SL", "tram T1 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450 NHA")})
+        Bam(f, "mnuCoordStandard", TempFile(Tmp, "goc.TXT", "T1 1000.000 1000.000 10.000 MOC", "T2 1000.000 1100.000 10.000"))
+        f.GetType().GetMethod("OpenFileSLD", Flags).Invoke(f, {TempFile(Tmp, "do.SL", "tram T1 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450 NHA")})
         Dim slg = Path.Combine(Tmp, "luu.SLG"), sl = Path.Combine(Tmp, "luu.SL")
         For Each p In {slg, sl}
             If File.Exists(p) Then File.Delete(p)
         Next
-        Bam(f, "mnuGhisolieugocratep", slg, "dlgCommonDialogSave")
-        Bam(f, "mnuGhisolieudoratep", sl, "dlgCommonDialogSave")
-        Dong(f)
+        Bam(f, "mnuGhisolieugocratep", slg)
+        Bam(f, "mnuGhisolieudoratep", sl)
+        Done(f)
         Assert.Equal("T1" & vbTab & "1000.000" & vbTab & "1000.000" & vbTab & "10.000" & vbTab & "MOC", File.ReadAllLines(slg)(0))
         Assert.Equal("1" & vbTab & "100.000" & vbTab & "90.0000" & vbTab & "90.0000" & vbTab & "1.450" & vbTab & "NHA", File.ReadAllLines(sl)(1))
         ' Both files open again through the form's own readers and give point 1 at (900, 1000, 10).
@@ -143,7 +111,7 @@ Public Class IxvoRiaFormatTests
         Dim g As DataGridView = Ctl(f, "BangXYH")
         Dim r = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells(0).Value) = "1")
         Assert.Equal("900.000 1000.000 10.000", String.Join(" ", r.Cells(1).Value, r.Cells(2).Value, r.Cells(3).Value))
-        Dong(f)
+        Done(f)
     End Sub
 
     ' ---- rd: coordinates. Each file holds P1 (X 2345678.123, Y 567890.456, H 12.345, code NHA
@@ -158,12 +126,12 @@ Public Class IxvoRiaFormatTests
         ' rd keeps its column order and plotting style in the registry: start from the defaults.
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\App\dpfc-frmRaidiem", False)
         Dim f = Lenh(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
-        Bam(f, menu, Tep(name, lines))
+        Bam(f, menu, TempFile(Tmp, name, lines))
         Dim g As DataGridView = Ctl(f, "Grid")
         Dim r = g.Rows(0).Cells
         Assert.Equal(row, String.Join(" ", r(0).Value, r(1).Value, r(2).Value, r(3).Value, r(4).Value))
         Assert.Equal("P2", g.Rows(1).Cells(0).Value)
-        Dong(f)
+        Done(f)
     End Sub
 
 End Class

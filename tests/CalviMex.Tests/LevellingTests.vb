@@ -21,50 +21,19 @@ Public Class LevellingTests
     End Function
 
     Private Shared Function Write(ByVal text As String, ByVal ext As String) As String
-        Dim p = Path.Combine(Path.GetTempPath(), "i5a" & Guid.NewGuid().ToString("N").Substring(0, 8) & ext)
-        File.WriteAllText(p, text.Replace("|", vbCrLf))
-        Return p
+        Return TempFile("i5a", "net" & ext, text.TrimEnd("|"c).Split("|"c))
     End Function
 
-    ''' <summary>Like CloseDialogs, but answers the n-th modal form by clicking its button whose text
-    ''' starts with answers(n) ("Yes", "No", "Có" = rich text, "Không" = plain text); others are closed.</summary>
-    Private Shared Function Answer(ByVal action As Action, ParamArray answers() As String) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal Then Continue For
-                                   Dim msg = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                   seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
-                                   Dim want = If(seen.Count <= answers.Length, answers(seen.Count - 1), Nothing)
-                                   Dim b = Buttons(f).FirstOrDefault(Function(x) want IsNot Nothing AndAlso x.Text.Replace("&", "").StartsWith(want))
-                                   If b IsNot Nothing Then b.PerformClick() Else f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop() : t.Dispose()
-            ' frmFormatFile disposes itself inside ShowDialog; under Mono that leaves the other
-            ' forms disabled, so they are enabled again here as a user would find them on Windows.
-            For Each f As Form In Application.OpenForms : f.Enabled = True : Next
-        End Try
-        Return seen
-    End Function
-
-    Private Shared Iterator Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
-        For Each x As Control In c.Controls
-            If TypeOf x Is Button Then Yield CType(x, Button)
-            For Each y As Button In Buttons(x) : Yield y : Next
-        Next
-    End Function
-
-    ''' <summary>Clicks a button of a form that the last run may have minimized; the editor is
-    ''' emptied first so that only a report this run loads can be read.</summary>
+    ''' <summary>Clicks a button of a form that the last run may have minimized, the editor emptied first so that only
+    ''' a report this run loads can be read. The n-th dialog gets its button answers(n) clicked ("Yes", "No", "Có" =
+    ''' rich text, "Không" = plain text); others are closed.</summary>
     Private Shared Function Click(ByVal f As Form, ByVal b As Button, ParamArray answers() As String) As List(Of String)
         f.WindowState = FormWindowState.Normal : Doc().rtfText.Clear() : Pump()
-        Return Answer(Sub() b.PerformClick(), answers)
+        Dim n = 0
+        Return Answer(Sub() b.PerformClick(), Function(d)
+                                                  n += 1
+                                                  Return n <= answers.Length AndAlso ClickButton(d, answers(n - 1), answers(n - 1) & " định dạng")
+                                              End Function)
     End Function
 
     Private Shared Function Report() As String
@@ -78,8 +47,7 @@ Public Class LevellingTests
     <InlineData("Mot|2 2|A1|A2|A1 P1 2|P1 A2 4|", "mH(P1) = 2.31")>
     Public Sub PreAnalysisOfDependentNetWritesKQUTDCPT(ByVal data As String, ByVal expected As String)
         Dim f = Open(Of frmUtdcpt)("mnuUtdcpt")
-        f.DlgCommonDialogOpen.FileName = Write(data, ".SL")
-        Answer(Sub() f.mnudocsolieututep.PerformClick())
+        TypeIn(Write(data, ".SL"), Sub() f.mnudocsolieututep.PerformClick())
         Dim seen = Click(f, f.Command1, "Yes", "Có", "No")
         Assert.Contains(seen, Function(s) s.Contains("Đã ước tính xong"))
         Assert.Contains(expected, Report())
@@ -94,8 +62,7 @@ Public Class LevellingTests
     <InlineData("Hai|2 4|A1|A2|A1 P1 4|P1 P2 3|P2 A2 5|P1 A2 4|", "2.Sè ®iÓm ®Þnh vÞ.: 2")>
     Public Sub PreAnalysisOfFreeNetWritesKQUTDCTD(ByVal data As String, ByVal expected As String)
         Dim f = Open(Of frmUtdctd)("mnuUtdctd")
-        f.DlgCommonDialogOpen.FileName = Write(data, ".SL")
-        Answer(Sub() f.mnudocsolieututep.PerformClick())
+        TypeIn(Write(data, ".SL"), Sub() f.mnudocsolieututep.PerformClick())
         Click(f, f.Command1, "Yes", "Không", "No")
         Assert.Contains(expected, Report())
         Done(f)
@@ -106,8 +73,7 @@ Public Class LevellingTests
     <InlineData(False, "ELEVATION NETWORK ADJUSTMENT REPORT", "10.5113")>
     Public Sub AdjustmentOfDependentNetWritesKQBSDCPTInVietnameseOrEnglish(ByVal vietnamese As Boolean, ByVal expected As String, ByVal height As String)
         Dim f = Open(Of frmBsdcpt)("mnuBsdcpt")
-        f.DlgCommonDialogOpen.FileName = Write(DC, ".DC")
-        Assert.Empty(Answer(Sub() f.tbOpenFile.PerformButtonClick()).Where(Function(s) s.Contains("định dạng")))
+        Assert.Empty(TypeIn(Write(DC, ".DC"), Sub() f.tbOpenFile.PerformButtonClick()).Where(Function(s) s.Contains("định dạng")))
         f.optVi.Checked = vietnamese : f.optEn.Checked = Not vietnamese
         Click(f, f.Command1, "Có", "No")
         Assert.Contains(expected, Report())
@@ -124,8 +90,7 @@ Public Class LevellingTests
         Dim f = Open(Of frmBsdcpt)("mnuBSLun")
         Assert.Equal("BÌNH SAI LƯỚI QUAN TRẮC LÚN", f.Text)
         Assert.True(f.optminimet.Checked)
-        f.DlgCommonDialogOpen.FileName = Write("MocLun|2 2|M1 10.000|M2 11.000|M1 P1 500.4 1|P1 M2 500.0 1|", ".DC")
-        Answer(Sub() f.tbOpenFile.PerformButtonClick())
+        TypeIn(Write("MocLun|2 2|M1 10.000|M2 11.000|M1 P1 500.4 1|P1 M2 500.0 1|", ".DC"), Sub() f.tbOpenFile.PerformButtonClick())
         Click(f, f.Command1, "Không", "No")
         Assert.Contains("10.5002", Report())
         Done(f)
@@ -138,8 +103,7 @@ Public Class LevellingTests
     <InlineData("LuoiTD|1 4|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|P2 A1 -1.244 5|P1 A1 -0.513 4|A1 P1 P2 A1|P1 P2 A1|", "11.2453")>
     Public Sub AdjustmentOfFreeNetWritesKQBSDCTD(ByVal data As String, ByVal expected As String)
         Dim f = Open(Of frmBsdctd)("mnuBsdctd")
-        f.DlgCommonDialogOpen.FileName = Write(data, ".DC")
-        Assert.DoesNotContain(Answer(Sub() f.mnudocsolieututep.PerformClick()), Function(s) s.Contains("định dạng"))
+        Assert.DoesNotContain(TypeIn(Write(data, ".DC"), Sub() f.mnudocsolieututep.PerformClick()), Function(s) s.Contains("định dạng"))
         Click(f, f.Command1, "Yes", "Không", "No")
         Assert.Contains("10.5120", Report())
         Assert.Contains(expected, Report())
@@ -158,16 +122,13 @@ Public Class LevellingTests
         Dim file = Write(data, ".DC")
         If item = "mnuBsdcpt" Then
             Dim g = Open(Of frmBsdcpt)(item) : f = g : tab = g.SSTab1 : check = g.cmdKiemtra
-            g.DlgCommonDialogOpen.FileName = file
-            seen = Answer(Sub() g.tbOpenFile.PerformButtonClick())
+            seen = TypeIn(file, Sub() g.tbOpenFile.PerformButtonClick())
         ElseIf item = "mnuBsdctd" Then
             Dim g = Open(Of frmBsdctd)(item) : f = g : tab = g.SSTab1 : check = g.cmdKiemtra
-            g.DlgCommonDialogOpen.FileName = file
-            seen = Answer(Sub() g.mnudocsolieututep.PerformClick())
+            seen = TypeIn(file, Sub() g.mnudocsolieututep.PerformClick())
         Else
             Dim g = Open(Of frmCDDung)(item) : f = g : tab = g.SSTab1 : check = g.cmdKiemtra
-            g.DlgCommonDialogOpen.FileName = file
-            seen = Answer(Sub() g.mnudocsolieututep.PerformClick())
+            seen = TypeIn(file, Sub() g.mnudocsolieututep.PerformClick())
         End If
         Assert.DoesNotContain(seen, Function(s) s.Contains("định dạng"))
         tab.SelectedIndex = 2 : Pump()
@@ -185,8 +146,7 @@ Public Class LevellingTests
     <Fact>
     Public Sub OpeningAFileWithABadLineGivesTheFormatMessage()
         Dim f = Open(Of frmBsdcpt)("mnuBsdcpt")
-        f.DlgCommonDialogOpen.FileName = Write("Xau|hai 4|A1 10.000|", ".DC")
-        Dim seen = Answer(Sub() f.tbOpenFile.PerformButtonClick())
+        Dim seen = TypeIn(Write("Xau|hai 4|A1 10.000|", ".DC"), Sub() f.tbOpenFile.PerformButtonClick())
         Assert.Contains(seen, Function(s) s.EndsWith("Tệp số liệu nhập chưa đúng định dạng."))
         Done(f)
     End Sub
@@ -194,8 +154,7 @@ Public Class LevellingTests
     <Fact>
     Public Sub AnEmptyDistanceStopsTheAdjustment()
         Dim f = Open(Of frmBsdcpt)("mnuBsdcpt")
-        f.DlgCommonDialogOpen.FileName = Write(DC, ".DC")
-        Answer(Sub() f.tbOpenFile.PerformButtonClick())
+        TypeIn(Write(DC, ".DC"), Sub() f.tbOpenFile.PerformButtonClick())
         f.Bang2.Rows(1).Cells(3).Value = Nothing
         File.Delete(Path.Combine(Reports, "KQBSDCPT.kq"))
         Dim seen = Click(f, f.Command1, "Có", "No")
@@ -207,8 +166,7 @@ Public Class LevellingTests
     <Fact>
     Public Sub AFreeNetWithoutRedundantObservationsIsRefused()
         Dim f = Open(Of frmBsdctd)("mnuBsdctd")
-        f.DlgCommonDialogOpen.FileName = Write("Thieu|1 2|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|", ".DC")
-        Answer(Sub() f.mnudocsolieututep.PerformClick())
+        TypeIn(Write("Thieu|1 2|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|", ".DC"), Sub() f.mnudocsolieututep.PerformClick())
         Dim seen = Click(f, f.Command1, "Yes", "Không", "No")
         Assert.Equal({"Thông báo: Lưới không đủ trị đo thừa để kiểm tra lại lưới"}, seen)
         Done(f)
@@ -223,8 +181,7 @@ Public Class LevellingTests
         For i = 1 To newPoints - 1 : lines.Add("P" & i & " P" & (i + 1) & " 0.1 1") : Next
         lines.Add("P" & newPoints & " A2 " & (2 - 0.1 * newPoints) & " 1")
         Dim f = Open(Of frmBsdcpt)("mnuBsdcpt")
-        f.DlgCommonDialogOpen.FileName = Write(String.Join("|", lines), ".DC")
-        Answer(Sub() f.tbOpenFile.PerformButtonClick())
+        TypeIn(Write(String.Join("|", lines), ".DC"), Sub() f.tbOpenFile.PerformButtonClick())
         Dim seen = Click(f, f.Command1, If(refused, "OK", "Không"), "No")
         Assert.Equal(refused, seen.Any(Function(s) s.Contains("Bạn đang dùng ở chế độ dùng thử.")))
         Assert.Equal(Not refused, Report().Contains("P" & newPoints & " "))

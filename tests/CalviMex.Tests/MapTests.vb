@@ -17,12 +17,9 @@ Public Class MapTests
         Return f
     End Function
 
-    ''' <summary>Thao tác tệp → Mở tệp tọa độ on a file with these lines; the open dialog is closed with the file chosen.</summary>
+    ''' <summary>Thao tác tệp → Mở tệp tọa độ on a file with these lines, typed into the open dialog; the messages shown.</summary>
     Private Function OpenFile(ByVal f As frmGoogleMaps, ByVal ParamArray lines() As String) As List(Of String)
-        Dim p = Path.Combine(Path.GetTempPath(), "i8-map.txt")
-        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
-        f.dlgCommonDialogOpen.FileName = p
-        Return CloseDialogs(Sub() f.mnuOpen.PerformClick()).Where(Function(m) m.Contains(": ")).ToList()
+        Return TypeIn(TempFile("", "i8-map.txt", lines), Sub() f.mnuOpen.PerformClick()).Where(Function(m) m.Contains(": ")).ToList()
     End Function
 
     Private Function Markers(ByVal f As frmGoogleMaps) As List(Of GMap.NET.WindowsForms.GMapMarker)
@@ -88,16 +85,6 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub ProviderComboSwitchesTheMap()
-        Dim f = Map()
-        f.tbCbGMapsType.SelectedItem = "OpenStreetMap"
-        Assert.Same(GMap.NET.MapProviders.OpenStreetMapProvider.Instance, f.GMapControl1.MapProvider)
-        f.tbCbGMapsType.SelectedItem = "BingSatelliteMap"
-        Assert.Same(GMap.NET.MapProviders.BingSatelliteMapProvider.Instance, f.GMapControl1.MapProvider)
-        Done(f)
-    End Sub
-
-    <Fact>
     Public Sub ViewGmapsShowsTypedPointsAsMarkers()
         Dim f = Map()
         f.tcboHetoado.Text = "WGS84 (BL)"
@@ -117,8 +104,7 @@ Public Class MapTests
         OpenFile(f, "VN2000 (XY)", "A 2326000.000 589000.000 nha", "B 2326100.000 589100.000")
         Dim p = Path.Combine(Path.GetTempPath(), "i8-saved.txt")
         File.Delete(p)
-        f.DlgCommonDialogSave.FileName = p
-        CloseDialogs(Sub() f.mnuSave.PerformClick())
+        TypeIn(p, Sub() f.mnuSave.PerformClick())
         Assert.Equal({"VN2000 (XY)", "A 2326000.000 589000.000 nha", "B 2326100.000 589100.000"}, File.ReadAllLines(p))
         Done(f)
     End Sub
@@ -203,6 +189,7 @@ Public Class MapTests
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\App\CalviMex-frmGoogleMaps", False)
         Dim f = Map()
         f.tbCbGMapsType.SelectedItem = "OviMap"
+        Assert.Same(GMap.NET.MapProviders.OviMapProvider.Instance, f.GMapControl1.MapProvider)
         f.Width = 900
         Dim table = CType(f.GetType().GetField("_splitContainer1", Flags).GetValue(f), SplitContainer)
         Assert.Equal(900 - table.Width - 20, table.Left)

@@ -21,13 +21,6 @@ Public Class PlanNetworkTests
         "C 1000.000 1200.000", "D 1000.000 1300.000", "A B P 135 00 00", "B P C 270 00 00", "P C D 135 00 00",
         "B P 141.421", "P C 141.441", "A B P C D", "D C P B A"}
 
-    Private Shared Function Tep(ByVal name As String, ByVal ParamArray lines() As String) As String
-        Directory.CreateDirectory(Tmp)
-        Dim p = Path.Combine(Tmp, name)
-        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
-        Return p
-    End Function
-
     ''' <summary>Clicks a frmDocument menu item, as the user does, and returns the form it opened.</summary>
     Private Shared Function Mo(Of T As Form)(ByVal item As String) As T
         Dim f = Doc()
@@ -38,43 +31,19 @@ Public Class PlanNetworkTests
         Return CType(OpenForm(GetType(T).Name), T)
     End Function
 
-    ''' <summary>Runs an action and answers the dialogs it opens, recording "caption: message": questions get
-    ''' Yes (No for Word, the diagram and registration), frmFormatFile gets the format, frmTraiPhai "left".</summary>
-    Private Shared Function Tra(ByVal action As Action, Optional ByVal dinhDang As String = "RTF") As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 150}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal OrElse Not f.Visible Then Continue For
-                                   Dim fi = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                   Dim msg = If(fi Is Nothing, "", CStr(fi.GetValue(f)))
-                                   seen.Add(f.Text & If(fi Is Nothing, "", ": " & msg))
-                                   If TypeOf f Is frmFormatFile Then
-                                       If dinhDang = "Text" Then CType(f, frmFormatFile).cmdText.PerformClick() Else CType(f, frmFormatFile).cmdRTF.PerformClick()
-                                   ElseIf TypeOf f Is frmTraiPhai Then
-                                       seen.Add(CType(f, frmTraiPhai).Label1.Text)
-                                       CType(f, frmTraiPhai).CmdTrai.PerformClick()
-                                   ElseIf fi IsNot Nothing AndAlso (msg.Contains("?") OrElse msg.Contains("từ tệp")) AndAlso Not (msg.Contains("Word") OrElse msg.Contains("đồ hình") OrElse msg.Contains("đăng ký")) Then
-                                       f.DialogResult = DialogResult.Yes
-                                   Else
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
+    ''' <summary>Runs an action and answers the dialogs it opens, recording "caption: message": a file dialog gets this
+    ''' file typed in, questions Yes (No for Word, the diagram and registration), frmFormatFile the format, frmTraiPhai
+    ''' "left" (its question is recorded too).</summary>
+    Private Shared Function Tra(ByVal action As Action, Optional ByVal tep As String = Nothing, Optional ByVal dinhDang As String = "RTF") As List(Of String)
+        Dim hoi As New List(Of String)
+        Dim seen = Answer(action, Function(d)
+                                      Dim m = d.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(d) & ""
+                                      If TypeOf d Is frmTraiPhai Then hoi.Add(CType(d, frmTraiPhai).Label1.Text)
+                                      If (m.Contains("?") OrElse m.Contains("từ tệp")) AndAlso Not (m.Contains("Word") OrElse m.Contains("đồ hình") OrElse m.Contains("đăng ký")) Then Return ClickButton(d, "Yes")
+                                      Return ClickButton(d, If(dinhDang = "Text", "Không định dạng", "Có định dạng"), "Bên trái") OrElse tep IsNot Nothing AndAlso TypeFile(d, tep)
+                                  End Function)
         Pump()
-        Return seen
-    End Function
-
-    ''' <summary>A form's open item with its file dialog preset to the file (the dialog itself is closed).</summary>
-    Private Shared Function DocTep(ByVal dlg As FileDialog, ByVal p As String, ByVal click As Action) As List(Of String)
-        dlg.FileName = p
-        Return Tra(click)
+        Return seen.Concat(hoi).ToList()
     End Function
 
     Private Shared Function BaoCao() As String
@@ -118,11 +87,11 @@ Public Class PlanNetworkTests
         Dim f As Form, seen As List(Of String)
         If item = "mnuUtmbpt" Then
             Dim u = Mo(Of frmUtmbpt)(item) : f = u
-            DocTep(u.dlgCommonDialogOpen, Tep("ut.SL", lines), Sub() u.mnuDocSLtutep.PerformClick())
+            Tra(Sub() u.mnuDocSLtutep.PerformClick(), TempFile(Tmp, "ut.SL", lines))
             seen = Tra(Sub() u.Command1.PerformClick())
         Else
             Dim u = Mo(Of frmUtmbtd)(item) : f = u
-            DocTep(u.dlgCommonDialogOpen, Tep("ut.SL", lines), Sub() u.mnunhaptutep.PerformClick())
+            Tra(Sub() u.mnunhaptutep.PerformClick(), TempFile(Tmp, "ut.SL", lines))
             seen = Tra(Sub() u.Command1.PerformClick())
         End If
         Dong(f)
@@ -139,7 +108,7 @@ Public Class PlanNetworkTests
         Dim f = Mo(Of frmBsmbpt)(item)
         If item = "mnuBSQTCDN" Then Assert.Equal("Chương trình bình sai lưới quan trắc chuyển dịch ngang", f.Text)
         f.optEn.Checked = (item = "mnuBSQTCDN")
-        DocTep(f.dlgCommonDialogOpen, Tep("bs.MB", MB), Sub() f.tbOpenFile.PerformButtonClick())
+        Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "bs.MB", MB))
         Dim seen = Tra(Sub() f.Command1.PerformClick())
         Dong(f)
         Dim r = BaoCao()
@@ -152,12 +121,12 @@ Public Class PlanNetworkTests
     <Fact>
     Public Sub BinhSaiVoiDoCaoCaiChinhCanh()
         Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
-        DocTep(f.dlgCommonDialogOpen, Tep("hc.MB", "LuoiHC", "2 1 2 0", "5 2 3 0.01", "A 1000.000 500000.000", "B 1000.000 500400.000",
-                                          "A B P 90 00 00", "B P 300.030", "A P 500.050"), Sub() f.tbOpenFile.PerformButtonClick())
+        Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "hc.MB", "LuoiHC", "2 1 2 0", "5 2 3 0.01", "A 1000.000 500000.000", "B 1000.000 500400.000",
+                                          "A B P 90 00 00", "B P 300.030", "A P 500.050"))
         f.Check1.Checked = True
         f.OptTungdiem.Checked = True
         f.CboPhepchieu.Text = "GAUSS"
-        Dim seen = DocTep(f.dlgCommonDialogOpen, Tep("hc.H", "DoCao", "A 637", "B 637", "P 637", "Q 1 2"), Sub() f.CmdNhapdocao.PerformClick())
+        Dim seen = Tra(Sub() f.CmdNhapdocao.PerformClick(), TempFile(Tmp, "hc.H", "DoCao", "A 637", "B 637", "P 637", "Q 1 2"))
         Assert.Contains("Thông báo: Dòng có chuỗi ""Q 1 2"" nhập sai định dạng", seen)
         Assert.Equal("637", CStr(f.BangNhapdocao.Rows(2).Cells(1).Value))
         Tra(Sub() f.Command1.PerformClick())
@@ -174,9 +143,8 @@ Public Class PlanNetworkTests
         Dim d = data.Split("|"c)
         Dim lines = {d(0), d(1), "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1000.000"}.Concat(d.Skip(2)).ToArray()
         Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
-        DocTep(f.dlgCommonDialogOpen, Tep("gd.MB", lines), Sub() f.tbOpenFile.PerformButtonClick())
-        f.dlgCommonDialogOpen.FileName = Tep("gd.XY", "1", "P 1100.02 1099.98")
-        Dim seen = Tra(Sub() f.Command1.PerformClick())
+        Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "gd.MB", lines))
+        Dim seen = Tra(Sub() f.Command1.PerformClick(), TempFile(Tmp, "gd.XY", "1", "P 1100.02 1099.98"))
         Dong(f)
         Assert.Contains(seen, Function(s) s.Contains(hoi))
         Assert.Matches("P\s+1100\.000\s+1100\.000", BaoCao())
@@ -186,8 +154,8 @@ Public Class PlanNetworkTests
     <Fact>
     Public Sub BinhSaiLuoiMatBangTuDo()
         Dim f = Mo(Of frmBsmbtd)("mnuBsmbtd")
-        DocTep(f.dlgCommonDialogOpen, Tep("td.MB", TD.Take(8).Concat({"C A B 45 00 00"}).Concat(TD.Skip(9)).ToArray()), Sub() f.mnunhaptutep.PerformClick())
-        Tra(Sub() f.Command1.PerformClick(), "Text")
+        Tra(Sub() f.mnunhaptutep.PerformClick(), TempFile(Tmp, "td.MB", TD.Take(8).Concat({"C A B 45 00 00"}).Concat(TD.Skip(9)).ToArray()))
+        Tra(Sub() f.Command1.PerformClick(), dinhDang:="Text")
         Assert.Contains("KQBSMBTD.kq", Doc().Text)
         Assert.Matches("\|\s*3\s*\|C\s*\|\s*1100\.000\|\s*1100\.000\|", BaoCao())
         Tra(Sub() f.mnuXuattoado.PerformClick())
@@ -201,19 +169,19 @@ Public Class PlanNetworkTests
     <InlineData("mnuBsmbtd")>
     <InlineData("mnuDanhgia_doondinh_mocCDngang")>
     Public Sub KiemTraKhepHinh(ByVal item As String)
-        Dim p = Tep("kh.MB", TD)
+        Dim p = TempFile(Tmp, "kh.MB", TD)
         Select Case item
             Case "mnuBsmbpt"
                 Dim f = Mo(Of frmBsmbpt)(item)
-                DocTep(f.dlgCommonDialogOpen, p, Sub() f.tbOpenFile.PerformButtonClick())
+                Tra(Sub() f.tbOpenFile.PerformButtonClick(), p)
                 Tra(Sub() f.tbKhephinh.PerformClick()) : Dong(f)
             Case "mnuBsmbtd"
                 Dim f = Mo(Of frmBsmbtd)(item)
-                DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
+                Tra(Sub() f.mnunhaptutep.PerformClick(), p)
                 Tra(Sub() f.mnuKiemtrakhephinh.PerformClick()) : Dong(f)
             Case Else
                 Dim f = Mo(Of frmCDNgang)(item)
-                DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
+                Tra(Sub() f.mnunhaptutep.PerformClick(), p)
                 Tra(Sub() f.mnuKiemtrakhep.PerformClick()) : Dong(f)
         End Select
         Assert.Matches("[ABC]\s+-\s+[ABC]\s+-\s+[ABC]\s+6\.00", BaoCao())
@@ -225,23 +193,23 @@ Public Class PlanNetworkTests
     <InlineData("mnuBsmbtd")>
     <InlineData("mnuDanhgia_doondinh_mocCDngang")>
     Public Sub KiemTraTuyen(ByVal item As String)
-        Dim p = Tep("tt.MB", TT)
+        Dim p = TempFile(Tmp, "tt.MB", TT)
         Dim seen As List(Of String)
         Select Case item
             Case "mnuBsmbpt"
                 Dim f = Mo(Of frmBsmbpt)(item)
-                seen = DocTep(f.dlgCommonDialogOpen, p, Sub() f.tbOpenFile.PerformButtonClick())
+                seen = Tra(Sub() f.tbOpenFile.PerformButtonClick(), p)
                 Assert.Equal("D", CStr(f.Bang3.Rows(0).Cells(1).Value))
                 f.SSTab1.SelectedIndex = 4
                 Tra(Sub() f.cmdKiemtraTuyen.PerformClick()) : Dong(f)
             Case "mnuBsmbtd"
                 Dim f = Mo(Of frmBsmbtd)(item)
-                seen = DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
+                seen = Tra(Sub() f.mnunhaptutep.PerformClick(), p)
                 f.SSTab1.SelectedIndex = 4
                 Tra(Sub() f.mnuKiemTraTuyen.PerformClick()) : Dong(f)
             Case Else
                 Dim f = Mo(Of frmCDNgang)(item)
-                seen = DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
+                seen = Tra(Sub() f.mnunhaptutep.PerformClick(), p)
                 f.SSTab1.SelectedIndex = 4
                 Tra(Sub() f.mnuKiemTraTuyen.PerformClick()) : Dong(f)
         End Select
@@ -258,9 +226,9 @@ Public Class PlanNetworkTests
         Dim f = Mo(Of frmCDDung)("mnuDanhgia_doondinh_moclun")
         Dim d = data.Split("|"c)
         Dim moc = {"M1 10.000", "M2 11.000", "M3 12.000", "M4 13.000"}.Take(If(data.Contains("M4"), 4, 3)).ToArray()
-        Dim p = Tep("lun.SL", {"MocLun", moc.Length & " " & d.Length}.Concat(moc).Concat(d).ToArray())
-        DocTep(f.DlgCommonDialogOpen, p, Sub() f.mnudocsolieututep.PerformClick())
-        Dim seen = Tra(Sub() f.Command1.PerformClick(), dinhDang)
+        Dim p = TempFile(Tmp, "lun.SL", {"MocLun", moc.Length & " " & d.Length}.Concat(moc).Concat(d).ToArray())
+        Tra(Sub() f.mnudocsolieututep.PerformClick(), p)
+        Dim seen = Tra(Sub() f.Command1.PerformClick(), dinhDang:=dinhDang)
         Dong(f)
         Assert.Contains(If(dinhDang = "Text", "KQQTLun.kq", "KQQTLun.doc"), Doc().Text)
         Assert.Matches(mau, BaoCao())
@@ -274,9 +242,9 @@ Public Class PlanNetworkTests
     Public Sub DanhGiaOnDinhMocChuyenDichNgang(ByVal dinhDang As String, ByVal data As String, ByVal mau As String)
         Dim d = data.Split("|"c)
         Dim f = Mo(Of frmCDNgang)("mnuDanhgia_doondinh_mocCDngang")
-        Dim p = Tep("cdn.MB", {"LuoiQT", d(0), "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1100.000"}.Concat(d.Skip(1)).ToArray())
-        DocTep(f.dlgCommonDialogOpen, p, Sub() f.mnunhaptutep.PerformClick())
-        Dim seen = Tra(Sub() f.Command1.PerformClick(), dinhDang)
+        Dim p = TempFile(Tmp, "cdn.MB", {"LuoiQT", d(0), "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1100.000"}.Concat(d.Skip(1)).ToArray())
+        Tra(Sub() f.mnunhaptutep.PerformClick(), p)
+        Dim seen = Tra(Sub() f.Command1.PerformClick(), dinhDang:=dinhDang)
         Dong(f)
         Assert.Contains(If(dinhDang = "Text", "KQCDNgang.kq", "KQCDNgang.doc"), Doc().Text)
         Assert.Matches(mau, BaoCao())
@@ -288,8 +256,8 @@ Public Class PlanNetworkTests
     <InlineData("0", "3.0")>
     Public Sub TinhChuyenDichTheoHuong(ByVal huong As String, ByVal theoHuong As String)
         Dim f = Mo(Of frmCDTheoHuong)("mnuTinhcacthongso_chuyendichngan")
-        f.txtTep1.Text = Tep("c1.MB", "CK1", "2 0 0 0", "5 2 3 0.01", "M1 1000.000 1000.000", "M2 1100.000 1000.000")
-        f.txtTep2.Text = Tep("c2.MB", "CK2", "2 0 0 0", "5 2 3 0.01", "M1 1000.003 1000.004", "M2 1100.000 999.998")
+        f.txtTep1.Text = TempFile(Tmp, "c1.MB", "CK1", "2 0 0 0", "5 2 3 0.01", "M1 1000.000 1000.000", "M2 1100.000 1000.000")
+        f.txtTep2.Text = TempFile(Tmp, "c2.MB", "CK2", "2 0 0 0", "5 2 3 0.01", "M1 1000.003 1000.004", "M2 1100.000 999.998")
         f.txtPhuongvi.Text = huong
         Tra(Sub() f.btTinh.PerformClick())
         Dong(f)
@@ -310,19 +278,19 @@ Public Class PlanNetworkTests
                 Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
                 Dim lines = MB.ToArray()
                 If loi = "mo" Then lines(5) = "A B P 90 00"
-                seen = DocTep(f.dlgCommonDialogOpen, Tep("loi.MB", lines), Sub() f.tbOpenFile.PerformButtonClick())
+                seen = Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "loi.MB", lines))
                 If loi = "mb" Then f.txtmb.Text = "" : seen = Tra(Sub() f.Command1.PerformClick())
                 Dong(f)
             Case "ten"
                 Dim f = Mo(Of frmUtmbpt)("mnuUtmbpt")
-                DocTep(f.dlgCommonDialogOpen, Tep("loi.SL", "LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000 1000", "B 1000 1100", "P 1100 1100",
-                                                 "A B P", "B P A", "B P", "A Q"), Sub() f.mnuDocSLtutep.PerformClick())
+                Tra(Sub() f.mnuDocSLtutep.PerformClick(), TempFile(Tmp, "loi.SL", "LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000 1000", "B 1000 1100", "P 1100 1100",
+                                                 "A B P", "B P A", "B P", "A Q"))
                 seen = Tra(Sub() f.Command1.PerformClick())
                 Dong(f)
             Case Else
                 Dim f = Mo(Of frmCDTheoHuong)("mnuTinhcacthongso_chuyendichngan")
-                f.txtTep1.Text = Tep("c1.MB", "CK1", "1 0 0 0", "5 2 3 0.01", "M1 1000.000 1000.000")
-                f.txtTep2.Text = Tep("c2.MB", "CK2", "1 0 0 0", "5 2 3 0.01", "M9 1000.003 1000.004")
+                f.txtTep1.Text = TempFile(Tmp, "c1.MB", "CK1", "1 0 0 0", "5 2 3 0.01", "M1 1000.000 1000.000")
+                f.txtTep2.Text = TempFile(Tmp, "c2.MB", "CK2", "1 0 0 0", "5 2 3 0.01", "M9 1000.003 1000.004")
                 seen = Tra(Sub() f.btTinh.PerformClick())
                 Dong(f)
         End Select
@@ -335,7 +303,7 @@ Public Class PlanNetworkTests
         Dim lines As New List(Of String)({"LuoiLon", "2 0 41 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000"})
         For i = 1 To 41 : lines.Add("A P" & i & " " & (100 + i) & ".000") : Next
         Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
-        DocTep(f.dlgCommonDialogOpen, Tep("lon.MB", lines.ToArray()), Sub() f.tbOpenFile.PerformButtonClick())
+        Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "lon.MB", lines.ToArray()))
         Dim seen = Tra(Sub() f.Command1.PerformClick())
         Dong(f)
         Assert.Contains(seen, Function(s) s.Contains("Bạn đang dùng ở chế độ dùng thử."))

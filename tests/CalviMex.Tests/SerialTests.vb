@@ -22,12 +22,10 @@ Public Class SerialTests
         File.Delete(dst)
         Dim f = Trutsl()
         Try
-            f.dlgCommonDialogOpen.FileName = src
-            CloseDialogs(Sub() f.mnuOpen.PerformClick())
+            TypeIn(src, Sub() f.mnuOpen.PerformClick())
             ' Each line gets CRLF, the last one too, so that Timer1 can send it.
             Assert.Equal("1,100.000,200.000" & vbCrLf & "2,110.000,205.000" & vbCrLf, f.txtTextBox.Text)
-            f.dlgCommonDialogSave.FileName = dst
-            CloseDialogs(Sub() f.mnuSave.PerformClick())
+            TypeIn(dst, Sub() f.mnuSave.PerformClick())
             Assert.Equal(f.txtTextBox.Text & vbCrLf, File.ReadAllText(dst))
         Finally
             Done(f)

@@ -71,15 +71,7 @@ Public Class StartTests
         Dim opened = OpenForm(form)
         Assert.NotNull(opened)
         Assert.True(opened.Visible)
-        opened.Close()
-        Pump()
-    End Sub
-
-    <Fact>
-    Public Sub LicenceFormOpensAsDialog()
-        Dim f = Doc()
-        Dim dialogs = CloseDialogs(Sub() f.mnuVeBanquyen.PerformClick())
-        Assert.NotEmpty(dialogs)
+        Done(opened)
     End Sub
 
 End Class

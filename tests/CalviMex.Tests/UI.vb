@@ -15,23 +15,74 @@ Friend Module UI
     ''' <summary>Runs an action; every modal form that opens meanwhile is closed and recorded as
     ''' "caption: message" (the message of a message box; other dialogs give their caption alone).</summary>
     Friend Function CloseDialogs(ByVal action As Action) As List(Of String)
+        Return Answer(action, Nothing)
+    End Function
+
+    ''' <summary>Runs an action; each modal form that opens meanwhile is recorded as "caption: message", handed
+    ''' to answerForm (True = it was dealt with) and otherwise closed. Only the topmost dialog is answered, after
+    ''' the timer's tick returns, so a dialog that the answer opens is seen by the next tick.</summary>
+    Friend Function Answer(ByVal action As Action, ByVal answerForm As Func(Of Form, Boolean)) As List(Of String)
         Dim seen As New List(Of String)
+        Dim handled As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal Then Continue For
-                                   Dim msg = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                   seen.Add(f.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(f))))
-                                   f.Close()
-                               Next
+                               Dim modals = Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                               If modals.Count = 0 OrElse handled.Contains(modals.Last()) Then Return
+                               Dim d = modals.Last()
+                               handled.Add(d)
+                               Dim msg = d.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                               seen.Add(d.Text & If(msg Is Nothing, "", ": " & CStr(msg.GetValue(d))))
+                               d.BeginInvoke(New Action(Sub()
+                                                            Dim dealt = False
+                                                            Try
+                                                                dealt = answerForm IsNot Nothing AndAlso answerForm(d)
+                                                            Catch ex As Exception
+                                                                seen.Add(ex.Message)
+                                                            End Try
+                                                            If Not dealt Then d.Close()
+                                                        End Sub))
                            End Sub
         t.Start()
         Try
             action()
         Finally
             t.Stop() : t.Dispose()
+            ' A closed dialog left undisposed still names its owner, and Mono's finalizer fails on that at exit.
+            For Each d In handled.Where(Function(x) Not x.IsDisposed)
+                d.Owner = Nothing
+            Next
         End Try
         Return seen
+    End Function
+
+    ''' <summary>Clicks the button of a message box or dialog whose text (without the accelerator) is one of these.</summary>
+    Friend Function ClickButton(ByVal f As Form, ParamArray texts() As String) As Boolean
+        Dim b = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(x) texts.Contains(x.Text.Replace("&", "")))
+        If b Is Nothing Then Return False
+        b.PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>Types a path into a file dialog's name box and presses its Open/Save button, as a user does.</summary>
+    Friend Function TypeFile(ByVal f As Form, ByVal fileName As String) As Boolean
+        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown)
+        If box Is Nothing Then Return False
+        box.Text = fileName
+        Return ClickButton(f, "Open", "Save")
+    End Function
+
+    ''' <summary>Answer, with this file typed into each file dialog the action opens.</summary>
+    Friend Function TypeIn(ByVal file As String, ByVal action As Action) As List(Of String)
+        Return Answer(action, Function(d) TypeFile(d, file))
+    End Function
+
+    ''' <summary>Writes these lines (CRLF) to a file in a folder of the temp directory; returns its path.</summary>
+    Friend Function TempFile(ByVal folder As String, ByVal name As String, ParamArray lines() As String) As String
+        Dim dir = Path.Combine(Path.GetTempPath(), folder)
+        Directory.CreateDirectory(dir)
+        Dim p = Path.Combine(dir, name)
+        File.WriteAllText(p, String.Join(vbCrLf, lines) & vbCrLf)
+        Return p
     End Function
 
     Friend Function OpenForm(ByVal name As String) As Form

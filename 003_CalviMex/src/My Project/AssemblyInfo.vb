@@ -14,5 +14,5 @@
 <Assembly: Global.System.Reflection.AssemblyFileVersion("1.0.0.0")>
 
 ' The project's <InternalsVisibleTo> items, written here: with GenerateAssemblyInfo false the SDK emits none.
-<Assembly: Global.System.Runtime.CompilerServices.InternalsVisibleTo("IxvoRia")>
+<Assembly: Global.System.Runtime.CompilerServices.InternalsVisibleTo("dpsfc")>
 <Assembly: Global.System.Runtime.CompilerServices.InternalsVisibleTo("CalviMex.Tests")>
