@@ -166,9 +166,12 @@ Public Class ConversionTests
     End Sub
 
     <Fact>
-    Public Sub GarminWaypointsLoadAsWGS84BLHAndConvert()
+    Public Sub DecimalLatLonAndGarminWaypointsLoadAsWGS84BLHAndConvert()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
+        ' Latitude first: 21.025° = 21°01'30", 105.803° = 105°48'10.8".
+        TypeIn(TempFile(Folder, "ll.BLH", "WGS84 - Lat/Lon - decimal", "P1 21.025 105.803 10"), Sub() f.mnuOpenFile.PerformButtonClick())
+        Assert.Equal("21 01 30.00000 105 48 10.80000", f.Table1.Rows(0).Cells(1).Value & " " & f.Table1.Rows(0).Cells(2).Value)
         Dim p = TempFile(Folder, "g.txt", "Grid" & vbTab & "Lat/Lon hddd°mm.mmm'", "",
                     "Waypoint" & vbTab & "W1" & vbTab & "Moc" & vbTab & "User" & vbTab & "Waypoint" & vbTab & "Dot" & vbTab & "N21 01.500" & vbTab & "E105 48.250" & vbTab & "100 ft")
         TypeIn(p, Sub() f.mnuOpenFile.PerformButtonClick())
@@ -348,48 +351,27 @@ Public Class ConversionTests
         Assert.Equal({"Hủy thành công: Đã hủy khởi tạo thành công!"}, gone.ToArray())
         Assert.Null(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(key))
         Assert.Equal({"Lỗi: Đã khởi tạo đâu mà hủy!"}, again.ToArray())
+        ' The file it names, beside CalviMex.exe as the build puts it, is the plug-in.
+        Dim plugIn = Path.Combine(Path.GetDirectoryName(GetType(frmDocument).Assembly.Location), Mid(loader, InStrRev(loader, "\") + 1))
+        Assert.Equal(GetType(IxvoRia.ClsCommandMethod).Assembly.FullName, AssemblyName.GetAssemblyName(plugIn).FullName)
     End Sub
 
     <Theory>
     <InlineData("mnuPhundiem", "frmRaidiem")>
     <InlineData("mnuFFFL", "frmFFFL")>
     Public Sub PointTableGoesToExcel(ByVal item As String, ByVal form As String)
-        Dim d = Doc()
-        Dim menu = CType(d.GetType().GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(d), ToolStripItem)
-        Dim f = ByMenu(menu, form)
+        Dim f = ByMenu(Menu(item), form)
         Dim p = TempFile(Folder, "pts.txt", "1 2326000.000 589000.000 12.345 nha", "2 2326010.000 589005.000 12.500", "3 2326020.000 589010.000 12.800 cot")
-        Dim ty = f.GetType()
-        TypeIn(p, Sub() CType(ty.GetProperty("mnuCoordStandard", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolStripItem).PerformClick())
+        TypeIn(p, Sub() Ctl(f, "mnuCoordStandard").PerformClick())
         Dim cells = Path.Combine(Reports, "Excel.xls.cells.txt")
         File.Delete(cells)
-        CloseDialogs(Sub() CType(ty.GetProperty("ExportExcel").GetValue(f), ToolStripItem).PerformClick())
+        CloseDialogs(Sub() Ctl(f, "ExportExcel").PerformClick())
         Done(f)
         Dim lines = File.ReadAllLines(cells)
         ' Row 1 is the template's heading; point n goes to row n + 1 as name, X, Y, H, code.
         For Each c In {"A2" & vbTab & "1", "B2" & vbTab & "2326000.000", "C2" & vbTab & "589000.000", "D2" & vbTab & "12.345", "E2" & vbTab & "nha", "A4" & vbTab & "3", "E4" & vbTab & "cot"}
             Assert.Contains(c, lines)
         Next
-    End Sub
-
-    <Fact>
-    Public Sub DetailPointsFromFieldBookMatchAHandComputation()
-        Dim d = Doc()
-        Dim f = CType(ByMenu(d.mnuChitiet, "frmChitiet"), frmChitiet)
-        Dim g = TempFile(Folder, "goc.txt", "KV1 1000.000 2000.000 10.000", "KV2 1100.000 2000.000 10.500")
-        TypeIn(g, Sub() f.mnuCoordStandard.PerformClick())
-        Dim o = TempFile(Folder, "do.sl", "TRAM KV1 KV2 0.0000 1.450", "1 25.300 45.3000 90.1500 1.500", "2 30.120 120.1530 89.4500 1.500 nha", "3 18.750 200.0000 91.0000 1.500")
-        TypeIn(o, Sub() f.mnuTheodolite.PerformClick())
-        Dim msgs = CloseDialogs(Sub() Press(f.CmdTinhXYH))
-        Dim r = Enumerable.Range(0, f.BangXYH.RowCount).Select(Function(i) Enumerable.Range(0, 4).Select(Function(c) CStr(f.BangXYH.Rows(i).Cells(c).Value)).ToArray()).ToArray()
-        Done(f)
-        ' Point 1: KV1 to KV2 points north (azimuth 0), so its azimuth is the reading 45°30'; slope
-        ' 25.300 at zenith 90°15'.
-        Dim z = (90 + 15 / 60) * Math.PI / 180, a = 45.5 * Math.PI / 180, hd = 25.3 * Math.Sin(z)
-        Dim p1 = r.First(Function(x) x(0) = "1")
-        Assert.Equal(1000 + hd * Math.Cos(a), Val(p1(1)), 3)
-        Assert.Equal(2000 + hd * Math.Sin(a), Val(p1(2)), 3)
-        Assert.Equal(10 + 25.3 * Math.Cos(z) + 1.45 - 1.5, Val(p1(3)), 2)
-        Assert.Contains(r, Function(x) x(0) = "3")
     End Sub
 
     <Fact>

@@ -40,6 +40,8 @@ Public Class DetailSurveyTests
     Public Sub LeicaGsiComputesAsByHand()
         Dim f = Open()
         Known(f)
+        ' A field book read before, oriented at 30°: the GSI station (no orientation of its own) is at 0°.
+        TypeIn(TempFile(Folder, "old.sl", "TRAM KV1 KV2 30.0000 1.450", "P0 50.000 75.3000 90.0000 1.450"), Sub() f.mnuTheodolite.PerformClick())
         TypeIn(TempFile(Folder, "do.gsi", "41....+OCUPAR 42....+00000KV1 88....+00001450",
                               "41....+RE 42....+00000KV2 ",
                               "110003+000000P1 21.324+04530000 22.324+09015000 31..00+00025300 87..10+00001500 ",
@@ -48,6 +50,19 @@ Public Class DetailSurveyTests
         Dim r = Compute(f, msgs)
         Done(f)
         CheckP1(r, msgs)
+    End Sub
+
+    <Fact>
+    Public Sub StadiaSubtractsTheOrientationReading()
+        Dim f = Open()
+        Known(f)
+        f.OptInputStyle5.Checked = True
+        TypeIn(TempFile(Folder, "st.sl", "TRAM KV1 KV2 30.0000 1.450", "P1 1.500 1.250 75.3000 90.0000"), Sub() f.mnuTheodolite.PerformClick())
+        Dim msgs As List(Of String) = Nothing
+        Dim r = Compute(f, msgs)
+        Done(f)
+        ' Azimuth 75°30' - 30° = 45°30', distance 2 x (1.500 - 1.250) x 100 = 50 m, level: by hand.
+        Assert.Equal("P1 1035.045 2035.663 10.200", String.Join(" ", r.First(Function(x) x(0) = "P1")))
     End Sub
 
     <Fact>
@@ -142,6 +157,7 @@ Public Class DetailSurveyTests
         TypeIn(slg, Sub() f.mnuGhisolieugocratep.PerformClick())
         TypeIn(sl, Sub() f.mnuGhisolieudoratep.PerformClick())
         Done(f)
+        CheckP1(r, msgs)
         Dim p1 = r.First(Function(x) x(0) = "P1")
         Assert.Contains("P1" & vbTab & p1(1) & vbTab & p1(2) & vbTab & p1(3) & vbTab & "nha", File.ReadAllText(xyh))
         Assert.Contains("KV2" & vbTab & "1100.000" & vbTab & "2000.000" & vbTab & "10.500", File.ReadAllText(slg))

@@ -7,13 +7,9 @@ Public Class DocumentTests
 
     Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "i4-documents")
 
-    Private Shared Function Menu(ByVal f As frmDocument, ByVal name As String) As ToolStripItem
-        Return CType(f.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(f), ToolStripItem)
-    End Function
-
     ''' <summary>Reads a file into the editor as the program does on every open.</summary>
-    Private Shared Function Opened(ByVal f As frmDocument, ByVal name As String) As List(Of String)
-        Return TypeIn(name, Sub() Menu(f, "mnuFileOpen").PerformClick())
+    Private Shared Function Opened(ByVal name As String) As List(Of String)
+        Return TypeIn(name, Sub() Menu("mnuFileOpen").PerformClick())
     End Function
 
     <Fact>
@@ -24,26 +20,26 @@ Public Class DocumentTests
         Dim saved = Path.Combine(Dir, "saved.rtf")
         File.Delete(saved)
         ' Open: plain text, then RTF (told apart by its first line).
-        Opened(f, txt)
+        Opened(txt)
         Assert.Equal("Hello world", f.rtfText.Text.Trim())
         Assert.EndsWith(txt, f.Text)
-        Opened(f, rtf)
+        Opened(rtf)
         Assert.Equal("Bold text", f.rtfText.Text.Trim())
         ' Save as RTF under a new name, the format chosen in frmFormatFile.
-        Answer(Sub() Menu(f, "mnuSaveAs").PerformClick(), Function(d) If(TypeOf d Is frmFormatFile, ClickButton(d, "Có định dạng"), TypeFile(d, saved)))
+        Answer(Sub() Menu("mnuSaveAs").PerformClick(), Function(d) If(TypeOf d Is frmFormatFile, ClickButton(d, "Có định dạng"), TypeFile(d, saved)))
         Assert.StartsWith("{\rtf", File.ReadAllText(saved))
         Assert.EndsWith(saved, f.Text)
         ' Save over the same file as plain text: no file dialog, only the format choice.
         f.rtfText.Text = "Changed"
-        Dim seen = Answer(Sub() Menu(f, "mnuSave").PerformClick(), Function(d) TypeOf d Is frmFormatFile AndAlso ClickButton(d, "Không định dạng"))
+        Dim seen = Answer(Sub() Menu("mnuSave").PerformClick(), Function(d) TypeOf d Is frmFormatFile AndAlso ClickButton(d, "Không định dạng"))
         Assert.Single(seen)
         Assert.Equal("Changed", File.ReadAllText(saved).Trim())
         ' Recent list: newest first; it is written to Documents/CalviMex/Document.xml on close and read back on start.
-        Assert.Equal("1 " & saved, CType(Menu(f, "RecentToolStripMenuItem"), ToolStripMenuItem).DropDownItems(0).Text)
+        Assert.Equal("1 " & saved, CType(Menu("RecentToolStripMenuItem"), ToolStripMenuItem).DropDownItems(0).Text)
         Done(f)
         Assert.Contains(saved, File.ReadAllText(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex", "Document.xml")))
         f = Doc()
-        Dim recent = CType(Menu(f, "RecentToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().ToList()
+        Dim recent = CType(Menu("RecentToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().ToList()
         Assert.Equal({saved, rtf, txt}, recent.Take(3).Select(Function(m) CStr(m.Tag)).ToArray())
         f.rtfText.Clear()
         recent(2).PerformClick()
@@ -72,62 +68,62 @@ Public Class DocumentTests
         Dim f = Doc()
         Dim locked = TempFile(Dir, "locked.txt", "x")
         Using hold As New FileStream(locked, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
-            Dim seen = Opened(f, locked)
+            Dim seen = Opened(locked)
             Assert.Contains("Cảnh báo: Tệp tin locked.txt đang được mở bởi chương trình khác", seen)
         End Using
         ' Save as over an existing file asks first (after the file dialog's own question); No keeps the file.
         Dim existing = TempFile(Dir, "existing.txt", "keep")
         f.rtfText.Text = "new text"
-        Dim asked = Answer(Sub() Menu(f, "mnuSaveAs").PerformClick(), Function(d) If(d.Text = "Thông báo", ClickButton(d, "No"), ClickButton(d, "OK") OrElse TypeFile(d, existing)))
+        Dim asked = Answer(Sub() Menu("mnuSaveAs").PerformClick(), Function(d) If(d.Text = "Thông báo", ClickButton(d, "No"), ClickButton(d, "OK") OrElse TypeFile(d, existing)))
         Assert.Contains("Thông báo: Tệp tin " & existing & " đã tồn tại. Bạn có ghi đè không ?", asked)
         Assert.Equal("keep", File.ReadAllText(existing).Trim())
         ' Cancelling Save as saves nothing and keeps the title.
         Dim title = f.Text
-        Assert.Equal({"Hộp thoại lưu tệp tin "}, Answer(Sub() Menu(f, "mnuSaveAs").PerformClick(), Function(d) ClickButton(d, "Cancel")))
+        Assert.Equal({"Hộp thoại lưu tệp tin "}, Answer(Sub() Menu("mnuSaveAs").PerformClick(), Function(d) ClickButton(d, "Cancel")))
         Assert.Equal(title, f.Text)
     End Sub
 
     <Fact>
     Public Sub EditAndFormatTheSelection()
         Dim f = Doc()
-        Menu(f, "mnuFileNew").PerformClick()
+        Menu("mnuFileNew").PerformClick()
         f.rtfText.Text = "alpha beta gamma"
         f.rtfText.Select(0, 5)
-        Menu(f, "tbBold").PerformClick()
-        Menu(f, "tbItalic").PerformClick()
-        Menu(f, "tbUnderline").PerformClick()
+        Menu("tbBold").PerformClick()
+        Menu("tbItalic").PerformClick()
+        Menu("tbUnderline").PerformClick()
         Assert.Equal(FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline, f.rtfText.SelectionFont.Style)
-        Menu(f, "tbCenter").PerformClick()
+        Menu("tbCenter").PerformClick()
         Assert.Equal(HorizontalAlignment.Center, f.rtfText.SelectionAlignment)
-        Assert.True(CType(Menu(f, "tbCenter"), ToolStripButton).Checked)
-        CType(Menu(f, "Tool_CboFontSize"), ToolStripComboBox).Text = "20"
+        Assert.True(CType(Menu("tbCenter"), ToolStripButton).Checked)
+        CType(Menu("Tool_CboFontSize"), ToolStripComboBox).Text = "20"
         Assert.Equal(20.0F, f.rtfText.SelectionFont.Size)
         ' Font dialog: closed without a choice, the selection keeps its font.
-        Dim seen = CloseDialogs(Sub() Menu(f, "mnuDoiphongchu").PerformClick())
+        Dim seen = CloseDialogs(Sub() Menu("mnuDoiphongchu").PerformClick())
         Assert.Single(seen)
         Assert.Equal(20.0F, f.rtfText.SelectionFont.Size)
         ' Copy, cut and paste through the clipboard; Paste is enabled only when it holds text.
         Clipboard.Clear()
-        Menu(f, "mnuSoanthao").PerformClick()
-        Assert.False(Menu(f, "mnuDan").Enabled)
-        Menu(f, "mnuSaochep").PerformClick()
-        Menu(f, "mnuSoanthao").PerformClick()
-        Assert.True(Menu(f, "mnuDan").Enabled)
+        Menu("mnuSoanthao").PerformClick()
+        Assert.False(Menu("mnuDan").Enabled)
+        Menu("mnuSaochep").PerformClick()
+        Menu("mnuSoanthao").PerformClick()
+        Assert.True(Menu("mnuDan").Enabled)
         f.rtfText.Select(6, 4)
-        Menu(f, "mnuCat").PerformClick()
+        Menu("mnuCat").PerformClick()
         Assert.Equal("alpha  gamma", f.rtfText.Text)
-        Menu(f, "mnuUndo").PerformClick()
+        Menu("mnuUndo").PerformClick()
         Assert.Equal("alpha beta gamma", f.rtfText.Text)
-        Menu(f, "mnuRedo").PerformClick()
+        Menu("mnuRedo").PerformClick()
         Assert.Equal("alpha  gamma", f.rtfText.Text)
         f.rtfText.Select(f.rtfText.TextLength, 0)
-        Menu(f, "mnuDan").PerformClick()
+        Menu("mnuDan").PerformClick()
         Assert.Equal("alpha  gammabeta", f.rtfText.Text.TrimEnd())
         ' Select all, and the status bar line counter.
         f.rtfText.Text = "one" & vbLf & "two"
-        Menu(f, "mnuBoidentatca").PerformClick()
+        Menu("mnuBoidentatca").PerformClick()
         Assert.Equal(f.rtfText.Text, f.rtfText.SelectedText.TrimEnd())
-        Assert.Equal("Dòng thứ : 1 / 2", Menu(f, "Stt_LblRow").Text)
+        Assert.Equal("Dòng thứ : 1 / 2", Menu("Stt_LblRow").Text)
     End Sub
 
     <Fact>
@@ -135,14 +131,14 @@ Public Class DocumentTests
         Dim f = Doc()
         f.rtfText.Text = "one two one two ONE"
         f.rtfText.Select(0, 0)
-        Menu(f, "mnuTimkiem").PerformClick()
+        Menu("mnuTimkiem").PerformClick()
         Dim find = CType(OpenForm("frmFind"), frmFind)
         find.txtSearchTerm.Text = "two"
         find.btnFind.PerformClick()
         Assert.Equal(4, f.rtfText.SelectionStart)
-        Menu(f, "mnuTimtiep").PerformClick()
+        Menu("mnuTimtiep").PerformClick()
         Assert.Equal(12, f.rtfText.SelectionStart)
-        Assert.Equal({"Thông báo: Đã tìm hết văn bản"}, CloseDialogs(Sub() Menu(f, "mnuTimtiep").PerformClick()))
+        Assert.Equal({"Thông báo: Đã tìm hết văn bản"}, CloseDialogs(Sub() Menu("mnuTimtiep").PerformClick()))
         find.txtSearchTerm.Text = "six"
         Assert.Equal({"Thông báo: Chuỗi tìm: 'six' không thấy"}, CloseDialogs(Sub() find.btnFind.PerformClick()))
         find.txtSearchTerm.Text = ""
@@ -150,7 +146,7 @@ Public Class DocumentTests
         find.Close()
         ' Find and replace: the selected word is the search text.
         f.rtfText.Select(0, 3)
-        Menu(f, "mnuTimvaThay").PerformClick()
+        Menu("mnuTimvaThay").PerformClick()
         Dim repl = CType(OpenForm("frmReplace"), frmReplace)
         Assert.Equal("one", repl.txtSearchTerm.Text)
         repl.txtReplacementText.Text = "1"
@@ -168,7 +164,7 @@ Public Class DocumentTests
         Dim f = Doc()
         f.rtfText.Text = "Printed line"
         ' Page setup: frmPageSetup (margins in mm, orientation), then the page-setup dialog.
-        Dim seen = Answer(Sub() Menu(f, "mnuPageSetup").PerformClick(), Function(d)
+        Dim seen = Answer(Sub() Menu("mnuPageSetup").PerformClick(), Function(d)
                                                                             Dim ps = TryCast(d, frmPageSetup)
                                                                             If ps Is Nothing Then Return False
                                                                             ps.txtTrai.Text = "20"
@@ -180,9 +176,9 @@ Public Class DocumentTests
         Assert.True(f.Enabled)
         ' Preview and print: with no printer installed Mono's printing answers "No printers are installed."
         Dim noPrinter = Printing.PrinterSettings.InstalledPrinters.Count = 0
-        seen = CloseDialogs(Sub() Menu(f, "mnuPrintPreview").PerformClick())
+        seen = CloseDialogs(Sub() Menu("mnuPrintPreview").PerformClick())
         Assert.Equal(noPrinter, seen.Any(Function(m) m.EndsWith("No printers are installed.")))
-        seen = Answer(Sub() Menu(f, "mnuPrint").PerformClick(), Function(d) ClickButton(d, "Print", "OK"))
+        seen = Answer(Sub() Menu("mnuPrint").PerformClick(), Function(d) ClickButton(d, "Print", "OK"))
         Assert.Equal(noPrinter, seen.Any(Function(m) m.EndsWith("No printers are installed.")))
         ' The page the preview and the printer are given: PrintDocument1_PrintPage draws the text.
         Using page As New Bitmap(850, 1100), g = Graphics.FromImage(page)
@@ -259,7 +255,7 @@ Public Class DocumentTests
         Dim before = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\App\CalviMex", "SerialInput", Nothing)
         Dim code As String = Nothing, animated As Boolean
         Try
-            Dim seen = Answer(Sub() Menu(f, "mnuVeBanquyen").PerformClick(), Function(d)
+            Dim seen = Answer(Sub() Menu("mnuVeBanquyen").PerformClick(), Function(d)
                                                                                   Dim dk = TryCast(d, frmDangky)
                                                                                   If dk Is Nothing Then Return False
                                                                                   code = dk.txtSerialPC.Text

@@ -54,11 +54,12 @@ Public Class DrawingTests
         Pump()
     End Sub
 
-    ''' <summary>Four height texts on layer "Cao" (2D text holding Z) and a TIN built from them by frmTIN.</summary>
-    Private Sub BuildTin(ByVal f As frmDrawing, Optional ByVal layer As String = "Cao", Optional ByVal dz As Double = 0)
+    ''' <summary>Height texts (x, y, z triples; four points by default) on a layer (2D text holding Z) and a TIN built from them by frmTIN.</summary>
+    Private Sub BuildTin(ByVal f As frmDrawing, Optional ByVal layer As String = "Cao", Optional ByVal dz As Double = 0, Optional ByVal p() As Double = Nothing)
         f.Draw.AddLayer(layer, 3, 1, -1)
-        For Each p In {New Double() {0, 0, 10}, New Double() {10, 0, 11}, New Double() {12, 10, 12}, New Double() {0, 8, 13}}
-            f.Draw.AddText2((p(2) + dz).ToString(Globalization.CultureInfo.InvariantCulture), p(0), p(1), 0, 0, 1, 1, 0, 1)
+        p = If(p, {0.0, 0, 10, 10, 0, 11, 12, 10, 12, 0, 8, 13})
+        For i = 0 To p.Length - 1 Step 3
+            f.Draw.AddText2((p(i + 2) + dz).ToString(Globalization.CultureInfo.InvariantCulture), p(i), p(i + 1), 0, 0, 1, 1, 0, 1)
         Next
         f.mnuTaoLuoiTamGiac.PerformClick()
         Pump()
@@ -177,6 +178,21 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
+    Public Sub EdgeDeletedAndAddedAgainIsBackInTheModel()
+        Dim f = Drw()
+        BuildTin(f)
+        ' Delete the diagonal B(10,0)-D(0,8): both triangles go. Draw it again, ends clicked near B and D.
+        f.mnuXoacanh.PerformClick() : ClickAt(5, 4)
+        Assert.Equal(0, ntri)
+        f.mnuThemcanh.PerformClick() : ClickAt(9.7, 0.2) : ClickAt(0.3, 7.6) : f.Draw.Execute(911)
+        ' Back to triangles ABD and BCD (drawing x,y) and five TIN edges.
+        Dim tri = Enumerable.Range(1, ntri).Select(Function(i) String.Join(" ", {Tgiac(i).d1, Tgiac(i).d2, Tgiac(i).d3}.Select(Function(v) dinh(v).Y & "," & dinh(v).X).OrderBy(Function(s) s)))
+        Assert.Equal({"0,0 0,8 10,0", "0,8 10,0 12,10"}, tri.OrderBy(Function(s) s))
+        Assert.Equal(5, Ents("TIN", 2).Count)
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
     Public Sub TinIsSavedAsBlockAndTriangleAreasLabelled()
         Dim f = Drw()
         BuildTin(f)
@@ -221,7 +237,39 @@ Public Class DrawingTests
         CloseDialogs(Sub() Press(k.CmdTinhKL))
         ' Design 1 m above natural everywhere: each 2 x 2 square is 4 m3 of fill.
         Assert.Equal(4, Texts("OV_ChenhCao").Where(Function(t) t = "4.00").Count())
+        ' 3 x 3 nodes labelled once each, dz 1.00; far corner (5, 5) lies in (10,0,11) (12,10,12) (0,8,13): z = 12.12.
+        Dim tn = Ents("OV_CaodoTN", 5)
+        Assert.Equal(9, tn.Select(Function(t) f.Draw.TextGetX(t) & "," & f.Draw.TextGetY(t)).Distinct().Count())
+        Assert.Equal(" 12.12", f.Draw.TextGetText(tn.Single(Function(t) f.Draw.TextGetX(t) = 5 And f.Draw.TextGetY(t) = 5)))
+        Assert.Equal(9, Texts("OV_ChenhCao").Where(Function(t) t = " 1.00").Count())
         Done(k)
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
+    Public Sub TinOptionFillsCrossSectionTablesFromTheModel()
+        Dim f = Drw()
+        ' Plane z = 10.8 + 0.01 y (drawing y) over the route (0,0)-(40,0); its stake is at x = 20.
+        BuildTin(f, "Mat", 0, {0, -18, 10.62, 40, -18, 10.62, 40, 16, 10.96, 0, 6, 10.86}) : SaveTin(f, "Mat")
+        f.Draw.ClearVertices() : f.Draw.AddVertex(0, 0, 0) : f.Draw.AddVertex(40, 0, 0) : f.Draw.AddPolyline(0, 0)
+        f.mnuVematcat.PerformClick() : Pump()
+        Dim m = CalviMex.My.MyProject.Forms.frmMatcat
+        m.cboPlineName.Text = "T1"
+        Press(m.CmdChonPolyline) : ClickAt(20, 0)
+        CloseDialogs(Sub()
+                         Press(m.CmdGoctuyen) : ClickAt(0, 0)
+                     End Sub)
+        f.Draw.Execute(911)
+        m.WindowState = FormWindowState.Normal
+        CloseDialogs(Sub() Press(m.cmdPSCoctheoKC))
+        m.optTNtoTIN.Checked = True : m.cboLayerBlockTN.Text = "TIN.Mat"
+        CloseDialogs(Sub() Press(m.CmdCapnhat))
+        ' Section x = 20, 20 each side, crossings past 5: edges y = -18 and (0,6)-(40,16) at y = 11,
+        ' diagonal (40,-18)-(0,6) at y = -6, each once; left (y > 0) 10.8 + 0.01 d, right 10.8 - 0.01 d.
+        Dim row = Function(g As DataGridView) Enumerable.Range(0, g.ColumnCount).Select(Function(c) CStr(g.Rows(0).Cells(c).Value)).Where(Function(v) v <> "")
+        Assert.Equal({"11.00", "6.00", "18.00"}, row(m.DataSTrai).Concat(row(m.DataSPhai)))
+        Assert.Equal({"10.91", "10.74", "10.62"}, row(m.DataHTrai).Concat(row(m.DataHPhai)))
+        m.WindowState = FormWindowState.Normal : CloseDialogs(Sub() m.Close()) : Pump()
         CloseDrw(f)
     End Sub
 
@@ -276,7 +324,7 @@ Public Class DrawingTests
         Dim menu = CType(Member(Doc(), item), ToolStripItem)
         CloseDialogs(Sub() menu.PerformClick()) : Pump()
         Dim r = OpenForm(form)
-        TypeIn(TempFile(Dir, "raidiem.txt", "1 2326000.000 589000.000 12.345 nha", "2 2326010.000 589005.000 12.500", "3 2326020.000 589010.000 12.800 cot"), Sub() CType(Member(r, "mnuCoordStandard"), ToolStripItem).PerformClick())
+        TypeIn(TempFile(Dir, "raidiem.txt", "1 2326000.000 589000.000 12.345 N+", "2 2326010.000 589005.000 12.500 N", "3 2326020.000 589010.000 12.800 N-"), Sub() CType(Member(r, "mnuCoordStandard"), ToolStripItem).PerformClick())
         For Each c In {"ChkTendiem", "ChkDiem"} : CType(Member(r, c), CheckBox).Checked = True : Next
         CloseDialogs(Sub() CType(Member(r, "cmdRaidiem"), Button).PerformClick())
         Assert.Equal({"1", "2", "3"}, Texts("Tendiem"))
@@ -284,6 +332,9 @@ Public Class DrawingTests
         Dim pts = Ents("diem", 1)
         Assert.Equal(3, pts.Count)
         Assert.Equal({589005.0, 2326010.0, 12.5}, {f.Draw.PointGetX(pts(1)), f.Draw.PointGetY(pts(1)), f.Draw.PointGetZ(pts(1))})
+        ' Codes N+ N N- join points 1, 2, 3 in one line.
+        Dim l = Ents("Noitudong", 3).Single()
+        Assert.Equal({589000.0, 2326000, 589005, 2326010, 589010, 2326020}, Enumerable.Range(0, f.Draw.PlineGetNumVers(l)).SelectMany(Function(k) {f.Draw.PlineGetX(l, k), f.Draw.PlineGetY(l, k)}))
         Done(r)
         CloseDrw(f)
     End Sub
@@ -354,9 +405,11 @@ Public Class DrawingTests
         f = CalviMex.My.MyProject.Forms.frmDrawing
         Dim txt = Texts("BieudoLun")
         For Each m In {"M1", "M2", "M3"} : Assert.Contains(m, txt) : Next
-        ' One line per point through its three cycles, left to right in time (the arrow heads are not).
-        Assert.Equal(3, Ents("BieudoLun", 3).Where(Function(l) f.Draw.PlineGetNumVers(l) = 3 AndAlso
-                         f.Draw.PlineGetX(l, 0) < f.Draw.PlineGetX(l, 1) AndAlso f.Draw.PlineGetX(l, 1) < f.Draw.PlineGetX(l, 2)).Count())
+        ' One line per point through its three cycles, left to right in time (the arrow heads are not),
+        ' dropping 0/5/10, 0/3/7, 0/4/9 mm from zero lines 980, then 50 mm + the last drop lower each.
+        Dim lines = Ents("BieudoLun", 3).Where(Function(l) f.Draw.PlineGetNumVers(l) = 3 AndAlso
+                         f.Draw.PlineGetX(l, 0) < f.Draw.PlineGetX(l, 1) AndAlso f.Draw.PlineGetX(l, 1) < f.Draw.PlineGetX(l, 2))
+        Assert.Equal({980.0, 975, 970, 920, 917, 913, 863, 859, 854}, lines.SelectMany(Function(l) {0, 1, 2}.Select(Function(v) Math.Round(f.Draw.PlineGetY(l, v), 6))))
         Done(b)
         CloseDrw(f)
     End Sub
@@ -481,7 +534,12 @@ Public Class DrawingTests
         ' VN2000 zone 3°, meridian 105°00' to 105°30' and back gives the point again.
         Fill(c.Table1, {"P1", "2326000.000", "589000.000"})
         c.txtDocu.Text = "105" : c.txtPhutcu.Text = "00" : c.txtDomoi.Text = "105" : c.txtPhutmoi.Text = "30"
+        f.Draw.ClearVertices() : f.Draw.AddVertex(589000, 2326000, 0) : f.Draw.AddVertex(600000, 2330000, 0)
+        Dim pl = f.Draw.AddPolyline(0, 0)
         c.Command1.PerformClick()
+        ' The drawing's polyline too, by Krüger's series: X 2326000 Y 589000 gives 2325802.685 537026.827,
+        ' X 2330000 Y 600000 gives 2329767.842 548038.340 (drawing x is Y).
+        Assert.Equal({537026.827, 2325802.685, 548038.34, 2329767.842}, {0, 1}.SelectMany(Function(v) {f.Draw.PlineGetX(pl, v), f.Draw.PlineGetY(pl, v)}).Select(Function(d) Math.Round(d, 3)))
         Dim x = CStr(c.Table1.Rows(0).Cells(3).Value), y = CStr(c.Table1.Rows(0).Cells(4).Value)
         Assert.NotEqual("2326000.000", x)
         Assert.True(Val(y) < 589000 - 40000, y)

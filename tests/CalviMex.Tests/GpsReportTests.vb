@@ -54,7 +54,8 @@ Public Class GpsReportTests
                     "A001--B001 500.000",
                     "Accuracy of Coordinate & Point after Adjustment", "ID X Y mx my",
                     "A001 1000.000 2000.000 10 10",
-                    "B001 1300.000 2400.000 10 10")
+                    "B001 1300.000 2400.000 10 10",
+                    "Altitude Calculation", "ID H dH mH", "A001 21.111 0 3", "B001 24.333 0 4", "Grid coordinate X Y")
         Dim f = Gps()
         TypeIn(p, Sub() Press(f.btReadGPSPro))
         Assert.Equal(p, f.txtPathReadGPSPro.Text)
@@ -74,6 +75,10 @@ Public Class GpsReportTests
         Assert.Contains("500.000", t)
         Assert.Contains("1/35355", t)
         Assert.Contains("53 07 48.37", t)
+        ' Tables 6 and 7 (cells run together): H 21.111 and 24.333; dH 3.222, mdH sqrt(3² + 4²) mm = 0.005.
+        Assert.Contains("1000.0002000.000 21.111", t)
+        Assert.Contains("1300.0002400.000 24.333", t)
+        Assert.Contains("3.2220.005", t)
         ' The diagram: the baseline drawn from A001 to B001 (drawing x = Y, y = X).
         Assert.Contains("2000,1000-2400,1300", drawn)
     End Sub

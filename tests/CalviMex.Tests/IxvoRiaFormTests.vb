@@ -12,21 +12,6 @@ Public Class IxvoRiaFormTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Shared ReadOnly MyDocs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex")
 
-    ''' <summary>Runs a command method of the plug-in (as the host does) and returns the IxvoRia form it opened.</summary>
-    Private Shared Function Lenh(ByVal run As Action, ByVal form As String) As Form
-        Dim before = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
-        CloseDialogs(run)
-        Pump()
-        Return System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Except(before).First(Function(f) f.GetType().Name = form)
-    End Function
-
-    ''' <summary>A control or field of a form, by name.</summary>
-    Private Shared Function Ctl(ByVal o As Object, ByVal name As String) As Object
-        Dim p = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
     ''' <summary>Calls a (private) routine of a form.</summary>
     Private Shared Function Goi(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object) As List(Of String)
         Dim m = o.GetType().GetMethod(name, Flags)
@@ -60,7 +45,7 @@ Public Class IxvoRiaFormTests
     End Function
 
     Private Shared Function MoBsmb(ByVal tep As String) As Form
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().BSMB(), "frmBsmb")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().BSMB(), "frmBsmb")
         Goi(f, "OpenFileMB", tep)
         Return f
     End Function
@@ -213,7 +198,7 @@ Public Class IxvoRiaFormTests
     End Function
 
     Private Shared Function MoChitiet() As Form
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
         ' Known points: T2 due east of T1.
         Bam(f, "mnuCoordStandard", TempFile(Tmp, "goc.TXT", "T1 1000.000 1000.000 10.000", "T2,1000.000,1100.000,10.000"))
         Return f
@@ -256,6 +241,7 @@ Public Class IxvoRiaFormTests
         If rieng Then Ctl(f, "rdPointSingle").Checked = True : Ctl(f, "ChkDiem").Checked = True
         Dim ents = Them(Sub() Bam(f, "mnuHienThi"))
         Assert.Contains(expected, ents)
+        Assert.Equal(ents.Distinct(), ents) ' each point once
         Ctl(f, "rdPointAttribute").Checked = True
         Done(f)
     End Sub
@@ -264,7 +250,7 @@ Public Class IxvoRiaFormTests
     <InlineData("Topcon SSS")>
     <InlineData("Leica GSI 8")>
     Public Sub SldConvertsCoordinatesBackToRawObservations(ByVal may As String)
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
         Dim slc = TempFile(Tmp, "conv.SLC", "T1 1000.000 1000.000 10.000 MOC", "T2 1000.000 1100.000 10.000", "END", "TRAM T1 T2 1.450 1.500", "1 900.000 1000.000 10.000 1.450 NHA")
         Bam(f, "btOpen", slc)
         Dim g1 As DataGridView = Ctl(f, "Grid1")
@@ -288,7 +274,7 @@ Public Class IxvoRiaFormTests
     Private Shared Function MoRaidiem(ByVal ParamArray lines() As String) As Form
         ' rd keeps its plotting style in the registry: each test starts from the defaults (attribute blocks).
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\App\dpfc-frmRaidiem", False)
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
         Bam(f, "mnuCoordStandard", TempFile(Tmp, "toado.TXT", lines))
         Return f
     End Function
@@ -334,7 +320,7 @@ Public Class IxvoRiaFormTests
 
     <Fact>
     Public Sub RdOpensARecentFile()
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
         Dim sss = TempFile(Tmp, "moi.SSS", "STN,T1,1.450,MOC", "XYZ,567890.456,2345678.123,12.345", "SS,P9,1.500,NHA", "XYZ,567900.000,2345700.000,13.000")
         Goi(f, "OpenFileTOP", sss)
         Dim g As DataGridView = Ctl(f, "Grid")
@@ -378,7 +364,7 @@ Public Class IxvoRiaFormTests
     <Fact>
     Public Sub SdShowsAndUpdatesThePickedPointsAttributes()
         Dim blk = Rai(False, "S1 2345678.123 567890.456 12.345 NHA").OfType(Of BlockReference)().Single()
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().Suadiem(), "frmPointSurveyEdit")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Suadiem(), "frmPointSurveyEdit")
         Nhap(Sub() Ctl(f, "btPointSelect").PerformClick(), blk.Handle.ToString(), blk.Handle.ToString())
         Assert.True(f.Visible)
         Assert.Equal("S1", Ctl(f, "txtPointName").Text)
@@ -398,7 +384,7 @@ Public Class IxvoRiaFormTests
     <Fact>
     Public Sub NcdRaisesThePickedPoints()
         Dim ents = Rai(False, "Z1 1000.000 2000.000 10.000", "Z2 1010.000 2000.000 11.25")
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().NangCaoDo(), "frmZplus")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().NangCaoDo(), "frmZplus")
         Ctl(f, "txtDz").Text = "0.5"
         Nhap(Sub() Ctl(f, "btChon").PerformClick(), CacHandle(ents))
         Assert.Equal({"INSERT layer=0 2000,1000,10.5 text=""Diem do Point=Z1 Elev=10.50 Desc=""",
@@ -416,7 +402,7 @@ Public Class IxvoRiaFormTests
         Dim lines As List(Of Entity) = Nothing
         Dim seen = Nhap(Sub() lines = ThemE(Sub() Call New ClsTIN().SubDTriangulate()), CacHandle(pts))
         Assert.Equal(6, lines.OfType(Of Line)().Count())
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().VeDongMuc(), "frmVeDmuc")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().VeDongMuc(), "frmVeDmuc")
         Ctl(f, "txtHz").Text = "1"
         Dim dm = Them(Sub() Ctl(f, "btVe").PerformClick())
         ' Levels 11 and 12 cross the two triangles (12 only touches the first at a vertex).
@@ -549,7 +535,7 @@ Public Class IxvoRiaFormTests
 
     <Fact>
     Public Sub TslOpensCalviMexsDownloadFormAndRefusesABadPort()
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().TrutSL(), "frmTrutsl")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().TrutSL(), "frmTrutsl")
         Assert.IsType(Of CalviMex.frmTrutsl)(f)
         Assert.Equal("9600", Ctl(f, "cboBaudRate").Text)
         Ctl(f, "cboPortName").Text = "COM99"

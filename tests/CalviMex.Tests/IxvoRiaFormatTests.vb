@@ -8,19 +8,6 @@ Public Class IxvoRiaFormatTests
     Private Shared ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "w3ix-tests")
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    Private Shared Function Lenh(ByVal run As Action, ByVal form As String) As Form
-        Dim before = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
-        CloseDialogs(run)
-        Pump()
-        Return System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Except(before).First(Function(f) f.GetType().Name = form)
-    End Function
-
-    Private Shared Function Ctl(ByVal o As Object, ByVal name As String) As Object
-        Dim p = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
     ''' <summary>Clicks a menu item; a file dialog it opens gets this file typed in, a message box is closed.</summary>
     Private Shared Function Bam(ByVal f As Object, ByVal name As String, Optional ByVal tep As String = Nothing) As List(Of String)
         Return Answer(Sub() Ctl(f, name).PerformClick(), Function(d) tep IsNot Nothing AndAlso TypeFile(d, tep))
@@ -56,8 +43,10 @@ Public Class IxvoRiaFormatTests
     <InlineData("mnuSouthTOP", "south.TOP", "1000.000 900.000 10.000",
         "STN,T1,1.450", "XYZ,1000.000,1000.000,10.000", "BKB,T2,90.0000,0.0000", "SS,1,1.450,NHA", "SD,90.0000,180.0000,100.000")>
     Public Sub SldReadsObservationsAndComputesXyh(ByVal reader As String, ByVal name As String, ByVal xyh As String, ByVal ParamArray lines() As String)
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
         Dim p = TempFile(Tmp, name, lines)
+        ' A field book read before, oriented at 30°, leaves no orientation behind.
+        f.GetType().GetMethod("OpenFileSLD", Flags).Invoke(f, {TempFile(Tmp, "old.SL", "tram T1 T2 30.0000 1.450", "0 100.000 0.0000 90.0000 1.450")})
         If reader.StartsWith("mnu") Then Bam(f, reader, p) Else CloseDialogs(Sub() f.GetType().GetMethod(reader, Flags).Invoke(f, {p}))
         ' RAW files carry their known points (MP records); TOP's station coordinates (XYZ) go to the
         ' known table too, which the known-points file then fills from its first row.
@@ -80,7 +69,7 @@ Public Class IxvoRiaFormatTests
     <InlineData("mnuTopconXYZCoord", "gcoord.TXT", "P1 2345678.123 567890.456 12.345 ", "0_+P1_ x+2345678123_ y+567890456_ z+12345 1A2B", "0_+P2_ x+2345700000_ y+567900000_ z+13000 3C4D")>
     <InlineData("mnuTopconXYZMean", "gmean.TXT", "P1 2345678.123 567890.456 12.345 NHA", "0_+P1_ U+2345678123m+567890456m+12345m_*0_*NHA_,1A2B3", "0_+P2_ U+2345700000m+567900000m+13000m_*0_*MOC_,3C4D5")>
     Public Sub SldReadsKnownPointFormats(ByVal menu As String, ByVal name As String, ByVal row As String, ByVal ParamArray lines() As String)
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
         Bam(f, menu, TempFile(Tmp, name, lines))
         Dim g As DataGridView = Ctl(f, "BangDiemgoc")
         Dim r = g.Rows(0).Cells
@@ -91,7 +80,7 @@ Public Class IxvoRiaFormatTests
 
     <Fact>
     Public Sub SldSavesKnownAndMeasuredDataThatItReadsBack()
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
         Bam(f, "mnuCoordStandard", TempFile(Tmp, "goc.TXT", "T1 1000.000 1000.000 10.000 MOC", "T2 1000.000 1100.000 10.000"))
         f.GetType().GetMethod("OpenFileSLD", Flags).Invoke(f, {TempFile(Tmp, "do.SL", "tram T1 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450 NHA")})
         Dim slg = Path.Combine(Tmp, "luu.SLG"), sl = Path.Combine(Tmp, "luu.SL")
@@ -104,7 +93,7 @@ Public Class IxvoRiaFormatTests
         Assert.Equal("T1" & vbTab & "1000.000" & vbTab & "1000.000" & vbTab & "10.000" & vbTab & "MOC", File.ReadAllLines(slg)(0))
         Assert.Equal("1" & vbTab & "100.000" & vbTab & "90.0000" & vbTab & "90.0000" & vbTab & "1.450" & vbTab & "NHA", File.ReadAllLines(sl)(1))
         ' Both files open again through the form's own readers and give point 1 at (900, 1000, 10).
-        f = Lenh(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
+        f = PlugIn(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
         Bam(f, "mnuCoordStandard", slg)
         f.GetType().GetMethod("OpenFileSLD", Flags).Invoke(f, {sl})
         Assert.Empty(Bam(f, "mnuTinhXYH"))
@@ -125,7 +114,7 @@ Public Class IxvoRiaFormatTests
     Public Sub RdReadsCoordinateFormats(ByVal menu As String, ByVal name As String, ByVal row As String, ByVal ParamArray lines() As String)
         ' rd keeps its column order and plotting style in the registry: start from the defaults.
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\App\dpfc-frmRaidiem", False)
-        Dim f = Lenh(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
         Bam(f, menu, TempFile(Tmp, name, lines))
         Dim g As DataGridView = Ctl(f, "Grid")
         Dim r = g.Rows(0).Cells

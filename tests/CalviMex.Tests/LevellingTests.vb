@@ -9,11 +9,6 @@ Public Class LevellingTests
     ' P2 = 11.2449, mo = 0.76.
     Private Const DC As String = "LuoiDC|2 4|A1 10.000|A2 12.000|A1 P1 0.512 1.2|P1 P2 0.734 0.8|P2 A2 0.756 1.5|A1 P2 1.245 1.6|A1 P1 P2 A2|A1 P2 A2|"
 
-    Private Shared Function Menu(ByVal name As String) As ToolStripItem
-        Dim d = Doc()
-        Return CType(d.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(d), ToolStripItem)
-    End Function
-
     ''' <summary>Opens a form through its frmDocument menu item.</summary>
     Private Shared Function Open(Of T As Form)(ByVal item As String) As T
         Menu(item).PerformClick() : Pump()

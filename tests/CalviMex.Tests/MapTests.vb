@@ -76,6 +76,13 @@ Public Class MapTests
         Assert.InRange(Val(Cell(f, 0, 2)), 582973.77 - 1, 582973.77 + 1)
         Mouse(f, "OnMouseMove", MouseButtons.None, cx, cy)
         Assert.Equal("VN2000(X;Y) " & Cell(f, 0, 1) & "; " & Cell(f, 0, 2), f.stLabel1.Text)
+        ' On its pin the marker shows its lat/lng, off it its name again.
+        Mouse(f, "OnMouseMove", MouseButtons.None, cx, cy - 15)
+        Dim g = Text.RegularExpressions.Regex.Match(Markers(f)(0).ToolTipText, "^Lat=(\S+)\r\nLng=(\S+)$").Groups
+        Assert.InRange(Val(g(1).Value), 20.99999, 21.00001)
+        Assert.InRange(Val(g(2).Value), 105.79999, 105.80001)
+        Mouse(f, "OnMouseMove", MouseButtons.None, cx + 40, cy)
+        Assert.Equal("P1", Markers(f)(0).ToolTipText)
         ' The table's point back to the map: its row centres the map on it.
         f.GMapControl1.Position = New GMap.NET.PointLatLng(0, 0)
         f.GetType().GetMethod("Table1_CellDoubleClick", Flags).Invoke(f, {f.Table1, New DataGridViewCellEventArgs(3, 0)})

@@ -23,10 +23,8 @@ Public Class PlanNetworkTests
 
     ''' <summary>Clicks a frmDocument menu item, as the user does, and returns the form it opened.</summary>
     Private Shared Function Mo(Of T As Form)(ByVal item As String) As T
-        Dim f = Doc()
-        f.rtfText.Text = ""
-        Dim menu = CType(f.GetType().GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolStripItem)
-        CloseDialogs(Sub() menu.PerformClick())
+        Doc().rtfText.Text = ""
+        CloseDialogs(Sub() Menu(item).PerformClick())
         Pump()
         Return CType(OpenForm(GetType(T).Name), T)
     End Function
@@ -150,17 +148,28 @@ Public Class PlanNetworkTests
         Assert.Matches("P\s+1100\.000\s+1100\.000", BaoCao())
     End Sub
 
-    ' Free net: the Text report, then "Xuất tọa độ ra tệp" lists the adjusted coordinates.
+    ' Free net A B C D, 6 angles and 6 sides (mb 5", a 2 mm, b 2 ppm, with the distance formula the form sets on
+    ' opening): least squares with inner constraints (computed apart) gives these points, mo 0.514. "Ghi số liệu ra tệp"
+    ' writes the data; after the Text report "Xuất tọa độ ra tệp" lists the adjusted coordinates.
     <Fact>
     Public Sub BinhSaiLuoiMatBangTuDo()
         Dim f = Mo(Of frmBsmbtd)("mnuBsmbtd")
-        Tra(Sub() f.mnunhaptutep.PerformClick(), TempFile(Tmp, "td.MB", TD.Take(8).Concat({"C A B 45 00 00"}).Concat(TD.Skip(9)).ToArray()))
+        Dim p = TempFile(Tmp, "td4.MB", "LuoiTD4", "4 6 6 0", "5 2 2 0", "A 1000.000 1000.000", "B 1000.000 1300.000",
+            "C 1250.000 1320.000", "D 1220.000 980.000", "D A B 95 11 46.7", "A B C 94 34 43.5", "B C D 80 22 35.2",
+            "C D A 89 50 57.6", "C A B 37 59 56.7", "A C B 312 34 37.0", "A B 299.995", "B C 250.808", "C D 341.347",
+            "D A 220.897", "A C 406.094", "B D 388.323")
+        Tra(Sub() f.mnunhaptutep.PerformClick(), p)
+        File.Delete(p & ".ghi")
+        Tra(Sub() f.mnughisolieuratep.PerformClick(), p & ".ghi")
+        Assert.StartsWith("LuoiTD4" & vbCrLf & "4 6 6 0" & vbCrLf & "5 2 2 0" & vbCrLf & "A", File.ReadAllText(p & ".ghi"))
         Tra(Sub() f.Command1.PerformClick(), dinhDang:="Text")
         Assert.Contains("KQBSMBTD.kq", Doc().Text)
-        Assert.Matches("\|\s*3\s*\|C\s*\|\s*1100\.000\|\s*1100\.000\|", BaoCao())
+        For Each diem In {"A\s+\|\s*1000\.002\|\s*999\.998", "B\s+\|\s*1000\.000\|\s*1299\.993", "C\s+\|\s*1250\.007\|\s*1320\.016", "D\s+\|\s*1219\.991\|\s*979\.993", "mo = 0\.514"}
+            Assert.Matches(diem, BaoCao())
+        Next
         Tra(Sub() f.mnuXuattoado.PerformClick())
         Dong(f)
-        Assert.Matches("3\s+C\s+1(099\.999|100\.000)\d\s+1(099\.999|100\.000)\d", BaoCao())
+        Assert.Matches("3\s+C\s+1250\.007\d\s+1320\.01[56]\d", BaoCao())
     End Sub
 
     ' Triangle closure before adjustment: 90° + 45° + 45°00'06" - 180° = 6".
@@ -265,11 +274,15 @@ Public Class PlanNetworkTests
         Assert.Matches("1\s+M1\s+3\.0\s+4\.0\s+5\.0\s+53° 07' 48\.4""\s+" & Regex.Escape(theoHuong), BaoCao())
     End Sub
 
-    ' Mistakes the code checks for give their message and stop the job.
+    ' Mistakes the code checks for give their message and stop the job: nothing "done" (xong), no diagram offered.
+    ' Settlement marks (lun): M2 +3 mm and M3 +10 mm against M1 (mt 1 mm), M3 drops out, then M1 and M2 differ by 3 mm.
     <Theory>
     <InlineData("mo", "Dòng nhập góc đo ""A B P 90 00"" nhập sai định dạng")>
     <InlineData("mb", "Bạn chưa nhập sai số đo góc")>
     <InlineData("ten", "Điểm Q nhập sai tên, đề nghị kiểm tra lại")>
+    <InlineData("ut", "Bạn chưa nhập sai số đo góc")>
+    <InlineData("utd", "Bạn chưa nhập sai số đo góc")>
+    <InlineData("lun", "Lưới có sở không đảm bảo kỹ thuật ")>
     <InlineData("chuky", "Hai chu kỳ không có điểm chung")>
     Public Sub LoiSoLieu(ByVal loi As String, ByVal thongBao As String)
         Dim seen As List(Of String)
@@ -279,12 +292,24 @@ Public Class PlanNetworkTests
                 Dim lines = MB.ToArray()
                 If loi = "mo" Then lines(5) = "A B P 90 00"
                 seen = Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "loi.MB", lines))
-                If loi = "mb" Then f.txtmb.Text = "" : seen = Tra(Sub() f.Command1.PerformClick())
+                If loi = "mb" Then
+                    ' A letter typed into the box is refused.
+                    Dim k As New KeyPressEventArgs("x"c)
+                    Assert.Contains("Thông báo: Chú ý: Ô này chỉ nhập số, không nhập chữ cái", Tra(Sub() f.txtmb.ComboBox.GetType().GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtmb.ComboBox, {k})))
+                    Assert.True(k.Handled)
+                    f.txtmb.Text = "" : seen = Tra(Sub() f.Command1.PerformClick())
+                End If
                 Dong(f)
-            Case "ten"
-                Dim f = Mo(Of frmUtmbpt)("mnuUtmbpt")
-                Tra(Sub() f.mnuDocSLtutep.PerformClick(), TempFile(Tmp, "loi.SL", "LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000 1000", "B 1000 1100", "P 1100 1100",
-                                                 "A B P", "B P A", "B P", "A Q"))
+            Case "ten", "ut", "utd"
+                ' Pre-analysis: point Q is not in the net, or the angle accuracy is 0.
+                Dim f As Form = If(loi = "utd", Mo(Of frmUtmbtd)("mnuUtmbtd"), CType(Mo(Of frmUtmbpt)("mnuUtmbpt"), Form))
+                Tra(Sub() Ctl(f, If(loi = "utd", "mnunhaptutep", "mnuDocSLtutep")).PerformClick(), TempFile(Tmp, "loi.SL", "LuoiUT", "2 1 2 2 0",
+                    If(loi = "ten", "5", "0") & " 2 3 0.01", "A 1000 1000", "B 1000 1100", "P 1100 1100", "A B P", "B P A", "B P", If(loi = "ten", "A Q", "A P")))
+                seen = Tra(Sub() Ctl(f, "Command1").PerformClick())
+                Dong(f)
+            Case "lun"
+                Dim f = Mo(Of frmCDDung)("mnuDanhgia_doondinh_moclun")
+                Tra(Sub() f.mnudocsolieututep.PerformClick(), TempFile(Tmp, "lun.SL", "MocLun", "3 3", "M1 10.000", "M2 11.000", "M3 12.000", "M1 M2 1.003 1", "M2 M3 1.007 1", "M1 M3 2.010 2"))
                 seen = Tra(Sub() f.Command1.PerformClick())
                 Dong(f)
             Case Else
@@ -295,6 +320,7 @@ Public Class PlanNetworkTests
                 Dong(f)
         End Select
         Assert.Contains(seen, Function(s) s.EndsWith(thongBao))
+        Assert.DoesNotContain(seen, Function(s) s.Contains("xong") OrElse s.Contains("đồ hình"))
     End Sub
 
     ' Trial mode: more than 40 new points in a plan network is refused before any computation.

@@ -1,4 +1,4 @@
-' Issue "CalviMex builds and starts": the program starts, and frmDocument's menus open their forms.
+' Issue "CalviMex builds and starts": the program starts, frmDocument's menus open their forms, help starts its viewer.
 Imports System.Diagnostics
 Imports CalviMex
 
@@ -64,14 +64,49 @@ Public Class StartTests
     <InlineData("mnuTimvaThay", "frmReplace")>
     <InlineData("ToolStripButton1", "frmHardware")>
     Public Sub MenuItemOpensItsForm(ByVal item As String, ByVal form As String)
-        Dim f = Doc()
-        Dim menu = CType(f.GetType().GetProperty(item, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(f), ToolStripItem)
-        CloseDialogs(Sub() menu.PerformClick())
+        CloseDialogs(Sub() Menu(item).PerformClick())
         Pump()
         Dim opened = OpenForm(form)
         Assert.NotNull(opened)
         Assert.True(opened.Visible)
         Done(opened)
+    End Sub
+
+    ''' <summary>The help viewers this process started that are running now: pid and command line.</summary>
+    Private Shared Function Viewers() As Dictionary(Of Integer, String)
+        Dim found As New Dictionary(Of Integer, String)
+        For Each d In Directory.GetDirectories("/proc").Where(Function(x) IsNumeric(Path.GetFileName(x)))
+            Try
+                Dim line = File.ReadAllText(d & "/cmdline").Replace(vbNullChar, " ")
+                If line.Contains("hh.exe ") AndAlso File.ReadAllText(d & "/stat").Split(" "c)(3) = CStr(Process.GetCurrentProcess().Id) Then found(CInt(Path.GetFileName(d))) = line
+            Catch ex As IOException
+            End Try
+        Next
+        Return found
+    End Function
+
+    <Fact>
+    Public Sub F1AndAToolFormsHelpStartTheViewerAndCalviMexGoesOn()
+        Dim was = Environment.CurrentDirectory, before = Viewers().Keys
+        ' Started from its folder, as the README says (where the build put hh.exe, beside CalviMex.exe).
+        Environment.CurrentDirectory = Path.GetDirectoryName(GetType(frmDocument).Assembly.Location)
+        Dim seen = CloseDialogs(Sub()
+                                    Doc().mnuHuongdansudung.PerformClick()
+                                    Doc().mnuBsdcpt.PerformClick()
+                                    Pump()
+                                    CType(OpenForm("frmBsdcpt"), frmBsdcpt).tbHelp.PerformClick()
+                                End Sub)
+        Environment.CurrentDirectory = was
+        Done(OpenForm("frmBsdcpt"))
+        Threading.Thread.Sleep(1500)
+        Dim started = Viewers().Where(Function(v) Not before.Contains(v.Key)).ToList()
+        For Each v In started : Process.GetProcessById(v.Key).Kill() : Next
+        Assert.Empty(seen)
+        Assert.True(Doc().Visible)
+        ' Both viewers still up (showing their answer), each given help.chm of the program's folder (the runner's, here).
+        Dim dir = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location)
+        Assert.Equal(2, started.Count)
+        Assert.All(started, Sub(v) Assert.Matches(Text.RegularExpressions.Regex.Escape(dir) & ".?help\.chm $", v.Value))
     End Sub
 
 End Class

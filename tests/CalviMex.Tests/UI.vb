@@ -89,6 +89,27 @@ Friend Module UI
         Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = name)
     End Function
 
+    ''' <summary>Runs a command method of the plug-in (as the host does) and returns the IxvoRia form it opened.</summary>
+    Friend Function PlugIn(ByVal run As Action, ByVal form As String) As Form
+        Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+        CloseDialogs(run)
+        Pump()
+        Return Application.OpenForms.Cast(Of Form)().Except(before).First(Function(f) f.GetType().Name = form)
+    End Function
+
+    ''' <summary>A control or field of a form (a Friend one too), by name.</summary>
+    Friend Function Ctl(ByVal o As Object, ByVal name As String) As Object
+        Const flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
+        Dim p = o.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return p.GetValue(o)
+        Return o.GetType().GetField(name, flags).GetValue(o)
+    End Function
+
+    ''' <summary>A menu or toolbar item of frmDocument, by name.</summary>
+    Friend Function Menu(ByVal name As String) As ToolStripItem
+        Return Ctl(Doc(), name)
+    End Function
+
     ''' <summary>Every control inside c, at any depth.</summary>
     Friend Function AllControls(ByVal c As Control) As List(Of Control)
         Dim l As New List(Of Control)
