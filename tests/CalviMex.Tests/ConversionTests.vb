@@ -10,13 +10,6 @@ Public Class ConversionTests
     Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i6-conv")
     Private Shared ReadOnly Reports As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex")
 
-    ''' <summary>Opens a form by its menu item on frmDocument.</summary>
-    Private Shared Function ByMenu(ByVal item As ToolStripItem, ByVal name As String) As Form
-        CloseDialogs(Sub() item.PerformClick())
-        Pump()
-        Return OpenForm(name)
-    End Function
-
     ''' <summary>The numbers on the report line that holds this text.</summary>
     Private Shared Function Row(ByVal report As String, ByVal key As String) As Double()
         Dim line = report.Split(ControlChars.Lf).First(Function(l) l.Contains(key))

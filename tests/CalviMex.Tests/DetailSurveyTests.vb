@@ -8,9 +8,7 @@ Public Class DetailSurveyTests
 
     ''' <summary>Opens frmChitiet by its menu item on frmDocument.</summary>
     Private Shared Function Open() As frmChitiet
-        CloseDialogs(Sub() Doc().mnuChitiet.PerformClick())
-        Pump()
-        Return CType(OpenForm("frmChitiet"), frmChitiet)
+        Return CType(ByMenu(Doc().mnuChitiet, "frmChitiet"), frmChitiet)
     End Function
 
     ''' <summary>The known points KV1 and KV2 (KV2 due north of KV1, 100 m) loaded from a text file.</summary>

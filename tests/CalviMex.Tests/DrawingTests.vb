@@ -307,26 +307,15 @@ Public Class DrawingTests
         CloseDrw(f)
     End Sub
 
-    ''' <summary>Clicks a button as the user does: its tab page brought to the front first.</summary>
-    Private Function Member(ByVal o As Object, ByVal name As String) As Object
-        Dim t = o.GetType()
-        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase
-        Dim pr = t.GetProperty(name, flags)
-        If pr IsNot Nothing Then Return pr.GetValue(o)
-        Return t.GetField(name, flags).GetValue(o)
-    End Function
-
     <Theory>
     <InlineData("mnuPhundiem", "frmRaidiem")>
     <InlineData("mnuFFFL", "frmFFFL")>
     Public Sub CoordinateFilePointsArePlotted(ByVal item As String, ByVal form As String)
         Dim f = Drw()
-        Dim menu = CType(Member(Doc(), item), ToolStripItem)
-        CloseDialogs(Sub() menu.PerformClick()) : Pump()
-        Dim r = OpenForm(form)
-        TypeIn(TempFile(Dir, "raidiem.txt", "1 2326000.000 589000.000 12.345 N+", "2 2326010.000 589005.000 12.500 N", "3 2326020.000 589010.000 12.800 N-"), Sub() CType(Member(r, "mnuCoordStandard"), ToolStripItem).PerformClick())
-        For Each c In {"ChkTendiem", "ChkDiem"} : CType(Member(r, c), CheckBox).Checked = True : Next
-        CloseDialogs(Sub() CType(Member(r, "cmdRaidiem"), Button).PerformClick())
+        Dim r = ByMenu(Menu(item), form)
+        TypeIn(TempFile(Dir, "raidiem.txt", "1 2326000.000 589000.000 12.345 N+", "2 2326010.000 589005.000 12.500 N", "3 2326020.000 589010.000 12.800 N-"), Sub() CType(Ctl(r, "mnuCoordStandard"), ToolStripItem).PerformClick())
+        For Each c In {"ChkTendiem", "ChkDiem"} : CType(Ctl(r, c), CheckBox).Checked = True : Next
+        CloseDialogs(Sub() CType(Ctl(r, "cmdRaidiem"), Button).PerformClick())
         Assert.Equal({"1", "2", "3"}, Texts("Tendiem"))
         ' Drawing x is the survey Y, drawing y the survey X, z the height.
         Dim pts = Ents("diem", 1)
@@ -342,8 +331,7 @@ Public Class DrawingTests
     <Fact>
     Public Sub DetailPointsComputedByChitietArePlotted()
         Dim f = Drw()
-        CloseDialogs(Sub() Doc().mnuChitiet.PerformClick()) : Pump()
-        Dim c = CType(OpenForm("frmChitiet"), frmChitiet)
+        Dim c = CType(ByMenu(Doc().mnuChitiet, "frmChitiet"), frmChitiet)
         Fill(c.BangDiemgoc, {"KV1", "1000.000", "2000.000", "10.000", "MOC"}, {"KV2", "1100.000", "2000.000", "10.500"})
         Fill(c.Bangdiemdo, {"TRAM", "KV1", "KV2", "0.0000", "1.450"}, {"1", "25.300", "45.3000", "90.1500", "1.500"}, {"2", "30.120", "120.1530", "89.4500", "1.500", "nha"})
         CloseDialogs(Sub() c.CmdTinhXYH.PerformClick())
@@ -376,8 +364,7 @@ Public Class DrawingTests
     <Fact>
     Public Sub PlanNetworkDiagramShowsPointsObservationsAndEllipses()
         Dim f = Drw()
-        CloseDialogs(Sub() Doc().mnuUtmbpt.PerformClick()) : Pump()
-        Dim u = CType(OpenForm("frmUtmbpt"), frmUtmbpt)
+        Dim u = CType(ByMenu(Doc().mnuUtmbpt, "frmUtmbpt"), frmUtmbpt)
         TypeIn(TempFile(Dir, "luoi.sl", "LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "P 1100.000 1100.000", "A B P", "B P A", "B P", "A P"), Sub() u.mnuDocSLtutep.PerformClick())
         CloseDialogs(Sub() u.Command1.PerformClick())
         CloseDialogs(Sub() u.XemDoHinh())
@@ -398,8 +385,7 @@ Public Class DrawingTests
     <Fact>
     Public Sub SettlementChartDrawsOneLinePerPoint()
         Dim f = Drw()
-        CloseDialogs(Sub() Doc().mnuVeBieudolun.PerformClick()) : Pump()
-        Dim b = CType(OpenForm("frmBieudoLun"), frmBieudoLun)
+        Dim b = CType(ByMenu(Doc().mnuVeBieudolun, "frmBieudoLun"), frmBieudoLun)
         TypeIn(TempFile(Dir, "lun.txt", "CongTrinh", "5/1/2020 5/4/2020 5/7/2020", "M1 10.000 9.995 9.990", "M2 12.000 11.997 11.993", "M3 11.500 11.496 11.491"), Sub() b.mnuDocsolieu.PerformClick())
         CloseDialogs(Sub() b.tbRun.PerformClick())
         f = CalviMex.My.MyProject.Forms.frmDrawing
@@ -421,8 +407,7 @@ Public Class DrawingTests
     <InlineData("mnuDanhgia_doondinh_mocCDngang", "frmCDNgang", "mnunhaptutep", "MBTD")>
     Public Sub PlanNetworkFormsDrawTheirDiagram(ByVal item As String, ByVal form As String, ByVal open As String, ByVal kind As String)
         Dim f = Drw()
-        CloseDialogs(Sub() CType(Member(Doc(), item), ToolStripItem).PerformClick()) : Pump()
-        Dim u = OpenForm(form)
+        Dim u = ByMenu(Menu(item), form)
         Dim data As New Dictionary(Of String, String()) From {
             {"SL", {"LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "P 1100.000 1100.000", "A B P", "B P A", "B P", "A P"}},
             {"MB", {"LuoiMB", "2 2 2 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "A B P 90 00 00", "B P A 45 00 00", "B P 100.000", "A P 141.421"}},
@@ -431,10 +416,10 @@ Public Class DrawingTests
         If open = "OpenFileMB" Then
             CloseDialogs(Sub() u.GetType().GetMethod(open).Invoke(u, New Object() {file}))
         Else
-            TypeIn(file, Sub() CType(Member(u, open), ToolStripItem).PerformClick())
+            TypeIn(file, Sub() CType(Ctl(u, open), ToolStripItem).PerformClick())
         End If
         ' The run offers the diagram at its end ("Bạn có muốn xem đồ hình không?"); it is drawn here as that answer does.
-        Dim seen = CloseDialogs(Sub() CType(Member(u, "Command1"), Button).PerformClick())
+        Dim seen = CloseDialogs(Sub() CType(Ctl(u, "Command1"), Button).PerformClick())
         seen.AddRange(CloseDialogs(Sub() u.GetType().GetMethod("XemDoHinh", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(u, Nothing)))
         f = CalviMex.My.MyProject.Forms.frmDrawing
         Dim names = Ents("Tendiem", 5)

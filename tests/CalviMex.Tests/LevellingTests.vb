@@ -11,8 +11,7 @@ Public Class LevellingTests
 
     ''' <summary>Opens a form through its frmDocument menu item.</summary>
     Private Shared Function Open(Of T As Form)(ByVal item As String) As T
-        Menu(item).PerformClick() : Pump()
-        Return CType(OpenForm(GetType(T).Name), T)
+        Return CType(ByMenu(Menu(item), GetType(T).Name), T)
     End Function
 
     Private Shared Function Write(ByVal text As String, ByVal ext As String) As String

@@ -8,9 +8,7 @@ Public Class MapTests
 
     ''' <summary>frmGoogleMaps opened from Hiện thị → Xem điểm trên GoogleMaps, on Hà Nội's meridian (105°00', zone 3°).</summary>
     Private Function Map() As frmGoogleMaps
-        CloseDialogs(Sub() Doc().mnuGoogleMaps.PerformClick())
-        Pump()
-        Dim f = CType(OpenForm("frmGoogleMaps"), frmGoogleMaps)
+        Dim f = CType(ByMenu(Doc().mnuGoogleMaps, "frmGoogleMaps"), frmGoogleMaps)
         f.tcboTinh.Text = "Hà Nội"
         f.tcboMuichieu.Text = "3*"
         f.GMapControl1.Zoom = 18

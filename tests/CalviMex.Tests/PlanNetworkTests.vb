@@ -24,9 +24,7 @@ Public Class PlanNetworkTests
     ''' <summary>Clicks a frmDocument menu item, as the user does, and returns the form it opened.</summary>
     Private Shared Function Mo(Of T As Form)(ByVal item As String) As T
         Doc().rtfText.Text = ""
-        CloseDialogs(Sub() Menu(item).PerformClick())
-        Pump()
-        Return CType(OpenForm(GetType(T).Name), T)
+        Return CType(ByMenu(Menu(item), GetType(T).Name), T)
     End Function
 
     ''' <summary>Runs an action and answers the dialogs it opens, recording "caption: message": a file dialog gets this

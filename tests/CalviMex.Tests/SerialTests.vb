@@ -9,9 +9,7 @@ Public Class SerialTests
 
     ''' <summary>frmTrutsl as the menu "Trút số liệu đo từ máy toàn đạc" opens it.</summary>
     Private Shared Function Trutsl() As frmTrutsl
-        CloseDialogs(Sub() Doc().mnuTrutsolieu.PerformClick())
-        Pump()
-        Return CType(OpenForm("frmTrutsl"), frmTrutsl)
+        Return CType(ByMenu(Doc().mnuTrutsolieu, "frmTrutsl"), frmTrutsl)
     End Function
 
     <Fact>

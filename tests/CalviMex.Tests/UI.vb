@@ -105,6 +105,13 @@ Friend Module UI
         Return o.GetType().GetField(name, flags).GetValue(o)
     End Function
 
+    ''' <summary>Opens a form by its menu item on frmDocument.</summary>
+    Friend Function ByMenu(ByVal item As ToolStripItem, ByVal name As String) As Form
+        CloseDialogs(Sub() item.PerformClick())
+        Pump()
+        Return OpenForm(name)
+    End Function
+
     ''' <summary>A menu or toolbar item of frmDocument, by name.</summary>
     Friend Function Menu(ByVal name As String) As ToolStripItem
         Return Ctl(Doc(), name)
