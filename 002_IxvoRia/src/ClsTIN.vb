@@ -174,6 +174,11 @@ Public Class ClsTIN
                 ' Slnpts is passed ByRef and comes back as the count left after duplicates are
                 ' dropped; triangulation uses that count.
                 Call Loaidiemgan(Slnpts, pointArray)
+                nSkipped = ss.Count - Slnpts
+                If Slnpts < 3 Then
+                    ed.WriteMessage("Minimum of 3 points must be selected!")
+                    Return
+                End If
                 dinh = pointArray
                 Dim triangle() As mdTopo.Triangle = mdTopo.Triangulate(Slnpts, pointArray, ntri)
 
@@ -260,6 +265,10 @@ db.TransactionManager.StartTransaction
         If myPalette Is Nothing Then palette()
 
         ' Hook into Add and Erase events
+        RemoveHandler db.ObjectAppended, AddressOf callback_ObjectAppended
+        RemoveHandler db.ObjectErased, AddressOf callback_ObjectErased
+        RemoveHandler db.ObjectReappended, AddressOf callback_ObjectReappended
+        RemoveHandler db.ObjectUnappended, AddressOf callback_ObjectUnappended
         AddHandler db.ObjectAppended, AddressOf callback_ObjectAppended
         AddHandler db.ObjectErased, AddressOf callback_ObjectErased
         AddHandler db.ObjectReappended, AddressOf callback_ObjectReappended
@@ -272,6 +281,7 @@ db.TransactionManager.StartTransaction
     ''' </summary>
     Private Sub callback_ObjectAppended(ByVal sender As Object, _
                                         ByVal e As ObjectEventArgs)
+        If myPalette Is Nothing Then Return
         Dim newNode As TreeNode = myPalette.TreeView1.Nodes.Add(e.DBObject.GetType().ToString())
         ' The tag keeps the ObjectId text so erase and unappend can find this node again.
         newNode.Tag = e.DBObject.ObjectId.ToString()
@@ -279,6 +289,7 @@ db.TransactionManager.StartTransaction
 
     Private Sub callback_ObjectErased(ByVal sender As Object, _
                                       ByVal e As ObjectErasedEventArgs)
+        If myPalette Is Nothing Then Return
         ' Erased is False when an object is unerased, so that case adds the node back.
         If e.Erased Then
             Dim item As TreeNode
@@ -298,12 +309,14 @@ db.TransactionManager.StartTransaction
 
     Private Sub callback_ObjectReappended(ByVal sender As Object, _
                                           ByVal e As ObjectEventArgs)
+        If myPalette Is Nothing Then Return
         Dim newNode As TreeNode = myPalette.TreeView1.Nodes.Add(e.DBObject.GetType().ToString())
         newNode.Tag = e.DBObject.ObjectId.ToString()
     End Sub
 
     Private Sub callback_ObjectUnappended(ByVal sender As Object, _
                                           ByVal e As ObjectEventArgs)
+        If myPalette Is Nothing Then Return
         Dim item As TreeNode
         For Each item In myPalette.TreeView1.Nodes
             If item.Tag.ToString() = e.DBObject.ObjectId.ToString() Then
