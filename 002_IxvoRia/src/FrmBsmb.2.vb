@@ -18,6 +18,7 @@ Partial Friend Class frmBsmb
         On Error GoTo Loi
         Dim f As Integer
         Dim a As Integer
+        Dim daMoTep As Boolean = False
         ' m is reset only here. GoTo 1 jumps past it, so points matched from the file still count
         ' toward sdm.
         m = 0
@@ -70,7 +71,7 @@ Partial Friend Class frmBsmb
                             ip = goc(j).ip
                             ' Here the unknown point is on the it side of the angle, so the angle
                             ' is subtracted instead of added.
-                            If ig = id And it = ic And diem(ip).ma = 1 Then
+                            If ig = id And it = ic And diem(ip).ma = 1 And diem(ic).ma = 0 Then
                                 xa = diem(ip).X
                                 ya = diem(ip).Y
                                 xb = diem(id).X
@@ -120,7 +121,7 @@ Partial Friend Class frmBsmb
                             it = goc(j).it
                             ig = goc(j).ig
                             ip = goc(j).ip
-                            If ig = ic And it = id And diem(ip).ma = 1 Then
+                            If ig = ic And it = id And diem(ip).ma = 1 And diem(id).ma = 0 Then
                                 xa = diem(ip).X
                                 ya = diem(ip).Y
                                 xb = diem(ic).X
@@ -287,7 +288,7 @@ Partial Friend Class frmBsmb
                                 f = 1
                             End If
                         Next
-                        If f = 1 Then
+                        If f = 0 Then
                             xb = diem(jc).X
                             yb = diem(jc).Y
                             s = 1
@@ -310,15 +311,15 @@ Partial Friend Class frmBsmb
                             s = dx * dx + dy * dy
                             s = Sqrt(s)
                             s = canh(0).s / s
-                            xb = diem(jd).X
-                            yb = diem(jd).Y
+                            xb = diem(jc).X
+                            yb = diem(jc).Y
                             al = pvi(i).rad
                             al = al + 3.14159265358979
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             Call tdt(xb, yb, al, s)
-                            diem(jc).X = xi
-                            diem(jc).Y = yi
-                            diem(jc).ma = 1
+                            diem(jd).X = xi
+                            diem(jd).Y = yi
+                            diem(jd).ma = 1
                             m = m + 1
                         End If
                     End If
@@ -383,17 +384,17 @@ Partial Friend Class frmBsmb
                         yb = diem(jg).Y
                         xa = diem(jp).X
                         ya = diem(jp).Y
-                        goctrai = 6.28318530717958 - goc(i).rad
+                        gocphai = 6.28318530717958 - goc(i).rad
                         For j = 0 To ngoc - 1
                             it = goc(j).it
                             ig = goc(j).ig
                             ip = goc(j).ip
                             If it = jt And ig = jp And ip = jg Then
-                                gocphai = goc(j).rad
+                                goctrai = goc(j).rad
                                 Call ght(xa, ya, xb, yb, goctrai, gocphai)
-                                diem(jp).X = xi
-                                diem(jp).Y = yi
-                                diem(jp).ma = 1
+                                diem(jt).X = xi
+                                diem(jt).Y = yi
+                                diem(jt).ma = 1
                                 j = ngoc
                                 m = m + 1
                             End If
@@ -611,13 +612,15 @@ thoat:
                     .FilterIndex = 1
                     .ShowDialog()
                 End With
-                ' An empty file name ends the method without setting Coloi.
+                ' An empty file name ends the method and sets Coloi.
                 If dlgCommonDialogOpen.FileName = "" Then
+                    Coloi = True
                     Exit Sub
                 Else
                     ' File layout: first a count, then that many lines. After splitting, field 0
                     ' is the point name and fields 1 and 2 are X and Y.
                     FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+                    daMoTep = True
                     Input(1, sodiem)
                     For i = 0 To sodiem - 1
                         dong = LineInput(1)
@@ -637,6 +640,7 @@ thoat:
                         Next
                     Next
                     FileClose(1)
+                    daMoTep = False
                     ' The count in the file is compared, not the number of names matched. A
                     ' shorter file restarts the passes to place the rest from the points just
                     ' read.
@@ -654,6 +658,7 @@ thoat:
         End If
         Exit Sub
 Loi:
+        If daMoTep Then FileClose(1)
         MsgBox("Không tìm được toạ độ điểm mới, Đề nghị đọc lại hướng dẫn hoặc xem lại số liệu.", MsgBoxStyle.Critical, "Thông báo")
         Coloi = True
     End Sub
