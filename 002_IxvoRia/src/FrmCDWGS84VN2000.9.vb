@@ -38,6 +38,7 @@ Partial Friend Class frmCDWGS84VN2000
             .Title = "Mở tệp số liệu bình sai độ cao "
             .Filter = "Tệp số liệu (*.BL,*.BLH,*.XY,*.XYH)|*.BL;*.BLH;*.XY;*.XYH|(*.BL)|*.BL|(*.BLH)|*.BLH|(*.XY)|*.XY|(*.XYH)|*.XYH|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
 
@@ -63,7 +64,8 @@ Partial Friend Class frmCDWGS84VN2000
 
     <SuppressMessage("Microsoft.Security", "CA2122")>
     Private Sub mnuSaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveFile.Click
-        ' Any run-time error in the save is skipped and the next statement runs.
+        ' Any run-time error in the save is skipped and the next statement runs; Err is checked
+        ' after opening the file and again after closing it.
         On Error Resume Next
         Dim szText, szFile As String
         szText = ""
@@ -77,7 +79,12 @@ Partial Friend Class frmCDWGS84VN2000
         End With
         ' OpenMode.Output creates the file or empties an existing one, so an unmatched source
         ' system still leaves an empty file. File number 1 stays open until FileClose(1) below.
+        If DlgCommonDialogSave.FileName = "" Then Exit Sub
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         mruList.AddItem(DlgCommonDialogSave.FileName)
         ' The first line of the file is the source-system name exactly as shown in cboHecu. The XY
         ' and BL layouts write three cells per row and the XYH and BLH layouts write four. Text
@@ -129,6 +136,7 @@ Partial Friend Class frmCDWGS84VN2000
                 Next i
         End Select
         FileClose(1)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
     End Sub
     Private Sub mnuConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConvert.Click
         Command1_Click(sender, e)

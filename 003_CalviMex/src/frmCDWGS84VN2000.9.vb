@@ -40,6 +40,7 @@ Partial Friend Class frmCDWGS84VN2000
             .Title = "Mở tệp số liệu bình sai độ cao "
             .Filter = "Tệp số liệu (*.BL,*.BLH,*.XY,*.XYH)|*.BL;*.BLH;*.XY;*.XYH|(*.BL)|*.BL|(*.BLH)|*.BLH|(*.XY)|*.XY|(*.XYH)|*.XYH|Tệp GPS(*.GPX)|*.GPX|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
@@ -147,7 +148,12 @@ Partial Friend Class frmCDWGS84VN2000
             .FileName = ""
             .ShowDialog()
         End With
+        If DlgCommonDialogSave.FileName = "" Then Exit Sub
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         mruList.AddItem(DlgCommonDialogSave.FileName)
         ' Only these eight exact texts write any rows. Any other text leaves the file empty, since
         ' it was already opened for output. The XY and BL forms write three columns; the forms
@@ -203,6 +209,7 @@ Partial Friend Class frmCDWGS84VN2000
 
         End Select
         FileClose(1)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
     End Sub
 
     Private Sub mnuConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConvert.Click
