@@ -397,7 +397,10 @@ Partial Public Class Grid
                     ' Check if string fits in the DataGridView
                     If col + ii < Me.ColumnCount Then
                         'Bien phan va chuyen kieu du lieu
-                        Me(col + ii, row).Value = Convert.ChangeType(lineStrings(ii), Me(col + ii, row).ValueType)
+                        Try
+                            Me(col + ii, row).Value = Convert.ChangeType(lineStrings(ii), Me(col + ii, row).ValueType)
+                        Catch
+                        End Try
                     Else
                         Exit For
                     End If
@@ -444,7 +447,10 @@ Partial Public Class Grid
                     ' Check if string fits in the DataGridView
                     If col + ii < Me.ColumnCount Then
                         'Bien phan va chuyen kieu du lieu
-                        Me(col + ii, row).Value = Convert.ChangeType(lineStrings(ii), Me(col + ii, row).ValueType)
+                        Try
+                            Me(col + ii, row).Value = Convert.ChangeType(lineStrings(ii), Me(col + ii, row).ValueType)
+                        Catch
+                        End Try
                     Else
                         Exit For
                     End If
@@ -492,7 +498,10 @@ Partial Public Class Grid
                     ' Check if string fits in the DataGridView
                     If col + ii < Me.ColumnCount Then
                         'Bien phan va chuyen kieu du lieu
-                        Me(col + ii, row).Value = Convert.ChangeType(lineStrings(ii), Me(col + ii, row).ValueType)
+                        Try
+                            Me(col + ii, row).Value = Convert.ChangeType(lineStrings(ii), Me(col + ii, row).ValueType)
+                        Catch
+                        End Try
                     Else
                         Exit For
                     End If
@@ -631,6 +640,15 @@ Partial Public Class Grid
             End If
             ' Initiate drag-and-drop
             MyBase.DoDragDrop(Me.Item(m_AutoFillColumnStartIndex, m_AutoFillRowStartIndex), DragDropEffects.Copy)
+            ' The drag has ended, with or without a drop; clear the fill state and the outline.
+            m_AutoFillMultipleCells = False
+            m_AutoFillRowStartIndex = -1
+            m_AutoFillColumnStartIndex = -1
+            m_AutoFillRowEndIndex = -1
+            m_AutoFillColumnEndIndex = -1
+            m_AutoFillColumnStartIndex2 = -1
+            m_AutoFillRowStartIndex2 = -1
+            Me.Invalidate()
         Else
             ' Any other click clears the fill state, which also stops OnCellPainting from drawing
             ' the outline.
@@ -843,6 +861,8 @@ Partial Public Class Grid
                 r = New Rectangle(currCellEndColIndex, currCellEndRowIndex, currCellStartColIndex, currCellStartRowIndex)
                 e.Graphics.DrawRectangle(srcPen, r)
                 e.Graphics.DrawRectangle(cellPen, srcCell)
+                srcPen.Dispose()
+                cellPen.Dispose()
             End If
         Else
             If m_AutoFillColumnStartIndex <> -1 AndAlso m_AutoFillRowStartIndex <> -1 AndAlso m_AutoFillColumnEndIndex <> -1 AndAlso m_AutoFillRowEndIndex <> -1 Then
@@ -872,6 +892,8 @@ Partial Public Class Grid
                 ' The blue frame spans the source block from its top-left cell to its bottom-right
                 ' cell.
                 e.Graphics.DrawRectangle(cellPen, New Rectangle(srcCell.X, srcCell.Y, srcCell2.X - srcCell.X + srcCell2.Width, srcCell2.Y - srcCell.Y + srcCell2.Height))
+                srcPen.Dispose()
+                cellPen.Dispose()
             End If
         End If
         MyBase.OnCellPainting(e)

@@ -340,9 +340,12 @@ Public Class Grid : Inherits DataGridView
 
                 For i As Integer = 0 To col.GetLength(0) - 1
                     If firstcell + i < Me.ColumnCount Then
-                        ' This method has no error trap, unlike the Ctrl+V handler. A value that
-                        ' cannot convert to the column type raises out of the click handler.
-                        Me.Item(firstcell + i, firstrow).Value = Convert.ChangeType(col(i), Me.Item(firstcell + i, firstrow).ValueType)
+                        ' A value that cannot convert to the column type leaves the cell unchanged,
+                        ' as in the Ctrl+V handler.
+                        Try
+                            Me.Item(firstcell + i, firstrow).Value = Convert.ChangeType(col(i), Me.Item(firstcell + i, firstrow).ValueType)
+                        Catch
+                        End Try
                     Else
                         Exit For
                     End If
@@ -388,7 +391,10 @@ Public Class Grid : Inherits DataGridView
 
                 For i As Integer = 0 To col.GetLength(0) - 1
                     If firstcell + i < Me.ColumnCount Then
-                        Me.Item(firstcell + i, firstrow).Value = Convert.ChangeType(col(i), Me.Item(firstcell + i, firstrow).ValueType)
+                        Try
+                            Me.Item(firstcell + i, firstrow).Value = Convert.ChangeType(col(i), Me.Item(firstcell + i, firstrow).ValueType)
+                        Catch
+                        End Try
                     Else
                         Exit For
                     End If
@@ -434,7 +440,10 @@ Public Class Grid : Inherits DataGridView
 
                 For i As Integer = 0 To col.GetLength(0) - 1
                     If firstcell + i < Me.ColumnCount Then
-                        Me.Item(firstcell + i, firstrow).Value = Convert.ChangeType(col(i), Me.Item(firstcell + i, firstrow).ValueType)
+                        Try
+                            Me.Item(firstcell + i, firstrow).Value = Convert.ChangeType(col(i), Me.Item(firstcell + i, firstrow).ValueType)
+                        Catch
+                        End Try
                     Else
                         Exit For
                     End If
@@ -593,6 +602,15 @@ Public Class Grid : Inherits DataGridView
             End If
             'start the DragDrop
             DoDragDrop(Me.Item(m_AutoFillColumnStartIndex, m_AutoFillRowStartIndex), DragDropEffects.Copy)
+            ' The drag has ended, with or without a drop; clear the fill state and the outline.
+            m_AutoFillMultipleCells = False
+            m_AutoFillRowStartIndex = -1
+            m_AutoFillColumnStartIndex = -1
+            m_AutoFillRowEndIndex = -1
+            m_AutoFillColumnEndIndex = -1
+            m_AutoFillColumnStartIndex2 = -1
+            m_AutoFillRowStartIndex2 = -1
+            Me.Invalidate()
         Else 'not a cell mouse down so reset to clear out any rect that was drawn.
             ' Any other press clears the fill state, so no stale rectangle is painted.
             m_AutoFillMultipleCells = False
@@ -827,6 +845,8 @@ Public Class Grid : Inherits DataGridView
                 ' Red outlines the fill area and blue, 2 px wide, the source cell.
                 e.Graphics.DrawRectangle(pen, rectf)
                 e.Graphics.DrawRectangle(pen1, startCellDisplayRect)
+                pen.Dispose()
+                pen1.Dispose()
             End If
         Else
             If m_AutoFillColumnStartIndex <> -1 AndAlso m_AutoFillRowStartIndex <> -1 AndAlso m_AutoFillColumnEndIndex <> -1 AndAlso m_AutoFillRowEndIndex <> -1 Then
@@ -856,6 +876,8 @@ Public Class Grid : Inherits DataGridView
                 ' In block mode the blue outline covers the whole selected block, from start to
                 ' start2.
                 e.Graphics.DrawRectangle(pen1, New Rectangle(startCellDisplayRect.X, startCellDisplayRect.Y, startCellDisplayRect2.X - startCellDisplayRect.X + startCellDisplayRect2.Width, startCellDisplayRect2.Y - startCellDisplayRect.Y + startCellDisplayRect2.Height))
+                pen.Dispose()
+                pen1.Dispose()
             End If
         End If
 
