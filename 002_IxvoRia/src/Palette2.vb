@@ -31,9 +31,9 @@ Public Class Palette2
 
     'Bộ thiết lập mới sử dụng phương thức treeview.add tạo 1 node mới chưa đi kèm mẩu tin nối
     Private Sub btSave_Click(sender As Object, e As EventArgs) Handles btSave.Click
-        ' Find matches node keys at every depth under this node; And evaluates both tests every
-        ' time.
-        If PaletteHelper.ValidateObjectName(txtNameTIN.Text) And nBmdh.Nodes.Find(txtNameTIN.Text.Trim(), True).Length = 0 Then
+        ' Find matches node keys at every depth under this node; AndAlso skips the search when
+        ' the name is not valid.
+        If PaletteHelper.ValidateObjectName(txtNameTIN.Text) AndAlso nBmdh.Nodes.Find(txtNameTIN.Text.Trim(), True).Length = 0 Then
             Dim child As MyTreeNode = MyTreeNode.CreateObject(txtNameTIN.Text.Trim(), parentPalette.ContextMenuDeleteTIN)
             nBmdh.Nodes.Add(child)
             PaletteHelper.CreateBMDHSubTree(child, parentPalette.ContextMenuDiemdo)
