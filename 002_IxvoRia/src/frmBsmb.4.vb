@@ -166,7 +166,7 @@ Partial Friend Class frmBsmb
                 al = 180.0# * al / 3.14159265358979
                 V(i + ngc) = al - pvi(i).rad * 180.0# / 3.14159265358979
                 If Math.Abs(V(i + ngc)) > 180.0# Then
-                    V(i + ngc) = 360.0# - V(i + ngc)
+                    V(i + ngc) = V(i + ngc) - 360.0# * Math.Sign(V(i + ngc))
                 End If
                 ' Degrees are converted to arc seconds, the same unit as the angle residuals.
                 V(i + ngc) = V(i + ngc) * 3600.0#
@@ -249,9 +249,11 @@ Partial Friend Class frmBsmb
         ' B(10,0), sa = 6, sb = 8: l = 3.6 and e = 4.8.
         l = (sa * sa - sb * sb + s * s) / (2.0# * s)
         e = Math.Sqrt(sa * sa - l * l)
+        If Double.IsNaN(e) Then GoTo LLoi
         Dim ViTrai As New frmTraiPhai
         ViTrai.Text = "Đứng tại điểm " + Trim(ten1) + " nhìn về điểm " + Trim(ten2) + " điểm " + Trim(Ten3) + " ở bên trái hay bên phải?"
         ViTrai.ShowDialog()
+        ViTrai.Dispose()
         ' If TraiPhai is neither 1 nor 2, xi and yi keep their previous values. The dialog is CalviMex's
         ' and sets CalviMex's TraiPhai.
         If CalviMex.mdString.TraiPhai = 1 Then
