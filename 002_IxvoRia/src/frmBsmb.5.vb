@@ -15,7 +15,7 @@ Partial Friend Class frmBsmb
         On Error Resume Next
         Dim Sgh, wgh, qgh As Double
         Dim iTuyen As Integer
-        Dim pvi As Boolean
+        Dim pvi, thieuSoLieu As Boolean
         Dim Tuyen1 As String = ""
         Dim pvDau, pvCuoi, gr As Double
         Dim iDau, iCuoi As Integer
@@ -83,6 +83,8 @@ Partial Friend Class frmBsmb
         For iTuyen = 0 To m - 1     ' kiem tra theo tuyen
             k = 0
             Tuyen1 = ""
+            pvi = False
+            thieuSoLieu = False
             For j = 0 To Bang3.RowCount - 1   'tao ra tuyen kiem tra
                 ' An empty cell ends the route. A name not found in diem is skipped, so ntuyen
                 ' counts only the matched points.
@@ -119,6 +121,7 @@ Partial Friend Class frmBsmb
                 dy = diem(iCuoi).Y - diem(iDau).Y
                 pvDau = alfa(dx, dy)
                 For jj = 1 To 2 'lan ket noi truoc va ket noi sau
+                    s = 0.0#
                     For j = 0 To ncanh - 1
                         id = canh(j).id
                         ic = canh(j).ic
@@ -127,6 +130,7 @@ Partial Friend Class frmBsmb
                             Exit For
                         End If
                     Next
+                    If s = 0.0# Then thieuSoLieu = True
                     diem(Tuyen(2)).X = diem(Tuyen(1)).X + s * Math.Cos(al)
                     diem(Tuyen(2)).Y = diem(Tuyen(1)).Y + s * Math.Sin(al)
 
@@ -218,7 +222,9 @@ Partial Friend Class frmBsmb
 
                             End If
                         End If
+                        If pvi = False Then thieuSoLieu = True
                         'tinh toa do
+                        s = 0.0#
                         For j = 0 To ncanh - 1
                             id = canh(j).id
                             ic = canh(j).ic
@@ -228,6 +234,7 @@ Partial Friend Class frmBsmb
                             End If
 
                         Next
+                        If s = 0.0# Then thieuSoLieu = True
                         ' Intermediate new points are written back into diem. The last leg only
                         ' gives computed end coordinates in Xc and Yc, so the fixed end point
                         ' keeps its own coordinates.
@@ -357,7 +364,9 @@ Partial Friend Class frmBsmb
 
                         End If
                     End If
+                    If pvi = False Then thieuSoLieu = True
                     'tinh toa do
+                    s = 0.0#
                     For j = 0 To ncanh - 1
                         id = canh(j).id
                         ic = canh(j).ic
@@ -367,6 +376,7 @@ Partial Friend Class frmBsmb
                         End If
 
                     Next
+                    If s = 0.0# Then thieuSoLieu = True
                     If i < ntuyen - 1 Then
                         diem(Tuyen(i + 1)).X = diem(Tuyen(i)).X + s * Math.Cos(al)
                         diem(Tuyen(i + 1)).Y = diem(Tuyen(i)).Y + s * Math.Sin(al)
@@ -473,7 +483,9 @@ Partial Friend Class frmBsmb
 
                         End If
                     End If
+                    If pvi = False Then thieuSoLieu = True
                     'tinh toa do
+                    s = 0.0#
                     For j = 0 To ncanh - 1
                         id = canh(j).id
                         ic = canh(j).ic
@@ -482,6 +494,7 @@ Partial Friend Class frmBsmb
                             Exit For
                         End If
                     Next
+                    If s = 0.0# Then thieuSoLieu = True
                     If i < ntuyen - 1 Then
                         diem(Tuyen(i + 1)).X = diem(Tuyen(i)).X + s * Math.Cos(al)
                         diem(Tuyen(i + 1)).Y = diem(Tuyen(i)).Y + s * Math.Sin(al)
@@ -587,7 +600,9 @@ Partial Friend Class frmBsmb
 
                         End If
                     End If
+                    If pvi = False Then thieuSoLieu = True
                     'tinh toa do
+                    s = 0.0#
                     For j = 0 To ncanh - 1
                         id = canh(j).id
                         ic = canh(j).ic
@@ -596,6 +611,7 @@ Partial Friend Class frmBsmb
                             Exit For
                         End If
                     Next
+                    If s = 0.0# And i < ntuyen - 1 Then thieuSoLieu = True
 
                     If i < ntuyen - 2 Then
                         diem(Tuyen(i + 1)).X = diem(Tuyen(i)).X + s * Math.Cos(al)
@@ -620,12 +636,14 @@ Partial Friend Class frmBsmb
                 ' Fa is the azimuth closure in radians: the carried azimuth of the closing
                 ' direction minus its known azimuth.
                 Fa = al - pvCuoi
+                If Fa > PI Then Fa = Fa - 2 * PI
+                If Fa < -PI Then Fa = Fa + 2 * PI
             End If
             ' ket qua in ra tung tuyen
-            If pvi = False Then
+            If pvi = False Or thieuSoLieu Then
                 PrintLine(2, UnicodeToRTF("\par     Tuyến " & CStr(iTuyen + 1) & ": " & Tuyen1))
                 PrintLine(2, UnicodeToRTF("\par             - Số điểm trên tuyến N = " & CStr(ntuyen)))
-                PrintLine(2, UnicodeToRTF("\             -Không kiểm tra được tuyến " & CStr(iTuyen + 1) & ", xin vui lòng kiểm tra lại tuyến"))
+                PrintLine(2, UnicodeToRTF("\par             -Không kiểm tra được tuyến " & CStr(iTuyen + 1) & ", xin vui lòng kiểm tra lại tuyến"))
 
             Else
                 PrintLine(2, UnicodeToRTF("\par     Tuyến " & CStr(iTuyen + 1) & ": " & Tuyen1))
