@@ -8,9 +8,9 @@ Partial Friend Class frmBsmb
     Inherits System.Windows.Forms.Form
 
     Private Sub GhiKetQuaRaTepText()
-        ' Any runtime error skips only the failing statement and the report continues, so bad data
-        ' yields missing lines rather than a stop.
-        On Error Resume Next
+        ' Any runtime error jumps to the handler at label 1300, which reports it and sets the
+        ' error flag.
+        On Error GoTo 1300
         ' Output mode replaces any earlier report at this path. File number 2 is released by
         ' FileClose at the end.
         FileOpen(2, System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\" & "KQBSMBPT.kq", Microsoft.VisualBasic.OpenMode.Output)
@@ -58,8 +58,8 @@ Partial Friend Class frmBsmb
             If diem(i).X < 0 Then xau1 = Space(9 - Len(Str(Fix(diem(i).X))))
             If diem(i).Y >= 0 Then xau2 = Space(10 - Len(Str(Fix(diem(i).Y))))
             If diem(i).Y < 0 Then xau2 = Space(9 - Len(Str(Fix(diem(i).Y))))
-            ' Names are padded to 8 characters. A longer name makes Space raise an error, and
-            ' under Resume Next the whole row is dropped.
+            ' Names are padded to 8 characters. A longer name makes Space raise an error, which
+            ' goes to the handler at label 1300.
             PrintLine(2, "                | " & i - sdm + 1 & Space(5 - Len(Str(i - sdm + 1))) & "| " & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & xau1 & Format(diem(i).X, "#0.0000#") & " |" & xau2 & Format(diem(i).Y, "#0.0000#") & " |")
         Next i
         PrintLine(2, "                *===============================================*" & vbCrLf)
@@ -83,9 +83,9 @@ Partial Friend Class frmBsmb
             Major(i) = mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) + Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1)))) / Sqrt(2)
             ' Same expression with the inner root subtracted, so Minor never exceeds Major.
             Minor(i) = mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) - Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1)))) / Sqrt(2)
-            ' Atan returns twice the ellipse direction, in (−π/2, π/2). The halving happens when
+            ' Atan2 returns twice the ellipse direction, in (−π, π]. The halving happens when
             ' the row is printed.
-            MajorAngle(i) = Atan(2 * R(2 * i + ir(2 * i + 1)) / (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
+            MajorAngle(i) = Atan2(2 * R(2 * i + ir(2 * i + 1)), R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1)))
             ' Shifting negatives by 2π keeps the printed value positive after halving. For
             ' example, −π/4 becomes 7π/4 and prints as 157.5°.
             If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * 3.14159265358979
@@ -246,6 +246,7 @@ Partial Friend Class frmBsmb
         ' Keeps a normal run from reaching the error message under label 1300.
         Exit Sub
 1300:   MsgBox("Sai số quá to không hợp lệ, đề nghị kiểm tra lại tệp số liệu." & Chr(13), MsgBoxStyle.Critical, "Thông báo lỗi")
+        FileClose(2)
         Coloi = True
     End Sub
 End Class
