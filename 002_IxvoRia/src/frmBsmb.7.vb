@@ -9,10 +9,9 @@ Partial Friend Class frmBsmb
     ''' shared result arrays, which must already hold the adjustment results.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWordUNi()
-        ' With this, any failing statement is skipped and writing goes on. A missing CalviMex
-        ' folder makes FileOpen fail, and every later Print then fails silently. A bad index drops
-        ' only part of a row, which can leave unbalanced RTF.
-        On Error Resume Next
+        ' Any failing statement stops the writing, closes the file and shows the error message,
+        ' for example when the CalviMex folder is missing or an index is bad.
+        On Error GoTo Loi
         Dim sf, sfe, sfs As String
         sf = txtXY.Text
         sfe = txtse.Text
@@ -111,11 +110,13 @@ Partial Friend Class frmBsmb
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60#)
                 se = ((deg - de) * 60# - mi) * 60#
+                If Val(Format(se, sfe)) >= 60 Then se = 0 : mi = mi + 1
+                If mi >= 60 Then mi = 0 : de = de + 1
                 If i = 0 Then Print(5, "\pard \qc\intbl {\f0\fs28 ") Else Print(5, "\pard \intbl \row \pard \qc\intbl {\f0\fs28 ")
                 Print(5, Format(i + 1, "###"))
                 Print(5, " \cell \pard \qc\intbl " & diem(pvi(i).id).Ten & "{\insrsid397674 {\field{\*\fldinst SYMBOL 174 \\f ""Symbol"" \\s 10}{\fldrslt\f3\fs20}}}" & diem(pvi(i).ic).Ten & " \cell \pard \qr\intbl ")
                 ' "#00" pads degrees to at least two digits and "00" pads minutes. Seconds use the
-                ' user format sfe, so rounding can print 60 seconds.
+                ' user format sfe; a value that rounds to 60 is carried into the minutes above.
                 PrintLine(5, Format(de, "#00") & " " & Format(mi, "00") & " " & Format(se, sfe) & " \cell }")
             Next
             PrintLine(5, "\intbl \row\pard {\f0\fs28")
@@ -203,12 +204,16 @@ Partial Friend Class frmBsmb
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60#)
                 se = ((deg - de) * 60# - mi) * 60#
+                If Val(Format(se, sfe)) >= 60 Then se = 0 : mi = mi + 1
+                If mi >= 60 Then mi = 0 : de = de + 1
                 ' Angle corrections V are in arc seconds. Dividing by 3600 turns them into degrees
                 ' before the adjusted angle is split into degrees, minutes and seconds.
                 deg = deg + V(i) / 3600
                 de1 = Fix(deg)
                 mi1 = Fix((deg - de1) * 60#)
                 se1 = ((deg - de1) * 60# - mi1) * 60#
+                If Val(Format(se1, sfe)) >= 60 Then se1 = 0 : mi1 = mi1 + 1
+                If mi1 >= 60 Then mi1 = 0 : de1 = de1 + 1
 
                 If i = 0 Then Print(5, "\qc\intbl {\f0\fs28 ") Else Print(5, "\intbl \row \qc\intbl {\f0\fs28 ")
                 Print(5, Format(i + 1, "###"))
@@ -359,7 +364,7 @@ Partial Friend Class frmBsmb
                 ' hold this pair's values by then.
                 Call tuongho(dohinh(i).id, dohinh(i).ic)
                 dem = dem + 1
-                If i = 1 Then Print(5, "\qc\intbl {\f0\fs28 ") Else Print(5, "\intbl \row \pard \qc\intbl {\f0\fs28 ")
+                If dem = 1 Then Print(5, "\qc\intbl {\f0\fs28 ") Else Print(5, "\intbl \row \pard \qc\intbl {\f0\fs28 ")
                 Print(5, diem(dohinh(i).id).Ten & " \cell \qc\intbl " & diem(dohinh(i).ic).Ten & " \cell \qr\intbl " & Format(Math.Sqrt(s), sfs))
                 Print(5, " \cell \qr\intbl " & Format(de, "#00") & " " & Format(mi, "00") & " " & Format(se, sfe))
                 ' s is the squared length, since sqrt(s) is printed as the length.
@@ -421,6 +426,10 @@ Partial Friend Class frmBsmb
         PrintLine(5, "\par     ----------------------ooo0ooo -------------------------")
 
         PrintLine(5, "\par}}")
+        FileClose(5)
+        Exit Sub
+Loi:
+        MsgBox(Err.Description)
         FileClose(5)
 
 
