@@ -6,9 +6,9 @@ Partial Friend Class frmBsmb
     Inherits System.Windows.Forms.Form
     '12-EN
     Private Sub GhiKetQuaRaTepWordEN()
-        ' Any failing statement is skipped and writing carries on, so an error part-way leaves a
-        ' partial report, and FileClose at the end still runs.
-        On Error Resume Next
+        ' A failing statement stops the writing, closes file number 5 and shows the error
+        ' message.
+        On Error GoTo LoiGhiTep
         Dim ss, s1, s3 As String
         ' ss formats coordinates and their errors, s1 formats seconds of arc and s3 formats
         ' distances. All three are taken directly from the text boxes.
@@ -108,6 +108,8 @@ Partial Friend Class frmBsmb
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60
+                If Val(Format(se, s1)) >= 60 Then se = 0 : mi = mi + 1
+                If mi >= 60 Then mi = 0 : de = de + 1
                 If i = 0 Then
                     Print(5, "\pard \qc\intbl {\f0\fs28 ")
                 Else
@@ -202,12 +204,16 @@ Partial Friend Class frmBsmb
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60
+                If Val(Format(se, s1)) >= 60 Then se = 0 : mi = mi + 1
+                If mi >= 60 Then mi = 0 : de = de + 1
                 ' V(i) is in arc-seconds, so it is scaled to degrees before being split again.
                 ' 45.5° with V = -3.6 gives 45.499°, printed as 45 29 56.4.
                 deg = deg + V(i) / 3600
                 de1 = Fix(deg)
                 mi1 = Fix((deg - de1) * 60)
                 se1 = ((deg - de1) * 60 - mi1) * 60
+                If Val(Format(se1, s1)) >= 60 Then se1 = 0 : mi1 = mi1 + 1
+                If mi1 >= 60 Then mi1 = 0 : de1 = de1 + 1
                 If i = 0 Then
                     Print(5, "\qc\intbl {\f0\fs28 ")
                 Else
@@ -380,7 +386,7 @@ Partial Friend Class frmBsmb
                 ' through Sqrt as the distance, so it holds the squared length.
                 tuongho(dohinh(i).id, dohinh(i).ic)
                 dem = dem + 1
-                If i = 1 Then
+                If dem = 1 Then
                     Print(5, "\qc\intbl {\f0\fs28 ")
                 Else
                     Print(5, "\intbl \row \pard \qc\intbl {\f0\fs28 ")
@@ -444,6 +450,10 @@ Partial Friend Class frmBsmb
         PrintLine(5, "\par     ----------------------ooo0ooo -------------------------")
         ' This closes the last open group and then the document group opened at the top.
         PrintLine(5, "\par}}")
+        FileClose(5)
+        Exit Sub
+LoiGhiTep:
+        MsgBox(Err.Description)
         FileClose(5)
     End Sub
 End Class
