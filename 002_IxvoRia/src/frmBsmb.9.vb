@@ -41,8 +41,7 @@ Partial Friend Class frmBsmb
                     Exit For
                 End If
             Next i
-            MsgBox(lstTendiem.SelectedIndex & ";" & lstTendiem.Items.Count)
-            If lstTendiem.SelectedIndex < lstTendiem.Items.Count Then lstTendiem.SetSelected(lstTendiem.SelectedIndex + 1, True)
+            If lstTendiem.SelectedIndex < lstTendiem.Items.Count - 1 Then lstTendiem.SetSelected(lstTendiem.SelectedIndex + 1, True)
         End If
     End Sub
 
@@ -309,18 +308,20 @@ Partial Friend Class frmBsmb
         ' Networks with angles and azimuths but no distances are refused.
         If (ngoc <> 0 And ncanh = 0 And npvi <> 0) Then
             MsgBox("Không tính trường hợp lưới chỉ đo góc và phương vị", MsgBoxStyle.Information, "Thông báo")
+            ProgressBar1.Visible = False
             Exit Sub
         End If
         ' Networks with distances and azimuths but no angles are refused.
         If (ngoc = 0 And ncanh <> 0 And npvi <> 0) Then
             MsgBox("Không tính trường hợp lưới chỉ đo cạnh và phương vị", MsgBoxStyle.Information, "Thông báo")
+            ProgressBar1.Visible = False
             Exit Sub
         End If
         ProgressBar1.Value = 5
         Call TinhToaDoGanDung()
         '---------------------------------------------------------------------------------
-        'Ghi kết quả tính toạ độ gần đúng vào tệp 'D:\KQ.XY'
-        FileOpen(2, "D:\KQ.XY", OpenMode.Output) 'Doan ghi tam
+        'Ghi kết quả tính toạ độ gần đúng vào tệp tạm 'KQ.XY'
+        FileOpen(2, System.IO.Path.Combine(System.IO.Path.GetTempPath(), "KQ.XY"), OpenMode.Output) 'Doan ghi tam
         For i = 0 To m - 1
             PrintLine(2, diem(i).Ten & "     " & diem(i).X & "     " & diem(i).Y)
         Next
@@ -376,7 +377,7 @@ Partial Friend Class frmBsmb
             .Title = "Mở tệp số liệu độ cao điểm"
             .Filter = "Tệp số liệu (*.H)|*.H|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
