@@ -69,9 +69,9 @@ Partial Friend Class frmBsmb
         For i = 0 To BangNhapdiemgoc.RowCount - 1
             ' The first row with any cell lacking a value ends the scan, so rows below a gap are
             ' ignored here and in DocTriDo.
-            If BangNhapdiemgoc.Rows(i).Cells(0).Value <> Nothing And _
-                BangNhapdiemgoc.Rows(i).Cells(1).Value <> Nothing And _
-                BangNhapdiemgoc.Rows(i).Cells(2).Value <> Nothing Then
+            If CoGiatri(BangNhapdiemgoc.Rows(i).Cells(0).Value) And _
+                CoGiatri(BangNhapdiemgoc.Rows(i).Cells(1).Value) And _
+                CoGiatri(BangNhapdiemgoc.Rows(i).Cells(2).Value) Then
                 sdg = sdg + 1
                 ' Growing before writing keeps UBound(diem) equal to nd, leaving one spare slot.
                 ReDim Preserve diem(UBound(diem) + 1)
@@ -81,9 +81,9 @@ Partial Friend Class frmBsmb
             End If
         Next
         For i = 0 To BangNhappvigoc.RowCount - 1
-            If BangNhappvigoc.Rows(i).Cells(0).Value <> Nothing And _
-                BangNhappvigoc.Rows(i).Cells(1).Value <> Nothing And _
-                BangNhappvigoc.Rows(i).Cells(2).Value <> Nothing Then
+            If CoGiatri(BangNhappvigoc.Rows(i).Cells(0).Value) And _
+                CoGiatri(BangNhappvigoc.Rows(i).Cells(1).Value) And _
+                CoGiatri(BangNhappvigoc.Rows(i).Cells(2).Value) Then
                 npvi = npvi + 1
 
                 Call TimDiemMoi(Trim(BangNhappvigoc.Rows(i).Cells(0).Value.ToString))
@@ -92,10 +92,10 @@ Partial Friend Class frmBsmb
             End If
         Next
         For i = 0 To BangNhapgocdo.RowCount - 1
-            If BangNhapgocdo.Rows(i).Cells(0).Value <> Nothing And _
-                BangNhapgocdo.Rows(i).Cells(1).Value <> Nothing And _
-                BangNhapgocdo.Rows(i).Cells(2).Value <> Nothing And _
-                BangNhapgocdo.Rows(i).Cells(3).Value <> Nothing Then
+            If CoGiatri(BangNhapgocdo.Rows(i).Cells(0).Value) And _
+                CoGiatri(BangNhapgocdo.Rows(i).Cells(1).Value) And _
+                CoGiatri(BangNhapgocdo.Rows(i).Cells(2).Value) And _
+                CoGiatri(BangNhapgocdo.Rows(i).Cells(3).Value) Then
                 ngoc = ngoc + 1
                 Call TimDiemMoi(Trim(BangNhapgocdo.Rows(i).Cells(0).Value.ToString))
                 Call TimDiemMoi(Trim(BangNhapgocdo.Rows(i).Cells(1).Value.ToString))
@@ -104,9 +104,9 @@ Partial Friend Class frmBsmb
             End If
         Next
         For i = 0 To BangNhapcanhdo.RowCount - 1
-            If BangNhapcanhdo.Rows(i).Cells(0).Value <> Nothing And _
-                BangNhapcanhdo.Rows(i).Cells(1).Value <> Nothing And _
-                BangNhapcanhdo.Rows(i).Cells(2).Value <> Nothing Then
+            If CoGiatri(BangNhapcanhdo.Rows(i).Cells(0).Value) And _
+                CoGiatri(BangNhapcanhdo.Rows(i).Cells(1).Value) And _
+                CoGiatri(BangNhapcanhdo.Rows(i).Cells(2).Value) Then
                 ncanh = ncanh + 1
 
                 Call TimDiemMoi(Trim(BangNhapcanhdo.Rows(i).Cells(0).Value.ToString))
@@ -213,8 +213,8 @@ Partial Friend Class frmBsmb
             jj = 0 : kk = 0 : dong = ""
             k = 0
             ' chay qua bang diem goc
-            For i = sdm To nd - 1
-                If i = ii Then jj = i : kk = 0 : dong = "bangdiemgoc" : k = k + 1
+            For i = 0 To sdg - 1
+                If Trim(BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString) = diem(ii).Ten Then jj = i : kk = 0 : dong = "bangdiemgoc" : k = k + 1
             Next
             ' chay qua bang pvi goc
             For i = 0 To npvi - 1
