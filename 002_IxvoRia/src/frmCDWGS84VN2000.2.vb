@@ -174,7 +174,7 @@ Partial Friend Class frmCDWGS84VN2000
                 For j = 0 To Table1.ColumnCount - 1
                     dem = dem & "\cell \qc\intbl " & Table1.Rows(i).Cells(j).Value
                 Next
-                Print(5, dem & "\cell }")
+                Print(5, UnicodeToRTF(dem & "\cell }"))
 
 
             Next
@@ -247,7 +247,7 @@ Partial Friend Class frmCDWGS84VN2000
                 For j = 0 To Table1.ColumnCount - 1
                     dem = dem & "\cell \qc\intbl " & Table1.Rows(i).Cells(j).Value
                 Next
-                Print(5, dem & "\cell }")
+                Print(5, UnicodeToRTF(dem & "\cell }"))
 
 
             Next

@@ -158,11 +158,9 @@ Partial Friend Class frmCDWGS84VN2000
                 ' one cell more than Table1 has columns.
                 Vtu = i + 1
                 For j = 0 To Table1.ColumnCount - 1
-                    ' Cell values are written without UnicodeToRTF, so their text goes into the
-                    ' file as it stands.
                     Vtu = Vtu & "\cell \qc\intbl " & Table1.Rows(i).Cells(j).Value
                 Next
-                Print(5, Vtu & "\cell }")
+                Print(5, UnicodeToRTF(Vtu & "\cell }"))
             Next
             ' This closes the last data row. The group opened here is closed by the "\par }" that
             ' follows both tables.
@@ -226,7 +224,7 @@ Partial Friend Class frmCDWGS84VN2000
                 For j = 0 To Table1.ColumnCount - 1
                     Vtu = Vtu & "\cell \qc\intbl " & Table1.Rows(i).Cells(j).Value
                 Next
-                Print(5, Vtu & "\cell }")
+                Print(5, UnicodeToRTF(Vtu & "\cell }"))
             Next
             PrintLine(5, "\intbl\row \pard {\f0\fs28")
         End If
