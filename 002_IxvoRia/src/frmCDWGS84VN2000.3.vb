@@ -2,9 +2,9 @@ Partial Class frmCDWGS84VN2000
     Inherits System.Windows.Forms.Form
 
     Sub OpenFileCoordinate(ByVal FileName As String)
-        ' Errors do not stop this method. A failing statement is skipped and the next one runs, so
-        ' a short or unreadable line can leave cells empty instead of raising a message.
-        On Error Resume Next
+        ' An error jumps to the handler at Errh, which closes the file and shows a message, so
+        ' a short or unreadable line raises a message instead of leaving cells empty.
+        On Error GoTo Errh
         ' Uses the fixed file number 1, so no other file may hold that number while this runs.
         FileOpen(1, FileName, OpenMode.Input)
         'Ghi tên tệp vào Menu nhanh
