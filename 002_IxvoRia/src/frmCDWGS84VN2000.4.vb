@@ -10,8 +10,9 @@ Partial Friend Class frmCDWGS84VN2000
     ''' written here. Afterwards the method offers to open the Word report.
     ''' </summary>
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-        ' Any statement that throws is skipped and the next one runs, with no message. A bad
-        ' box or cell never stops the run. The failed assignment just does not happen, so its
+        ' Any statement that throws is skipped and the next one runs, with no message. Apart
+        ' from the meridians of a grid side, a bad box or cell never stops the run. The
+        ' failed assignment just does not happen, so its
         ' variable keeps its earlier value. That is 0 for the locals declared below, or
         ' whatever an earlier row left in B, L, H, X, Y, Z and MangXau. The row's output cells
         ' may then be written from those values or not written at all.
@@ -40,8 +41,22 @@ Partial Friend Class frmCDWGS84VN2000
         ' join strings. "105" and "30" give 105 + 30/60 = 105.5 degrees, and the next line
         ' turns that into about 1.841322 radians. These conversions follow the current
         ' culture's decimal separator, unlike Val further down, which reads only ".". An empty
-        ' or non-numeric box makes the conversion throw, so the line is skipped and a stays 0.
+        ' or non-numeric box makes the conversion throw, so the line is skipped and a stays 0;
+        ' for grid input the run then stops with a message.
+        Err.Clear()
         a = txtDocu.Text + txtPhutcu.Text / 60
+        If Err.Number <> 0 And cboHecu.Text.Contains("(XY") Then
+            ProgressBar1.Visible = False
+            MsgBox("Kinh tuyến trục của hệ cũ không hợp lệ.", MsgBoxStyle.Exclamation, "Thông báo")
+            Exit Sub
+        End If
+        Err.Clear()
+        bMoi = txtDomoi.Text + txtPhutmoi.Text / 60
+        If Err.Number <> 0 And cboHemoi.Text.Contains("(XY") Then
+            ProgressBar1.Visible = False
+            MsgBox("Kinh tuyến trục của hệ mới không hợp lệ.", MsgBoxStyle.Exclamation, "Thông báo")
+            Exit Sub
+        End If
         ' a is the input side's central meridian in radians. It is passed as the last argument
         ' of XYtoBL for every grid-input row; bMoi plays the same role on the output side.
         a = a * Math.PI / 180
@@ -64,11 +79,11 @@ Partial Friend Class frmCDWGS84VN2000
                     ' cells are read every time.
                     If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
                         ' Val reads only "." as the decimal point and stops at the first
-                        ' character it cannot use. Val("1234.5") is 1234.5, Val("1234,5") is
-                        ' 1234, and text that starts with a letter gives 0 without raising an
-                        ' error.
-                        X = Val(Table1.Rows(i).Cells(1).Value)
-                        Y = Val(Table1.Rows(i).Cells(2).Value)
+                        ' character it cannot use, so any comma is turned into "." first:
+                        ' "1234.5" and "1234,5" both give 1234.5, and text that starts with a
+                        ' letter gives 0 without raising an error.
+                        X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
+                        Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
                         XYtoBL(aa, bb, k, X, Y, a)
                         ' MangXau is one scratch array reused by every Split and after every
                         ' TachXau call. Each field must be read out with Val right after its
@@ -91,8 +106,7 @@ Partial Friend Class frmCDWGS84VN2000
                                 If CboMuichieumoi.Text = "3*" Then ll = 0.9999 Else ll = 0.9996
                                 ' Same numeric-add rule as for a: degrees box plus minutes box
                                 ' / 60, so "107" and "45" give 107.75 degrees. An empty or
-                                ' non-numeric box makes this line throw and be skipped, so
-                                ' bMoi keeps its previous value, which is 0 on the first row.
+                                ' non-numeric box has already stopped the run above.
                                 bMoi = txtDomoi.Text + txtPhutmoi.Text / 60
                                 bMoi = bMoi * Math.PI / 180
                                 ' The result is read as X then Y and written to cells 3 and 4
@@ -449,8 +463,8 @@ Partial Friend Class frmCDWGS84VN2000
                 For i = 0 To Table1.RowCount - 1
                     ProgressBar1.Value = i
                     If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
-                        X = Val(Table1.Rows(i).Cells(1).Value)
-                        Y = Val(Table1.Rows(i).Cells(2).Value)
+                        X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
+                        Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
                         XYtoBL(aa, bb, k, X, Y, a)
                         MangXau = Split(XYtoBL(aa, bb, k, X, Y, a), " ")
                         B = Val(MangXau(0))
@@ -772,8 +786,8 @@ Partial Friend Class frmCDWGS84VN2000
                 For i = 0 To Table1.RowCount - 1
                     ProgressBar1.Value = i
                     If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
-                        X = Val(Table1.Rows(i).Cells(1).Value)
-                        Y = Val(Table1.Rows(i).Cells(2).Value)
+                        X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
+                        Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
                         XYtoBL(aa, bb, k, X, Y, a)
                         MangXau = Split(XYtoBL(aa, bb, k, X, Y, a), " ")
                         B = Val(MangXau(0))
@@ -782,7 +796,7 @@ Partial Friend Class frmCDWGS84VN2000
                         ' this branch the datum shift starts from the real height instead of
                         ' 0. The row check looks only at columns 1 and 2, so a row with an
                         ' empty height cell still runs.
-                        H = Val(Table1.Rows(i).Cells(3).Value)
+                        H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
                         Select Case cboHemoi.Text
                             Case "WGS84 (XY)"
                                 If CboMuichieumoi.Text = "3*" Then ll = 0.9999 Else ll = 0.9996
@@ -958,7 +972,7 @@ Partial Friend Class frmCDWGS84VN2000
                         L = L * Math.PI / 180
                         ' Column 3 is the height here, so it must not be used as an output
                         ' column in this branch.
-                        H = Val(Table1.Rows(i).Cells(3).Value)
+                        H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
                         Select Case cboHemoi.Text
                             Case "WGS84 (XY)"
                                 If CboMuichieumoi.Text = "3*" Then ll = 0.9999 Else ll = 0.9996
@@ -1109,13 +1123,13 @@ Partial Friend Class frmCDWGS84VN2000
                 For i = 0 To Table1.RowCount - 1
                     ProgressBar1.Value = i
                     If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
-                        X = Val(Table1.Rows(i).Cells(1).Value)
-                        Y = Val(Table1.Rows(i).Cells(2).Value)
+                        X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
+                        Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
                         XYtoBL(aa, bb, k, X, Y, a)
                         MangXau = Split(XYtoBL(aa, bb, k, X, Y, a), " ")
                         B = Val(MangXau(0))
                         L = Val(MangXau(1))
-                        H = Val(Table1.Rows(i).Cells(3).Value)
+                        H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
                         Select Case cboHemoi.Text
                             Case "WGS84 (XY)"
                                 MangXau = Split(BLHtoXYZ(aa, bb, B, L, H), " ")
@@ -1276,7 +1290,7 @@ Partial Friend Class frmCDWGS84VN2000
                         TachXau(dong)
                         L = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
                         L = L * Math.PI / 180
-                        H = Val(Table1.Rows(i).Cells(3).Value)
+                        H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
                         Select Case cboHemoi.Text
                             Case "WGS84 (XY)"
                                 MangXau = Split(BLHtoXYZ(aa, bb, B, L, H), " ")
@@ -1425,7 +1439,7 @@ Partial Friend Class frmCDWGS84VN2000
                     End If
                 Next
         End Select
-        ' Always reached, because On Error Resume Next never leaves the method early.
+        ' Reached unless a meridian check above stopped the run.
         ProgressBar1.Visible = False
         ' Runs whether or not any row was converted.
         Soluong()

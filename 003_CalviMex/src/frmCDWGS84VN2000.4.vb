@@ -39,9 +39,22 @@ Partial Friend Class frmCDWGS84VN2000
 		If CboMuichieucu.Text = "3*" Then scale0 = 0.9999 Else scale0 = 0.9996
 		' The text boxes become numbers through the + and / operators: degrees plus minutes over
 		' 60. Example: 105 and 45 give 105.75 degrees, which the next step turns into about
-		' 1.845686 radians. An empty or non-numeric box raises a conversion error, and execution
-		' resumes with L0 still 0.
+		' 1.845686 radians. An empty or non-numeric box raises a conversion error; for grid input
+		' the run then stops with a message.
+		Err.Clear()
 		L0 = txtDocu.Text + txtPhutcu.Text / 60
+		If Err.Number <> 0 And cboHecu.Text.Contains("(XY") Then
+			ProgressBar1.Visible = False
+			MsgBox("Kinh tuyến trục của hệ cũ không hợp lệ.", MsgBoxStyle.Exclamation, "Thông báo")
+			Exit Sub
+		End If
+		Err.Clear()
+		LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
+		If Err.Number <> 0 And cboHemoi.Text.Contains("(XY") Then
+			ProgressBar1.Visible = False
+			MsgBox("Kinh tuyến trục của hệ mới không hợp lệ.", MsgBoxStyle.Exclamation, "Thông báo")
+			Exit Sub
+		End If
 		L0 = L0 * 3.14159265358979 / 180
 		
 		'+ TÍNH KINH TUYẾN MỚI +
@@ -57,10 +70,10 @@ Partial Friend Class frmCDWGS84VN2000
 					If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
 						
 						' Val reads the leading number and uses '.' as the decimal separator
-						' whatever the culture. Text that does not start with a number gives 0,
-						' not an error.
-						X = Val(Table1.Rows(i).Cells(1).Value)
-						Y = Val(Table1.Rows(i).Cells(2).Value)
+						' whatever the culture, so a comma is turned into '.' first. Text that
+						' does not start with a number gives 0, not an error.
+						X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
+						Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
 						Call XYtoBL(aa, bb, scale0, X, Y, L0)
 						' The result is one space-separated string. MangXau is shared and
 						' overwritten by every Split, so each field is copied into B, L, X, Y, Z
@@ -502,8 +515,8 @@ Partial Friend Class frmCDWGS84VN2000
 					ProgressBar1.Value = i
 					If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
 						
-						X = Val(Table1.Rows(i).Cells(1).Value)
-						Y = Val(Table1.Rows(i).Cells(2).Value)
+						X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
+						Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
 						Call XYtoBL(aa, bb, scale0, X, Y, L0)
 						MangXau = Split(XYtoBL(aa, bb, scale0, X, Y, L0), " ")
 						B = Val(MangXau(0))
@@ -907,15 +920,15 @@ Partial Friend Class frmCDWGS84VN2000
 					ProgressBar1.Value = i
 					If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
 						
-						X = Val(Table1.Rows(i).Cells(1).Value)
-						Y = Val(Table1.Rows(i).Cells(2).Value)
+						X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
+						Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
 						Call XYtoBL(aa, bb, scale0, X, Y, L0)
 						MangXau = Split(XYtoBL(aa, bb, scale0, X, Y, L0), " ")
 						B = Val(MangXau(0))
 						L = Val(MangXau(1))
 						' Val turns an empty height cell into 0. This height enters the datum step
 						' below, unlike the two-dimensional sources, which use 0.
-						H = Val(Table1.Rows(i).Cells(3).Value)
+						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
 						
 						Select Case cboHemoi.Text
 							Case "WGS84 (XY)"
@@ -1128,7 +1141,7 @@ Partial Friend Class frmCDWGS84VN2000
 						L = L * 3.14159265358979 / 180
 						
 						' Val gives 0 for an empty or non-numeric height cell.
-						H = Val(Table1.Rows(i).Cells(3).Value)
+						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
 						
 						Select Case cboHemoi.Text
 							Case "WGS84 (XY)"
@@ -1322,13 +1335,13 @@ Partial Friend Class frmCDWGS84VN2000
 				For i = 0 To Table1.RowCount - 1
 					ProgressBar1.Value = i
 					If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
-						X = Val(Table1.Rows(i).Cells(1).Value)
-						Y = Val(Table1.Rows(i).Cells(2).Value)
+						X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
+						Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
 						Call XYtoBL(aa, bb, scale0, X, Y, L0)
 						MangXau = Split(XYtoBL(aa, bb, scale0, X, Y, L0), " ")
 						B = Val(MangXau(0))
 						L = Val(MangXau(1))
-						H = Val(Table1.Rows(i).Cells(3).Value)
+						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
 						
 						Select Case cboHemoi.Text
 							Case "WGS84 (XY)"
@@ -1536,7 +1549,7 @@ Partial Friend Class frmCDWGS84VN2000
 						L = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
 						L = L * 3.14159265358979 / 180
 						
-						H = Val(Table1.Rows(i).Cells(3).Value)
+						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
 						
 						Select Case cboHemoi.Text
 							Case "WGS84 (XY)"
