@@ -61,37 +61,37 @@ Partial Friend Class frmCDWGS84VN2000
                     ' Two-value systems end a row at column 3. Enter there moves to column 0 of
                     ' the next row.
                     If Table1.CurrentCell.ColumnIndex = 3 Then
-                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex + 1)
+                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex)
                     End If
                 Case "WGS84 (BL)"
                     If Table1.CurrentCell.ColumnIndex = 3 Then
-                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex + 1)
+                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex)
                     End If
                 Case "VN2000 (XY)"
                     If Table1.CurrentCell.ColumnIndex = 3 Then
-                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex + 1)
+                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex)
                     End If
                 Case "VN2000 (BL)"
                     If Table1.CurrentCell.ColumnIndex = 3 Then
-                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex + 1)
+                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex)
                     End If
 
                 Case "WGS84 (XYH)"
                     ' Three-value systems have one more column, so the row ends at column 4.
                     If Table1.CurrentCell.ColumnIndex = 4 Then
-                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex + 1)
+                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex)
                     End If
                 Case "WGS84 (BLH)"
                     If Table1.CurrentCell.ColumnIndex = 4 Then
-                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex + 1)
+                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex)
                     End If
                 Case "VN2000 (XYH)"
                     If Table1.CurrentCell.ColumnIndex = 4 Then
-                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex + 1)
+                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex)
                     End If
                 Case "VN2000 (BLH)"
                     If Table1.CurrentCell.ColumnIndex = 4 Then
-                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex + 1)
+                        Table1.CurrentCell = Table1(0, Table1.CurrentCell.RowIndex)
                     End If
 
             End Select

@@ -65,31 +65,31 @@ Partial Friend Class frmCDWGS84VN2000
             Case "WGS84 (XY)"
                 If e.KeyCode = Keys.Enter Then
                     ' Table1.Item takes the column first and the row second.
-                    If Table1.CurrentCell.ColumnIndex = 3 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex + 1)
+                    If Table1.CurrentCell.ColumnIndex = 3 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex)
                 End If
             Case "WGS84 (BL)"
                 If e.KeyCode = Keys.Enter Then
-                    If Table1.CurrentCell.ColumnIndex = 3 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex + 1)
+                    If Table1.CurrentCell.ColumnIndex = 3 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex)
                 End If
             Case "VN2000 (XY)"
                 If e.KeyCode = Keys.Enter Then
-                    If Table1.CurrentCell.ColumnIndex = 3 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex + 1)
+                    If Table1.CurrentCell.ColumnIndex = 3 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex)
                 End If
             Case "VN2000 (BL)"
                 If e.KeyCode = Keys.Enter Then
-                    If Table1.CurrentCell.ColumnIndex = 3 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex + 1)
+                    If Table1.CurrentCell.ColumnIndex = 3 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex)
                 End If
             Case "WGS84 (XYH)"
                 If e.KeyCode = Keys.Enter Then
-                    If Table1.CurrentCell.ColumnIndex = 4 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex + 1)
+                    If Table1.CurrentCell.ColumnIndex = 4 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex)
                 End If
             Case "WGS84 (BLH)"
                 If e.KeyCode = Keys.Enter Then
-                    If Table1.CurrentCell.ColumnIndex = 4 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex + 1)
+                    If Table1.CurrentCell.ColumnIndex = 4 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex)
                 End If
             Case "VN2000 (XYH)"
                 If e.KeyCode = Keys.Enter Then
-                    If Table1.CurrentCell.ColumnIndex = 4 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex + 1)
+                    If Table1.CurrentCell.ColumnIndex = 4 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex)
                 End If
             Case "VN2000 (BLH)"
                 If e.KeyCode = Keys.Enter Then
