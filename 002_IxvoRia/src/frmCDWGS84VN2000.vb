@@ -38,9 +38,14 @@ Partial Friend Class frmCDWGS84VN2000
         CboMuichieumoi.Text = "6*"
     End Sub
     Private Sub MruFileClicked(ByVal mruPath As String) Handles mruList.mruItemClick
-        ' Any error while opening the file is skipped, and the title still shows the clicked path.
-        On Error Resume Next
-        OpenFileCoordinate(mruPath)
+        ' OpenFileCoordinate reports a file it cannot read; any other error is reported here, and
+        ' the title then keeps its previous text.
+        Try
+            OpenFileCoordinate(mruPath)
+        Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
+            Exit Sub
+        End Try
         Me.Text = "CHUYỂN ĐỔI TỌA ĐỘ " + mruPath : Me.Select()
     End Sub
     ''' <summary>
