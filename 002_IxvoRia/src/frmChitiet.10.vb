@@ -7,7 +7,7 @@ Partial Class frmChitiet
     Private Sub btConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btConvert.Click
         Const pi = 3.14159265358979
         'Doc file du lieu trong Grid
-        On Error Resume Next
+        On Error GoTo Loi
         ' Slot 0 is never filled. Points are stored from index 1, so a lookup result of 0 means
         ' the name was not found.
         ReDim diem(0)
@@ -92,7 +92,9 @@ Partial Class frmChitiet
             g = 90 - Gdung * 180 / pi
             dd = Fix(g)
             mm = Fix((g - dd) * 60)
-            ss = ((g - dd) * 60 - mm) * 60
+            ss = Format(((g - dd) * 60 - mm) * 60, "00")
+            If ss = 60 Then ss = 0 : mm = mm + 1
+            If mm = 60 Then mm = 0 : dd = dd + 1
             ' FILE CONVERT SSS
             Select Case cboFormat.Text
                 Case "Topcon SSS"
@@ -100,7 +102,7 @@ Partial Class frmChitiet
                     PrintLine(2, "BS      " & TenDH & "," & Grid2.Rows(i - 1).Cells(4).Value)
                     ' The backsight line always carries a horizontal angle of 0.0000. Every SD
                     ' line after it is measured from this direction.
-                    PrintLine(2, "SD      " & "0.0000" & "," & Format(dd, "00") & "." & Format(mm, "00") & Format(ss, "00") & "," & Format(ka1, "00"))
+                    PrintLine(2, "SD      " & "0.0000" & "," & Format(dd, "00") & "." & Format(mm, "00") & Format(ss, "00") & "," & Format(ka1, "0.000"))
                 Case ""
                     MsgBox("Chưa nhập định dạng máy cần convert", MsgBoxStyle.OkCancel, "Cảnh báo")
             End Select
@@ -140,6 +142,8 @@ Partial Class frmChitiet
                 ' Seconds are rounded to whole seconds here, before they are joined into the
                 ' DD.MMSS text.
                 ss = Format(((g - dd) * 60 - mm) * 60, "00")
+                If ss = 60 Then ss = 0 : mm = mm + 1
+                If mm = 60 Then mm = 0 : dd = dd + 1
                 Dim s3 As String
                 s3 = Format(dd, "00") & "." & Format(mm, "00") & Format(ss, "00")
                 Kcach = Math.Sqrt(DX * DX + DY * DY)
@@ -152,7 +156,9 @@ Partial Class frmChitiet
                 g1 = 90 - Gdung * 180 / pi
                 dd1 = Fix(g1)
                 mm1 = Fix((g1 - dd1) * 60)
-                ss1 = ((g1 - dd1) * 60 - mm1) * 60
+                ss1 = Format(((g1 - dd1) * 60 - mm1) * 60, "00")
+                If ss1 = 60 Then ss1 = 0 : mm1 = mm1 + 1
+                If mm1 = 60 Then mm1 = 0 : dd1 = dd1 + 1
                 Dim Gdung1 As String
                 Gdung1 = Format(dd1, "00") & "." & Format(mm1, "00") & Format(ss1, "00")
                 ' FILE CONVERT SSS
@@ -193,6 +199,9 @@ Partial Class frmChitiet
         FileClose(2)
         sFile = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\CalviMex\Convert.txt"
         Exit Sub
+Loi:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, Me.Text)
+        FileClose(2)
     End Sub
     ''' <summary>
     ''' One coordinate record: Ten, X, Y, H and ma, filled from the grid columns in that order.

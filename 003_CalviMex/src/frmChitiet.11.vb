@@ -10,7 +10,7 @@ Partial Class frmChitiet
     End Structure
 
     Private Sub btConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btConvert.Click
-        On Error Resume Next
+        On Error GoTo Loi
         ' Index 0 is never filled; points live in 1..ndiem, so each lookup loop starts at 1 and an
         ' index of 0 means the name was not found.
         ReDim diem(0) : ndiem = 0
@@ -73,14 +73,16 @@ Partial Class frmChitiet
             ' 25 and 37.2, written "89.2537".
             Hm = Fix(Tph)
             Cm = Fix((Tph - Hm) * 60.0#)
-            Giay = ((Tph - Hm) * 60.0# - Cm) * 60.0#
+            Giay = Format(((Tph - Hm) * 60.0# - Cm) * 60.0#, "00")
+            If Giay = 60 Then Giay = 0 : Cm = Cm + 1
+            If Cm = 60 Then Cm = 0 : Hm = Hm + 1
             Select Case cboFormat.Text
                 Case "Topcon SSS"
                     PrintLine(2, "STN     " & Tentram & "," & Grid2.Rows(i - 1).Cells(3).Value)
                     PrintLine(2, "BS      " & TenDH & "," & Grid2.Rows(i - 1).Cells(4).Value)
                     ' The backsight is the zero direction, so its horizontal angle is written as
                     ' 0.
-                    PrintLine(2, "SD      0.0000," & Format(Hm, "00") & "." & Format(Cm, "00") & Format(Giay, "00") & "," & Format(Scao, "00"))
+                    PrintLine(2, "SD      0.0000," & Format(Hm, "00") & "." & Format(Cm, "00") & Format(Giay, "00") & "," & Format(Scao, "0.000"))
 
                 Case "Leica GSI 8"
                 Case ""
@@ -118,6 +120,8 @@ Partial Class frmChitiet
                 Hm = Fix(Tph)
                 Cm = Fix((Tph - Hm) * 60.0#)
                 Giay = Format((((Tph - Hm) * 60.0#) - Cm) * 60.0#, "00")
+                If Giay = 60 Then Giay = 0 : Cm = Cm + 1
+                If Cm = 60 Then Cm = 0 : Hm = Hm + 1
                 Gno = Format(Hm, "00") & "." & Format(Cm, "00") & Format(Giay, "00")
                 Kcach = Math.Sqrt(DX * DX + DY * DY)
                 Scao = Math.Sqrt(Kcach * Kcach + (Ctieu - Cmay + DH) * (Ctieu - Cmay + DH))
@@ -126,7 +130,9 @@ Partial Class frmChitiet
                 Tph = 90.0# - (Gdung * 180.0# / Math.PI)
                 Hm = Fix(Tph)
                 Cm = Fix((Tph - Hm) * 60.0#)
-                Giay = ((Tph - Hm) * 60.0# - Cm) * 60.0#
+                Giay = Format(((Tph - Hm) * 60.0# - Cm) * 60.0#, "00")
+                If Giay = 60 Then Giay = 0 : Cm = Cm + 1
+                If Cm = 60 Then Cm = 0 : Hm = Hm + 1
                 'Tinh goc dung
                 Gpt = Format(Hm, "00") & "." & Format(Cm, "00") & Format(Giay, "00")
 
@@ -166,6 +172,10 @@ Partial Class frmChitiet
         frmDocument.rtfText.SelectAll()
         ' A monospaced font keeps the fixed-width columns aligned.
         frmDocument.rtfText.SelectionFont = New Font("Courier New", frmDocument.rtfText.SelectionFont.Size)
+        Exit Sub
+Loi:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, Me.Text)
+        FileClose(2)
     End Sub
 
 End Class
