@@ -182,9 +182,11 @@ Partial Friend Class frmChitiet
         ndo = 0
         ' The first line is read ahead. Each pass of the outer loop expects the station line
         ' already in mdString.dong.
+        Dim coTram As Boolean = Not EOF(1)
         mdString.dong = LineInput(1)
         Dim xauTach As String
-        Do While Not EOF(1)
+        Do While coTram
+            coTram = False
             mdString.dong = Trim$(mdString.dong)
             ' A blank line here ends the whole read, not just the current block.
             If mdString.dong = "" Then Exit Do
@@ -216,7 +218,8 @@ Partial Friend Class frmChitiet
                 Tendiem = mdString.MangXau(0)  'Ten diem
                 ' A "tram" line is not consumed here. It stays in mdString.dong and becomes the
                 ' next station line in the outer loop.
-                If LCase(Trim$(Tendiem)) = "tram" Or mdString.dong = "" Then Exit Do
+                If LCase(Trim$(Tendiem)) = "tram" Or mdString.dong = "" Then coTram = (mdString.dong <> "") : Exit Do
+                Kcach = 0 : Gbang = 0 : Gdung = 0 : Ctieu = 0
                 Kcach = Val(mdString.MangXau(1))  'K/cach xien 
                 Gbang = Val(mdString.MangXau(2))  'Goc bang
                 Gdung = Val(mdString.MangXau(3))  'Goc dung
@@ -241,7 +244,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp số liệu đo "
             .Filter = "Tệp số liệu (*.SL)|*.SL" & "|" & "Tệp văn bản (*.TXT)|*.TXT" & "|" & "Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         If dlgCommonDialogOpen.FileName <> "" Then OpenFileSLD(dlgCommonDialogOpen.FileName)
     End Sub
@@ -253,6 +256,7 @@ Partial Friend Class frmChitiet
     Public Sub OpenFileGSI(ByVal FileName As String)
         On Error Resume Next
         FileOpen(1, FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         mruList.AddItem(FileName)
         ndo = 0
         Do While Not EOF(1)
@@ -285,9 +289,13 @@ Partial Friend Class frmChitiet
                 ' The target height is the value after the " 87" word, wherever it sits on the
                 ' line.
                 ii = InStr(jj, mdString.dong, " 87", CompareMethod.Text)
-                ii = InStr(ii, mdString.dong, "+", CompareMethod.Text)
-                jj = InStr(ii, mdString.dong, " ", CompareMethod.Text)
-                Ctieu = Val(Mid(mdString.dong, ii + 1, jj - ii))
+                If ii > 0 Then
+                    ii = InStr(ii, mdString.dong, "+", CompareMethod.Text)
+                    jj = InStr(ii, mdString.dong, " ", CompareMethod.Text)
+                    Ctieu = Val(Mid(mdString.dong, ii + 1, jj - ii))
+                Else
+                    Ctieu = 0
+                End If
                 ndo = ndo + 1 : Bangdiemdo.RowCount = ndo + 1
                 Bangdiemdo.Rows(ndo - 1).HeaderCell.Value = CStr(ndo)
                 Bangdiemdo.Rows(ndo - 1).Cells(0).Value = Tendiem
@@ -365,6 +373,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp số liệu đo toàn đạc Leica *.gsi"
             .Filter = "Tệp số liệu (*.GSI)|*.GSI" & "|" & "Tệp văn bản (*.TXT)|*.TXT" & "|" & "Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName <> "" Then OpenFileGSI(dlgCommonDialogOpen.FileName)

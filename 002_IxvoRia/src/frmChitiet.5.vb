@@ -168,6 +168,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp số liệu đo toàn đạc Topcon (GT6) hoặc South (txt)"
             .Filter = "Tệp số liệu (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If Me.dlgCommonDialogOpen.FileName <> "" Then
@@ -325,6 +326,7 @@ Partial Friend Class frmChitiet
             .Filter = "Tệp số liệu (*.top)|*.top|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             ' FilterIndex counts from 1, so 2 preselects *.TXT.
             .FilterIndex = 2
+            .FileName = ""
             .ShowDialog()
         End With
         If Me.dlgCommonDialogOpen.FileName <> "" Then

@@ -11,6 +11,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Sokkia (08TP)|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
@@ -57,6 +58,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Topcon XYZ Mean|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
@@ -129,6 +131,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Topcon (x+00.._ y+00.. _z+00..)|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
@@ -188,6 +191,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tệp số liệu gốc (*.SLG)|*.SLG|Tệp số liệu (*.SL)|*.SL|Tệp số toạ độ (*.XYH)|*.XYH|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 4
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
@@ -255,6 +259,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tệp số liệu chuyển đổi (*.SLC)|*.SLC|Tệp số liệu (*.SL)|*.SL|Tệp số toạ độ (*.XYH)|*.XYH|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else

@@ -90,8 +90,10 @@ Partial Class frmChitiet
         ndo = 0
         ' The first line is read before the loop because each later station header is already read
         ' by the inner loop.
+        Dim coTram As Boolean = Not EOF(1)
         dong = LineInput(1)
-        Do While Not EOF(1)
+        Do While coTram
+            coTram = False
             dong = Trim(dong)
             If dong = "" Then Exit Do
             Call TachXau(dong)
@@ -127,7 +129,8 @@ Partial Class frmChitiet
                 ' A line whose first field is "tram" in any case, or a blank line, ends this
                 ' station's observations. That line stays in dong, and the outer loop handles it
                 ' as the next station header without reading again.
-                If (LCase(Trim(Tendiem)) = "tram") Or dong = "" Then Exit Do
+                If (LCase(Trim(Tendiem)) = "tram") Or dong = "" Then coTram = (dong <> "") : Exit Do
+                Kcach = 0 : Gbang = 0 : Gdung = 0 : Ctieu = 0
                 Kcach = Val(MangXau(1))
                 Gbang = Val(MangXau(2))
                 Gdung = Val(MangXau(3))
@@ -157,6 +160,7 @@ Partial Class frmChitiet
             .Title = "Mở tệp số liệu đo "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         ' An empty file name means nothing was chosen, so there is nothing to load.
@@ -171,6 +175,7 @@ Partial Class frmChitiet
     Public Sub OpenFileGSI(ByVal FileName As String)
         On Error Resume Next
         FileOpen(1, FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         Call mruList.AddItem(FileName)
         ndo = 0
         Do While Not EOF(1)
@@ -207,9 +212,13 @@ Partial Class frmChitiet
                 ' sits later in the line. Like the distance, it is divided by 1000: 00001500 gives
                 ' 1.500.
                 ii = InStr(jj, dong, " 87", CompareMethod.Text)
-                ii = InStr(ii, dong, "+", CompareMethod.Text)
-                jj = InStr(ii, dong, " ", CompareMethod.Text)
-                Ctieu = Val(Mid(dong, ii + 1, jj - ii))
+                If ii > 0 Then
+                    ii = InStr(ii, dong, "+", CompareMethod.Text)
+                    jj = InStr(ii, dong, " ", CompareMethod.Text)
+                    Ctieu = Val(Mid(dong, ii + 1, jj - ii))
+                Else
+                    Ctieu = 0
+                End If
                 ndo = ndo + 1
                 Bangdiemdo.RowCount = ndo + 1
                 Bangdiemdo.Rows(ndo - 1).HeaderCell.Value = CStr(ndo)
@@ -309,6 +318,7 @@ Partial Class frmChitiet
             .Title = "Mở tệp số liệu đo toàn đạc Leica *.gsi"
             .Filter = "Tệp số liệu (*.GSI)|*.GSI|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
 

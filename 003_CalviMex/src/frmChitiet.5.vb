@@ -183,6 +183,7 @@ Partial Friend Class frmChitiet
 
             .Filter = "Tệp số liệu (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         With dlgCommonDialogOpen
@@ -347,6 +348,7 @@ DiemDo:
             .Filter = "Tệp số liệu (*.top)|*.top|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             ' Preselects the *.TXT filter.
             .FilterIndex = 2
+            .FileName = ""
             .ShowDialog()
         End With
         With dlgCommonDialogOpen
