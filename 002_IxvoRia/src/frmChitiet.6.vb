@@ -14,6 +14,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp số liệu đo toàn đạc Sokia *sdr"
             .Filter = "Tệp số liệu (*.sdr)|*.sdr|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
@@ -29,16 +30,19 @@ Partial Friend Class frmChitiet
         On Error Resume Next
         With dlgCommonDialogOpen
             .Title = "Mở tệp số liệu đo toàn đạc Topcon (GT6) hoặc South (txt)"
-            ' No filter is set here, so FilterIndex 1 picks the first entry of whatever filter the
-            ' dialog last held.
+            ' The filter is set here, so FilterIndex 1 picks its first entry.
+            .Filter = "Tệp số liệu (*.GT6)|*.GT6|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
+            Err.Clear()
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
             FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
             ' Giai ma ban 
             ndo = 0
             Xau = ""
+            If Err.Number <> 0 Then Exit Sub
             While Not EOF(1)
                 dong = LineInput(1)
                 If Len(dong) > 8 Then
@@ -205,6 +209,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp số liệu đo máy toàn đạc Topcon *.top"
             .Filter = "Tệp số liệu (*.top)|*.top|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
@@ -225,10 +230,12 @@ Partial Friend Class frmChitiet
                     If MangXau(0) = "STN" Then
                         Tentram = MangXau(1)
                         Cmay = Val(MangXau(2))
+                        If EOF(1) Then Exit While
                         dong = LineInput(1)
                         ' Of consecutive STN lines the later one replaces the station; an XYZ line
                         ' straight after STN is skipped.
                         If (gLeft(dong, 3) = "STN") Then GoTo 3
+                        If (gLeft(dong, 3) = "XYZ") And EOF(1) Then Exit While
                         If (gLeft(dong, 3) = "XYZ") Then dong = LineInput(1)
                     Else
                         ' Any other line goes straight to the SS check.
@@ -252,6 +259,7 @@ Partial Friend Class frmChitiet
                         If UBound(MangXau) = 4 Then Madiem = MangXau(3) Else Madiem = ""
                         ' For BS the angle comes from the third field of the following line, which
                         ' is consumed here.
+                        If EOF(1) Then Exit While
                         dong = LineInput(1)
                         While InStr(dong, ",", CompareMethod.Binary) <> 0
                             dong = Replace(dong, ",", " ", 1, , CompareMethod.Binary)
@@ -277,6 +285,7 @@ Partial Friend Class frmChitiet
                     Tendiem = MangXau(1)
                     Ctieu = Val(MangXau(2))
                     If UBound(MangXau) >= 3 Then Madiem = MangXau(3) Else Madiem = ""
+                    If EOF(1) Then Exit While
                     dong = LineInput(1)
                     dong = Trim(dong)
                     ' A blank line after an SS line ends the whole import.
@@ -286,8 +295,11 @@ Partial Friend Class frmChitiet
                     End While
 
                     TachXau(dong)
-                    ' Other line types leave Kcach, Gbang and Gdung as they were for the previous
-                    ' point; values here are written unscaled, unlike the text reader.
+                    ' Other line types leave Kcach, Gbang and Gdung at zero for this point; values
+                    ' here are written unscaled, unlike the text reader.
+                    Kcach = 0
+                    Gbang = 0
+                    Gdung = 0
                     If MangXau(0) = "SD" Or MangXau(0) = "HD" Then
                         Kcach = Val(MangXau(3))
                         Gbang = Val(MangXau(2))
@@ -359,6 +371,7 @@ Partial Friend Class frmChitiet
             Print(2, vbCr + vbLf)
         Next i
         FileClose(2)
+        If Err.Number <> 0 AndAlso dlgCommonDialogSave.FileName <> "" Then MsgBox("Không ghi được tệp: " & Err.Description)
     End Sub
     Public Sub mnuGhisolieudoratep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuGhisolieudoratep.Click
         On Error Resume Next
@@ -380,5 +393,6 @@ Partial Friend Class frmChitiet
             Print(2, vbCr + vbLf)
         Next i
         FileClose(2)
+        If Err.Number <> 0 AndAlso dlgCommonDialogSave.FileName <> "" Then MsgBox("Không ghi được tệp: " & Err.Description)
     End Sub
 End Class

@@ -88,6 +88,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp số liệu đo toàn đạc Sokia *sdr"
             .Filter = "Tệp số liệu (*.sdr)|*.sdr|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
@@ -101,11 +102,14 @@ Partial Friend Class frmChitiet
 
         With dlgCommonDialogOpen
             .Title = "Mở tệp số liệu đo toàn đạc Topcon (GT6) hoặc South (txt)"
+            .Filter = "Tệp số liệu (*.GT6)|*.GT6|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
             ndo = 0
             Xau = ""
             Do While Not EOF(1)
@@ -266,6 +270,7 @@ Partial Friend Class frmChitiet
             .Title = "Mở tệp số liệu đo máy toàn đạc Topcon *.top"
             .Filter = "Tệp số liệu (*.top)|*.top|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
@@ -284,8 +289,9 @@ Partial Friend Class frmChitiet
 
                     ' The record after STN is read here at once, skipping at most one blank line,
                     ' and decides whether a control point or a station row is written.
+                    If EOF(1) Then Exit Do
                     dong = LineInput(1)
-                    If Trim(dong) = "" Then dong = LineInput(1)
+                    If Trim(dong) = "" And Not EOF(1) Then dong = LineInput(1)
                     TachXau(dong)
                     If MangXau(0) = "XYZ" Then
                         ngoc = ngoc + 1
