@@ -5,14 +5,15 @@ Partial Friend Class frmChitiet
         On Error Resume Next
         With Me.dlgCommonDialogSave
             .Title = "Lưu tệp tin toạ độ XYH "
-            .Filter = "Tệp toạ độ XYH (*.DAT)|*.DAT|Tệp toạ độ XYH (*.XYH)|*.XYH|"
+            .Filter = "Tệp toạ độ XYH (*.DAT)|*.DAT|Tệp toạ độ XYH (*.XYH)|*.XYH"
             .FileName = ""
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         ' Each row is written as tab-separated cells, with no tab after the last cell and CRLF at
         ' the end of the row. With On Error Resume Next, a failing line is skipped and the next
         ' line still runs.
+        Err.Clear()
         FileOpen(2, Me.dlgCommonDialogSave.FileName, OpenMode.Output)
         For i = 0 To Me.BangXYH.RowCount - 1
             For j = 0 To Me.BangXYH.ColumnCount - 1
@@ -21,6 +22,7 @@ Partial Friend Class frmChitiet
             Print(2, vbCrLf)
         Next i
         FileClose(2)
+        If Err.Number <> 0 Then MsgBox("Không ghi được tệp " & Me.dlgCommonDialogSave.FileName, vbCritical, "Thông báo")
 
     End Sub
     Private Sub mnuTroGiup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTroGiup.Click

@@ -52,6 +52,7 @@ Partial Friend Class frmChitiet
             Print(2, vbCrLf)
         Next i
         FileClose(2)
+        If Err.Number <> 0 AndAlso dlgCommonDialogSave.FileName <> "" Then MsgBox("Không ghi được tệp: " & Err.Description)
     End Sub
 
     Public Sub mnuGhisolieudoratep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuGhisolieudoratep.Click
@@ -72,16 +73,18 @@ Partial Friend Class frmChitiet
             Print(2, vbCrLf)
         Next i
         FileClose(2)
+        If Err.Number <> 0 AndAlso dlgCommonDialogSave.FileName <> "" Then MsgBox("Không ghi được tệp: " & Err.Description)
     End Sub
     Public Sub mnuXuattepXYH_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuXuattepXYH.Click
         On Error Resume Next
         With dlgCommonDialogSave
             .Title = "Lưu tệp tin toạ độ XYH "
-            .Filter = "Tệp toạ độ XYH (*.DAT)|*.DAT|Tệp toạ độ XYH (*.XYH)|*.XYH|"
+            .Filter = "Tệp toạ độ XYH (*.DAT)|*.DAT|Tệp toạ độ XYH (*.XYH)|*.XYH"
             .FileName = ""
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
+        Err.Clear()
         FileOpen(2, dlgCommonDialogSave.FileName, OpenMode.Output)
         For i = 0 To BangXYH.RowCount - 1
             For j = 0 To BangXYH.ColumnCount - 1
@@ -90,6 +93,7 @@ Partial Friend Class frmChitiet
             Print(2, vbCrLf)
         Next i
         FileClose(2)
+        If Err.Number <> 0 Then MsgBox("Không ghi được tệp " & dlgCommonDialogSave.FileName, vbCritical, "Thông báo")
     End Sub
 
     Private Sub mnuTroGiup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTroGiup.Click
