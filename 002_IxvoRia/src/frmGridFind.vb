@@ -24,7 +24,7 @@ Public Class frmGridFind
         Dim row, col As Integer
 
         If sTerm <> "" Then
-            If chkFind.Checked = True Then
+            If chkFind.Checked = True OrElse mdString.GridName.CurrentCell Is Nothing Then
                 RowStart = 0
                 ColStart = 0
             Else
@@ -39,9 +39,9 @@ Public Class frmGridFind
                 ' 0, giving row-by-row, left-to-right order.
                 If row = RowStart Then
                     For col = ColStart To mdString.GridName.ColumnCount - 1
-                        ' Under VB equality, a Nothing value and an empty string both compare
-                        ' equal to Nothing, so blank cells are skipped and never reach ToString.
-                        If Not (mdString.GridName(col, row).Value = Nothing) Then
+                        ' A Nothing value is skipped and never reaches ToString; blank and
+                        ' database-null cells give an empty string, which never matches a term.
+                        If Not (mdString.GridName(col, row).Value Is Nothing) Then
                             If chkFindCell.Checked = False Then
                                 If mdString.GridName(col, row).Value.ToString = (sTerm) Then
                                     mdString.GridName.CurrentCell = mdString.GridName(col, row)
@@ -64,7 +64,7 @@ Public Class frmGridFind
                     Next
                 Else
                     For col = 0 To mdString.GridName.ColumnCount - 1
-                        If Not (mdString.GridName(col, row).Value = Nothing) Then
+                        If Not (mdString.GridName(col, row).Value Is Nothing) Then
                             If chkFindCell.Checked = False Then
                                 If mdString.GridName(col, row).Value.ToString = (sTerm) Then
                                     mdString.GridName.CurrentCell = mdString.GridName(col, row)
@@ -100,25 +100,32 @@ Public Class frmGridFind
         Dim row, col As Integer
 
         If sTerm <> "" Then
-            RowStart = mdString.GridName.CurrentCell.RowIndex
-            ColStart = mdString.GridName.CurrentCell.ColumnIndex
+            If mdString.GridName.CurrentCell IsNot Nothing Then
+                RowStart = mdString.GridName.CurrentCell.RowIndex
+                ColStart = mdString.GridName.CurrentCell.ColumnIndex
+            End If
 
             ' Start one cell after the selection, wrapping to the next row. For example, with 5
             ' columns, a selection at row 2, column 4 starts the search at row 3, column 0.
-            If mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
+            If mdString.GridName.CurrentCell Is Nothing Then
+                RowStart = 0
+                ColStart = 0
+            ElseIf mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
                 ColStart = mdString.GridName.CurrentCell.ColumnIndex + 1
             Else
                 ColStart = 0
 
                 If RowStart < mdString.GridName.RowCount - 1 Then
                     RowStart = mdString.GridName.CurrentCell.RowIndex + 1
+                Else
+                    RowStart = mdString.GridName.RowCount
                 End If
             End If
 
             For row = RowStart To mdString.GridName.RowCount - 1
                 If row = RowStart Then
                     For col = ColStart To mdString.GridName.ColumnCount - 1
-                        If Not (mdString.GridName(col, row).Value = Nothing) Then
+                        If Not (mdString.GridName(col, row).Value Is Nothing) Then
                             If chkFindCell.Checked = False Then
                                 If mdString.GridName(col, row).Value.ToString = (sTerm) Then
                                     mdString.GridName.CurrentCell = mdString.GridName(col, row)
@@ -136,7 +143,7 @@ Public Class frmGridFind
                     Next
                 Else
                     For col = 0 To mdString.GridName.ColumnCount - 1
-                        If Not (mdString.GridName(col, row).Value = Nothing) Then
+                        If Not (mdString.GridName(col, row).Value Is Nothing) Then
                             If chkFindCell.Checked = False Then
                                 If mdString.GridName(col, row).Value.ToString = (sTerm) Then
                                     mdString.GridName.CurrentCell = mdString.GridName(col, row)
