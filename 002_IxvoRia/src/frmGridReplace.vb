@@ -23,21 +23,27 @@ Public Class frmGridReplace
         If sSearchFor <> "" Then
             Dim sRowNo As Integer
             Dim sColIndex As Integer
-            ' Requires the grid to have a current cell, because the start position is taken from
-            ' it.
-            sRowNo = mdString.GridName.CurrentCell.RowIndex
-            sColIndex = mdString.GridName.CurrentCell.ColumnIndex
+            ' The start position is taken from the current cell; without one the search starts
+            ' at the top-left cell.
+            If mdString.GridName.CurrentCell IsNot Nothing Then
+                sRowNo = mdString.GridName.CurrentCell.RowIndex
+                sColIndex = mdString.GridName.CurrentCell.ColumnIndex
+            End If
             'If the column index is NOT at end of the row, then search from the next column index to end of the same row
-            If mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
+            If mdString.GridName.CurrentCell Is Nothing Then
+                sRowNo = 0
+                sColIndex = 0
+            ElseIf mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
                 sColIndex = mdString.GridName.CurrentCell.ColumnIndex + 1
             Else
-                ' When the current cell is the last cell of the last row, the row stays the same
-                ' and the search starts again at column 0. The current cell itself is then checked
-                ' again.
+                ' When the current cell is the last cell of the last row, there are no cells left
+                ' to search.
                 sColIndex = 0
                 'If the row index is not the last index, then search from the next row index upto the last index
                 If sRowNo < (mdString.GridName.RowCount - 1) Then
                     sRowNo = mdString.GridName.CurrentCell.RowIndex + 1
+                Else
+                    sRowNo = mdString.GridName.RowCount
                 End If
             End If
 
@@ -47,9 +53,8 @@ Public Class frmGridReplace
                 If roWcnTbl = sRowNo Then
                     'Column-wise search
                     For colIndxTbl As Integer = sColIndex To mdString.GridName.ColumnCount - 1
-                        ' Cells whose value is Nothing or an empty string are skipped before
-                        ' ToString is called.
-                        If mdString.GridName(colIndxTbl, roWcnTbl).Value <> Nothing Then
+                        ' Cells whose value is Nothing are skipped before ToString is called.
+                        If mdString.GridName(colIndxTbl, roWcnTbl).Value IsNot Nothing Then
                             If chkFindCell.Checked = False Then
                                 ' Unchecked means the whole cell must equal the search text.
                                 ' Checked means the text may appear anywhere inside the cell.
@@ -74,7 +79,7 @@ Public Class frmGridReplace
                 Else
                     'Column-wise search for rows after the first search
                     For colIndxTbl As Integer = 0 To mdString.GridName.ColumnCount - 1
-                        If mdString.GridName(colIndxTbl, roWcnTbl).Value <> Nothing Then
+                        If mdString.GridName(colIndxTbl, roWcnTbl).Value IsNot Nothing Then
                             If chkFindCell.Checked = False Then
                                 If mdString.GridName(colIndxTbl, roWcnTbl).Value.ToString = sSearchFor Then
                                     mdString.GridName.CurrentCell = mdString.GridName(colIndxTbl, roWcnTbl)
@@ -111,16 +116,23 @@ Public Class frmGridReplace
         If sSearchFor <> "" Then
             Dim sRowNo As Integer
             Dim sColIndex As Integer
-            sRowNo = mdString.GridName.CurrentCell.RowIndex
-            sColIndex = mdString.GridName.CurrentCell.ColumnIndex
+            If mdString.GridName.CurrentCell IsNot Nothing Then
+                sRowNo = mdString.GridName.CurrentCell.RowIndex
+                sColIndex = mdString.GridName.CurrentCell.ColumnIndex
+            End If
             'If the column index is NOT at end of the row, then search from the next column index to end of the same row
-            If mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
+            If mdString.GridName.CurrentCell Is Nothing Then
+                sRowNo = 0
+                sColIndex = 0
+            ElseIf mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
                 sColIndex = mdString.GridName.CurrentCell.ColumnIndex + 1
             Else
                 sColIndex = 0
                 'If the row index is not the last index, then search from the next row index upto the last index
                 If sRowNo < (mdString.GridName.RowCount - 1) Then
                     sRowNo = mdString.GridName.CurrentCell.RowIndex + 1
+                Else
+                    sRowNo = mdString.GridName.RowCount
                 End If
             End If
 
@@ -130,7 +142,7 @@ Public Class frmGridReplace
                 If roWcnTbl = sRowNo Then
                     'Column-wise search
                     For colIndxTbl As Integer = sColIndex To mdString.GridName.ColumnCount - 1
-                        If mdString.GridName(colIndxTbl, roWcnTbl).Value <> Nothing Then
+                        If mdString.GridName(colIndxTbl, roWcnTbl).Value IsNot Nothing Then
                             If chkFindCell.Checked = False Then
                                 If mdString.GridName(colIndxTbl, roWcnTbl).Value.ToString = sSearchFor Then
                                     ' In whole-cell mode, the entire cell value becomes the
@@ -158,7 +170,7 @@ Public Class frmGridReplace
                 Else
                     'Column-wise search for rows after the first search
                     For colIndxTbl As Integer = 0 To mdString.GridName.ColumnCount - 1
-                        If mdString.GridName(colIndxTbl, roWcnTbl).Value <> Nothing Then
+                        If mdString.GridName(colIndxTbl, roWcnTbl).Value IsNot Nothing Then
                             If chkFindCell.Checked = False Then
                                 If mdString.GridName(colIndxTbl, roWcnTbl).Value.ToString = sSearchFor Then
                                     mdString.GridName(colIndxTbl, roWcnTbl).Value = sReplaceBy
@@ -198,16 +210,23 @@ Public Class frmGridReplace
         If sSearchFor <> "" Then
             Dim sRowNo As Integer
             Dim sColIndex As Integer
-            sRowNo = mdString.GridName.CurrentCell.RowIndex
-            sColIndex = mdString.GridName.CurrentCell.ColumnIndex
+            If mdString.GridName.CurrentCell IsNot Nothing Then
+                sRowNo = mdString.GridName.CurrentCell.RowIndex
+                sColIndex = mdString.GridName.CurrentCell.ColumnIndex
+            End If
             'If the column index is NOT at end of the row, then search from the next column index to end of the same row
-            If mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
+            If mdString.GridName.CurrentCell Is Nothing Then
+                sRowNo = 0
+                sColIndex = 0
+            ElseIf mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
                 sColIndex = mdString.GridName.CurrentCell.ColumnIndex + 1
             Else
                 sColIndex = 0
                 'If the row index is not the last index, then search from the next row index upto the last index
                 If sRowNo < (mdString.GridName.RowCount - 1) Then
                     sRowNo = mdString.GridName.CurrentCell.RowIndex + 1
+                Else
+                    sRowNo = mdString.GridName.RowCount
                 End If
             End If
 
@@ -217,7 +236,7 @@ Public Class frmGridReplace
                 If roWcnTbl = sRowNo Then
                     'Column-wise search
                     For colIndxTbl As Integer = sColIndex To mdString.GridName.ColumnCount - 1
-                        If mdString.GridName(colIndxTbl, roWcnTbl).Value <> Nothing Then
+                        If mdString.GridName(colIndxTbl, roWcnTbl).Value IsNot Nothing Then
                             If chkFindCell.Checked = False Then
                                 If mdString.GridName(colIndxTbl, roWcnTbl).Value.ToString = sSearchFor Then
                                     mdString.GridName(colIndxTbl, roWcnTbl).Value = sReplaceBy
@@ -239,7 +258,7 @@ Public Class frmGridReplace
                 Else
                     'Column-wise search for rows after the first search
                     For colIndxTbl As Integer = 0 To mdString.GridName.ColumnCount - 1
-                        If mdString.GridName(colIndxTbl, roWcnTbl).Value <> Nothing Then
+                        If mdString.GridName(colIndxTbl, roWcnTbl).Value IsNot Nothing Then
                             If chkFindCell.Checked = False Then
                                 If mdString.GridName(colIndxTbl, roWcnTbl).Value.ToString = sSearchFor Then
                                     mdString.GridName(colIndxTbl, roWcnTbl).Value = sReplaceBy
