@@ -52,10 +52,11 @@ Partial Friend Class frmRaidiem
 
         Dim rk As Microsoft.Win32.RegistryKey
         Dim nIndex As Integer
+        Dim dSize As Double
         ' Settings are stored per Windows user under HKCU. The key name includes the form's Name,
         ' so renaming the form means it starts from the defaults.
-        If Not Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\dpfc-" + Me.Name, True) Is Nothing Then
-            rk = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\dpfc-" + Me.Name, True)
+        rk = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\dpfc-" + Me.Name, True)
+        If Not rk Is Nothing Then
             ' A missing value reads as Nothing, which becomes False here, so single-point mode is
             ' selected.
             rdPointAttribute.Checked = rk.GetValue("PointAttibute")
@@ -68,9 +69,10 @@ Partial Friend Class frmRaidiem
             If nIndex = 3 Then rdPointStyle3.Checked = True
             ' CInt rounds a stored fractional size to a whole number, so 2.5 becomes 2. A missing
             ' value gives 0.
-            txtHeight.Text = CInt(rk.GetValue("HeightText"))
-            txtWidth.Text = CInt(rk.GetValue("WithText"))
-            cbHformat.Text = CInt(rk.GetValue("Accuracy"))
+            txtHeight.Text = If(Double.TryParse(CStr(rk.GetValue("HeightText", "")), dSize), CInt(dSize), 0)
+            txtWidth.Text = If(Double.TryParse(CStr(rk.GetValue("WithText", "")), dSize), CInt(dSize), 0)
+            cbHformat.Text = CStr(rk.GetValue("Accuracy", ""))
+            rk.Close()
         Else
             ' These are the defaults used when no settings have been saved: attribute mode, style
             ' 1, and text height and width of 1.
@@ -83,7 +85,7 @@ Partial Friend Class frmRaidiem
             txtWidth.Text = 1
             cbHformat.Text = "0.00"
         End If
-        cbHformat.Text = "0.00"
+        If cbHformat.Text = "" Then cbHformat.Text = "0.00"
         ' Label positions are not read from the registry; they are reset to these defaults on
         ' every load.
         cboTendiem.Text = "Trên+Phải"
