@@ -29,6 +29,7 @@ Partial Class frmRaidiem
 #Region "Store value when form closed"
     Private Sub frmRaidiem_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\", True)
+        If regKey IsNot Nothing Then regKey.Close()
         ' One key per form name, created or opened for writing.
         regKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\App\dpfc-" & Me.Name)
         regKey.SetValue("PointAttibute", rdPointAttribute.Checked)
