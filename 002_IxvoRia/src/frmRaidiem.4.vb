@@ -443,7 +443,7 @@ Partial Friend Class frmRaidiem
                     Dim tvdiem As Point3d
                     ' Name, north and east must all be present for the point and its labels to be
                     ' drawn. The code handling from the ChkMadiem test onward sits outside this
-                    ' check and runs for any row that has a code.
+                    ' check and repeats it before handling the row's code.
                     If Grid.Rows(i - 1).Cells(id(0).id).Value <> Nothing And Grid.Rows(i - 1).Cells(id(1).id).Value <> Nothing And Grid.Rows(i - 1).Cells(id(2).id).Value <> Nothing Then
                         sMadiem = Trim(Grid.Rows(i - 1).Cells(id(0).id).Value)
                         ' Column id(1) holds north and id(2) holds east. The point is built as
@@ -496,15 +496,16 @@ Partial Friend Class frmRaidiem
                                             acAttDef4.TextStyle = tstyletable("CalviMex-Diemdo")
                                             If acAttDef4.Tag = "Point" Then att4.TextString = sMadiem
                                             Dim str4 As String = Format(H, sFormat)
-                                            Dim iPos4 As Integer = InStr(1, str4, ".", CompareMethod.Text)
+                                            Dim iPos4 As Integer = InStr(1, str4, System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, CompareMethod.Text)
+                                            If iPos4 = 0 Then iPos4 = Len(str4) + 1
                                             ' Example with sFormat "0.00" and H = 12.34: str4 is
                                             ' "12.34", so Elt shows "12" and Elp shows ".34",
                                             ' decimal point included.
                                             Dim tphan4 As String = Mid(str4, iPos4, Len(str4))
 
-                                            ' Fix cuts the fraction toward zero, so 12.34 gives
-                                            ' 12.
-                                            If acAttDef4.Tag = "Elt" Then att4.TextString = Fix(H)
+                                            ' The whole part is the text of str4 before the
+                                            ' decimal point, so 12.34 gives 12.
+                                            If acAttDef4.Tag = "Elt" Then att4.TextString = Mid(str4, 1, iPos4 - 1)
                                             If acAttDef4.Tag = "Elp" Then att4.TextString = tphan4
                                             If acAttDef4.Tag = "Desc" Then att4.TextString = sMadiavat
                                         End If
@@ -513,12 +514,13 @@ Partial Friend Class frmRaidiem
                                             If acAttDef4.Tag = "Point" Then att4.TextString = sMadiem
 
                                             Dim str4 As String = Format(H, sFormat)
-                                            Dim iPos4 As Integer = InStr(1, str4, ".", CompareMethod.Text)
+                                            Dim iPos4 As Integer = InStr(1, str4, System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, CompareMethod.Text)
+                                            If iPos4 = 0 Then iPos4 = Len(str4) + 1
                                             ' Here the decimal point goes with the whole part: H =
                                             ' 12.34 shows Elt "12." and Elp "34".
                                             Dim tphan4 As String = Mid(str4, iPos4 + 1, Len(str4))
 
-                                            If acAttDef4.Tag = "Elt" Then att4.TextString = Fix(H) & "."
+                                            If acAttDef4.Tag = "Elt" Then att4.TextString = Mid(str4, 1, iPos4)
                                             If acAttDef4.Tag = "Elp" Then att4.TextString = tphan4
                                             If acAttDef4.Tag = "Desc" Then att4.TextString = sMadiavat
                                         End If
@@ -590,7 +592,7 @@ Partial Friend Class frmRaidiem
                     ' Codes are handled in block mode and whenever ChkMadiem is checked. The code
                     ' label is drawn only in text mode, since the attribute block already carries
                     ' the code in its Desc tag.
-                    If ChkMadiem.Checked = True Or rdPointAttribute.Checked = True Then
+                    If (ChkMadiem.Checked = True Or rdPointAttribute.Checked = True) And Grid.Rows(i - 1).Cells(id(0).id).Value <> Nothing And Grid.Rows(i - 1).Cells(id(1).id).Value <> Nothing And Grid.Rows(i - 1).Cells(id(2).id).Value <> Nothing Then
                         If Grid.Rows(i - 1).Cells(id(4).id).Value <> Nothing Then
                             ' The code is taken untrimmed here, so Select Case and the "+" test
                             ' see it exactly as stored. "CP " with a trailing space falls to Case
