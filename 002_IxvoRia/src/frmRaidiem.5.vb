@@ -61,6 +61,7 @@ Partial Friend Class frmRaidiem
                 FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
 
                 For i = 0 To Me.Grid.RowCount - 1
+                    If Me.Grid.Rows(i).Cells(id(0).id).Value Is Nothing Then Continue For
 
                     ' The point name is left-padded with zeros to 16 characters, so "P12" becomes
                     ' "0000000000000P12".
@@ -89,26 +90,26 @@ Partial Friend Class frmRaidiem
                     ' digits: 123.45 becomes "123.4500", then 1234500, then "0000000001234500".
                     Chuoi = Format(Val(Me.Grid.Rows(i).Cells(id(1).id).Value), "0.0000")
                     Chuoi = Trim(Val(Chuoi) * 10000)
-                    SN = Space(16 - Len(Chuoi))
+                    SN = Space(16 - Len(Chuoi.TrimStart("-"c)))
                     SN = SN.Replace(" ", "0")
-                    SN = SN & Chuoi
+                    SN = If(Chuoi.StartsWith("-"), "-", "+") & SN & Chuoi.TrimStart("-"c)
 
 
                     Chuoi = Format(Val(Me.Grid.Rows(i).Cells(id(2).id).Value), "0.0000")
                     Chuoi = Trim(Val(Chuoi) * 10000)
-                    SNN = Space(16 - Len(Chuoi))
+                    SNN = Space(16 - Len(Chuoi.TrimStart("-"c)))
                     SNN = SNN.Replace(" ", "0")
-                    SNN = SNN & Chuoi
+                    SNN = If(Chuoi.StartsWith("-"), "-", "+") & SNN & Chuoi.TrimStart("-"c)
 
                     Chuoi = Format(Val(Me.Grid.Rows(i).Cells(id(3).id).Value), "0.0000")
                     Chuoi = Trim(Val(Chuoi) * 10000)
-                    SHIDX = Space(16 - Len(Chuoi))
+                    SHIDX = Space(16 - Len(Chuoi.TrimStart("-"c)))
                     SHIDX = SHIDX.Replace(" ", "0")
-                    SHIDX = SHIDX & Chuoi
+                    SHIDX = If(Chuoi.StartsWith("-"), "-", "+") & SHIDX & Chuoi.TrimStart("-"c)
 
                     ' Each GSI16 line holds word 11 (sequence and point name), word 71 (code),
                     ' then words 81, 82 and 83 for grid columns id(1), id(2) and id(3).
-                    PrintLine(1, "*11" & STD & "+" & SX & " 71....+" & SG & " 81..16+" & SN & " 82..16+" & SNN & " 83..16+" & SHIDX)
+                    PrintLine(1, "*11" & STD & "+" & SX & " 71....+" & SG & " 81..16" & SN & " 82..16" & SNN & " 83..16" & SHIDX)
                 Next i
                 FileClose(1)
 
@@ -153,7 +154,7 @@ Partial Friend Class frmRaidiem
                     Set_Range_Value(ws3, "C", j + 1, Me.Grid.Rows(j - 1).Cells(id(2).id).Value)
                     Set_Range_Value(ws3, "D", j + 1, Me.Grid.Rows(j - 1).Cells(id(3).id).Value)
 
-                    If Me.Grid.Rows(j - 1).Cells(4).Value <> Nothing Then
+                    If Me.Grid.Rows(j - 1).Cells(id(4).id).Value <> Nothing Then
                         Set_Range_Value(ws3, "E", j + 1, Me.Grid.Rows(j - 1).Cells(id(4).id).Value)
                     End If
 
@@ -205,13 +206,15 @@ Partial Friend Class frmRaidiem
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Topcon (x+00.._ y+00.. _z+00..)|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
 
         'Mo file de doc du lieu
+        Err.Clear()
         FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
 
         tam = ""
 
@@ -273,7 +276,7 @@ Partial Friend Class frmRaidiem
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Topcon XYZ Mean|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         'Sap xep lai theo STT
@@ -282,7 +285,9 @@ Partial Friend Class frmRaidiem
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
 
         'Mo file de doc du lieu
+        Err.Clear()
         FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
 
         tam = ""
 
@@ -388,7 +393,7 @@ Partial Friend Class frmRaidiem
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Leica (idx)|*.idx|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         'Sap xep lai theo STT
@@ -397,7 +402,9 @@ Partial Friend Class frmRaidiem
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
 
         'Mo file de doc du lieu
+        Err.Clear()
         FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
 
         countND = 0
         Do Until EOF(1)

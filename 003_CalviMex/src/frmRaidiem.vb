@@ -574,12 +574,13 @@ Friend Class frmRaidiem
                 Else
                     ' The integer part is drawn with code 2 (Dưới+Phải) and the digits after the
                     ' point with code 3 (Giữa+Trái) at 0.8 of the text height, both anchored on
-                    ' the point. For H = 12.345 with "0.00" this gives "12" and "35". Fix
-                    ' truncates toward zero, so H = -3.7 gives "-3".
+                    ' the point. For H = 12.345 with "0.00" this gives "12" and "35". The
+                    ' integer part is the formatted text before the point, so 12.999 gives "13".
                     dong = Trim(Format(diem(i).H, MaLinh))
-                    idFont = InStr(dong, ".", CompareMethod.Text)
+                    idFont = InStr(dong, System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, CompareMethod.Text)
+                    If idFont = 0 Then idFont = Len(dong) + 1
                     donly = Mid(dong, idFont + 1, Len(dong))
-                    Idtext = frmDrawing.Draw.AddText2(CStr(Fix(diem(i).H)), _
+                    Idtext = frmDrawing.Draw.AddText2(Mid(dong, 1, idFont - 1), _
                                                         diem(i).Y, _
                                                         diem(i).X, _
                                                         diem(i).H, 2, chieucaochu, tylercao, 0, 1)
@@ -815,6 +816,7 @@ Friend Class frmRaidiem
             Case 3
                 FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
                 For i = 0 To (Grid.RowCount - 1)
+                    If Grid.Rows(i).Cells(id(0).id).Value Is Nothing Then Continue For
                     Dim tenstr As String = ""
                     ' GSI words here are 16 characters; the name and code are left-padded with
                     ' zeros to that width, and an empty code gives sixteen zeros.
@@ -837,25 +839,25 @@ Friend Class frmRaidiem
                     ' mm, zero-padded to 16 characters: 1234.5678 m becomes "0000000012345678".
                     Dim xstr As String = Format(Val(Grid.Rows(i).Cells(id(1).id).Value), "0.0000")
                     xstr = Trim(CType(Val(xstr) * 10000, String))
-                    Dim ystr As String = Space(16 - Len(xstr))
+                    Dim ystr As String = Space(16 - Len(xstr.TrimStart("-"c)))
                     ystr = ystr.Replace(" ", "0")
-                    ystr = ystr + xstr
+                    ystr = If(xstr.StartsWith("-"), "-", "+") + ystr + xstr.TrimStart("-"c)
                     xstr = Format(Val(Grid.Rows(i).Cells(id(2).id).Value), "0.0000")
                     xstr = Trim(CType(Val(xstr) * 10000, String))
-                    Dim hstr As String = Space(16 - Len(xstr))
+                    Dim hstr As String = Space(16 - Len(xstr.TrimStart("-"c)))
                     hstr = hstr.Replace(" ", "0")
-                    hstr = hstr + xstr
+                    hstr = If(xstr.StartsWith("-"), "-", "+") + hstr + xstr.TrimStart("-"c)
 
                     xstr = Format(Val(Grid.Rows(i).Cells(id(3).id).Value), "0.0000")
                     xstr = Trim(CType(Val(xstr) * 10000, String))
-                    Dim zstr As String = Space(16 - Len(xstr))
+                    Dim zstr As String = Space(16 - Len(xstr.TrimStart("-"c)))
                     zstr = zstr.Replace(" ", "0")
-                    zstr = zstr + xstr
+                    zstr = If(xstr.StartsWith("-"), "-", "+") + zstr + xstr.TrimStart("-"c)
                     ' Word layout: "*11" plus the row number and name, then 71 with the code, 81
-                    ' from the X column, 82 from the Y column and 83 from Z, each with a "+" sign.
+                    ' from the X column, 82 from the Y column and 83 from Z, each with its sign.
                     Call PrintLine(1, "*11" & istt & "+" & tenstr & " 71....+" & macstr & _
-                                   " 81..16+" & ystr & " 82..16+" & hstr & _
-                                   " 83..16+" & zstr)
+                                   " 81..16" & ystr & " 82..16" & hstr & _
+                                   " 83..16" & zstr)
                 Next i
                 FileClose(1)
             Case 4
@@ -895,7 +897,7 @@ Friend Class frmRaidiem
                     Call Set_Range_Value(sheex, "B", i + 1, Grid.Rows(i - 1).Cells(id(1).id).Value)
                     Call Set_Range_Value(sheex, "C", i + 1, Grid.Rows(i - 1).Cells(id(2).id).Value)
                     Call Set_Range_Value(sheex, "D", i + 1, Grid.Rows(i - 1).Cells(id(3).id).Value)
-                    If Grid.Rows(i - 1).Cells(4).Value <> Nothing Then
+                    If Grid.Rows(i - 1).Cells(id(4).id).Value <> Nothing Then
                         Call Set_Range_Value(sheex, "E", i + 1, Grid.Rows(i - 1).Cells(id(4).id).Value)
                     End If
                 Next i
@@ -936,10 +938,12 @@ Friend Class frmRaidiem
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Topcon (x+00.._ y+00.. _z+00..)|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
+        Err.Clear()
         FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         Dim giu As String = ""
         'Xoa dong dau va lay dong cuoi
         Do While Not EOF(1)
@@ -988,11 +992,13 @@ Friend Class frmRaidiem
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Topcon XYZ Mean|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
+        Err.Clear()
         FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         Dim giu As String = ""
         'Xoa dong dau va lay dong cuoi
         Do While Not EOF(1)
@@ -1068,12 +1074,14 @@ Friend Class frmRaidiem
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Leica (idx)|*.idx|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         Dim MangText() As String
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
+        Err.Clear()
         FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         i = 0
         Do While Not EOF(1)        ' Lặp cho đến khi EOF.
             dong = LineInput(1)        ' Đọc từng dòng.
@@ -1109,11 +1117,13 @@ Friend Class frmRaidiem
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Sokkia (08TP)|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
+        Err.Clear()
         FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         Dim tendiem As String, giu As String
         i = 0
         Do While Not EOF(1)        ' Lặp cho đến khi EOF.
@@ -1148,7 +1158,7 @@ Friend Class frmRaidiem
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tệp tọa độ PXYZC (xyz)|*.xyz|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 2
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         Dim MangText() As String
@@ -1156,7 +1166,9 @@ Friend Class frmRaidiem
         ' The file is read twice: ReadAllLines only sizes the progress bar, and the rows come from
         ' the LineInput loop.
         MangText = File.ReadAllLines(dlgCommonDialogOpen.FileName)
+        Err.Clear()
         FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         i = 0
         ProgressBar1.Visible = True
         ProgressBar1.Value = 0
@@ -1247,7 +1259,9 @@ Friend Class frmRaidiem
     Public Sub OpenFileTOP(ByVal FileName As String)
         On Error Resume Next
 
+        Err.Clear()
         FileOpen(1, FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         ' The file is added to the recent list before parsing, even if nothing is read from it.
         mruList.AddItem(FileName)
         Dim j As Integer = 0 'Bien chiu so dong vao lam i
@@ -1278,7 +1292,7 @@ Friend Class frmRaidiem
                 j += 1
                 Grid.RowCount = j + 1
                 Grid.Rows(j - 1).HeaderCell.Value = CStr(j)
-                Grid.Rows(j - 1).Cells(0).Value = MangXau(1)
+                Grid.Rows(j - 1).Cells(id(0).id).Value = MangXau(1)
                 If UBound(MangXau) >= 3 Then
                     Grid.Rows(j - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
@@ -1294,7 +1308,7 @@ Friend Class frmRaidiem
                 j += 1
                 Grid.RowCount = j + 1
                 Grid.Rows(j - 1).HeaderCell.Value = CStr(j)
-                Grid.Rows(j - 1).Cells(0).Value = MangXau(1)
+                Grid.Rows(j - 1).Cells(id(0).id).Value = MangXau(1)
                 If UBound(MangXau) >= 3 Then
                     Grid.Rows(j - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
@@ -1302,9 +1316,9 @@ Friend Class frmRaidiem
                 End If
                 dong = LineInput(1)        ' Đọc dong dưới
                 TachXau(dong)
-                Grid.Rows(j - 1).Cells(1).Value = MangXau(2)
-                Grid.Rows(j - 1).Cells(2).Value = MangXau(1)
-                Grid.Rows(j - 1).Cells(3).Value = MangXau(3)
+                Grid.Rows(j - 1).Cells(id(1).id).Value = MangXau(2)
+                Grid.Rows(j - 1).Cells(id(2).id).Value = MangXau(1)
+                Grid.Rows(j - 1).Cells(id(3).id).Value = MangXau(3)
             End If
         Loop
         FileClose(1)
@@ -1315,7 +1329,7 @@ Friend Class frmRaidiem
             .Title = "Mở tệp số liệu đo máy toàn đạc Topcon XYZ Mean SSS"
             .Filter = "Tệp số liệu (*.SSS)|*.SSS|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 2
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         'Đóng file gọi mở file trắc điịa
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
