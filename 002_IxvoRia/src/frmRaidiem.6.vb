@@ -24,7 +24,7 @@ Partial Friend Class frmRaidiem
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Sokkia (08TP)|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         If dlgCommonDialogOpen.FileName = "" Then
@@ -32,7 +32,9 @@ Partial Friend Class frmRaidiem
         End If
             ' Every loader uses file number 1, so only one file can be open through these routines
             ' at a time.
+            Err.Clear()
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            If Err.Number <> 0 Then GoTo ThoatNGS08
             dem = 0
         Do While Not EOF(1)
             dong = LineInput(1)
@@ -76,7 +78,7 @@ ThoatNGS08:
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tệp tọa độ PXYZC (xyz)|*.xyz|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 2
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         If dlgCommonDialogOpen.FileName = "" Then
@@ -85,7 +87,9 @@ ThoatNGS08:
         ' The whole file is read once only to count its lines for the progress bar maximum. The
         ' rows themselves come from the second, line-by-line read below.
         STLine = File.ReadAllLines(dlgCommonDialogOpen.FileName)
+            Err.Clear()
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
             dem = 0
             ProgressBar1.Visible = True
             ProgressBar1.Value = 0
@@ -167,7 +171,9 @@ ThoatNGS09:
     End Sub
     Sub OpenFileTOP(ByVal FileName As String)
         On Error Resume Next
+        Err.Clear()
         FileOpen(1, FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         ' The file is added to the recent list before parsing, so it is listed even if reading it
         ' fails.
         mruList.AddItem(FileName)
@@ -201,7 +207,7 @@ ThoatNGS09:
                 dem = dem + 1
                 Grid.RowCount = dem + 1
                 Grid.Rows(dem - 1).HeaderCell.Value = CStr(dem)
-                Grid.Rows(dem - 1).Cells(0).Value = MangXau(1)
+                Grid.Rows(dem - 1).Cells(id(0).id).Value = MangXau(1)
                 If Not UBound(MangXau) < 3 Then
                     Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
@@ -217,10 +223,9 @@ ThoatNGS09:
                 dem = dem + 1
                 Grid.RowCount = dem + 1
                 Grid.Rows(dem - 1).HeaderCell.Value = CStr(dem)
-                ' BS and SS names go to grid column 0 directly rather than through id(0). SS
-                ' coordinates also go to fixed columns 1-3, so those rows ignore the current
+                ' BS and SS names and coordinates go through id, so those rows follow the current
                 ' column mapping.
-                Grid.Rows(dem - 1).Cells(0).Value = MangXau(1)
+                Grid.Rows(dem - 1).Cells(id(0).id).Value = MangXau(1)
                 If Not UBound(MangXau) < 3 Then
                     Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
@@ -228,9 +233,9 @@ ThoatNGS09:
                 End If
                 dong = LineInput(1)
                 TachXau(dong)
-                Grid.Rows(dem - 1).Cells(1).Value = MangXau(2)
-                Grid.Rows(dem - 1).Cells(2).Value = MangXau(1)
-                Grid.Rows(dem - 1).Cells(3).Value = MangXau(3)
+                Grid.Rows(dem - 1).Cells(id(1).id).Value = MangXau(2)
+                Grid.Rows(dem - 1).Cells(id(2).id).Value = MangXau(1)
+                Grid.Rows(dem - 1).Cells(id(3).id).Value = MangXau(3)
             End If
         Loop
         FileClose(1)
@@ -248,7 +253,7 @@ ThoatNGS09:
             .Title = "Mở tệp số liệu đo máy toàn đạc Topcon XYZ Mean SSS"
             .Filter = "Tệp số liệu (*.SSS)|*.SSS|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 2
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
         OpenFileTOP(dlgCommonDialogOpen.FileName)
