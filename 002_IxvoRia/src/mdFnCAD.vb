@@ -71,6 +71,8 @@ Module mdFnCAD
                     pMax = New Point3d((curView.Width / 2) + pCenter.X, _
                                         (curView.Height / 2) + pCenter.Y, 0)
                 End If
+                eExtents.AddPoint(pMin)
+                eExtents.AddPoint(pMax)
                 ' Calculate the view ratio and transform the extents
                 dViewRatio = curView.Width / curView.Height
                 WCS2DCS = WCS2DCS.Inverse()

@@ -188,7 +188,8 @@ namespace Autodesk.AutoCAD.DatabaseServices
 
     public struct Extents3d
     {
-        public Extents3d(Point3d min, Point3d max) { MinPoint = min; MaxPoint = max; }
+        bool filled;
+        public Extents3d(Point3d min, Point3d max) { MinPoint = min; MaxPoint = max; filled = true; }
         public Point3d MinPoint { get; private set; }
         public Point3d MaxPoint { get; private set; }
         internal static Extents3d Of(IEnumerable<Point3d> pts)
@@ -196,6 +197,11 @@ namespace Autodesk.AutoCAD.DatabaseServices
             var l = pts.ToList();
             if (l.Count == 0) return new Extents3d();
             return new Extents3d(new Point3d(l.Min(p => p.X), l.Min(p => p.Y), l.Min(p => p.Z)), new Point3d(l.Max(p => p.X), l.Max(p => p.Y), l.Max(p => p.Z)));
+        }
+        public void AddPoint(Point3d p)
+        {
+            var e = filled ? Of(new[] { MinPoint, MaxPoint, p }) : new Extents3d(p, p);
+            MinPoint = e.MinPoint; MaxPoint = e.MaxPoint; filled = true;
         }
         public void TransformBy(Matrix3d m)
         {
