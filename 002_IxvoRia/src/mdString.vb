@@ -21,15 +21,15 @@ Module mdString
         ' replaces.
         Dim TamXau As String
         TamXau = Trim(Xau)
-        ' Runs of spaces are collapsed so that a single space can serve as the split separator.
-        While InStr(TamXau, "  ")
-            TamXau = Replace(TamXau, "  ", " ")
-        End While
         While InStr(TamXau, vbTab)
             TamXau = Replace(TamXau, vbTab, " ")
         End While
         While InStr(TamXau, ",")
             TamXau = Replace(TamXau, ",", " ")
+        End While
+        ' Runs of spaces are collapsed so that a single space can serve as the split separator.
+        While InStr(TamXau, "  ")
+            TamXau = Replace(TamXau, "  ", " ")
         End While
         ' A blank line yields one empty element, not an empty array.
         MangXau = Split(TamXau, " ")
