@@ -49,6 +49,7 @@ Module mdTalsaTro
         ' A size of 100 or less is never stored, so a collapsed window does not become the
         ' restored size.
         If (frm.Height > 100) And (frm.Width > 100) Then
+            If RegKey IsNot Nothing Then RegKey.Close()
             RegKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\App\" & frm.Name)
             RegKey.SetValue("Height", frm.Height)
             RegKey.SetValue("Width", frm.Width)
@@ -65,8 +66,8 @@ Module mdTalsaTro
     ''' </summary>
     Public Sub SetSize(ByVal frm As Form)
         Dim RegKey As Microsoft.Win32.RegistryKey
-        If Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\" & frm.Name, True) Is Nothing = False Then
-            RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\" & frm.Name, True)
+        RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\" & frm.Name, True)
+        If RegKey Is Nothing = False Then
             ' A missing value reads as Nothing, which CInt turns into 0, so the defaults apply.
             If (CInt(RegKey.GetValue("Height")) > 100) And (CInt(RegKey.GetValue("Width")) > 100) Then
                 frm.Height = RegKey.GetValue("Height")

@@ -55,6 +55,7 @@ Module mdTalsaTro
     Public Sub SaveSize(ByVal frm As Form)
         Dim regKey As RegistryKey
         regKey = Registry.CurrentUser.OpenSubKey("Software\App\", True)
+        If regKey IsNot Nothing Then regKey.Close()
         ' Saves only when both sides exceed 100, the same threshold SetSize applies, so any stored
         ' size passes it on reload.
         If frm.Height > 100 And frm.Width > 100 Then
@@ -74,9 +75,9 @@ Module mdTalsaTro
     ''' </summary>
     Public Sub SetSize(ByVal frm As Form)
         Dim regKey As RegistryKey, Cancle As Boolean
-        Cancle = Registry.CurrentUser.OpenSubKey("Software\App\" & frm.Name, True) IsNot Nothing
+        regKey = Registry.CurrentUser.OpenSubKey("Software\App\" & frm.Name, True)
+        Cancle = regKey IsNot Nothing
         If Cancle Then
-            regKey = Registry.CurrentUser.OpenSubKey("Software\App\" & frm.Name, True)
             Cancle = CInt(regKey.GetValue("Height")) > 100 And CInt(regKey.GetValue("Width")) > 100
             If Cancle Then
                 frm.Height = regKey.GetValue("Height")
@@ -89,6 +90,7 @@ Module mdTalsaTro
                 frm.Width = 800
                 frm.Left = 0
                 frm.Top = 0
+                regKey.Close()
             End If
         Else
             frm.Height = 600
