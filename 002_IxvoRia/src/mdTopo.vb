@@ -445,6 +445,9 @@ Module mdTopo
                     InTri = 0
                 End If
             End If
+            If (dt1 = 0 And dt2 = 0 And dt3 <> 0) Then InTri = 12
+            If (dt2 = 0 And dt3 = 0 And dt1 <> 0) Then InTri = 23
+            If (dt3 = 0 And dt1 = 0 And dt2 <> 0) Then InTri = 31
         Else
             '   Trung he toa tam giac
             If (dt1 * dt2 > 0) Then

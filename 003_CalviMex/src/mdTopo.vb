@@ -243,8 +243,8 @@ Module mdTopo
     'Tim diem (Px,Py) thuoc tam giac (Ax,Ay),(Bx,By),(Cx,Cy)
     Function InTri(ByVal Px As Double, ByVal Py As Double, ByVal Ax As Double, ByVal Ay As Double, _
          ByVal Bx As Double, ByVal By As Double, ByVal Cx As Double, ByVal Cy As Double) As Short
-        ' Returns 1 strictly inside, and 12, 23 or 31 on the interior of edge AB, BC or CA. It
-        ' returns 0 outside or on a vertex. Equal signs of d1, d2 and d3 mean inside whichever way
+        ' Returns 1 strictly inside, and 12, 23 or 31 on edge AB, BC or CA (a vertex counts as on
+        ' an edge). It returns 0 outside. Equal signs of d1, d2 and d3 mean inside whichever way
         ' the triangle winds. Zero tests are exact.
         Dim d1 As Double
         Dim d2 As Double
@@ -260,8 +260,8 @@ Module mdTopo
                     InTri = 0
                 End If
             End If
-            ' These checks run in turn. At a vertex two of d1..d3 are zero, and every branch that
-            ' runs sets 0.
+            ' These checks run in turn. At a vertex two of d1..d3 are zero and each of these
+            ' branches sets 0, so the three lines after them pick an edge through that vertex.
             If d2 = 0 Then
                 If d1 * d3 > 0 Then
                     InTri = 23
@@ -276,6 +276,9 @@ Module mdTopo
                     InTri = 0
                 End If
             End If
+            If (d1 = 0 And d2 = 0 And d3 <> 0) Then InTri = 12
+            If (d2 = 0 And d3 = 0 And d1 <> 0) Then InTri = 23
+            If (d3 = 0 And d1 = 0 And d2 <> 0) Then InTri = 31
         ElseIf d1 * d2 > 0 Then
             If d2 * d3 > 0 Then
                 InTri = 1
