@@ -662,7 +662,7 @@ Partial Public Class Bang
     Private Sub mnuDeleteRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteRow.Click
         Dim i As Integer
         ' At least one row is always kept, so the grid never becomes empty through this menu.
-        If Grid.RowCount > 1 Then
+        If Grid.RowCount > 1 AndAlso Not Grid.CurrentRow.IsNewRow Then
             Grid.Rows.RemoveAt(Grid.CurrentRow.Index)
             ' Renumbers after removal so column 0 stays a gap-free 1..RowCount sequence.
             For i = 0 To Grid.RowCount - 1
@@ -694,9 +694,9 @@ Partial Public Class Bang
     ''' </summary>
     Private Sub mnuPasteData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPasteData.Click
         Dim clipboardText As String = Clipboard.GetText()
-        ' Rows are split on line feed only. With CR/LF text, each piece except the last keeps its
-        ' carriage return at the end of its last value.
-        Dim pasteRows() As String = clipboardText.Split(ControlChars.Lf)
+        ' Rows are split on line feed, after each CR/LF pair has been reduced to a line feed, so
+        ' no carriage return is left at the end of a row's last value.
+        Dim pasteRows() As String = clipboardText.Replace(ControlChars.CrLf, ControlChars.Lf).Split(ControlChars.Lf)
         Dim arrValues As String()
         Dim i As String
         Dim currentRow As Integer = Grid.CurrentCell.RowIndex
@@ -739,7 +739,7 @@ Partial Public Class Bang
         If Not frmGridReplace.txtSearchTerm.Text = "" Then
             SearchTerm = frmGridReplace.txtSearchTerm.Text
         Else
-            frmGridReplace.txtSearchTerm.Text = Grid(Grid.CurrentCell.ColumnIndex, Grid.CurrentCell.RowIndex).Value.ToString
+            frmGridReplace.txtSearchTerm.Text = Convert.ToString(Grid(Grid.CurrentCell.ColumnIndex, Grid.CurrentCell.RowIndex).Value)
             frmGridReplace.ShowDialog()
             SearchTerm = frmGridReplace.txtSearchTerm.Text
         End If
@@ -772,13 +772,13 @@ Partial Public Class Bang
                         ' under the = operator. With it checked, a case-insensitive containment
                         ' test via vbTextCompare is used instead.
                         If frmGridReplace.chkFindCell.Checked = False Then
-                            If Grid.Item(endcol, EndRow).Value.ToString = SearchTerm Then
+                            If Convert.ToString(Grid.Item(endcol, EndRow).Value) = SearchTerm Then
                                 Grid.CurrentCell = Grid.Item(endcol, EndRow)
                                 Trip = True
                                 Exit Sub
                             End If
                         Else
-                            If Not InStr(1, Grid.Item(endcol, EndRow).Value.ToString, SearchTerm, vbTextCompare) = 0 Then
+                            If Not InStr(1, Convert.ToString(Grid.Item(endcol, EndRow).Value), SearchTerm, vbTextCompare) = 0 Then
                                 Grid.CurrentCell = Grid.Item(endcol, EndRow)
                                 Trip = True
                                 Exit Sub
@@ -788,13 +788,13 @@ Partial Public Class Bang
                 Else
                     For endcol = 0 To Grid.ColumnCount - 1
                         If frmGridReplace.chkFindCell.Checked = False Then
-                            If Grid.Item(endcol, EndRow).Value.ToString = SearchTerm Then
+                            If Convert.ToString(Grid.Item(endcol, EndRow).Value) = SearchTerm Then
                                 Grid.CurrentCell = Grid.Item(endcol, EndRow)
                                 Trip = True
                                 Exit Sub
                             End If
                         Else
-                            If Not InStr(1, Grid.Item(endcol, EndRow).Value.ToString, SearchTerm, vbTextCompare) = 0 Then
+                            If Not InStr(1, Convert.ToString(Grid.Item(endcol, EndRow).Value), SearchTerm, vbTextCompare) = 0 Then
                                 Grid.CurrentCell = Grid.Item(endcol, EndRow)
                                 Trip = True
                                 Exit Sub
@@ -803,9 +803,7 @@ Partial Public Class Bang
                     Next
                 End If
             Next
-            MsgBox(Trip)
-
-            If FindRow = (Grid.RowCount - 2) And FindCol = (Grid.ColumnCount - 2) Then
+            If Not Trip Then
                 MsgBox("Không tìm thấy chuỗi """ & SearchTerm & """ trong bảng", MsgBoxStyle.Information, "Thông báo")
             End If
 
