@@ -29,7 +29,7 @@ Public Class Form1
                         ent = frmDrawing.Draw.LayerGetNextEntity(l, ent)
 
                     Case dpType.plPolyLine
-                        For n = 0 To frmDrawing.Draw.PlineGetNumVers(ent) - 1
+                        For n = 0 To frmDrawing.Draw.PlineGetNumVers(ent) - 2
                             If LinesCount Mod 1000 = 0 Then Application.DoEvents()
                             ' UBound + 1 equals LinesCount + 1 because both advance together.
                             ReDim Preserve DS_Lines(UBound(DS_Lines) + 1)
