@@ -152,6 +152,7 @@ Public Class frmACad
 
 
     Private Sub cmdGetTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGetTemplate.Click
+        OpenFileDialog.Filter = "Bản vẽ mẫu|*.dwt"
         If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             tbTemplate.Text = OpenFileDialog.FileName
         End If
