@@ -394,7 +394,7 @@ taolaitoado:    'Tính lại toạ độ
         ' Formed in degrees, then ×3600 so the misclosure is in seconds like the coefficients.
         a(io) = al - pvi(i).rad * 180 / PI
         ia(io) = 2 * sdm
-        If Abs(a(io)) > 180 Then a(io) = 360 - a(io)
+        If Abs(a(io)) > 180 Then a(io) = a(io) - 360 * Math.Sign(a(io))
         a(io) = a(io) * 3600
         If id < sdm Then
             io -= 2

@@ -34,7 +34,7 @@ Partial Friend Class frmBsmbtd
         e = -206264.806247097 * DX / s
         a(2 * nd) = al - pvi(i).rad * 180 / 3.14159265358979
         If Math.Abs(a(2 * nd)) > 180 Then
-            a(2 * nd) = 360 - a(2 * nd)
+            a(2 * nd) = a(2 * nd) - 360 * Math.Sign(a(2 * nd))
         End If
         a(2 * nd) = a(2 * nd) * 3600
         ' Only points with an index below nd carry unknowns, in columns 2·index (X) and 2·index +
@@ -465,7 +465,7 @@ Partial Friend Class frmBsmbtd
                 al = 180 * al / 3.14159265358979
                 V(i + ngc) = al - pvi(i).rad * 180 / 3.14159265358979
                 If Math.Abs(V(i + ngc)) > 180 Then
-                    V(i + ngc) = 360 - V(i + ngc)
+                    V(i + ngc) = V(i + ngc) - 360 * Math.Sign(V(i + ngc))
                 End If
                 V(i + ngc) = V(i + ngc) * 3600
             Next

@@ -302,7 +302,7 @@ line2:
         ' Free term in degrees here, converted to seconds below.
         a(io) = al - pvi(i).rad * 180 / 3.14159265358979
         ia(io) = 2 * sdm
-        If Abs(a(io)) > 180 Then a(io) = 360 - a(io)
+        If Abs(a(io)) > 180 Then a(io) = a(io) - 360 * Math.Sign(a(io))
         a(io) *= 3600
         If id < sdm Then
             io -= 2

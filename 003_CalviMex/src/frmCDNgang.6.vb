@@ -36,7 +36,7 @@ Partial Friend Class frmCDNgang
         l1 = 206264.806247097 * DY / s
         l2 = -206264.806247097 * DX / s
         a(2 * nd) = al - pvi(i).rad * 180 / 3.14159265358979
-        If Math.Abs(a(2 * nd)) > 180 Then a(2 * nd) = 360 - a(2 * nd)
+        If Math.Abs(a(2 * nd)) > 180 Then a(2 * nd) = a(2 * nd) - 360 * Math.Sign(a(2 * nd))
 
         ' Degrees to arcseconds, to match the units of l1 and l2.
         a(2 * nd) = a(2 * nd) * 3600
@@ -540,7 +540,7 @@ Partial Friend Class frmCDNgang
                 al = alfa(DX, DY)
                 al = 180 * al / 3.14159265358979
                 V(i + ngc) = al - pvi(i).rad * 180 / 3.14159265358979
-                If Math.Abs(V(i + ngc)) > 180 Then V(i + ngc) = 360 - V(i + ngc)
+                If Math.Abs(V(i + ngc)) > 180 Then V(i + ngc) = V(i + ngc) - 360 * Math.Sign(V(i + ngc))
                 V(i + ngc) = V(i + ngc) * 3600
             Next
         End If
