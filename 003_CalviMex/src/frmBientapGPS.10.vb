@@ -137,17 +137,14 @@ Partial Public Class frmBientapGPS
 
 
     Private Sub btPathReportGPSPro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPathReportGPSPro.Click
-        ' ShowDialog's result is not checked. On cancel SelectedPath keeps its previous value,
-        ' which is written back.
-        FolderBrowserDialog1.ShowDialog()
-        If FolderBrowserDialog1.SelectedPath <> "" Then
+        ' ShowDialog's result is checked. On cancel the text box keeps its current value.
+        If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso FolderBrowserDialog1.SelectedPath <> "" Then
             txtPathReportGPSPro.Text = FolderBrowserDialog1.SelectedPath
         End If
     End Sub
 
     Private Sub btPathReportCompass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPathReportCompass.Click
-        FolderBrowserDialog1.ShowDialog()
-        If FolderBrowserDialog1.SelectedPath <> "" Then
+        If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso FolderBrowserDialog1.SelectedPath <> "" Then
             txtPathReportCompass.Text = FolderBrowserDialog1.SelectedPath
         End If
     End Sub
