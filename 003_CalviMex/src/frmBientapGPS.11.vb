@@ -90,7 +90,7 @@ Partial Public Class frmBientapGPS
         ' For example, 105 and "45'" give 105.75°, which is about 1.84569 rad.
         Central_meridian = Val(String3) + Val(String4) / 60.0
         Central_meridian = Central_meridian * 3.14159265358979 / 180.0 '-----------------------------------------
-        Zone = String3 & "°" & String4 & "'"
+        Zone = String3 & "°" & String4
         ' Text before the heading is dropped, keeping the first character, so the "<a>" searches
         ' start inside this section. If the heading is missing, nothing is removed.
         XauString = XauString.Remove(1, InStr(1, XauString, "AdjustedGridCoordinates", CompareMethod.Text)) '''tim xau Vi tri cua diem
@@ -106,7 +106,7 @@ Partial Public Class frmBientapGPS
             ' The +3 skips "<a>". The fields are name, Y, mY, X, mX, h and mh, in that order.
             String2 = Mid(XauString, i + 3, IX1 - i - 3) '-------------------------------Phan tach chuoi-------------------------
             MangXau = Split(String2, "</td>")
-            If i > j Then Exit Do
+            If i = 0 Or i > j Then Exit Do
             ' Preserve keeps the rows already read. The array always has one unused slot past
             ' ndiem.
             ndiem = ndiem + 1 : ReDim Preserve diem(0 To ndiem)
@@ -132,7 +132,7 @@ Partial Public Class frmBientapGPS
             IX1 = InStr(i + 1, XauString, vbNewLine, CompareMethod.Text)
             String2 = Mid(XauString, i + 3, IX1 - i - 3) '-------------------------------Phan tach chuoi-------------------------
             MangXau = Split(String2, "</td>")
-            If i > j Then Exit Do
+            If i = 0 Or i > j Then Exit Do
             ndiem = ndiem + 1
             diem(ndiem - 1).Ten = Trim(MangXau(0))
             diem(ndiem - 1).B = Trim(MangXau(1).Replace("N", ""))
@@ -176,7 +176,7 @@ Partial Public Class frmBientapGPS
         Do Until i > j
 
             i = InStr(i + 1, XauString, "<a>", CompareMethod.Text)
-            If i > j Then Exit Do
+            If i = 0 Or i > j Then Exit Do
             '--------------------Trich Chuoi tu Baseline Observation------------------------------------
             Ix = i + 3
             nBaselines = nBaselines + 1
@@ -300,14 +300,14 @@ Partial Public Class frmBientapGPS
                         If (canh(k).dd = canh(j).dc And canh(k).dc = canh(i).dd) Then
                             Kq = False
                             ' A triangle counts as already stored when all three names occur,
-                            ' case-insensitively, as substrings of an earlier triangle's names
-                            ' joined together. A name contained in a longer one, such as G1 in
-                            ' G12, also counts as present.
+                            ' case-insensitively, as whole names of an earlier triangle. A name
+                            ' contained in a longer one, such as G1 in G12, does not count as
+                            ' present.
                             For IX1 = 0 To ntgiac - 1
-                                String3 = tgiac(IX1).D1 & tgiac(IX1).D2 & tgiac(IX1).D3
-                                If InStr(String3, canh(i).dd, CompareMethod.Text) > 0 Then
-                                    If InStr(String3, canh(i).dc, CompareMethod.Text) > 0 Then
-                                        If InStr(String3, canh(j).dc, CompareMethod.Text) > 0 Then Kq = True
+                                String3 = vbNullChar & tgiac(IX1).D1 & vbNullChar & tgiac(IX1).D2 & vbNullChar & tgiac(IX1).D3 & vbNullChar
+                                If InStr(String3, vbNullChar & canh(i).dd & vbNullChar, CompareMethod.Text) > 0 Then
+                                    If InStr(String3, vbNullChar & canh(i).dc & vbNullChar, CompareMethod.Text) > 0 Then
+                                        If InStr(String3, vbNullChar & canh(j).dc & vbNullChar, CompareMethod.Text) > 0 Then Kq = True
                                     End If
                                 End If
                             Next
@@ -336,10 +336,10 @@ Partial Public Class frmBientapGPS
                             If (canh(k).dc = canh(j).dc And canh(k).dd = canh(i).dd) Then
                                 Kq = False
                                 For IX1 = 0 To ntgiac - 1
-                                    String3 = tgiac(IX1).D1 & tgiac(IX1).D2 & tgiac(IX1).D3
-                                    If InStr(String3, canh(i).dd, CompareMethod.Text) > 0 Then
-                                        If InStr(String3, canh(i).dc, CompareMethod.Text) > 0 Then
-                                            If InStr(String3, canh(j).dc, CompareMethod.Text) > 0 Then Kq = True
+                                    String3 = vbNullChar & tgiac(IX1).D1 & vbNullChar & tgiac(IX1).D2 & vbNullChar & tgiac(IX1).D3 & vbNullChar
+                                    If InStr(String3, vbNullChar & canh(i).dd & vbNullChar, CompareMethod.Text) > 0 Then
+                                        If InStr(String3, vbNullChar & canh(i).dc & vbNullChar, CompareMethod.Text) > 0 Then
+                                            If InStr(String3, vbNullChar & canh(j).dc & vbNullChar, CompareMethod.Text) > 0 Then Kq = True
                                         End If
                                     End If
                                 Next
@@ -368,10 +368,10 @@ Partial Public Class frmBientapGPS
                             If (canh(k).dd = canh(j).dd And canh(k).dc = canh(i).dd) Then
                                 Kq = False
                                 For IX1 = 0 To ntgiac - 1
-                                    String3 = tgiac(IX1).D1 & tgiac(IX1).D2 & tgiac(IX1).D3
-                                    If InStr(String3, canh(i).dd, CompareMethod.Text) > 0 Then
-                                        If InStr(String3, canh(i).dc, CompareMethod.Text) > 0 Then
-                                            If InStr(String3, canh(j).dd, CompareMethod.Text) > 0 Then Kq = True
+                                    String3 = vbNullChar & tgiac(IX1).D1 & vbNullChar & tgiac(IX1).D2 & vbNullChar & tgiac(IX1).D3 & vbNullChar
+                                    If InStr(String3, vbNullChar & canh(i).dd & vbNullChar, CompareMethod.Text) > 0 Then
+                                        If InStr(String3, vbNullChar & canh(i).dc & vbNullChar, CompareMethod.Text) > 0 Then
+                                            If InStr(String3, vbNullChar & canh(j).dd & vbNullChar, CompareMethod.Text) > 0 Then Kq = True
                                         End If
                                     End If
                                 Next
@@ -394,10 +394,10 @@ Partial Public Class frmBientapGPS
                                 If (canh(k).dc = canh(j).dd And canh(k).dd = canh(i).dd) Then
                                     Kq = False
                                     For IX1 = 0 To ntgiac - 1
-                                        String3 = tgiac(IX1).D1 & tgiac(IX1).D2 & tgiac(IX1).D3
-                                        If InStr(String3, canh(i).dd, CompareMethod.Text) > 0 Then
-                                            If InStr(String3, canh(i).dc, CompareMethod.Text) > 0 Then
-                                                If InStr(String3, canh(j).dd, CompareMethod.Text) > 0 Then Kq = True
+                                        String3 = vbNullChar & tgiac(IX1).D1 & vbNullChar & tgiac(IX1).D2 & vbNullChar & tgiac(IX1).D3 & vbNullChar
+                                        If InStr(String3, vbNullChar & canh(i).dd & vbNullChar, CompareMethod.Text) > 0 Then
+                                            If InStr(String3, vbNullChar & canh(i).dc & vbNullChar, CompareMethod.Text) > 0 Then
+                                                If InStr(String3, vbNullChar & canh(j).dd & vbNullChar, CompareMethod.Text) > 0 Then Kq = True
                                             End If
                                         End If
                                     Next
