@@ -39,9 +39,9 @@ Partial Public Class frmBientapGPS
         ' the scan carries on through the remaining files.
         On Error Resume Next
 
-        FolderBrowserDialog1.ShowDialog()
-        ' An empty path means no folder has been picked, so nothing is scanned.
-        If FolderBrowserDialog1.SelectedPath <> "" Then
+        ' A cancelled dialog or an empty path means no folder has been picked, so nothing is
+        ' scanned.
+        If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso FolderBrowserDialog1.SelectedPath <> "" Then
             File1.Path = FolderBrowserDialog1.SelectedPath
             ' Both extensions are listed with ";" so .htm and .html pages are scanned. Setting
             ' Path first and then Pattern leaves only the report pages in the list.
@@ -49,6 +49,7 @@ Partial Public Class frmBientapGPS
             For i = 0 To File1.Items.Count - 1
                 ' File number 2 is reused for every page, so it has to be closed before the next
                 ' iteration opens it again.
+                dong = ""
                 FileOpen(2, File1.Path & "\" & File1.Items(i).ToString, OpenMode.Input)
                 ' LOF gives the whole file length, so the page is read as one string and a marker
                 ' split across lines is still found. An empty page yields an empty string.
