@@ -26,6 +26,7 @@ Partial Public Class frmBientapGPS
         File1.Path = System.IO.Path.GetDirectoryName(DlgCommonDialogOpen.FileName)
         File1.Pattern = "*.htm;*.html"
         For i = 0 To File1.Items.Count - 1
+            dong = ""
             FileOpen(2, File1.Path & "\" & File1.Items(i).ToString, OpenMode.Input)
             dong = InputString(2, LOF(2))
             If InStr(dong, "Postprocessing Report <br>", CompareMethod.Text) > 0 Then
@@ -52,8 +53,7 @@ Partial Public Class frmBientapGPS
         txtPath3DAdjustmentTTC.Text = DlgCommonDialogOpen.FileName
     End Sub
     Private Sub btSearchPathReport_Click(sender As Object, e As EventArgs) Handles btPathReportTTC.Click
-        FolderBrowserDialog1.ShowDialog()
-        If Not FolderBrowserDialog1.SelectedPath = "" Then
+        If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso Not FolderBrowserDialog1.SelectedPath = "" Then
             txtPathReportTTC.Text = FolderBrowserDialog1.SelectedPath
         End If
     End Sub
@@ -134,6 +134,7 @@ Partial Public Class frmBientapGPS
             dong = LineInput(1)
             XauBuilder.Append(dong)
         End While
+        FileClose(1)
         ProgressBar1.Value = 5
         XauString = XauBuilder.ToString
         ' Strip attributes from table, td and a tags so that fixed marker strings such as "<td>"
@@ -199,6 +200,9 @@ Partial Public Class frmBientapGPS
                 stemp = canh(i).dd
                 canh(i).dd = canh(i).dc
                 canh(i).dc = stemp
+                canh(i).DX = -canh(i).DX
+                canh(i).DY = -canh(i).DY
+                canh(i).DZ = -canh(i).DZ
             End If
         Next i
         ' Exchange sort on the joined names, for example "A1" + "B2" gives "A1B2".
@@ -213,6 +217,5 @@ Partial Public Class frmBientapGPS
             Next j
         Next i
         ProgressBar1.Value = 35
-        FileClose(1)
     End Sub
 End Class
