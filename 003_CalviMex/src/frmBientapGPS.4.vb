@@ -178,13 +178,13 @@ Partial Public Class frmBientapGPS
                         If canh(k).dd = canh(j).dc And canh(k).dc = canh(i).dd Then    'DO13=DO12+DO23
                             daocanh = False
                             ' The same triangle is found again from its other edges. It is kept
-                            ' only once: a triangle is skipped when the joined point names of a
-                            ' stored one already contain all three names.
+                            ' only once: a triangle is skipped when a stored one already has all
+                            ' three names as whole names.
                             For k3 = 0 To ntgiac - 1
-                                str = tgiac(k3).D1 & tgiac(k3).D2 & tgiac(k3).D3
-                                If InStr(str, canh(i).dd) > 0 Then
-                                    If InStr(str, canh(i).dc) > 0 Then
-                                        If InStr(str, canh(j).dc) > 0 Then
+                                str = "|" & tgiac(k3).D1 & "|" & tgiac(k3).D2 & "|" & tgiac(k3).D3 & "|"
+                                If InStr(str, "|" & canh(i).dd & "|") > 0 Then
+                                    If InStr(str, "|" & canh(i).dc & "|") > 0 Then
+                                        If InStr(str, "|" & canh(j).dc & "|") > 0 Then
                                             daocanh = True
                                         End If
                                     End If
@@ -208,10 +208,10 @@ Partial Public Class frmBientapGPS
                         ElseIf canh(k).dc = canh(j).dc And canh(k).dd = canh(i).dd Then    'DO12=DO13+DO32
                             daocanh = False
                             For k3 = 0 To ntgiac - 1
-                                str = tgiac(k3).D1 & tgiac(k3).D2 & tgiac(k3).D3
-                                If InStr(str, canh(i).dd) > 0 Then
-                                    If InStr(str, canh(i).dc) > 0 Then
-                                        If InStr(str, canh(j).dc) > 0 Then
+                                str = "|" & tgiac(k3).D1 & "|" & tgiac(k3).D2 & "|" & tgiac(k3).D3 & "|"
+                                If InStr(str, "|" & canh(i).dd & "|") > 0 Then
+                                    If InStr(str, "|" & canh(i).dc & "|") > 0 Then
+                                        If InStr(str, "|" & canh(j).dc & "|") > 0 Then
                                             daocanh = True
                                         End If
                                     End If
@@ -237,10 +237,10 @@ Partial Public Class frmBientapGPS
                         If canh(k).dd = canh(j).dd And canh(k).dc = canh(i).dd Then          'DO13=DO12-DO32
                             daocanh = False
                             For k3 = 0 To ntgiac - 1
-                                str = tgiac(k3).D1 & tgiac(k3).D2 & tgiac(k3).D3
-                                If InStr(str, canh(i).dd) > 0 Then
-                                    If InStr(str, canh(i).dc) > 0 Then
-                                        If InStr(str, canh(j).dd) > 0 Then
+                                str = "|" & tgiac(k3).D1 & "|" & tgiac(k3).D2 & "|" & tgiac(k3).D3 & "|"
+                                If InStr(str, "|" & canh(i).dd & "|") > 0 Then
+                                    If InStr(str, "|" & canh(i).dc & "|") > 0 Then
+                                        If InStr(str, "|" & canh(j).dd & "|") > 0 Then
                                             daocanh = True
                                         End If
                                     End If
@@ -261,10 +261,10 @@ Partial Public Class frmBientapGPS
                         ElseIf canh(k).dc = canh(j).dd And canh(k).dd = canh(i).dd Then    'DO32=DO13-DO12
                             daocanh = False
                             For k3 = 0 To ntgiac - 1
-                                str = tgiac(k3).D1 & tgiac(k3).D2 & tgiac(k3).D3
-                                If InStr(str, canh(i).dd) > 0 Then
-                                    If InStr(str, canh(i).dc) > 0 Then
-                                        If InStr(str, canh(j).dd) > 0 Then
+                                str = "|" & tgiac(k3).D1 & "|" & tgiac(k3).D2 & "|" & tgiac(k3).D3 & "|"
+                                If InStr(str, "|" & canh(i).dd & "|") > 0 Then
+                                    If InStr(str, "|" & canh(i).dc & "|") > 0 Then
+                                        If InStr(str, "|" & canh(j).dd & "|") > 0 Then
                                             daocanh = True
                                         End If
                                     End If
@@ -388,13 +388,12 @@ Partial Public Class frmBientapGPS
             iSolieu = InStr(ilan + 1, XauString, "</a> </td><td>")
             ilan = InStr(iSolieu + 14, XauString, "m")
             'Northing
-            diem(i).X2D = Mid(XauString, iSolieu + 14, ilan - iSolieu - 14)
+            diem(i).X2D = Val(Mid(XauString, iSolieu + 14, ilan - iSolieu - 14))
             'mNorthing
             iSolieu = InStr(ilan + 1, XauString, "</td><td>")
             ilan = InStr(iSolieu + 9, XauString, "mm")
-            ' Unlike Val, dividing the text converts it with the current culture and raises on
-            ' text that is not a number.
-            diem(i).mx2D = Mid(XauString, iSolieu + 9, ilan - iSolieu - 9) / 1000
+            ' Val reads the number with a dot as decimal point, whatever the current culture.
+            diem(i).mx2D = Val(Mid(XauString, iSolieu + 9, ilan - iSolieu - 9)) / 1000
             'Easting
             iSolieu = InStr(ilan + 1, XauString, "</td><td>")
             ilan = InStr(iSolieu + 9, XauString, "m")
@@ -402,7 +401,7 @@ Partial Public Class frmBientapGPS
             'mEasting
             iSolieu = InStr(ilan + 1, XauString, "</td><td>")
             ilan = InStr(iSolieu + 9, XauString, "mm")
-            diem(i).my2D = Mid(XauString, iSolieu + 9, ilan - iSolieu - 9) / 1000
+            diem(i).my2D = Val(Mid(XauString, iSolieu + 9, ilan - iSolieu - 9)) / 1000
 
             '4.7.h, mh
             If izone > 0 Then
