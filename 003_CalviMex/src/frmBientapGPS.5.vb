@@ -189,7 +189,7 @@ Partial Public Class frmBientapGPS
                             Exit Do
                         End If
 
-                    Loop Until MangXau(1) = "Status"
+                    Loop Until MangXau(1) = "Status" Or EOF(1)
                 End If
 
                 ' Rows fill diem by position, not by name, so they must come in the same order as
@@ -237,7 +237,7 @@ Partial Public Class frmBientapGPS
                 ' coordinate accuracy check below.
                 If dong = "Conversion with Grid Allocation" Then
                     LineInput(1)
-                    Do Until InStr(dong, "Accuracy") > 0
+                    Do Until InStr(dong, "Accuracy") > 0 Or EOF(1)
                         dong = Trim(LineInput(1))
                         Do While InStr(dong, "  ") <> 0
                             dong = Replace(dong, "  ", " ")
@@ -281,7 +281,7 @@ Partial Public Class frmBientapGPS
                 ' takes as its header.
                 If dong = "Remaining Altitude Error After Calculation" Then  'Read file txt
                     LineInput(1)
-                    Do Until InStr(dong, "Altitude Calculation") > 0
+                    Do Until InStr(dong, "Altitude Calculation") > 0 Or EOF(1)
                         dong = Trim(LineInput(1))
                         Do While InStr(dong, "  ") <> 0
                             dong = Replace(dong, "  ", " ")
@@ -303,7 +303,7 @@ Partial Public Class frmBientapGPS
 
                 If dong = "Altitude Calculation" Then  'Read file txt
                     LineInput(1)
-                    Do Until InStr(dong, "coordinate X") > 0
+                    Do Until InStr(dong, "coordinate X") > 0 Or EOF(1)
                         dong = Trim(LineInput(1))
                         Do While InStr(dong, "  ") <> 0
                             dong = Replace(dong, "  ", " ")
@@ -354,14 +354,16 @@ Partial Public Class frmBientapGPS
         ' CreateSubKey opens the key if it exists or creates it, so the result of the first
         ' OpenSubKey is not used.
         rk = Registry.CurrentUser.OpenSubKey("Software\App\", True)
+        If Not rk Is Nothing Then rk.Close()
         rk = Registry.CurrentUser.CreateSubKey("Software\App\" & Me.Name)
         rk.SetValue("TapIndex", TabControl1.SelectedIndex)
+        rk.Close()
 
     End Sub
 
     Private Sub frmBientapGPS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If Not Registry.CurrentUser.OpenSubKey("Software\App\" & Me.Name, True) Is Nothing Then
-            Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\App\" & Me.Name, True)
+        Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\App\" & Me.Name, True)
+        If Not rk Is Nothing Then
             ' GetValue returns Nothing for a missing value and CInt(Nothing) is 0, so the first
             ' tab is shown.
             TabControl1.SelectedIndex = CInt(rk.GetValue("TapIndex"))
