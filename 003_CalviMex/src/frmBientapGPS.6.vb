@@ -73,7 +73,7 @@ Partial Public Class frmBientapGPS
         ' j stays fixed, and the loop ends once the next cell lies past "Table of".
         Do While i <= j
             i = InStr(i + 1, XauString, "<TD><FONT>", CompareMethod.Text)
-            If i > j Then
+            If i = 0 Or i > j Then
                 Exit Do
             End If
             ' The 10 skips the "<TD><FONT>" tag itself.
@@ -156,14 +156,14 @@ Partial Public Class frmBientapGPS
                         ' three vectors add, and a perfect loop sums to zero.
                         If canh(k).dd = canh(j).dc And canh(k).dc = canh(i).dd Then
                             trung = False
-                            ' A triangle counts as already found when all three point names occur
-                            ' in the joined names of a stored triangle, whatever their order, so
+                            ' A triangle counts as already found when all three point names match
+                            ' whole names of a stored triangle, whatever their order, so
                             ' one triangle reached from another starting edge is stored once.
                             For m7 = 0 To ntgiac - 1
-                                sDo = tgiac(m7).D1 & tgiac(m7).D2 & tgiac(m7).D3
-                                If InStr(sDo, canh(i).dd, CompareMethod.Text) > 0 Then
-                                    If InStr(sDo, canh(i).dc, CompareMethod.Text) > 0 Then
-                                        If InStr(sDo, canh(j).dc, CompareMethod.Text) > 0 Then
+                                sDo = "," & tgiac(m7).D1 & "," & tgiac(m7).D2 & "," & tgiac(m7).D3 & ","
+                                If InStr(sDo, "," & canh(i).dd & ",", CompareMethod.Text) > 0 Then
+                                    If InStr(sDo, "," & canh(i).dc & ",", CompareMethod.Text) > 0 Then
+                                        If InStr(sDo, "," & canh(j).dc & ",", CompareMethod.Text) > 0 Then
                                             trung = True
                                         End If
                                     End If
@@ -189,10 +189,10 @@ Partial Public Class frmBientapGPS
                         ElseIf canh(k).dc = canh(j).dc And canh(k).dd = canh(i).dd Then
                             trung = False
                             For m7 = 0 To ntgiac - 1
-                                sDo = tgiac(m7).D1 & tgiac(m7).D2 & tgiac(m7).D3
-                                If InStr(sDo, canh(i).dd, CompareMethod.Text) > 0 Then
-                                    If InStr(sDo, canh(i).dc, CompareMethod.Text) > 0 Then
-                                        If InStr(sDo, canh(j).dc, CompareMethod.Text) > 0 Then
+                                sDo = "," & tgiac(m7).D1 & "," & tgiac(m7).D2 & "," & tgiac(m7).D3 & ","
+                                If InStr(sDo, "," & canh(i).dd & ",", CompareMethod.Text) > 0 Then
+                                    If InStr(sDo, "," & canh(i).dc & ",", CompareMethod.Text) > 0 Then
+                                        If InStr(sDo, "," & canh(j).dc & ",", CompareMethod.Text) > 0 Then
                                             trung = True
                                         End If
                                     End If
@@ -218,10 +218,10 @@ Partial Public Class frmBientapGPS
                         If canh(k).dd = canh(j).dd And canh(k).dc = canh(i).dd Then
                             trung = False
                             For m7 = 0 To ntgiac - 1
-                                sDo = tgiac(m7).D1 & tgiac(m7).D2 & tgiac(m7).D3
-                                If InStr(sDo, canh(i).dd, CompareMethod.Text) > 0 Then
-                                    If InStr(sDo, canh(i).dc, CompareMethod.Text) > 0 Then
-                                        If InStr(sDo, canh(j).dd, CompareMethod.Text) > 0 Then
+                                sDo = "," & tgiac(m7).D1 & "," & tgiac(m7).D2 & "," & tgiac(m7).D3 & ","
+                                If InStr(sDo, "," & canh(i).dd & ",", CompareMethod.Text) > 0 Then
+                                    If InStr(sDo, "," & canh(i).dc & ",", CompareMethod.Text) > 0 Then
+                                        If InStr(sDo, "," & canh(j).dd & ",", CompareMethod.Text) > 0 Then
                                             trung = True
                                         End If
                                     End If
@@ -243,10 +243,10 @@ Partial Public Class frmBientapGPS
                         ElseIf canh(k).dc = canh(j).dd And canh(k).dd = canh(i).dd Then
                             trung = False
                             For m7 = 0 To ntgiac - 1
-                                sDo = tgiac(m7).D1 & tgiac(m7).D2 & tgiac(m7).D3
-                                If InStr(sDo, canh(i).dd, CompareMethod.Text) > 0 Then
-                                    If InStr(sDo, canh(i).dc, CompareMethod.Text) > 0 Then
-                                        If InStr(sDo, canh(j).dd, CompareMethod.Text) > 0 Then
+                                sDo = "," & tgiac(m7).D1 & "," & tgiac(m7).D2 & "," & tgiac(m7).D3 & ","
+                                If InStr(sDo, "," & canh(i).dd & ",", CompareMethod.Text) > 0 Then
+                                    If InStr(sDo, "," & canh(i).dc & ",", CompareMethod.Text) > 0 Then
+                                        If InStr(sDo, "," & canh(j).dd & ",", CompareMethod.Text) > 0 Then
                                             trung = True
                                         End If
                                     End If
@@ -280,7 +280,7 @@ Partial Public Class frmBientapGPS
             m7 = InStr(i + 1, XauString, "</FONT></TD></TR>", CompareMethod.Text)
             sgn = Mid(XauString, i + 10, m7 - i - 10)
             MangXau = Split(sgn, ",")
-            If i > j Then
+            If i = 0 Or i > j Then
                 Exit Do
             End If
             ndiem = ndiem + 1 : ReDim Preserve diem(ndiem)

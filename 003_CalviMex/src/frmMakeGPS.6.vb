@@ -186,13 +186,13 @@ Partial Class frmMakeGPS
                         If Baseline(k).dd = Baseline(j).dc And Baseline(k).dc = Baseline(i).dd Then
                             ' The triangles are found once from each starting edge, so a triangle
                             ' is skipped when all three of its point names already appear,
-                            ' compared case-insensitively, in an existing triangle's names.
+                            ' compared case-insensitively, as whole names of an existing triangle.
                             Dim kt As Boolean = False
                             For ii = 0 To ntgiac - 1
-                                xau1 = tgiac(ii).D1 + tgiac(ii).D2 + tgiac(ii).D3
-                                If InStr(xau1, Baseline(i).dd, vbTextCompare) > 0 Then
-                                    If InStr(xau1, Baseline(i).dc, vbTextCompare) > 0 Then
-                                        If InStr(xau1, Baseline(j).dc, vbTextCompare) > 0 Then
+                                xau1 = "|" + tgiac(ii).D1 + "|" + tgiac(ii).D2 + "|" + tgiac(ii).D3 + "|"
+                                If InStr(xau1, "|" + Baseline(i).dd + "|", vbTextCompare) > 0 Then
+                                    If InStr(xau1, "|" + Baseline(i).dc + "|", vbTextCompare) > 0 Then
+                                        If InStr(xau1, "|" + Baseline(j).dc + "|", vbTextCompare) > 0 Then
                                             kt = True
                                         End If
                                     End If
@@ -220,10 +220,10 @@ Partial Class frmMakeGPS
                         ElseIf Baseline(k).dc = Baseline(j).dc And Baseline(k).dd = Baseline(i).dd Then
                             Dim kt As Boolean = False
                             For ii = 0 To ntgiac - 1
-                                xau1 = tgiac(ii).D1 + tgiac(ii).D2 + tgiac(ii).D3
-                                If InStr(xau1, Baseline(i).dd, vbTextCompare) > 0 Then
-                                    If InStr(xau1, Baseline(i).dc, vbTextCompare) > 0 Then
-                                        If InStr(xau1, Baseline(j).dc, vbTextCompare) > 0 Then
+                                xau1 = "|" + tgiac(ii).D1 + "|" + tgiac(ii).D2 + "|" + tgiac(ii).D3 + "|"
+                                If InStr(xau1, "|" + Baseline(i).dd + "|", vbTextCompare) > 0 Then
+                                    If InStr(xau1, "|" + Baseline(i).dc + "|", vbTextCompare) > 0 Then
+                                        If InStr(xau1, "|" + Baseline(j).dc + "|", vbTextCompare) > 0 Then
                                             kt = True
                                         End If
                                     End If
@@ -253,10 +253,10 @@ Partial Class frmMakeGPS
                         If Baseline(k).dd = Baseline(j).dd And Baseline(k).dc = Baseline(i).dd Then
                             Dim kt As Boolean = False
                             For ii = 0 To ntgiac - 1
-                                xau1 = tgiac(ii).D1 + tgiac(ii).D2 + tgiac(ii).D3
-                                If InStr(xau1, Baseline(i).dd, vbTextCompare) > 0 Then
-                                    If InStr(xau1, Baseline(i).dc, vbTextCompare) > 0 Then
-                                        If InStr(xau1, Baseline(j).dd, vbTextCompare) > 0 Then
+                                xau1 = "|" + tgiac(ii).D1 + "|" + tgiac(ii).D2 + "|" + tgiac(ii).D3 + "|"
+                                If InStr(xau1, "|" + Baseline(i).dd + "|", vbTextCompare) > 0 Then
+                                    If InStr(xau1, "|" + Baseline(i).dc + "|", vbTextCompare) > 0 Then
+                                        If InStr(xau1, "|" + Baseline(j).dd + "|", vbTextCompare) > 0 Then
                                             kt = True
                                         End If
                                     End If
@@ -281,10 +281,10 @@ Partial Class frmMakeGPS
                         ElseIf Baseline(k).dc = Baseline(j).dd And Baseline(k).dd = Baseline(i).dd Then
                             Dim kt As Boolean = False
                             For ii = 0 To ntgiac - 1
-                                xau1 = tgiac(ii).D1 + tgiac(ii).D2 + tgiac(ii).D3
-                                If InStr(xau1, Baseline(i).dd, vbTextCompare) > 0 Then
-                                    If InStr(xau1, Baseline(i).dc, vbTextCompare) > 0 Then
-                                        If InStr(xau1, Baseline(j).dd, vbTextCompare) > 0 Then
+                                xau1 = "|" + tgiac(ii).D1 + "|" + tgiac(ii).D2 + "|" + tgiac(ii).D3 + "|"
+                                If InStr(xau1, "|" + Baseline(i).dd + "|", vbTextCompare) > 0 Then
+                                    If InStr(xau1, "|" + Baseline(i).dc + "|", vbTextCompare) > 0 Then
+                                        If InStr(xau1, "|" + Baseline(j).dd + "|", vbTextCompare) > 0 Then
                                             kt = True
                                         End If
                                     End If
