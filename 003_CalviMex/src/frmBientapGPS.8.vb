@@ -10,9 +10,9 @@ Partial Public Class frmBientapGPS
     ''' 100.
     ''' </summary>
     Private Sub InKQBS(ByVal PathReport As String)
-        ' With this in force a failing statement is skipped and the next one runs. A runtime error
-        ' does not stop the report, and the file is still closed and loaded at the end.
-        On Error Resume Next
+        ' With this in force a runtime error jumps to the handler at the end, which closes the
+        ' file and warns the user instead of loading and offering the report.
+        On Error GoTo LoiBaoCao
         ' Tao tep bao cao
         Dim alfa, d, Sct As Double
         Dim alfa1, alfa2 As Integer
@@ -318,8 +318,11 @@ Partial Public Class frmBientapGPS
         MinMs = MaxMs
         If Baseline(0).mS > 0 Then
             MinRelS = Baseline(0).S / Baseline(0).mS
+            MaxRelS = MinRelS
+        Else
+            MinMs = 1000000000
+            MinRelS = 1000000000
         End If
-        MaxRelS = MinRelS
         For i = 0 To nBaselines - 1
             Mhc = Math.Sqrt((Baseline(i).DXbs - Baseline(i).DX) * (Baseline(i).DXbs - Baseline(i).DX) + (Baseline(i).DYbs - Baseline(i).DY) * (Baseline(i).DYbs - Baseline(i).DY) + (Baseline(i).DZbs - Baseline(i).DZ) * (Baseline(i).DZbs - Baseline(i).DZ))
             If Mhc > MaxMhc Then
@@ -728,7 +731,7 @@ Partial Public Class frmBientapGPS
                 End If
             End If
         Next i
-        stb = stb / ncanh
+        If [aS] > 0 Then stb = stb / [aS]
 
         PrintLine(5, "\intbl\row \pard {\f0\fs24")
 
@@ -766,9 +769,9 @@ Partial Public Class frmBientapGPS
 
         PrintLine(5, "\par ---------------------------------------------------------")
 
-        If Len(Today.Day) = 2 Then sDay = "0"
+        If Today.Day < 10 Then sDay = "0"
         If Len(Today.Day) = 3 Then sDay = ""
-        If Len(Today.Month) = 2 Then sMonth = "0"
+        If Today.Month < 10 Then sMonth = "0"
         If Len(Today.Month) = 3 Then sMonth = ""
         PrintLine(5, UnicodeToRTF("\par                                            Ngày " & sDay & Today.Day & " tháng " & sMonth & Today.Month & " năm " & Today.Year))
         PrintLine(5, UnicodeToRTF("\par        Người thực hiện đo  :.................................."))
@@ -788,12 +791,20 @@ Partial Public Class frmBientapGPS
         frmDocument.rtfText.LoadFile(sFile, RichTextBoxStreamType.RichText)
         frmDocument.Text = "CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & " - Đang mở tệp " & sFile
         WindowState = FormWindowState.Minimized
+        ' The report is written and loaded by now, so failing to open it in Word is not reported
+        ' as a failed report.
+        On Error Resume Next
         If MsgBox("Bạn có muốn xem kết quả trên nền phần mềm Word không?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "Thông báo") = MsgBoxResult.Yes Then
             ' Process.Start opens the file with whatever program the system associates with .doc.
             Process.Start(sFile)
         End If
         ProgressBar1.Value = 100
         ProgressBar1.Visible = False
+        Exit Sub
+LoiBaoCao:
+        FileClose(5)
+        ProgressBar1.Visible = False
+        MsgBox("Không tạo được tệp kết quả: " & Err.Description, MsgBoxStyle.Critical, "Thông báo")
     End Sub
 
 End Class
