@@ -38,7 +38,9 @@ Partial Public Class frmBientapGPS
         ' file, so each run overwrites the previous report. The .doc file holds RTF text, which
         ' Word opens.
         If Not Directory.Exists(PathReport) Then PathReport = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\" & "KQBSGPS.doc" Else PathReport = PathReport & "\" & "KQBSGPS.doc"
+        Err.Clear()
         FileOpen(5, PathReport, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : ProgressBar1.Visible = False : Exit Sub
         ' RTF header. Paper size and margins are in twips, at 1440 per inch, so \paperw11907 is
         ' about 8.27 inches. The outer "{\rtf" group stays open until the final "\par}}". The
         ' footer group holds a centred PAGE field.
@@ -590,7 +592,7 @@ Partial Public Class frmBientapGPS
                 If maxS < Sqrt(sai) Then maxS = Sqrt(sai) : maxSD = id : maxSC = ic
             End If
         Next
-        stb = stb / ncanh
+        If nrow > 0 Then stb = stb / nrow
         PrintLine(5, "\intbl\row \pard {\f0\fs24")
 
         PrintLine(5, UnicodeToRTF("\par }{\b\f0\fs24 KẾT QUẢ ĐÁNH GIÁ ĐỘ CHÍNH XÁC"))
@@ -626,7 +628,9 @@ Partial Public Class frmBientapGPS
         ' well-formed RTF.
         FileClose(5)
         sFile = PathReport
+        Err.Clear()
         frmDocument.rtfText.LoadFile(sFile, RichTextBoxStreamType.RichText)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo")
         frmDocument.Text = "CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & " - Đang mở tệp " & sFile
         Me.WindowState = FormWindowState.Minimized
         ' Process.Start on the .doc path opens the file with the program associated with that file
