@@ -55,7 +55,7 @@ Partial Friend Class frmBsdcpt
             .Title = "Mở tệp số liệu bình sai độ cao "
             .Filter = "Tệp số liệu độ cao (*.DC)|*.DC|Tệp số liệu (*.sdc)|*.sdc|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1    'Loc tep khi mo
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         ' An empty name means no file was chosen.
@@ -78,8 +78,8 @@ Partial Friend Class frmBsdcpt
     End Sub
 
     Private Sub tbSaveFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbSaveFile.Click
-        ' Any error moves on to the next statement, so a failed write still reaches FileClose.
-        On Error Resume Next
+        ' Any error stops the save, closes the file and is reported to the user.
+        On Error GoTo SaveError
         Dim filesave As String
         Dim Filecon As String
         With DlgCommonDialogSave
@@ -116,8 +116,8 @@ Partial Friend Class frmBsdcpt
         ' stops at the first column missing any of them, so filled columns after a gap are never
         ' saved.
         For i = 0 To Bang3.ColumnCount - 1
-            If Bang3.Rows(0).Cells(i).Value <> Nothing And Bang3.Rows(1).Cells(i).Value <> Nothing _
-                   And Bang3.Rows(2).Cells(i).Value <> Nothing Then
+            If Bang3.RowCount > 2 AndAlso (Bang3.Rows(0).Cells(i).Value <> Nothing And Bang3.Rows(1).Cells(i).Value <> Nothing _
+                   And Bang3.Rows(2).Cells(i).Value <> Nothing) Then
                 m = m + 1
             Else : Exit For
             End If
@@ -137,6 +137,11 @@ Partial Friend Class frmBsdcpt
 
             PrintLine(1, Filecon)
         Next i
+        FileClose(1)
+        Exit Sub
+
+SaveError:
+        MsgBox("Không lưu được tệp: " & Err.Description, MsgBoxStyle.Critical, "Báo lỗi")
         FileClose(1)
 
     End Sub
