@@ -27,13 +27,15 @@ Partial Friend Class frmBsTHQTL
 	Private Sub TinhDoCaoGanDung()
 		On Error Resume Next
 		
+		Dim Tcu As Integer
 		T = 0
 		Do 
+			Tcu = T
 			For i = 0 To ndo - 1
 				Call st(trido(i).ds, trido(i).dt)
 				' Only an observation with exactly one end of known height (ma = 1) sets a new
 				' height. For example, H(ds) = 10.000 and hi = 1.250 give H(dt) = 11.250. Passes
-				' repeat until T reaches nxd.
+				' repeat until T reaches nxd or a pass sets no new height.
 				If diem(i1).ma + diem(i2).ma = 1 Then
 					If diem(i1).ma = 1 Then
 						diem(i2).H = diem(i1).H + trido(i).hi
@@ -46,7 +48,11 @@ Partial Friend Class frmBsTHQTL
 					End If
 				End If
 			Next i
-		Loop Until T = nxd
+		Loop Until T = nxd Or T = Tcu
+		If T < nxd Then
+			Coloi = True
+			MsgBox("Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
+		End If
 		
 	End Sub
 	

@@ -150,12 +150,14 @@ Loi:
         'Gan toa do cho diem moi theo huong xuoi mang trido
         'Toa Do gan dung
         On Error Resume Next
+        Dim iitruoc As Integer
         ii = 0
         ' Each sweep gives a height to a new point from any measurement joining one known and one
         ' unknown point; H=10.000 with hij=+1.250 gives 11.250 at the front point, or 8.750 at the
-        ' back point when only the front is known. The loop ends only when all nxd points are
-        ' fixed, so every new point must connect to a benchmark through measurements.
+        ' back point when only the front is known. A sweep that fixes no new point ends the loop
+        ' and stops the run, since every new point must connect to a benchmark through measurements.
         Do
+            iitruoc = ii
             For i = 0 To ndo - 1
                 st(trido(i).ds, trido(i).dt)
                 If diem(i1).ma + diem(i2).ma = 1 Then
@@ -168,7 +170,11 @@ Loi:
                     End If
                 End If
             Next
-        Loop Until ii = nxd
+        Loop Until ii = nxd Or ii = iitruoc
+        If ii < nxd Then
+            Coloi = True
+            MsgBox("Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
+        End If
     End Sub
     Private Sub LPTC()
         'Lap phuong trinh chuan
