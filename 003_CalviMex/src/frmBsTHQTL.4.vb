@@ -11,9 +11,9 @@ Partial Friend Class frmBsTHQTL
 	''' 95 along the way.
 	''' </summary>
 	Private Sub VietKetQuaRaTep()
-        ' Any error, such as a missing CalviMex folder, is passed over, and the next statement
-        ' runs.
-        On Error Resume Next
+        ' Any error, such as a missing CalviMex folder, stops the report, closes the file and is
+        ' shown in a message box.
+        On Error GoTo LoiGhiTep
         
         Dim Mystring, vd, vc, So As String
         Dim iRow As Integer
@@ -52,9 +52,9 @@ Partial Friend Class frmBsTHQTL
             If diem(i).H < 0 Then
                 vd = Space((7 - Len(Str(Fix(diem(i).H)))))
             End If
-            ' The columns assume point names of at most 8 characters.
+            ' The columns fit point names of at most 8 characters; a longer name is written in full.
             Mystring = "                 | " & i + 1 - nxd & Space(5 - Len(Str(i + 1 - nxd))) & _
-            "|  " & diem(i).ten & Space(8 - Len(diem(i).ten)) & "  |" & vd & _
+            "|  " & diem(i).ten & Space(Math.Max(0, 8 - Len(diem(i).ten))) & "  |" & vd & _
             Format(Round(diem(i).H, 4), "#0.0000#") & " |"
             PrintLine(2, Mystring)
         Next i
@@ -71,7 +71,7 @@ Partial Friend Class frmBsTHQTL
         ' New (adjusted) points occupy indices 0 to nxd-1.
         For i = 0 To nxd - 1
             Mystring = "      | " & i + 1 & Space(5 - Len(Str(i + 1))) & _
-            "| " & diem(i).ten & Space(8 - Len(diem(i).ten)) & " |" & _
+            "| " & diem(i).ten & Space(Math.Max(0, 8 - Len(diem(i).ten))) & " |" & _
             Space(11 - Len(Str(Fix(diem(i).H)))) & _
             Format(diem(i).H, "0.0000") & "     |" & _
             Space(8 - Len(Str(CDbl(Format(Fix(mo * Sqrt(R(i + ir(i)))), "0.0"))))) & _
@@ -121,8 +121,8 @@ Partial Friend Class frmBsTHQTL
                     So = Space((5 - Len(Str(Fix(trido(i).hi + V(i) / 1000)))))
                 End If
                 Mystring = "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & _
-                trido(i).ds & Space(8 - Len(trido(i).ds)) & "-" & _
-                Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & _
+                trido(i).ds & Space(Math.Max(0, 8 - Len(trido(i).ds))) & "-" & _
+                Space(Math.Max(0, 8 - Len(RTrim(trido(i).dt)))) & RTrim(trido(i).dt) & _
                                   "|" & vd & Format(trido(i).hi, "0.0000") & " | " & _
                 vc & Format(V(i), "0.00") & "| " & So & _
                 Format(trido(i).hi + V(i) / 1000, "0.0000") & " | " & Space(4 - Len(Str(Fix(mo * Sqrt(P(i)))))) & _
@@ -154,8 +154,8 @@ Partial Friend Class frmBsTHQTL
                     So = Space((8 - Len(Str(Fix(trido(i).hi * 1000 + V(i))))))
                 End If
                 Mystring = "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & _
-                trido(i).ds & Space(8 - Len(trido(i).ds)) & "-" & _
-                Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & _
+                trido(i).ds & Space(Math.Max(0, 8 - Len(trido(i).ds))) & "-" & _
+                Space(Math.Max(0, 8 - Len(RTrim(trido(i).dt)))) & RTrim(trido(i).dt) & _
                 "|" & vd & Format(trido(i).hi * 1000, "0.0") & " | " & _
                 vc & Format(V(i), "0.00") & "| " & So & _
                 Format(trido(i).hi * 1000 + V(i), "0.0") & " | " & Space(4 - Len(Str(Fix(mo * Sqrt(P(i)))))) & _
@@ -196,6 +196,10 @@ Partial Friend Class frmBsTHQTL
         PrintLine(2, "     ----------------------ooo0ooo -------------------------")
         FileClose(2)
         Return
+LoiGhiTep:
+        FileClose(2)
+        MsgBox(Err.Description)
+        Coloi = True
     End Sub
 #End Region
    

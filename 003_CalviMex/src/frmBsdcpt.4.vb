@@ -39,7 +39,7 @@ Partial Friend Class frmBsdcpt
             ' Negative values get one space less because Format prints the minus sign.
             If diem(i).H > 0 Then t2 = Space(8 - Len(Str(Fix(diem(i).H))))
             If diem(i).H < 0 Then t2 = Space(7 - Len(Str(Fix(diem(i).H))))
-            t1 = "                 | " & CStr(i + 1 - nxd) & Space(5 - Len(Str(i + 1 - nxd))) & "|  " & diem(i).ten & Space(8 - Len(diem(i).ten)) & "  |" & t2 & Format(Math.Round(diem(i).H, 4), "#0.0000#") & " |"
+            t1 = "                 | " & CStr(i + 1 - nxd) & Space(5 - Len(Str(i + 1 - nxd))) & "|  " & diem(i).ten & Space(Math.Max(0, 8 - Len(diem(i).ten))) & "  |" & t2 & Format(Math.Round(diem(i).H, 4), "#0.0000#") & " |"
             PrintLine(2, t1)
         Next i
         PrintLine(2, "                 #=====o============o=============#" + vbCrLf)
@@ -52,7 +52,7 @@ Partial Friend Class frmBsdcpt
         For i = 0 To nxd - 1
             ' The height error in mm is mo times the square root of an entry of R. For example, mo
             ' = 2.0 and R = 0.25 give 1.00.
-            t1 = "      | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "| " & diem(i).ten & Space(8 - Len(diem(i).ten)) & " |" & Space(11 - Len(Str(Fix(diem(i).H)))) & Format(diem(i).H, "0.0000") & "     |" & Space(8 - Len(Str(CDbl(Format(Fix(mo * Math.Sqrt(R(i + ir(i)))), "0.0"))))) & Format(mo * Math.Sqrt(R(i + ir(i))), "0.00") & "     |"
+            t1 = "      | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "| " & diem(i).ten & Space(Math.Max(0, 8 - Len(diem(i).ten))) & " |" & Space(11 - Len(Str(Fix(diem(i).H)))) & Format(diem(i).H, "0.0000") & "     |" & Space(8 - Len(Str(CDbl(Format(Fix(mo * Math.Sqrt(R(i + ir(i)))), "0.0"))))) & Format(mo * Math.Sqrt(R(i + ir(i))), "0.00") & "     |"
             PrintLine(2, t1)
         Next i
         PrintLine(2, "      #=====o==========o====================o===============#" + vbCrLf)
@@ -80,7 +80,7 @@ Partial Friend Class frmBsdcpt
                 If CDbl(Format(V(i), "0.00")) = 0 Then t3 = Space(4 - Len(Str(Fix(V(i))))) & " "
                 If trido(i).hi + V(i) / 1000 > 0 Then t4 = Space(6 - Len(Str(Fix(trido(i).hi + V(i) / 1000))))
                 If trido(i).hi + V(i) / 1000 < 0 Then t4 = Space(5 - Len(Str(Fix(trido(i).hi + V(i) / 1000))))
-                t1 = "  | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(8 - Len(trido(i).ds)) & "-" & Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & "|" & t2 & Format(trido(i).hi, "0.0000") & " | " & t3 & Format(V(i), "0.00") & "| " & t4 & Format(trido(i).hi + V(i) / 1000, "0.0000") & " | " & Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) & Format(mo * Math.Sqrt(P(i)), "0.00") & " |"
+                t1 = "  | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(Math.Max(0, 8 - Len(trido(i).ds))) & "-" & Space(Math.Max(0, 8 - Len(RTrim(trido(i).dt)))) & RTrim(trido(i).dt) & "|" & t2 & Format(trido(i).hi, "0.0000") & " | " & t3 & Format(V(i), "0.00") & "| " & t4 & Format(trido(i).hi + V(i) / 1000, "0.0000") & " | " & Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) & Format(mo * Math.Sqrt(P(i)), "0.00") & " |"
             Else
                 ' In this branch hi is shown multiplied by 1000, and V is added to it directly.
                 If trido(i).hi * 1000 > 0 Then t2 = Space(9 - Len(Str(Fix(trido(i).hi * 1000))))
@@ -90,7 +90,7 @@ Partial Friend Class frmBsdcpt
                 If CDbl(Format(V(i), "0.00")) = 0 Then t3 = Space(4 - Len(Str(Fix(V(i))))) & " "
                 If trido(i).hi * 1000 + V(i) > 0 Then t4 = Space(9 - Len(Str(Fix(trido(i).hi * 1000 + V(i)))))
                 If trido(i).hi * 1000 + V(i) < 0 Then t4 = Space(8 - Len(Str(Fix(trido(i).hi * 1000 + V(i)))))
-                t1 = "  | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(8 - Len(trido(i).ds)) & "-" & Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & "|" & t2 & Format(trido(i).hi * 1000, "0.0") & " | " & t3 & Format(V(i), "0.00") & "| " & t4 & Format(trido(i).hi * 1000 + V(i), "0.0") & " | " & Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) & Format(mo * Math.Sqrt(P(i)), "0.00") & " |"
+                t1 = "  | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(Math.Max(0, 8 - Len(trido(i).ds))) & "-" & Space(Math.Max(0, 8 - Len(RTrim(trido(i).dt)))) & RTrim(trido(i).dt) & "|" & t2 & Format(trido(i).hi * 1000, "0.0") & " | " & t3 & Format(V(i), "0.00") & "| " & t4 & Format(trido(i).hi * 1000 + V(i), "0.0") & " | " & Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) & Format(mo * Math.Sqrt(P(i)), "0.00") & " |"
             End If
             PrintLine(2, t1)
         Next i

@@ -152,7 +152,7 @@ Friend Class frmCDXY
             If diem2(i).X + x0 < 0 Then Khoangcachi2 = Space(8 - Len(Str(Fix(diem2(i).X + x0))))
             If diem2(i).Y + y0 > 0 Then Khoangcachj2 = Space(9 - Len(Str(Fix(diem2(i).Y + y0))))
             If diem2(i).Y + y0 < 0 Then Khoangcachj2 = Space(8 - Len(Str(Fix(diem2(i).Y + y0))))
-            PrintLine(2, "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem2(i).ten & Space(8 - Len(diem2(i).ten)) & "|" & Khoangcachi1 & VB6.Format(diem1(i).X, "#0.0000") & "|" & Khoangcachj1 & VB6.Format(diem1(i).Y, "#0.0000") & "|" & Khoangcachi2 & VB6.Format(diem2(i).X + x0, "#0.0000") & "|" & Khoangcachj2 & VB6.Format(diem2(i).Y + y0, "#0.0000") & "|")
+            PrintLine(2, "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem2(i).ten & Space(Math.Max(0, 8 - Len(diem2(i).ten))) & "|" & Khoangcachi1 & VB6.Format(diem1(i).X, "#0.0000") & "|" & Khoangcachj1 & VB6.Format(diem1(i).Y, "#0.0000") & "|" & Khoangcachi2 & VB6.Format(diem2(i).X + x0, "#0.0000") & "|" & Khoangcachj2 & VB6.Format(diem2(i).Y + y0, "#0.0000") & "|")
         Next i
         PrintLine(2, "  *======================================================================*" & vbCrLf)
 
@@ -176,7 +176,7 @@ Friend Class frmCDXY
             If diem2(i).X + x0 < 0 Then Khoangcachi2 = Space(8 - Len(Str(Fix(diem2(i).X + x0))))
             If diem2(i).Y + y0 > 0 Then Khoangcachj2 = Space(9 - Len(Str(Fix(diem2(i).Y + y0))))
             If diem2(i).Y + y0 < 0 Then Khoangcachj2 = Space(8 - Len(Str(Fix(diem2(i).Y + y0))))
-            PrintLine(2, "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem2(i).ten & Space(8 - Len(diem2(i).ten)) & "|" & Khoangcachi2 & VB6.Format(diem2(i).X + x0, "#0.0000") & "|" & Khoangcachj2 & VB6.Format(diem2(i).Y + y0, "#0.0000") & "|" & Khoangcachi1 & VB6.Format(XX, "#0.0000") & "|" & Khoangcachj1 & VB6.Format(YY, "#0.0000") & "|")
+            PrintLine(2, "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem2(i).ten & Space(Math.Max(0, 8 - Len(diem2(i).ten))) & "|" & Khoangcachi2 & VB6.Format(diem2(i).X + x0, "#0.0000") & "|" & Khoangcachj2 & VB6.Format(diem2(i).Y + y0, "#0.0000") & "|" & Khoangcachi1 & VB6.Format(XX, "#0.0000") & "|" & Khoangcachj1 & VB6.Format(YY, "#0.0000") & "|")
         Next i
         PrintLine(2, "  *======================================================================*" & vbCrLf)
         '-------------------------------------------------

@@ -167,9 +167,8 @@ Friend Class frmCDXYZ
             ' Separates the control points, which come first in table 2, from the remaining
             ' points.
             If i = nst Then PrintLine(2, "    |-----|--------|-------------|-------------|-------------|")
-            ' A name longer than 8 characters makes Space raise, and under On Error Resume Next
-            ' the whole row line is then skipped.
-            PrintLine(2, "    | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem2(i).Ten & Space(8 - Len(diem2(i).Ten)) & "|" & kt & VB6.Format(XX + x0, "#0.0000") & "|" & yt & VB6.Format(YY + y0, "#0.0000") & "|" & zt & VB6.Format(ZZ + z0, "#0.0000") & "|")
+            ' A name longer than 8 characters is written in full without padding.
+            PrintLine(2, "    | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem2(i).Ten & Space(Math.Max(0, 8 - Len(diem2(i).Ten))) & "|" & kt & VB6.Format(XX + x0, "#0.0000") & "|" & yt & VB6.Format(YY + y0, "#0.0000") & "|" & zt & VB6.Format(ZZ + z0, "#0.0000") & "|")
         Next
         PrintLine(2, "    *========================================================*" & vbCrLf)
         ' Str puts a leading space before a positive number, so a one-digit day has length 2 and
