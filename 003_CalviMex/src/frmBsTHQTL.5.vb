@@ -5,7 +5,7 @@ Partial Friend Class frmBsTHQTL
 	Inherits System.Windows.Forms.Form
     Private Sub VietKetQuaRaTepWord()
         'Mục đích: Ghi kết quả tính toán ra tệp Word
-        On Error Resume Next
+        On Error GoTo LoiGhiTep
         Dim sNg As String = ""
         Dim Th As String = ""
         Dim ChrLine As String = ""
@@ -248,5 +248,9 @@ Partial Friend Class frmBsTHQTL
         PrintLine(3, "\par     ----------------------ooo0ooo -------------------------")
         PrintLine(3, "\par }}")
         FileClose(3)
+        Exit Sub
+LoiGhiTep:
+        FileClose(3)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 End Class
