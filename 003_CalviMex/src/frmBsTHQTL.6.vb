@@ -4,9 +4,8 @@ Partial Friend Class frmBsTHQTL
 #Enable Warning IDE1006 ' Naming Styles
     Private Sub VietKetQuaRaTepWordUNi()
 #Disable Warning IDE1007 ' Use Option Strict On
-        ' Every statement that raises an error is skipped and the next one runs, so the caller
-        ' never gets an exception from this method.
-        On Error Resume Next
+        ' On any error the report file is closed, the error is shown and Coloi stops the caller.
+        On Error GoTo LoiGhiTep
 #Enable Warning IDE1007 ' Use Option Strict On
         Dim s = ""
         Dim s1 = ""
@@ -238,5 +237,10 @@ Partial Friend Class frmBsTHQTL
         ' The last brace closes the \rtf group opened by the page setup line.
         PrintLine(3, "\par }}")
         FileClose(3)
+        Exit Sub
+LoiGhiTep:
+        FileClose(3)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        Coloi = True
     End Sub
 End Class
