@@ -215,10 +215,10 @@ Partial Friend Class frmBsTHQTL
         PrintLine(3, "\par       -----------------------------------------------------")
 
 		' In ngày, ky va ghi ten
-		If Len(Today.Day) = 2 Then ngay = "0"
-		If Len(Today.Day) = 3 Then ngay = ""
-		If Len(Today.Month) = 2 Then ThangSo = "0"
-		If Len(Today.Month) = 3 Then ThangSo = ""
+		If Len(CStr(Today.Day)) = 1 Then ngay = "0"
+		If Len(CStr(Today.Day)) = 2 Then ngay = ""
+		If Len(CStr(Today.Month)) = 1 Then ThangSo = "0"
+		If Len(CStr(Today.Month)) = 2 Then ThangSo = ""
 		
 		PrintLine(3, "\par                               Date " & ngay & Today.Day & " month " & ThangSo & Month(Today) & " year " & Year(Today))
         PrintLine(3, "\par        Observing   staff :........................")
