@@ -16,7 +16,7 @@ Partial Friend Class frmBsTHQTL
         PrintLine(2, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} \paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 {\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -")
         PrintLine(2, UnicodeToRTF("\par }{\b\f0\fs28                KẾT QUẢ KIỂM TRA TUYẾN"))
         ' The padding centres the network name on a line of about 62 characters.
-        PrintLine(2, UnicodeToRTF("\par " & Space(31 - Fix(Len(txttenluoi.Text) / 2)) & txttenluoi.Text))
+        PrintLine(2, UnicodeToRTF("\par " & Space(Math.Max(0.0, 31 - Fix(Len(txttenluoi.Text) / 2))) & txttenluoi.Text))
         PrintLine(2, UnicodeToRTF("\par }{\f0\fs28 "))
         s = 0
         ' Routes are the leading columns whose first three rows are all filled. Counting stops at
@@ -43,15 +43,20 @@ Partial Friend Class frmBsTHQTL
             ten2 = CType(Me.Bang3.Rows(0).Cells(Me.i).Value, String)
             ten1 = CType(Me.Bang3.Rows(k - 1).Cells(Me.i).Value, String)
             chuoi = Trim(ten2)
+            d1 = -1 : d2 = -1
             For delta = 0 To nd - 1
                 If ten2 = diem(delta).ten Then d1 = delta : Exit For
             Next
             For delta = 0 To nd - 1
                 If ten1 = diem(delta).ten Then d2 = delta : Exit For
             Next
+            If d1 < 0 Or d2 < 0 Then
+                PrintLine(2, UnicodeToRTF("\par     Tuyến " & CStr(i + 1) & ": không tìm thấy điểm đầu hoặc điểm cuối" & vbCrLf))
+                Continue For
+            End If
             ' The known height difference runs from the route's start point to its end point.
             hld = diem(d2).H - diem(d1).H
-            For Me.j = 0 To k - 1
+            For Me.j = 1 To k - 1
                 ten1 = CType(Me.Bang3.Rows(Me.j).Cells(Me.i).Value, String)
                 chuoi = chuoi & ", " & Trim(ten1)
                 For delta = 0 To nd - 1
@@ -88,9 +93,9 @@ Partial Friend Class frmBsTHQTL
             ' number, so a non-numeric entry gives 0.
             PrintLine(2, UnicodeToRTF("\par             - Sai số khép cho phép Wh(gh) = " & Format((Val(txtmo.Text) * Math.Sqrt(tongtriso)), "0.0") & " (mm)" & vbCrLf))
         Next i
-        If Len(Today.Day) = 2 Then s1 = "0"
+        If Today.Day < 10 Then s1 = "0"
         If Len(Today.Day) = 3 Then s1 = ""
-        If Len(Today.Month) = 2 Then s2 = "0"
+        If Today.Month < 10 Then s2 = "0"
         If Len(Today.Month) = 3 Then s2 = ""
         PrintLine(2, "         ==================================================" & vbCrLf)
         PrintLine(2, UnicodeToRTF("\par                               Ngày " & s1 & Today.Day & " tháng " & s2 & Month(Today) & " năm " & Year(Today) & vbCrLf))

@@ -23,7 +23,7 @@ Partial Friend Class frmBsdcpt
         PrintLine(2, UnicodeToRTF("\par }{\b\f0\fs28" & "                KẾT QUẢ KIỂM TRA TUYẾN"))
         ' The net name is centred on a line about 62 characters wide. For example, a 20-character
         ' name gets 21 leading spaces.
-        PrintLine(2, UnicodeToRTF("\par " & Space(31 - Fix(Len(txttenluoi.Text) / 2)) & txttenluoi.Text))
+        PrintLine(2, UnicodeToRTF("\par " & Space(Math.Max(0.0, 31 - Fix(Len(txttenluoi.Text) / 2))) & txttenluoi.Text))
         PrintLine(2, UnicodeToRTF("\par }{\f0\fs28 "))
         ntuyen = 0
         For i = 0 To Bang3.ColumnCount - 1
@@ -50,13 +50,17 @@ Partial Friend Class frmBsdcpt
             chuoi1 = Bang3.Rows(0).Cells(i).Value
             chuoi = Bang3.Rows(k - 1).Cells(i).Value
             chuoituyen = Trim(chuoi1)
-            ' If a name is not in diem, nd1 or nd2 keeps the value it had before.
+            nd1 = -1 : nd2 = -1
             For idiem = 0 To nd - 1 'tim toa do
                 If chuoi1 = diem(idiem).ten Then nd1 = idiem : Exit For
             Next idiem
             For idiem = 0 To nd - 1   'tim toa do
                 If chuoi = diem(idiem).ten Then nd2 = idiem : Exit For
             Next idiem
+            If nd1 < 0 Or nd2 < 0 Then
+                PrintLine(2, UnicodeToRTF("\par     Tuyến " & CStr(i + 1) & ": không tìm thấy điểm đầu hoặc điểm cuối" & vbCrLf))
+                Continue For
+            End If
             ' HAB is the known height difference from the route's first point to its last point.
             HAB = diem(nd2).H - diem(nd1).H
             For j = 1 To k - 1
@@ -102,13 +106,13 @@ Partial Friend Class frmBsdcpt
             PrintLine(2, UnicodeToRTF("\par             - Sai số khép cho phép Wh(gh) = " & Format(Val(txtmo.Text) * Math.Sqrt(nsone), "0.0") & " (mm)" & vbCrLf))
 
         Next i
-        If Len(Today.Day) = 2 Then                            '**********ngay
+        If Today.Day < 10 Then                            '**********ngay
             Tn = "0"
         End If
         If Len(Today.Day) = 3 Then
             Tn = ""
         End If
-        If Len(Today.Month) = 2 Then                         '****************thang
+        If Today.Month < 10 Then                         '****************thang
             Tv = "0"
         End If
         If Len(Today.Month) = 3 Then
@@ -329,7 +333,7 @@ Partial Friend Class frmBsdcpt
 
                 End If
             Next i
-            If lstTendiem.SelectedIndex < lstTendiem.Items.Count Then
+            If lstTendiem.SelectedIndex < lstTendiem.Items.Count - 1 Then
                 lstTendiem.SetSelected(lstTendiem.SelectedIndex + 1, True)
             End If
         End If

@@ -36,7 +36,7 @@ Partial Friend Class frmBsdctd
 
         ' Centres the network name on column 31. Example: a 10-character name gets 31 − 5 = 26
         ' leading spaces.
-        PrintLine(2, Space(31 - Fix(Len(txttenluoi.Text) / 2)) & txttenluoi.Text)
+        PrintLine(2, Space(Math.Max(0.0, 31 - Fix(Len(txttenluoi.Text) / 2))) & txttenluoi.Text)
 
         ' kiem tra xem cot nao la du lieu 1 tuyen , moi tuyen 1 cot
         n = 0
@@ -63,6 +63,7 @@ Partial Friend Class frmBsdctd
             tdau = Bang3.Rows(0).Cells(i).Value     ' gan ten diem dau
             tcuoi = Bang3.Rows(k - 1).Cells(i).Value '  gan ten diem cuoi
             t = Trim(tdau)      'xoa dau trang danh sach diem
+            diempt = -1 : diemtt = -1
             For m = 0 To nd - 1  ' tim vi tri cua diem dau
                 If tdau = diem(m).Ten Then
                     diempt = m  'gan vi tri diem dau
@@ -75,6 +76,10 @@ Partial Friend Class frmBsdctd
                     Exit For
                 End If
             Next m
+            If diempt < 0 Or diemtt < 0 Then
+                PrintLine(2, "     TuyÕn " & i + 1 & ": kh«ng t×m thÊy ®iÓm ®Çu hoÆc ®iÓm cuèi" & vbNewLine)
+                Continue For
+            End If
             ' Known height difference between the route's end and start points. The misclosure
             ' below compares the measured sum against this.
             Kc = diem(diemtt).H - diem(diempt).H

@@ -23,7 +23,7 @@ Partial Friend Class frmCDDung
         PrintLine(2, "                    KÕt Qu¶ KiÓm Tra TuyÕn ")
         ' This centres the name on a 62-column line. Example: a 20-character name gets 21 leading
         ' spaces.
-        PrintLine(2, Space(31 - (Fix(Len(txttenluoi.Text) / 2))) & txttenluoi.Text)
+        PrintLine(2, Space(Math.Max(0.0, 31 - (Fix(Len(txttenluoi.Text) / 2)))) & txttenluoi.Text)
         dthh = 0
         ' Only leading columns with all three top cells filled count as routes. The first gap ends
         ' the count and later columns are ignored.
@@ -50,6 +50,7 @@ Partial Friend Class frmCDDung
             tuyen = CStr(Bang3.Rows(0).Cells(i).Value)
             ds = CStr(Bang3.Rows(k - 1).Cells(i).Value)
             dauvao = Trim(tuyen)
+            vtdt = -1 : SL = -1
             For vtds = 0 To nd - 1
                 If tuyen = diem(vtds).Ten Then
                     vtdt = vtds
@@ -62,6 +63,10 @@ Partial Friend Class frmCDDung
                     Exit For
                 End If
             Next
+            If vtdt < 0 Or SL < 0 Then
+                PrintLine(2, "     TuyÕn " & i + 1 & ": kh«ng t×m thÊy ®iÓm ®Çu hoÆc ®iÓm cuèi" & vbNewLine)
+                Continue For
+            End If
 
             ' This is the height difference fixed by the known end points, which the measured sum
             ' is compared against.
