@@ -39,7 +39,6 @@ Partial Friend Class frmBsTHQTL
         On Error GoTo END_SDC
         ' File number 1 is also used when saving, so only one of the two can be open at a time.
         FileOpen(1, FileName, OpenMode.Input)
-        mruList.AddItem(FileName)
         Input(1, dong) : txttenluoi.Text = dong
 
         Input(1, ng) : Input(1, ndo)
@@ -71,6 +70,7 @@ Partial Friend Class frmBsTHQTL
 
         ' Lines after the measurements are routes, one per line, read until a blank line or end of
         ' file; each line fills one grid column going down.
+        Bang3.Rows.Clear()
         i = 0
         Do While Not EOF(1)
             dong = LineInput(1)
@@ -88,6 +88,8 @@ Partial Friend Class frmBsTHQTL
             Next
         Loop
         FileClose(1)
+        mruList.AddItem(FileName)
+        Me.Text = "BÌNH SAI LƯỚI ĐỘ CAO " + FileName
         Exit Sub
 ' Any read error, such as a missing file, a short line or a count larger than the lines present,
 ' closes file 1 and shows the format message.
@@ -111,12 +113,10 @@ END_SDC:
             .Title = "Mở tệp số liệu bình sai độ cao "
             .Filter = "Tệp số liệu độ cao (*.DC)|*.DC|Tệp số liệu (*.sdc)|*.sdc|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             OpenFileDC(DlgCommonDialogOpen.FileName)
-            mruList.AddItem(DlgCommonDialogOpen.FileName) ' Thêm hăng mới vào mru
-            Me.Text = "BÌNH SAI LƯỚI ĐỘ CAO " + DlgCommonDialogOpen.FileName
         End If
 
     End Sub
@@ -124,7 +124,6 @@ END_SDC:
         'Thực hiện tác vụ tương ứng với từng mục tương ứng khi bấm vào
         On Error Resume Next
         OpenFileDC(mruPath)
-        Me.Text = "BÌNH SAI LƯỚI ĐỘ CAO " + mruPath
         Me.Select()
     End Sub
     Private Sub tbSaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbSaveFile.Click
@@ -138,6 +137,10 @@ END_SDC:
             .ShowDialog()
         End With
         Soluong()
+        If Not DuSoLieu() Then
+            MsgBox("Số liệu điểm hoặc trị đo còn ô trống.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Thông báo lỗi")
+            Exit Sub
+        End If
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
         mruList.AddItem(DlgCommonDialogSave.FileName) ' Thêm hăng mới vào mru
         ChuoiSS = txttenluoi.Text 'dòng text ở bang để lấy tên lưới
@@ -184,6 +187,18 @@ END_SDC:
         FileClose(1)
 
     End Sub
+
+    Private Function DuSoLieu() As Boolean
+        For r As Integer = 0 To ng - 1
+            If Bang1.Rows(r).Cells(0).Value Is Nothing OrElse Bang1.Rows(r).Cells(1).Value Is Nothing Then Return False
+        Next
+        For r As Integer = 0 To ndo - 1
+            For c As Integer = 0 To 3
+                If Bang2.Rows(r).Cells(c).Value Is Nothing Then Return False
+            Next
+        Next
+        Return True
+    End Function
 
     Private Sub tbHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbHelp.Click
         Dim fullPath As String
