@@ -22,10 +22,12 @@ Partial Friend Class frmBsdcpt
         ' Tinh do cao gan dung cac diem moi 
         On Error Resume Next
         Dim i As Integer
+        Dim Tcu As Integer
         T = 0
         ' Repeats passes until nxd points have a height. A point gets a height only when exactly
         ' one end of an observation already has ma = 1.
         Do
+            Tcu = T
             For i = 0 To ndo - 1
                 st(trido(i).ds, trido(i).dt)
                 If diem(i1).ma + diem(i2).ma = 1 Then
@@ -41,6 +43,11 @@ Partial Friend Class frmBsdcpt
                 End If
 
             Next
+            If T = Tcu And T < nxd Then
+                Coloi = True
+                MsgBox("Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu.", vbCritical, "Thông báo lỗi")
+                Exit Do
+            End If
         Loop Until T = nxd
     End Sub
     Private Sub LPTC()
