@@ -17,6 +17,7 @@ Partial Friend Class frmBsdcpt
         ' Output mode replaces any earlier report at this path. The content is RTF rather than a
         ' binary Word file. FileOpen does not create the CalviMex folder.
         FileOpen(3, System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\CalviMex\KQBSDCPT.doc", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
         ' Paper 11907 x 16840 twips is A4 (11907 / 1440 in = 210 mm, 16840 / 1440 in = 297 mm).
         ' The margins are about 25, 18, 20 and 20 mm. The footer centres a PAGE field on every
         ' page. Later text picks a font only by index, f0 or f1, so the order of this table
@@ -204,9 +205,9 @@ Partial Friend Class frmBsdcpt
         PrintLine(3, "\par      - SSTP ®é cao ®iÓm yÕu nhÊt : mH(" & RTrim(diem(imaxH).ten) & ") = " & Format(mo * Math.Sqrt(maxH), "0.00") & "(mm).")
         PrintLine(3, "\par      - SSTP chªnh  cao  yÕu nhÊt : m(" & RTrim(trido(imaxhij).ds) & " -  " & RTrim(trido(imaxhij).dt) & ") = " & Format(mo * Math.Sqrt(maxhij), "0.00") & " (mm).")
         PrintLine(3, "\par       -----------------------------------------------------")
-        If Len(Today.Day) = 2 Then Ngay = "0"
+        If Today.Day < 10 Then Ngay = "0"
         If Len(Today.Day) = 3 Then Ngay = ""
-        If Len(Today.Month) = 2 Then Thang = "0"
+        If Today.Month < 10 Then Thang = "0"
         If Len(Today.Month) = 3 Then Thang = ""
         PrintLine(3, "\par                               Ngµy " & Ngay & Today.Day & " Th¸ng " & Thang & Month(Today) & " N¨m " & Year(Today))
         PrintLine(3, "\par        Ng­êi  thùc  hiÖn   ®o :........................")
