@@ -7,7 +7,7 @@ Partial Friend Class frmBsdcpt
     Private Sub VietKetQuaRaTepWordUNi()
         ' Every failing statement is skipped and the next one runs. If FileOpen fails, for
         ' example because the CalviMex folder under My Documents is missing, no report is
-        ' written and no error is raised.
+        ' written and the error is shown to the user.
         On Error Resume Next
         Dim kiemtra_ngay As String = ""
         Dim kiemtra_thang As String = ""
@@ -16,6 +16,11 @@ Partial Friend Class frmBsdcpt
         ' extension is .doc, and Word opens it by its content. File number 3 must stay free
         ' until FileClose.
         FileOpen(3, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQBSDCPT.doc", OpenMode.Output)
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            Coloi = True
+            Exit Sub
+        End If
         ' Sizes are in twips (1440 per inch). 11907 x 16840 is A4, and a left margin of 1418
         ' is 2.5 cm. The footer shows a centred PAGE field.
         PrintLine(3, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} " & "\paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 " & "{\footer \pard\qc {\field{\fldinst PAGE}}")
@@ -241,10 +246,10 @@ Partial Friend Class frmBsdcpt
         PrintLine(3, "\par       -----------------------------------------------------")
         '*************************************************************
 
-        If VB.Len(Today.Day) = 2 Then kiemtra_ngay = "0"
+        If Today.Day < 10 Then kiemtra_ngay = "0"
         If VB.Len(Today.Day) = 3 Then kiemtra_ngay = ""
 
-        If VB.Len(Today.Month) = 2 Then kiemtra_thang = "0"
+        If Today.Month < 10 Then kiemtra_thang = "0"
         If VB.Len(Today.Month) = 3 Then kiemtra_thang = ""
         PrintLine(3, UnicodeToRTF("\par                               Ngày " & kiemtra_ngay & Today.Day & " tháng " & kiemtra_thang & Month(Today) & " năm " & Year(Today)))
 
