@@ -2,9 +2,9 @@ Imports CalviMex.clsStation
 Partial Friend Class frmBsdcpt
 	Inherits System.Windows.Forms.Form
     Private Sub VietKetQuaRaTepWordEN()
-        ' Any runtime error is skipped and execution continues with the next statement, so the
-        ' report can be written partly or not at all without the caller being told.
-        On Error Resume Next
+        ' A runtime error stops the report: it is shown to the user, Coloi is set and the file is
+        ' closed.
+        On Error GoTo LoiGhiTep
         Dim Shh As String = ""
         Dim Sdd As String = ""
         Dim Snn As String = ""
@@ -225,6 +225,11 @@ Partial Friend Class frmBsdcpt
         PrintLine(3, "\par }}")
         ' The file must be closed so buffered output is flushed and file number 3 is freed for the
         ' next call.
+        FileClose(3)
+        Exit Sub
+LoiGhiTep:
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
+        Coloi = True
         FileClose(3)
     End Sub
 End Class
