@@ -4,7 +4,7 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class frmBsdctd
 	Inherits System.Windows.Forms.Form
 	Private Sub TinhToanMaTran()
-		On Error Resume Next
+		On Error GoTo LoiTinhToan
 		For i = 0 To ndo - 1
 			For j = 0 To nd
 				a(j) = 0
@@ -128,5 +128,9 @@ Partial Friend Class frmBsdctd
 			End If
 		Next i
 		ProgressBar1.Value = 80
+		Exit Sub
+LoiTinhToan:
+		MsgBox("Lỗi khi tính toán ma trận: " & Err.Description, MsgBoxStyle.Critical, "Thông báo")
+		Coloi = True
 	End Sub
 End Class
