@@ -4,9 +4,8 @@ Partial Friend Class frmBsdctd
     Inherits System.Windows.Forms.Form
 
     Private Sub VietKetQuaRaTep()
-        ' Any failing statement is skipped and writing resumes at the next one, so one bad row
-        ' drops only that row from the report.
-        On Error Resume Next
+        ' Any failing statement stops writing, closes the report and shows the error to the user.
+        On Error GoTo LoiGhiTep
         Dim s_He, s_Mi, ss, sss As String
         ss = ""
         sss = ""
@@ -14,7 +13,7 @@ Partial Friend Class frmBsdctd
         s_Mi = ""
 
         ' Output mode replaces an existing report. If the CalviMex folder does not exist, the open
-        ' fails and every later print is skipped.
+        ' fails and nothing is written.
         FileOpen(2, System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQBSDCTD.KQ", OpenMode.Output)
         PrintLine(2, "                    KÕt Qña B×nh Sai L­íi §é Cao ")
         ' Centres the network name on column 33, e.g. a 10-character name gets 33 - 5 = 28 leading
@@ -42,7 +41,7 @@ Partial Friend Class frmBsdctd
             ' keeps the padding from the previous row.
             If diem(i).H - X(i) / 1000 > 0 Then s_He = Space(8 - Len(Str(Fix(diem(i).H - X(i) / 1000))))
             If diem(i).H - X(i) / 1000 < 0 Then s_He = Space(7 - Len(Str(Fix(diem(i).H - X(i) / 1000))))
-            ss = "                 | " & i + 1 - nxd & Space(5 - Len(Str(i + 1 - nxd))) & "|  " + diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "  |" + s_He + VB6.Format(Math.Round(diem(i).H - X(i) / 1000, 4), "#0.0000#") & " |"
+            ss = "                 | " & i + 1 - nxd & Space(5 - Len(Str(i + 1 - nxd))) & "|  " + diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "  |" + s_He + VB6.Format(Math.Round(diem(i).H - X(i) / 1000, 4), "#0.0000#") & " |"
             PrintLine(2, ss)
         Next i
 
@@ -56,8 +55,8 @@ Partial Friend Class frmBsdctd
 
         For i = 0 To nd - 1
             ' The standard error is mo * Sqrt(R(i + ir(i))). If a number is wider than its column,
-            ' Space gets a negative count and the row is skipped.
-            ss = "      | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " + diem(i).Ten & Space(8 - Len(diem(i).Ten)) & " |" + Space(11 - Len(Str(Fix(diem(i).H)))) + VB6.Format(diem(i).H, "0.0000") + "     |" + Space(8 - Len(Str(CDbl(VB6.Format(Fix(mo * Math.Sqrt(R(i + ir(i)))), "0.0"))))) & VB6.Format(mo * Math.Sqrt(R(i + ir(i))), "0.00") & "     |"
+            ' Space gets a negative count and writing stops.
+            ss = "      | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " + diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & " |" + Space(11 - Len(Str(Fix(diem(i).H)))) + VB6.Format(diem(i).H, "0.0000") + "     |" + Space(8 - Len(Str(CDbl(VB6.Format(Fix(mo * Math.Sqrt(R(i + ir(i)))), "0.0"))))) & VB6.Format(mo * Math.Sqrt(R(i + ir(i))), "0.00") & "     |"
             PrintLine(2, ss)
         Next i
 
@@ -92,7 +91,7 @@ Partial Friend Class frmBsdctd
 
                 ' The back point is padded on the right, and the trailing-trimmed forward point is
                 ' right-aligned to 8 characters.
-                ss = "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" + trido(i).ds + Space(8 - Len(trido(i).ds)) + "-" + Space(8 - Len(RTrim(trido(i).dt))) + RTrim(trido(i).dt) + "|" + s_He + VB6.Format(trido(i).hi, "0.0000") + " | " + sss + VB6.Format(V(i), "0.00") + "| " + s_Mi + VB6.Format(trido(i).hi + V(i) / 1000, "0.0000") + " | " + Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) + VB6.Format(mo * Math.Sqrt(P(i)), "0.00") + " |"
+                ss = "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" + trido(i).ds + Space(Math.Max(0, 8 - Len(trido(i).ds))) + "-" + Space(Math.Max(0, 8 - Len(RTrim(trido(i).dt)))) + RTrim(trido(i).dt) + "|" + s_He + VB6.Format(trido(i).hi, "0.0000") + " | " + sss + VB6.Format(V(i), "0.00") + "| " + s_Mi + VB6.Format(trido(i).hi + V(i) / 1000, "0.0000") + " | " + Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) + VB6.Format(mo * Math.Sqrt(P(i)), "0.00") + " |"
             Else
                 If trido(i).hi * 1000 > 0 Then s_He = Space(9 - Len(Str(Fix(trido(i).hi * 1000))))
                 If trido(i).hi * 1000 < 0 Then s_He = Space(8 - Len(Str(Fix(trido(i).hi * 1000))))
@@ -102,7 +101,7 @@ Partial Friend Class frmBsdctd
                 If trido(i).hi * 1000 + V(i) > 0 Then s_Mi = Space(9 - Len(Str(Fix(trido(i).hi * 1000 + V(i)))))
                 If trido(i).hi * 1000 + V(i) < 0 Then s_Mi = Space(8 - Len(Str(Fix(trido(i).hi * 1000 + V(i)))))
 
-                ss = "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" + trido(i).ds + Space(8 - Len(trido(i).ds)) + "-" + Space(8 - Len(RTrim(trido(i).dt))) + RTrim(trido(i).dt) + "|" + s_He + VB6.Format(trido(i).hi * 1000, "0.0") + " | " + sss + VB6.Format(V(i), "0.00") + "| " + s_Mi + VB6.Format(trido(i).hi * 1000 + V(i), "0.0") + " | " + Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) + VB6.Format(mo * Math.Sqrt(P(i)), "0.00") + " |"
+                ss = "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" + trido(i).ds + Space(Math.Max(0, 8 - Len(trido(i).ds))) + "-" + Space(Math.Max(0, 8 - Len(RTrim(trido(i).dt)))) + RTrim(trido(i).dt) + "|" + s_He + VB6.Format(trido(i).hi * 1000, "0.0") + " | " + sss + VB6.Format(V(i), "0.00") + "| " + s_Mi + VB6.Format(trido(i).hi * 1000 + V(i), "0.0") + " | " + Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) + VB6.Format(mo * Math.Sqrt(P(i)), "0.00") + " |"
             End If
             PrintLine(2, ss)
         Next i
@@ -126,6 +125,11 @@ Partial Friend Class frmBsdctd
         PrintLine(2, "     ----------------------ooo0ooo -------------------------")
         ' Closing flushes the report and frees file number 2 for reuse.
         FileClose(2)
+        Exit Sub
+LoiGhiTep:
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
+        FileClose(2)
+        Coloi = True
     End Sub
 
 End Class
