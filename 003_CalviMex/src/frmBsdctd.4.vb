@@ -2,9 +2,9 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Friend Class frmBsdctd
 	Inherits System.Windows.Forms.Form
 	Private Sub VietKetQuaRaTepWord()
-' Any runtime error jumps to the next statement, so a failure partway leaves a partial report with
-' no message, and FileClose is still reached.
-On Error Resume Next
+' Any runtime error jumps to the handler at the end, which closes the file and shows the error
+' message.
+On Error GoTo LoiGhiTep
         Dim s1, s2, s3 As String
 		s1 = "" : s2 = "" : s3 = ""
 		' The content is RTF despite the .doc name, and Word opens it as RTF. The CalviMex folder
@@ -191,5 +191,10 @@ PrintLine(3, "{\rtf {\fonttbl {\f0\fswiss .VntimeH;}{\f1\fswiss .Vntime;}} \pape
 		' This closes the last open group and the document group opened on the first line.
 		PrintLine(3, "\par }}")
 		FileClose(3)
+		Exit Sub
+LoiGhiTep:
+		FileClose(3)
+		MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+		Coloi = True
 	End Sub
 End Class
