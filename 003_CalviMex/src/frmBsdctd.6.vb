@@ -49,7 +49,7 @@ Partial Friend Class frmBsdctd
                     Exit For
                 End If
             Next
-            If lstTendiem.SelectedIndex < lstTendiem.Items.Count Then
+            If lstTendiem.SelectedIndex < lstTendiem.Items.Count - 1 Then
                 ' Moves to the next name so repeated Enter fills the route in list order.
                 lstTendiem.SetSelected(lstTendiem.SelectedIndex + 1, True)
             End If
