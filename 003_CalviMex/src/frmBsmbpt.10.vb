@@ -13,9 +13,9 @@ Partial Friend Class frmBsmbpt
     ''' order, and advances the progress bar between sections.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWordEN()
-        ' Any runtime error moves execution to the next statement, so the method runs to the end
-        ' even when a statement fails.
-        On Error Resume Next
+        ' Any runtime error moves execution to the handler at the end, which closes the file and
+        ' shows the error to the user.
+        On Error GoTo LoiGhiTep
         Dim fX As String
         Dim fse As String
         Dim fmtS As String
@@ -130,6 +130,8 @@ Partial Friend Class frmBsmbpt
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60
+                If VB6.Format(se, fse) = VB6.Format(60, fse) Then se = 0 : mi = mi + 1
+                If mi = 60 Then mi = 0 : de = de + 1
                 If i = 0 Then
                     Print(FileNum, "\pard \qc\intbl {\f0\fs28 ")
                 Else
@@ -225,6 +227,8 @@ Partial Friend Class frmBsmbpt
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60
+                If VB6.Format(se, fse) = VB6.Format(60, fse) Then se = 0 : mi = mi + 1
+                If mi = 60 Then mi = 0 : de = de + 1
 
                 ' V holds residuals in arc seconds, so dividing by 3600 adds the residual in
                 ' degrees before the adjusted angle is split. For example, +1.8" adds 0.0005 deg.
@@ -232,6 +236,8 @@ Partial Friend Class frmBsmbpt
                 de1 = Fix(deg)
                 mi1 = Fix((deg - de1) * 60)
                 se1 = ((deg - de1) * 60 - mi1) * 60
+                If VB6.Format(se1, fse) = VB6.Format(60, fse) Then se1 = 0 : mi1 = mi1 + 1
+                If mi1 = 60 Then mi1 = 0 : de1 = de1 + 1
                 If i = 0 Then
                     Print(FileNum, "\qc\intbl {\f0\fs28 ")
                 Else
@@ -417,8 +423,10 @@ Partial Friend Class frmBsmbpt
                 ' pair id-ic. Because s is printed through Sqrt as the distance, it holds the
                 ' squared length.
                 tuongho(dohinh(i).id, dohinh(i).ic)
+                If VB6.Format(se, fse) = VB6.Format(60, fse) Then se = 0 : mi = mi + 1
+                If mi = 60 Then mi = 0 : de = de + 1
                 dem = dem + 1
-                If i = 1 Then
+                If dem = 1 Then
                     Print(FileNum, "\qc\intbl {\f0\fs28 ")
                 Else
                     Print(FileNum, "\intbl \row \pard \qc\intbl {\f0\fs28 ")
@@ -483,7 +491,12 @@ Partial Friend Class frmBsmbpt
         PrintLine(FileNum, "\par}}")
 
         FileClose(FileNum)
+        Exit Sub
 
+LoiGhiTep:
+        FileClose(FileNum)
+        MsgBox(Err.Description)
+        Coloi = True
     End Sub
 #End Region
 End Class
