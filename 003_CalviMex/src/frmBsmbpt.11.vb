@@ -130,8 +130,8 @@ Partial Friend Class frmBsmbpt
                     Exit For
                 End If
             Next i
-            MsgBox(lstTendiem.SelectedIndex & ";" & lstTendiem.Items.Count)
-            If lstTendiem.SelectedIndex < lstTendiem.Items.Count Then
+            System.Diagnostics.Debug.WriteLine(lstTendiem.SelectedIndex & ";" & lstTendiem.Items.Count)
+            If lstTendiem.SelectedIndex < lstTendiem.Items.Count - 1 Then
                 lstTendiem.SetSelected(lstTendiem.SelectedIndex + 1, True)
             End If
         End If
@@ -309,10 +309,10 @@ Partial Friend Class frmBsmbpt
         OptTungdiem_CheckedChanged(sender, e)
     End Sub
     Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
-        ' Any runtime error below moves on to the next statement. The Coloi checks after DocTriDo,
+        ' Any runtime error below stops the run and is reported. The Coloi checks after DocTriDo,
         ' after computing the approximate coordinates, after correcting the measurements and after
-        ' writing the report are the only places the run stops.
-        On Error Resume Next
+        ' writing the report are the other places the run stops.
+        On Error GoTo Loi
 
 
         Coloi = False
@@ -401,10 +401,12 @@ Partial Friend Class frmBsmbpt
         ' go on to the adjustment.
         If ngoc <> 0 And ncanh = 0 And npvi <> 0 Then
             MsgBox("Không tính trường hợp lưới chỉ đo góc và phương vị", MsgBoxStyle.Information, "Thông báo")
+            ProgressBar1.Visible = False
             Exit Sub
         End If
         If ngoc = 0 And ncanh <> 0 And npvi <> 0 Then
             MsgBox("Không tính trường hợp lưới chỉ đo cạnh và phương vị", MsgBoxStyle.Information, "Thông báo")
+            ProgressBar1.Visible = False
             Exit Sub
         End If
 
@@ -413,7 +415,8 @@ Partial Friend Class frmBsmbpt
 
         ' The approximate coordinates of the first m points are written out before any correction
         ' or adjustment.
-        FileOpen(2, "D:\KQ.XY", OpenMode.Output)
+        System.IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex")
+        FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQ.XY", OpenMode.Output)
         For i = 0 To m - 1
             PrintLine(2, diem(i).Ten & "     " & diem(i).X & "     " & diem(i).Y)
         Next i
@@ -457,6 +460,11 @@ Partial Friend Class frmBsmbpt
         ' The drawing is built last and uses the Major, Minor and MajorAngle values from
         ' TinhToanMaTran.
         XemDoHinh()
+        Exit Sub
+Loi:
+        FileClose(2)
+        ProgressBar1.Visible = False
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo")
 
     End Sub
     Private Sub txtHm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHm.KeyPress
