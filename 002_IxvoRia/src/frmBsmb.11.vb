@@ -98,7 +98,7 @@ Partial Friend Class frmBsmb
                 Else
                     Print(3, "\pard \intbl \row \pard \qc\intbl ")
                 End If
-                Print(3, Format(i, "###") & " \cell \pard \qc\intbl " & canh(i).id & "-" & canh(i).ic & " \cell \pard\qr\intbl ")
+                Print(3, Format(i + 1, "###") & " \cell \pard \qc\intbl " & canh(i).id & "-" & canh(i).ic & " \cell \pard\qr\intbl ")
                 ' canh(i).s is the projected side, so the measured side is recovered by removing
                 ' both corrections, ds1 and ds2.
                 Print(3, Format(canh(i).s - ds1(i) - ds2(i), "##0.000") & " \cell \pard \qr\intbl ")

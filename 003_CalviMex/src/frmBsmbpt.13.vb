@@ -93,7 +93,7 @@ Partial Friend Class frmBsmbpt
                 Else
                     Print(3, "\pard \intbl \row \pard \qc\intbl ")
                 End If
-                Print(3, VB6.Format(i, "###") & " \cell \pard \qc\intbl " & canh(i).id & "-" & canh(i).ic & " \cell \pard\qr\intbl ")
+                Print(3, VB6.Format(i + 1, "###") & " \cell \pard \qc\intbl " & canh(i).id & "-" & canh(i).ic & " \cell \pard\qr\intbl ")
                 ' The measured distance is rebuilt as projected minus both corrections. For
                 ' example, s = 1000.050, ds1 = 0.030 and ds2 = 0.012 give 1000.008.
                 Print(3, VB6.Format(canh(i).s - ds1(i) - ds2(i), "##0.000") & " \cell \pard \qr\intbl ")
@@ -136,12 +136,12 @@ Partial Friend Class frmBsmbpt
                     Do
                         dem += 1
                         For j = 0 To ngoc - 1
-                            If goc(j).it = dinh_g And goc(j).ig = dinh_p Then
+                            If goc(j).it = dinh_g And goc(j).ig = dinh_p And dinh_g <> dinh_t Then
                                 cx_do += goc(j).rad
                                 dinh_g = goc(j).ip
                             End If
                         Next j
-                    Loop Until goc(j).ip = dinh_t Or dem > ngoc
+                    Loop Until dinh_g = dinh_t Or dem > ngoc
                     ' A zero sum means no chain of angles was found, so no triangle is recorded.
                     If cx_do = 0 Then
                         GoTo khong_tam_giac_1_2
@@ -174,12 +174,12 @@ khong_tam_giac_1_2:
                     Do
                         dem += 1
                         For j = 0 To ngoc - 1
-                            If goc(j).it = dinh_g And goc(j).ig = dinh_p Then
+                            If goc(j).it = dinh_g And goc(j).ig = dinh_p And dinh_g <> dinh_t Then
                                 cx_do += goc(j).rad
                                 dinh_g = goc(j).ip
                             End If
                         Next j
-                    Loop Until goc(j).ip = dinh_t Or dem > ngoc
+                    Loop Until dinh_g = dinh_t Or dem > ngoc
                     If cx_do = 0 Then
                         GoTo khong_tam_giac_2_3
                     End If

@@ -80,7 +80,7 @@ Partial Friend Class frmBsmbtd
                 ' Each row is closed by the \row that opens the next one; the last row is closed
                 ' after the loop.
                 If i = 0 Then Print(3, "\pard \qc\intbl ") Else Print(3, "\pard \intbl \row \pard \qc\intbl ")
-                Print(3, VB6.Format(i, "###") & " \cell \pard \qc\intbl " & canh(i).dd & "-" & canh(i).dc & " \cell \pard\qr\intbl ")
+                Print(3, VB6.Format(i + 1, "###") & " \cell \pard \qc\intbl " & canh(i).dd & "-" & canh(i).dc & " \cell \pard\qr\intbl ")
                 ' The measured length is recovered by removing both corrections, e.g. s=1000.123,
                 ' ds1=-0.050, ds2=0.020 gives 1000.153.
                 Print(3, VB6.Format(canh(i).s - ds1(i) - ds2(i), "##0.000") & " \cell \pard \qr\intbl ")

@@ -80,7 +80,7 @@ Partial Friend Class frmCDNgang
                 Else
                     Print(3, "\pard \intbl \row \pard \qc\intbl ")
                 End If
-                Print(3, VB6.Format(i, "###") & " \cell \pard \qc\intbl " & canh(i).dd & "-" & canh(i).dc & " \cell \pard\qr\intbl ")
+                Print(3, VB6.Format(i + 1, "###") & " \cell \pard \qc\intbl " & canh(i).dd & "-" & canh(i).dc & " \cell \pard\qr\intbl ")
                 ' The measured distance is rebuilt from the projected one. For example, s =
                 ' 1000.150, ds1 = -0.120 and ds2 = 0.030 give 1000.240.
                 Print(3, VB6.Format(canh(i).s - ds1(i) - ds2(i), "##0.000") & " \cell \pard \qr\intbl ")
