@@ -93,7 +93,7 @@ Partial Friend Class frmBsmbpt
         ReDim diem(0)
         '******************************************
         For i = 0 To BangNhapdiemgoc.RowCount - 1
-            If BangNhapdiemgoc.Rows(i).Cells(0).Value <> Nothing And BangNhapdiemgoc.Rows(i).Cells(1).Value <> Nothing And BangNhapdiemgoc.Rows(i).Cells(2).Value <> Nothing Then
+            If CoGiatri(BangNhapdiemgoc.Rows(i).Cells(0).Value) And CoGiatri(BangNhapdiemgoc.Rows(i).Cells(1).Value) And CoGiatri(BangNhapdiemgoc.Rows(i).Cells(2).Value) Then
                 sdg = sdg + 1
                 ReDim Preserve diem(UBound(diem) + 1)
                 diem(nd).Ten = Trim(BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString)
@@ -104,7 +104,7 @@ Partial Friend Class frmBsmbpt
         Next
         '*****************************************
         For i = 0 To BangNhappvigoc.RowCount - 1
-            If BangNhappvigoc.Rows(i).Cells(0).Value <> Nothing And BangNhappvigoc.Rows(i).Cells(1).Value <> Nothing And BangNhappvigoc.Rows(i).Cells(2).Value <> Nothing Then
+            If CoGiatri(BangNhappvigoc.Rows(i).Cells(0).Value) And CoGiatri(BangNhappvigoc.Rows(i).Cells(1).Value) And CoGiatri(BangNhappvigoc.Rows(i).Cells(2).Value) Then
                 npvi = npvi + 1
                 TimDiemMoi(Trim(BangNhappvigoc.Rows(i).Cells(0).Value.ToString))
                 TimDiemMoi(Trim(BangNhappvigoc.Rows(i).Cells(1).Value.ToString))
@@ -114,7 +114,7 @@ Partial Friend Class frmBsmbpt
         Next
         '*************************************************
         For i = 0 To BangNhapgocdo.RowCount - 1
-            If BangNhapgocdo.Rows(i).Cells(0).Value <> Nothing And BangNhapgocdo.Rows(i).Cells(1).Value <> Nothing And BangNhapgocdo.Rows(i).Cells(2).Value <> Nothing And BangNhapgocdo.Rows(i).Cells(3).Value <> Nothing Then
+            If CoGiatri(BangNhapgocdo.Rows(i).Cells(0).Value) And CoGiatri(BangNhapgocdo.Rows(i).Cells(1).Value) And CoGiatri(BangNhapgocdo.Rows(i).Cells(2).Value) And CoGiatri(BangNhapgocdo.Rows(i).Cells(3).Value) Then
                 ngoc = ngoc + 1
                 TimDiemMoi(Trim(BangNhapgocdo.Rows(i).Cells(0).Value.ToString))
                 TimDiemMoi(Trim(BangNhapgocdo.Rows(i).Cells(1).Value.ToString))
@@ -125,7 +125,7 @@ Partial Friend Class frmBsmbpt
         Next
         '*************************************************
         For i = 0 To BangNhapcanhdo.RowCount - 1
-            If BangNhapcanhdo.Rows(i).Cells(0).Value <> Nothing And BangNhapcanhdo.Rows(i).Cells(1).Value <> Nothing And BangNhapcanhdo.Rows(i).Cells(2).Value <> Nothing Then
+            If CoGiatri(BangNhapcanhdo.Rows(i).Cells(0).Value) And CoGiatri(BangNhapcanhdo.Rows(i).Cells(1).Value) And CoGiatri(BangNhapcanhdo.Rows(i).Cells(2).Value) Then
                 ncanh = ncanh + 1
                 TimDiemMoi(Trim(BangNhapcanhdo.Rows(i).Cells(0).Value.ToString))
                 TimDiemMoi(Trim(BangNhapcanhdo.Rows(i).Cells(1).Value.ToString))
@@ -256,10 +256,10 @@ Partial Friend Class frmBsmbpt
             k = 0
             ' Every known point is counted once here, so a known point that no observation uses is
             ' also reported.
-            For i = sdm To nd - 1
+            For i = 0 To sdg - 1
                 ' jj, kk and dong keep the last match. They are used only when k = 1, when that
                 ' match is the only one.
-                If i = ii Then jj = i : kk = 0 : dong = "bangdiemgoc" : k = k + 1
+                If Trim(BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString) = diem(ii).Ten Then jj = i : kk = 0 : dong = "bangdiemgoc" : k = k + 1
             Next
             '**********************************************
             For i = 0 To npvi - 1
