@@ -50,7 +50,7 @@ Partial Friend Class frmBsmbpt
                         ' subtracted instead of added.
                         For j = 0 To ngoc - 1
                             it = goc(j).it : ig = goc(j).ig : ip = goc(j).ip
-                            If ig = id And it = ic And diem(ip).ma = 1 Then
+                            If ig = id And it = ic And diem(ip).ma = 1 And diem(ic).ma = 0 Then
                                 xa = diem(ip).X : ya = diem(ip).Y
                                 xb = diem(id).X : yb = diem(id).Y
                                 dx = xb - xa : dy = yb - ya : s = canh(i).s
@@ -77,7 +77,7 @@ Partial Friend Class frmBsmbpt
                         Next j
                         For j = 0 To ngoc - 1
                             it = goc(j).it : ig = goc(j).ig : ip = goc(j).ip
-                            If ig = ic And it = id And diem(ip).ma = 1 Then
+                            If ig = ic And it = id And diem(ip).ma = 1 And diem(id).ma = 0 Then
                                 xa = diem(ip).X : ya = diem(ip).Y
                                 xb = diem(ic).X : yb = diem(ic).Y
                                 dx = xb - xa : dy = yb - ya : s = canh(i).s
@@ -174,7 +174,7 @@ Partial Friend Class frmBsmbpt
                             id = canh(j).id : ic = canh(j).ic
                             If (jd = id And jc = ic) Or (jd = ic And jc = id) Then Songoc = 1
                         Next j
-                        If Songoc = 1 Then
+                        If Songoc = 0 Then
                             xb = diem(jc).X : yb = diem(jc).Y
                             s = 1 : al = pvi(i).rad : al = al + 3.14159265358979
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
@@ -184,9 +184,9 @@ Partial Friend Class frmBsmbpt
                             Yd = diem(id).Y : Yc = diem(ic).Y
                             dx = Xc - Xd : dy = Yc - Yd : s = dx * dx + dy * dy : s = Math.Sqrt(s)
                             s = canh(0).s / s
-                            xb = diem(jd).X : yb = diem(jd).Y : al = pvi(i).rad : al = al + 3.14159265358979
+                            xb = diem(jc).X : yb = diem(jc).Y : al = pvi(i).rad : al = al + 3.14159265358979
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
-                            tdt(xb, yb, al, s) : diem(jc).X = xi : diem(jc).Y = yi : diem(jc).ma = 1 : m = m + 1
+                            tdt(xb, yb, al, s) : diem(jd).X = xi : diem(jd).Y = yi : diem(jd).ma = 1 : m = m + 1
                         End If
                     End If
                 End If
@@ -224,13 +224,13 @@ Partial Friend Class frmBsmbpt
                     End If
                     If diem(jt).ma = 0 And diem(jg).ma = 1 And diem(jp).ma = 1 Then
                         xb = diem(jg).X : yb = diem(jg).Y : xa = diem(jp).X : ya = diem(jp).Y
-                        goctrai = 6.28318530717958 - goc(i).rad
+                        gocphai = 6.28318530717958 - goc(i).rad
                         For j = 0 To ngoc - 1
                             it = goc(j).it : ig = goc(j).ig : ip = goc(j).ip
                             If it = jt And ig = jp And ip = jg Then
-                                gocphai = goc(j).rad
-                                ght(xa, ya, xb, yb, goctrai, gocphai) : diem(jp).X = xi : diem(jp).Y = yi
-                                diem(jp).ma = 1 : j = ngoc : m = m + 1
+                                goctrai = goc(j).rad
+                                ght(xa, ya, xb, yb, goctrai, gocphai) : diem(jt).X = xi : diem(jt).Y = yi
+                                diem(jt).ma = 1 : j = ngoc : m = m + 1
                             End If
                         Next j
                     End If
@@ -414,6 +414,7 @@ canhbao1:
         Exit Sub
         ' Xu ly loi
 LoiToaDoGanDung:
+        FileClose(1)
         MsgBox("Không tìm được toạ độ điểm mới, Đề nghị đọc lại hướng dẫn hoặc xem lại số liệu.", MsgBoxStyle.Critical, "Thông báo")
         Coloi = True
         Exit Sub
