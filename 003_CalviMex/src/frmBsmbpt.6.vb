@@ -188,7 +188,8 @@ Partial Friend Class frmBsmbpt
                 ' The azimuth residual is worked out in degrees, folded when its size exceeds 180,
                 ' and then multiplied by 3600 to give seconds.
                 V(i + ngc) = al - pvi(i).rad * 180 / 3.14159265358979
-                If (Math.Abs(V(i + ngc)) > 180) Then V(i + ngc) = 360 - V(i + ngc)
+                If (V(i + ngc) > 180) Then V(i + ngc) = V(i + ngc) - 360
+                If (V(i + ngc) < -180) Then V(i + ngc) = V(i + ngc) + 360
                 V(i + ngc) = V(i + ngc) * 3600
             Next i
         End If
@@ -305,6 +306,7 @@ Partial Friend Class frmBsmbpt
         ' pxa is the foot of the perpendicular measured from A along AB, and h is the offset from
         ' that line. For example, sa = sb = 5 and s = 6 give pxa = 3 and h = 4.
         pxa = (sa * sa - sb * sb + s * s) / (2 * s)
+        If sa * sa - pxa * pxa < 0 Then GoTo L0
         h = Math.Sqrt(sa * sa - pxa * pxa)
         frmTraiPhai.Label1.Text = "Đứng tại điểm " & Trim(ten1) & " nhìn về điểm " & Trim(ten2) & " điểm " & Trim(Ten3) & " ở bên trái hay bên phải?"
         frmTraiPhai.ShowDialog()
