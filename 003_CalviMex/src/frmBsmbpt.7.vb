@@ -128,6 +128,7 @@ Partial Friend Class frmBsmbpt
             fy = 0
             fs = 0
             Fa = 0
+            t = False
             ' The four cases are told apart only by whether the first two and last two station
             ' indices are at or above sdm. This case walks the line twice: first with a starting
             ' bearing of zero, then with the bearing turned to fit the known end points.
@@ -151,6 +152,7 @@ Partial Friend Class frmBsmbpt
                             Exit For
                         End If
                     Next j
+                    If j = ncanh Then Exit For
                     ' X goes with cos and Y with sin, so al is measured from the X axis.
                     diem(Tuyen(2)).X = diem(Tuyen(1)).X + s * Math.Cos(al)
                     diem(Tuyen(2)).Y = diem(Tuyen(1)).Y + s * Math.Sin(al)
@@ -261,6 +263,10 @@ Partial Friend Class frmBsmbpt
                                 Exit For
                             End If
                         Next j
+                        If j = ncanh Then
+                            t = False
+                            Exit For
+                        End If
                         If i < ntuyen - 1 Then
                             diem(Tuyen(i + 1)).X = diem(Tuyen(i)).X + s * Math.Cos(al)
                             diem(Tuyen(i + 1)).Y = diem(Tuyen(i)).Y + s * Math.Sin(al)
@@ -402,6 +408,10 @@ Partial Friend Class frmBsmbpt
                             Exit For
                         End If
                     Next j
+                    If j = ncanh Then
+                        t = False
+                        Exit For
+                    End If
                     If i < ntuyen - 1 Then
                         diem(Tuyen(i + 1)).X = diem(Tuyen(i)).X + s * Math.Cos(al)
                         diem(Tuyen(i + 1)).Y = diem(Tuyen(i)).Y + s * Math.Sin(al)
@@ -527,6 +537,10 @@ Partial Friend Class frmBsmbpt
                             Exit For
                         End If
                     Next j
+                    If j = ncanh Then
+                        t = False
+                        Exit For
+                    End If
                     If i < ntuyen - 1 Then
                         diem(Tuyen(i + 1)).X = diem(Tuyen(i)).X + s * Math.Cos(al)
                         diem(Tuyen(i + 1)).Y = diem(Tuyen(i)).Y + s * Math.Sin(al)
@@ -649,6 +663,10 @@ Partial Friend Class frmBsmbpt
                             Exit For
                         End If
                     Next j
+                    If j = ncanh And i < ntuyen - 1 Then
+                        t = False
+                        Exit For
+                    End If
                     ' Stations up to Tuyen(ntuyen-2) get new coordinates. At ntuyen-2 the computed
                     ' position of Tuyen(ntuyen-1) goes to Xc, Yc. The step at ntuyen-1 only
                     ' carries al onto the final leg.
@@ -673,6 +691,12 @@ Partial Friend Class frmBsmbpt
                 ' Azimuth misclosure in radians. Only this case sets Fa, so cases 1–3 print no
                 ' azimuth lines.
                 Fa = al - Alfade
+                Do While Fa > Math.PI
+                    Fa = Fa - 2 * Math.PI
+                Loop
+                Do While Fa <= -Math.PI
+                    Fa = Fa + 2 * Math.PI
+                Loop
             End If
 
             ' t is the flag left by the last station walked in this line.
