@@ -7,9 +7,8 @@ Partial Friend Class frmBsmbpt
 	Inherits System.Windows.Forms.Form
 
 Private Sub GhiKetQuaRaTepText()
-	' With Resume Next, a statement that raises an error is skipped and the next one runs, so the
-	' report is written to the end even if single lines fail.
-	On Error Resume Next
+	' Any statement that raises an error jumps to Loi, which reports it and sets Coloi.
+	On Error GoTo Loi
 	' File number 2 must not already be open elsewhere. OpenMode.Output replaces any earlier
 	' report at this path in the user's Documents\CalviMex folder.
 	FileOpen(2, (System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal) & "\CalviMex\KQBSMBPT.kq"), OpenMode.Output)
@@ -95,9 +94,9 @@ Private Sub GhiKetQuaRaTepText()
 		' Qxy=0, the inner root is 2, so A = mo*sqrt(5) and B = mo*sqrt(3).
 		Major(i) = mo * Math.Sqrt((R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))) + Math.Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1)))) / Math.Sqrt(2)
 		Minor(i) = mo * Math.Sqrt((R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))) - Math.Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1)))) / Math.Sqrt(2)
-		' This is the doubled orientation angle. Atan returns it in (-pi/2, pi/2), and negatives
+		' This is the doubled orientation angle. Atan2 returns it in (-pi, pi], and negatives
 		' are shifted up by 2pi.
-		MajorAngle(i) = Math.Atan(2 * R(2 * i + ir(2 * i + 1)) / (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
+		MajorAngle(i) = Math.Atan2(2 * R(2 * i + ir(2 * i + 1)), (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
 		If MajorAngle(i) < 0 Then MajorAngle(i) = (MajorAngle(i) + 2 * Math.PI)
 		If (diem(i).X >= 0) Then
 			' This table is narrower: the X integer part is right-aligned to 8 characters and Y to
@@ -179,7 +178,7 @@ Private Sub GhiKetQuaRaTepText()
 			id = canh(i).id
 			ic = canh(i).ic
 			xau = Space(6 - Len(Str(Fix(canh(i).s))))
-			xau1 = Space(6 - Len(Str(Fix(canh(i).s + V(i)))))
+			xau1 = Space(6 - Len(Str(Fix(canh(i).s + V(i + ngoc)))))
 			If ds1(i) > 0 Then xau2 = Space(2 - Len(Str(Fix(ds1(i))))) & "+"
 			If ds1(i) < 0 Then xau2 = Space(2 - Len(Str(Fix(ds1(i)))))
 			If VB6.Format(ds1(i), "0.000") = 0 Then xau2 = Space(2 - Len(Str(Fix(ds1(i))))) & " "
@@ -302,6 +301,7 @@ Private Sub GhiKetQuaRaTepText()
 	FileClose(2)
 	Exit Sub
 Loi:
+	FileClose(2)
 	MsgBox("Sai số quá to không hợp lệ, đề nghị kiểm tra lại tệp số liệu." & Chr(13), MsgBoxStyle.Critical, "Thông báo lỗi")
 	Coloi = True
 End Sub
