@@ -112,6 +112,8 @@ Partial Friend Class frmBsmbpt
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60
+                If VB6.Format(se, mang1) = VB6.Format(60, mang1) Then se = 0 : mi = mi + 1
+                If mi = 60 Then mi = 0 : de = de + 1
                 If i = 0 Then
                     Print(5, "\pard \qc\intbl {\f0\fs28 ")
                 Else
@@ -213,12 +215,16 @@ Partial Friend Class frmBsmbpt
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60
+                If VB6.Format(se, mang1) = VB6.Format(60, mang1) Then se = 0 : mi = mi + 1
+                If mi = 60 Then mi = 0 : de = de + 1
                 ' V(i) is the angle correction in arc seconds, so it is divided by 3600 before
                 ' being added to the degrees. Example: 89°59'58" plus +3" gives 90°00'01".
                 deg = deg + V(i) / 3600
                 de1 = Fix(deg)
                 mi1 = Fix((deg - de1) * 60)
                 se1 = ((deg - de1) * 60 - mi1) * 60
+                If VB6.Format(se1, mang1) = VB6.Format(60, mang1) Then se1 = 0 : mi1 = mi1 + 1
+                If mi1 = 60 Then mi1 = 0 : de1 = de1 + 1
                 If i = 0 Then
                     Print(5, "\qc\intbl {\f0\fs28 ")
                 Else
@@ -381,8 +387,10 @@ Partial Friend Class frmBsmbpt
             ' Only entries whose ma is 0 get a row and count toward the weakest-pair summaries.
             If dohinh(i).ma = 0 Then
                 Call tuongho(dohinh(i).id, dohinh(i).ic)
+                If VB6.Format(se, mang1) = VB6.Format(60, mang1) Then se = 0 : mi = mi + 1
+                If mi = 60 Then mi = 0 : de = de + 1
                 dem = dem + 1
-                If i = 1 Then
+                If dem = 1 Then
                     Print(5, "\qc\intbl {\f0\fs28 ")
                 Else : Print(5, "\intbl \row \pard \qc\intbl {\f0\fs28 ")
                 End If
