@@ -148,7 +148,7 @@ Partial Friend Class frmBsmbtd
 					Exit For
 				End If
 			Next 
-			If lstTendiem.SelectedIndex < lstTendiem.Items.Count Then
+			If lstTendiem.SelectedIndex < lstTendiem.Items.Count - 1 Then
 				lstTendiem.SetSelected(lstTendiem.SelectedIndex + 1, True)
 			End If
 		End If
@@ -275,11 +275,11 @@ Partial Friend Class frmBsmbtd
     End Sub
     Private Sub txttenluoi_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txttenluoi.KeyPress
         Dim KeyAscii As Short
-        KeyAscii = CShort(Asc(eventArgs.KeyChar))
+        KeyAscii = CShort(AscW(eventArgs.KeyChar))
         If KeyAscii = 13 Then
             txtma.Focus()
         End If
-        eventArgs.KeyChar = Chr(KeyAscii)
+        eventArgs.KeyChar = ChrW(KeyAscii)
         If KeyAscii = 0 Then eventArgs.Handled = True
 	End Sub
 	Private Sub CmdNhapdocao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdNhapdocao.Click
@@ -342,9 +342,9 @@ Partial Friend Class frmBsmbtd
 		
 	End Sub
     Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
-        ' Errors in any step are skipped. Only coloi, reset here and checked between steps, stops
-        ' the run.
-        On Error Resume Next
+        ' An error in any step stops the run, as does coloi, reset here and checked between
+        ' steps.
+        On Error GoTo LoiBinhSai
 
         coloi = False
         ProgressBar1.Visible = True : ProgressBar1.Value = 0
@@ -424,13 +424,15 @@ Partial Friend Class frmBsmbtd
             ProgressBar1.Visible = False
             Exit Sub
         End If
-        ' These two combinations are refused, and they return without hiding the progress bar.
+        ' These two combinations are refused.
         If ngoc <> 0 And ncanh = 0 And npvi <> 0 Then
             MsgBox("Không tính trường hợp lưới chỉ đo goc và phương vị", MsgBoxStyle.Information, "Thông báo")
+            ProgressBar1.Visible = False
             Exit Sub
         End If
         If ngoc = 0 And ncanh <> 0 And npvi <> 0 Then
             MsgBox("Không tính trường hợp lưới chỉ đo cạnh và phương vị", MsgBoxStyle.Information, "Thông báo")
+            ProgressBar1.Visible = False
             Exit Sub
         End If
         ' Approximate coordinates are needed only when there are points beyond the sdg starting
@@ -485,7 +487,7 @@ Partial Friend Class frmBsmbtd
             'KQ trong Word
             If MsgBox("Bạn có muốn xem kết quả trên nền phần mềm Word không?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Thông báo") = MsgBoxResult.Yes Then
                 ' Process.Start must be able to resolve winword.exe.
-                Process.Start("winword.exe", Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQBSMBTD.doc")
+                Process.Start("winword.exe", Chr(34) & Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQBSMBTD.doc" & Chr(34))
             End If
 
         End If
@@ -494,7 +496,10 @@ Partial Friend Class frmBsmbtd
         If MsgBox("Bạn có muốn xem đồ hình không?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Thông báo") = MsgBoxResult.Yes Then
             Call XemDoHinh()
         End If
-
+        Exit Sub
+LoiBinhSai:
+        ProgressBar1.Visible = False
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo")
     End Sub
 
 End Class
