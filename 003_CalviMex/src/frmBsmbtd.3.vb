@@ -15,28 +15,28 @@ Partial Class frmBsmbtd
         ncanh = 0
         npvi = 0
         For i = 0 To BangNhapdiemgoc.RowCount - 1
-            If (BangNhapdiemgoc.Rows(i).Cells(0).Value <> Nothing And BangNhapdiemgoc.Rows(i).Cells(1).Value <> Nothing And BangNhapdiemgoc.Rows(i).Cells(2).Value <> Nothing) Then
+            If (CoGiatri(BangNhapdiemgoc.Rows(i).Cells(0).Value) And CoGiatri(BangNhapdiemgoc.Rows(i).Cells(1).Value) And CoGiatri(BangNhapdiemgoc.Rows(i).Cells(2).Value)) Then
                 sdg += 1
             Else
                 Exit For
             End If
         Next
         For i = 0 To BangNhappvigoc.RowCount - 1
-            If (BangNhappvigoc.Rows(i).Cells(0).Value <> Nothing And BangNhappvigoc.Rows(i).Cells(1).Value <> Nothing And BangNhappvigoc.Rows(i).Cells(2).Value <> Nothing) Then
+            If (CoGiatri(BangNhappvigoc.Rows(i).Cells(0).Value) And CoGiatri(BangNhappvigoc.Rows(i).Cells(1).Value) And CoGiatri(BangNhappvigoc.Rows(i).Cells(2).Value)) Then
                 npvi += 1
             Else
                 Exit For
             End If
         Next
         For i = 0 To BangNhapgocdo.RowCount - 1
-            If (BangNhapgocdo.Rows(i).Cells(0).Value <> Nothing And BangNhapgocdo.Rows(i).Cells(1).Value <> Nothing And BangNhapgocdo.Rows(i).Cells(2).Value <> Nothing And BangNhapgocdo.Rows(i).Cells(3).Value <> Nothing) Then
+            If (CoGiatri(BangNhapgocdo.Rows(i).Cells(0).Value) And CoGiatri(BangNhapgocdo.Rows(i).Cells(1).Value) And CoGiatri(BangNhapgocdo.Rows(i).Cells(2).Value) And CoGiatri(BangNhapgocdo.Rows(i).Cells(3).Value)) Then
                 ngoc += 1
             Else
                 Exit For
             End If
         Next
         For i = 0 To BangNhapcanhdo.RowCount - 1
-            If (BangNhapcanhdo.Rows(i).Cells(0).Value <> Nothing And BangNhapcanhdo.Rows(i).Cells(1).Value <> Nothing And BangNhapcanhdo.Rows(i).Cells(2).Value <> Nothing) Then
+            If (CoGiatri(BangNhapcanhdo.Rows(i).Cells(0).Value) And CoGiatri(BangNhapcanhdo.Rows(i).Cells(1).Value) And CoGiatri(BangNhapcanhdo.Rows(i).Cells(2).Value)) Then
                 ncanh += 1
             Else
                 Exit For
@@ -196,7 +196,7 @@ loi:
             dong = ""
             k = 0
             For i = 0 To BangNhapdiemgoc.RowCount - 1
-                If Trim(BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString) = diem(ii).Ten Then
+                If Trim(Convert.ToString(BangNhapdiemgoc.Rows(i).Cells(0).Value)) = diem(ii).Ten Then
                     jj = i
                     kk = 0
                     dong = "bangdiemgoc"
@@ -205,7 +205,7 @@ loi:
             Next i
             For i = 0 To BangNhappvigoc.RowCount - 1
                 For j = 0 To 1
-                    If Trim(BangNhappvigoc.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten Then
+                    If Trim(Convert.ToString(BangNhappvigoc.Rows(i).Cells(j).Value)) = diem(ii).Ten Then
                         jj = i
                         kk = j
                         dong = "bangpvigoc"
@@ -215,7 +215,7 @@ loi:
             Next i
             For i = 0 To BangNhapgocdo.RowCount - 1
                 For j = 0 To 2
-                    If Trim(BangNhapgocdo.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten Then
+                    If Trim(Convert.ToString(BangNhapgocdo.Rows(i).Cells(j).Value)) = diem(ii).Ten Then
                         jj = i
                         kk = j
                         dong = "banggocdo"
@@ -277,7 +277,7 @@ loi:
             If OptTungdiem.Checked Then
                 For i = 0 To BangNhapdocao.RowCount - 1
                     For k = 0 To sdg + sdm - 1
-                        If diem(k).Ten = Trim(BangNhapdocao.Rows(i).Cells(0).Value.ToString) Then
+                        If diem(k).Ten = Trim(Convert.ToString(BangNhapdocao.Rows(i).Cells(0).Value)) Then
                             H(k) = Val(BangNhapdocao.Rows(i).Cells(1).Value)
                         End If
                     Next k
