@@ -42,7 +42,7 @@ DauCD2:
                     Next j
                     For j = 0 To ngoc - 1
                         tgp(goc(j).dt, goc(j).dg, goc(j).dp)
-                        If ig = id And it = ic And diem(ip).ma = 1 Then
+                        If ig = id And it = ic And diem(ip).ma = 1 And diem(ic).ma = 0 Then
                             xa = diem(ip).X : ya = diem(ip).Y
                             xb = diem(id).X : yb = diem(id).Y
                             DX = xb - xa : DY = yb - ya
@@ -76,7 +76,7 @@ DauCD2:
                     Next j
                     For j = 0 To ngoc - 1
                         tgp(goc(j).dt, goc(j).dg, goc(j).dp)
-                        If ig = ic And it = id And diem(ip).ma = 1 Then
+                        If ig = ic And it = id And diem(ip).ma = 1 And diem(id).ma = 0 Then
                             xa = diem(ip).X : ya = diem(ip).Y
                             xb = diem(ic).X : yb = diem(ic).Y
                             DX = xb - xa : DY = yb - ya
@@ -139,6 +139,8 @@ DauCD2:
                             yb = diem(jc).Y
                             s = canh(j).s
                             al = pvi(i).rad
+                            al = al + 3.14159265358979
+                            If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s)
                             diem(jd).X = xi
                             diem(jd).Y = yi
@@ -154,6 +156,8 @@ DauCD2:
                             yb = diem(jc).Y
                             s = canh(j).s
                             al = pvi(i).rad
+                            al = al + 3.14159265358979
+                            If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s)
                             diem(jd).X = xi
                             diem(jd).Y = yi
@@ -214,7 +218,7 @@ DauCD2:
                         dc(canh(j).dd, canh(j).dc)
                         If jd = id And jc = ic Or jd = ic And jc = id Then dem1 = 1
                     Next j
-                    If dem1 = 1 Then
+                    If dem1 = 0 Then
                         xb = diem(jc).X
                         yb = diem(jc).Y
                         s = 1
@@ -235,15 +239,15 @@ DauCD2:
                         s = DX * DX + DY * DY
                         s = Math.Sqrt(s)
                         s = canh(0).s / s
-                        xb = diem(jd).X
-                        yb = diem(jd).Y
+                        xb = diem(jc).X
+                        yb = diem(jc).Y
                         al = pvi(i).rad
                         al = al + 3.14159265358979
                         If al > 6.28318530717958 Then al = al - 6.28318530717958
                         tdt(xb, yb, al, s)
-                        diem(jc).X = xi
-                        diem(jc).Y = yi
-                        diem(jc).ma = 1
+                        diem(jd).X = xi
+                        diem(jd).Y = yi
+                        diem(jd).ma = 1
                         m = m + 1
                     End If
                 End If
@@ -297,17 +301,17 @@ DauCD2:
                 If diem(jt).ma = 0 And diem(jg).ma = 1 And diem(jp).ma = 1 Then
                     xb = diem(jg).X : yb = diem(jg).Y
                     xa = diem(jp).X : ya = diem(jp).Y
-                    goctrai = 6.28318530717958 - goc(i).rad
+                    gocphai = 6.28318530717958 - goc(i).rad
                     For j = 0 To ngoc - 1
                         it = goc(j).dt
                         ig = goc(j).dg
                         ip = goc(j).dp
                         If it = jt And ig = jp And ip = jg Then
-                            gocphai = goc(j).rad
+                            goctrai = goc(j).rad
                             ght(xa, ya, xb, yb, goctrai, gocphai)
-                            diem(jp).X = xi
-                            diem(jp).Y = yi
-                            diem(jp).ma = 1
+                            diem(jt).X = xi
+                            diem(jt).Y = yi
+                            diem(jt).ma = 1
                             j = ngoc
                             m = m + 1
                         End If
@@ -492,6 +496,7 @@ tl:
                 If dlgCommonDialogOpen.FileName <> "" Then
 
                     FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+                    Try
                     ' The file starts with a point count, followed by one line per point that
                     ' TachXau splits into name, X and Y.
                     Input(1, sodiem)
@@ -518,6 +523,10 @@ tl:
                         GoTo DauCD2
                     End If
                     FileClose(1)
+                    Catch
+                        FileClose(1)
+                        Throw
+                    End Try
                 Else
                     GoTo ketthucCD2
                 End If

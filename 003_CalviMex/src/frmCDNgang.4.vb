@@ -67,7 +67,7 @@ Partial Friend Class frmCDNgang
                         ' This is the mirrored listing of the angle, with the unknown end as it
                         ' and the known third point as ip, so the angle is subtracted instead of
                         ' added.
-                        If ig = Id And it = ic And diem(ip).ma = 1 Then
+                        If ig = Id And it = ic And diem(ip).ma = 1 And diem(ic).ma = 0 Then
                             xa = diem(ip).X
                             ya = diem(ip).Y
                             xb = diem(Id).X
@@ -117,7 +117,7 @@ Partial Friend Class frmCDNgang
                         With goc(j)
                             tgp(.dt, .dg, .dp)
                         End With
-                        If ig = ic And it = Id And diem(ip).ma = 1 Then
+                        If ig = ic And it = Id And diem(ip).ma = 1 And diem(Id).ma = 0 Then
                             xa = diem(ip).X
                             ya = diem(ip).Y
                             xb = diem(ic).X
@@ -201,6 +201,8 @@ Partial Friend Class frmCDNgang
                             yb = diem(jc).Y
                             s = canh(j).s
                             alfa = pvi(i).rad
+                            alfa = alfa + 3.14159265358979
+                            If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                             tdt(xb, yb, alfa, s)
                             diem(jd).X = xi
                             diem(jd).Y = yi
@@ -218,6 +220,8 @@ Partial Friend Class frmCDNgang
                             yb = diem(jc).Y
                             s = canh(j).s
                             alfa = pvi(i).rad
+                            alfa = alfa + 3.14159265358979
+                            If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                             tdt(xb, yb, alfa, s)
                             diem(jd).X = xi
                             diem(jd).Y = yi
@@ -292,7 +296,7 @@ Partial Friend Class frmCDNgang
                         End With
                         If jd = Id And jc = ic Or jd = ic And jc = Id Then kt = 1
                     Next j
-                    If kt = 1 Then
+                    If kt = 0 Then
                         xb = diem(jc).X
                         yb = diem(jc).Y
                         s = 1
@@ -317,15 +321,15 @@ Partial Friend Class frmCDNgang
                         s = sqrt * sqrt + t * t
                         s = Math.Sqrt(s)
                         s = canh(0).s / s
-                        xb = diem(jd).X
-                        yb = diem(jd).Y
+                        xb = diem(jc).X
+                        yb = diem(jc).Y
                         alfa = pvi(i).rad
                         alfa = alfa + 3.14159265358979
                         If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                         tdt(xb, yb, alfa, s)
-                        diem(jc).X = xi
-                        diem(jc).Y = yi
-                        diem(jc).ma = 1
+                        diem(jd).X = xi
+                        diem(jd).Y = yi
+                        diem(jd).ma = 1
                         m = m + 1
                     End If
                 End If
@@ -396,17 +400,17 @@ Partial Friend Class frmCDNgang
                     yb = diem(jg).Y
                     xa = diem(jp).X
                     ya = diem(jp).Y
-                    goctrai = 6.28318530717958 - goc(i).rad
+                    gocphai = 6.28318530717958 - goc(i).rad
                     For j = 0 To ngoc - 1
                         it = CShort(goc(j).dt)
                         ig = CShort(goc(j).dg)
                         ip = CShort(goc(j).dp)
                         If it = jt And ig = jp And ip = jg Then
-                            gocphai = goc(j).rad
+                            goctrai = goc(j).rad
                             ght(xa, ya, xb, yb, goctrai, gocphai)
-                            diem(jp).X = xi
-                            diem(jp).Y = yi
-                            diem(jp).ma = 1
+                            diem(jt).X = xi
+                            diem(jt).Y = yi
+                            diem(jt).ma = 1
                             j = ngoc
                             m = m + 1
                         End If
@@ -694,6 +698,7 @@ Errol2:
 Errol:
         MsgBox("Không tìm được toạ độ điểm mới, đề nghị đọc lại hướng dẫn hoặc xem lại số liệu", MsgBoxStyle.Critical, "Thông báo")
         Coloi = True
+        FileClose(1)
     End Sub
 #End Region
 End Class
