@@ -93,7 +93,7 @@ ttt:
         Next
     End Sub
     Function Timtuyen(ByRef dd As Short, ByRef cc As Short) As Boolean
-        Dim dau, cuoi As Short
+        Dim dau, cuoi, truoc As Short
         For i = 0 To ncanh - 1
             dc(canh(i).dd, canh(i).dc)
             If diem(id).ma + diem(ic).ma = 1 Then
@@ -107,6 +107,7 @@ thoat_for:
         ' The walk goes on while the current end is below sdm and stops at the first point at or
         ' above sdm; True only if that point is cc.
         Do While cuoi < sdm
+            truoc = cuoi
             For i = 0 To ncanh - 1
                 dc(canh(i).dd, canh(i).dc)
                 If id = cuoi Then
@@ -131,6 +132,7 @@ thoat_for2:
                 End If
 thoat_for3:
             Next
+            If cuoi = truoc Then Exit Do
         Loop
         If cuoi = cc Then Return True Else Return False
     End Function
@@ -380,9 +382,11 @@ thoat_for3:
             fx = fx - (diem(ccuoi).X - diem(ddau).X)
             fy = fy - (diem(ccuoi).Y - diem(ddau).Y)
             fs = Math.Sqrt(fx * fx + fy * fy)
-            ' This difference is not reduced to a range, so a small misclosure may show up near
-            ' plus or minus 2 pi.
+            ' This difference is reduced to the range from minus pi to pi, so a small misclosure
+            ' stays small.
             Fa = al - alphaC
+            If Fa > 3.14159265358979 Then Fa = Fa - 6.28318530717958
+            If Fa < -3.14159265358979 Then Fa = Fa + 6.28318530717958
         End If
     End Sub
     Private Sub hcg(ByRef it As Short, ByRef ig As Short, ByRef ip As Short)

@@ -103,7 +103,7 @@ Partial Friend Class frmCDNgang
     ''' if the walk stops at cc.
     ''' </summary>
     Function Timtuyen(ByRef dd As Short, ByRef cc As Short) As Boolean
-        Dim Iz, Jz As Short
+        Dim Iz, Jz, Jtruoc As Short
         For i = 0 To ncanh - 1
             Call dc(canh(i).dd, canh(i).dc)
             ' The first side must have exactly one end flagged as known.
@@ -123,6 +123,7 @@ Partial Friend Class frmCDNgang
         ' Stations with index >= sdm are treated as end points, so the walk stops at the first of
         ' them.
         Do While Jz < sdm
+            Jtruoc = Jz
             For i = 0 To ncanh - 1
                 Call dc(canh(i).dd, canh(i).dc)
                 If Id = Jz Then
@@ -148,6 +149,7 @@ Partial Friend Class frmCDNgang
                     Next j
                 End If
             Next i
+            If Jz = Jtruoc Then Exit Do
         Loop
         If Jz = cc Then Timtuyen = True Else Timtuyen = False
     End Function
@@ -400,8 +402,11 @@ Partial Friend Class frmCDNgang
             fx = fx - (diem(cuoi).X - diem(dau).X)
             fy = fy - (diem(cuoi).Y - diem(dau).Y)
             fs = Sqrt(fx * fx + fy * fy)
-            ' Fa is the angular closure in radians, carried azimuth minus known azimuth.
+            ' Fa is the angular closure in radians, carried azimuth minus known azimuth, reduced to
+            ' the range from minus pi to pi.
             Fa = al - al2
+            If Fa > 3.14159265358979 Then Fa = Fa - 6.28318530717958
+            If Fa < -3.14159265358979 Then Fa = Fa + 6.28318530717958
         End If
     End Sub
 #End Region
