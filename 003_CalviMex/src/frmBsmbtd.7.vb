@@ -33,6 +33,7 @@ Partial Friend Class frmBsmbtd
         ' c is the distance from A along AB to the foot of the perpendicular, and b is the offset
         ' from AB. For example, s=10, sa=6 and sb=8 give c=3.6 and b=4.8.
         c = (sa * sa - sb * sb + s * s) / (2 * s)
+        If sa * sa - c * c < 0 Then GoTo L0
         b = Math.Sqrt(sa * sa - c * c)
         frmTraiPhai.Label1.Text = "Đứng từ điểm " & Trim(ten1) & " nhìn về điểm " & Trim(ten2) & " điểm " & Trim(Ten3) & " ở bên trái hay bên phải?"
         frmTraiPhai.ShowDialog()
@@ -144,6 +145,7 @@ vtchm:
         ' Output mode overwrites the previous report. File number 2 stays open until FileClose at
         ' the end.
         FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQKTT.KT", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox("Không mở được tệp kết quả: " & Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         PrintLine(2, "                    KÕt Qu¶ KiÓm Tra TuyÕn ")
 
         ' This centres the network name near column 31. For example, a 10-character name gets 26
@@ -183,9 +185,11 @@ vtchm:
                     ' Tuyen is filled from index 1. When several points share a name, the last
                     ' match wins.
                     k = k + 1
+                    Tuyen(k) = -1
                     For ii = 0 To nd - 1
                         If diem(ii).Ten = Tendiem Then Tuyen(k) = ii
                     Next
+                    If Tuyen(k) = -1 Then MsgBox("Không tìm thấy điểm " & Tendiem, MsgBoxStyle.Critical, "Thông báo lỗi") : FileClose(2) : Exit Sub
                 Else
                     Exit For
                 End If

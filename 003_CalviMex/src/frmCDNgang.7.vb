@@ -67,6 +67,7 @@ Partial Friend Class frmCDNgang
         ' h is the distance along the baseline from A to the foot of the new point, and a is the
         ' offset across it. With sa = 5, sb = 5 and s = 8, h = 4 and a = 3.
         Dim h As Double = (sa * sa - sb * sb + s * s) / (2 * s)
+        If sa * sa - h * h < 0 Then GoTo Bao
         a = Sqrt(sa * sa - h * h)
         frmTraiPhai.Label1.Text = "Đứng tại điểm " & Trim(ten1) & " nhìn về điêm " & Trim(ten2) & " điểm " & Trim(Ten3) & " ở bên trái hay bên phải?"
         frmTraiPhai.ShowDialog()
@@ -158,9 +159,10 @@ Bao:
         On Error Resume Next
         Dim fh, fw, fp As Double
         Dim st As String = ""
-        ' File number 2 is used for every write below. Under Resume Next, a failed open makes the
-        ' prints fail silently.
+        ' File number 2 is used for every write below. A failed open is reported and ends the
+        ' check.
         FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQKTT.KT", OpenMode.Output, OpenAccess.Default, OpenShare.Default)
+        If Err.Number <> 0 Then MsgBox("Không mở được tệp kết quả: " & Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         PrintLine(2, "                    KÕt Qu¶ KiÓm Tra TuyÕn ")
         PrintLine(2, Space(CInt(31 - Fix((Len(txttenluoi.Text) / 2)))) & txttenluoi.Text)
         ' A grade text not listed here leaves all three limits at 0.
@@ -203,10 +205,11 @@ Bao:
                     st = st & ", " & Trim(Tendiem)
                     ' k is raised before the store, so stations fill Tuyen from index 1.
                     k = k + 1
+                    Tuyen(k) = -1
                     For ii = 0 To nd - 1
-                        ' A station name not found in diem leaves Tuyen(k) from an earlier line.
                         If diem(ii).Ten = Tendiem Then Tuyen(k) = ii
                     Next
+                    If Tuyen(k) = -1 Then MsgBox("Không tìm thấy điểm " & Tendiem, MsgBoxStyle.Critical, "Thông báo lỗi") : FileClose(2) : Exit Sub
                 Else
                     Exit For
                 End If
