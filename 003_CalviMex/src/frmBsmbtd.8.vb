@@ -8,14 +8,14 @@ Partial Friend Class frmBsmbtd
     ''' after those are filled.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWord()
-        ' With this in force a failing statement is skipped rather than raised. If the folder does
-        ' not exist, the open fails and every write after it fails too, which leaves no file and
-        ' no message.
-        On Error Resume Next
+        ' A failing statement jumps to the handler at the end, which shows the error and closes
+        ' the file. The folder is created first when it does not exist.
+        On Error GoTo LoiGhiTep
 
         ' Output mode replaces any earlier report at this path, and the content is RTF despite the
         ' .doc name. Every write below uses file number 5, so that number must not be open
         ' elsewhere while this runs.
+        My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\CalviMex")
         FileOpen(5, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\CalviMex\KQBSMBTD.doc", OpenMode.Output)
         ' The page is 11907 × 16840 twips, which is A4 (210 × 297 mm) at 1440 twips per inch. The
         ' margins are 1418 ≈ 25 mm left, 1021 ≈ 18 mm right, and 1134 = 20 mm top and bottom. The
@@ -455,6 +455,10 @@ Partial Friend Class frmBsmbtd
         PrintLine(5, "\par        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".")
         PrintLine(5, "\par     ----------------------ooo0ooo -------------------------")
         PrintLine(5, "\par}}")
+        FileClose(5)
+        Exit Sub
+LoiGhiTep:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         FileClose(5)
 
     End Sub
