@@ -15,9 +15,9 @@ Partial Friend Class frmBsmbtd
         Dim xau1, xau2, xau3, xau4 As String 'Dùng cho việc xắp xếp dòng kết quả in ra tệp
 
         Dim dem As Short
-        ' Any failing statement, such as a bad index or a division by zero, is skipped and writing
-        ' continues, so a partial or blank row can appear in the file.
-        On Error Resume Next
+        ' Any failing statement, such as a bad index or a division by zero, jumps to
+        ' GhiKetQua_Error, which shows a message and sets Coloi.
+        On Error GoTo GhiKetQua_Error
         'Ghi kết quả ra tệp
         FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQBSMBTD.kq", OpenMode.Output)
         'Lưới khống chế
@@ -68,7 +68,7 @@ Partial Friend Class frmBsmbtd
             If xi < 0 Then xau1 = VB.Space(10 - Len(Str(Fix(xi))))
             If yi >= 0 Then xau2 = VB.Space(11 - Len(Str(Fix(yi))))
             If yi < 0 Then xau2 = VB.Space(10 - Len(Str(Fix(yi))))
-            xau3 = VB.Space(8 - Len(BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString))
+            xau3 = VB.Space(Math.Max(0, 8 - Len(BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString)))
             PrintLine(2, "               | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString & xau3 & "|" & xau1 & VB6.Format(xi, "#0.0000#") & " |" & xau2 & VB6.Format(yi, "#0.0000#") & " |")
         Next i
         PrintLine(2, "               *=================================================*" & vbCrLf)
@@ -98,9 +98,9 @@ Partial Friend Class frmBsmbtd
                                        - Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) _
                                        + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1)))) / Sqrt(2)
 
-            ' Atan of 2*Qxy/(Qxx - Qyy) gives twice the bearing of the major axis. When Qxx equals
-            ' Qyy the Double division yields infinity or NaN rather than raising an error.
-            MajorAngle(i) = Atan(2 * R(2 * i + ir(2 * i + 1)) / (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
+            ' Atan2 of 2*Qxy and (Qxx - Qyy) gives twice the bearing of the major axis. When Qxx equals
+            ' Qyy it returns +/- pi/2 (or 0) rather than raising an error.
+            MajorAngle(i) = Atan2(2 * R(2 * i + ir(2 * i + 1)), (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
             ' This lifts a negative double angle into 0..2*pi. The (90 / pi) factor on the output
             ' line then halves it into degrees, so the printed F(o) falls in 0..180. Example:
             ' -pi/2 becomes 3*pi/2, which prints as 135.0.
@@ -113,7 +113,7 @@ Partial Friend Class frmBsmbtd
 
             ' Standard deviations are in metres, and the 100 factor gives the centimetres named in
             ' the header.
-            PrintLine(2, " | " & i + 1 & VB.Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & xau1 & VB6.Format(diem(i).X, "0.000") & "|" & xau2 & VB6.Format(diem(i).Y, "0.000") & "| " & VB6.Format(100 * mo * Sqrt(R(2 * i + ir(2 * i))), "0.00") & "| " & VB6.Format(100 * mo * Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Major(i), "0.00") & "| " & VB6.Format(100 * Minor(i), "0.00") & "|" & VB6.Format((90 / pi) * MajorAngle(i), "00.0") & "|")
+            PrintLine(2, " | " & i + 1 & VB.Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & xau1 & VB6.Format(diem(i).X, "0.000") & "|" & xau2 & VB6.Format(diem(i).Y, "0.000") & "| " & VB6.Format(100 * mo * Sqrt(R(2 * i + ir(2 * i))), "0.00") & "| " & VB6.Format(100 * mo * Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Major(i), "0.00") & "| " & VB6.Format(100 * Minor(i), "0.00") & "|" & VB6.Format((90 / pi) * MajorAngle(i), "00.0") & "|")
         Next i
         PrintLine(2, " *===========================================================================*" & vbCrLf)
 
@@ -136,7 +136,7 @@ Partial Friend Class frmBsmbtd
             ' below reads s again after each tuongho call.
             s = Sqrt(X(2 * i) * X(2 * i) + X(2 * i + 1) * X(2 * i + 1))
             xau3 = VB.Space(6 - Len(Str(Fix(1000 * s))))
-            PrintLine(2, "               | " & i + 1 - sdm & VB.Space(5 - Len(Str(i + 1 - sdm))) & "| " & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & xau1 & VB6.Format(1000 * X(2 * i), "0.00") & "  |" & xau2 & VB6.Format(1000 * X(2 * i + 1), "0.00") & "  |" & xau3 & VB6.Format(1000 * s, "0.00") & "  |")
+            PrintLine(2, "               | " & i + 1 - sdm & VB.Space(5 - Len(Str(i + 1 - sdm))) & "| " & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & xau1 & VB6.Format(1000 * X(2 * i), "0.00") & "  |" & xau2 & VB6.Format(1000 * X(2 * i + 1), "0.00") & "  |" & xau3 & VB6.Format(1000 * s, "0.00") & "  |")
         Next i
         PrintLine(2, "               *================================================*" & vbCrLf)
         '*******************************************************************************
@@ -180,7 +180,7 @@ Partial Friend Class frmBsmbtd
                 ' compared to 0 numerically under Option Strict Off.
                 If VB6.Format(V(i), "0.00") = 0 Then xau2 = VB.Space(4 - Len(Str(Fix(V(i))))) & " "
 
-                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & goc(i).dt & Space(8 - Len(goc(i).dt)) & "|" & goc(i).dg & Space(8 - Len(goc(i).dg)) & "|" & goc(i).dp & Space(8 - Len(goc(i).dp)) & "|" & Xau & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & " |" & xau2 & VB6.Format(V(i), "0.00") & " |" & xau1 & de1 & " " & VB6.Format(mi1, "00") & " " & VB6.Format(se1, "00.00") & " |")
+                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & goc(i).dt & Space(Math.Max(0, 8 - Len(goc(i).dt))) & "|" & goc(i).dg & Space(Math.Max(0, 8 - Len(goc(i).dg))) & "|" & goc(i).dp & Space(Math.Max(0, 8 - Len(goc(i).dp))) & "|" & Xau & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & " |" & xau2 & VB6.Format(V(i), "0.00") & " |" & xau1 & de1 & " " & VB6.Format(mi1, "00") & " " & VB6.Format(se1, "00.00") & " |")
             Next i
             PrintLine(2, "   #=====================================================================#" & vbCrLf)
         End If
@@ -214,7 +214,7 @@ Partial Friend Class frmBsmbtd
                 If VB6.Format(ds2(i), "0.000") = 0 Then xau4 = VB.Space(3 - Len(Str(Fix(ds2(i))))) & " "
                 ' The measured-length column prints s - ds1 - ds2. canh(i).s therefore holds the
                 ' length after both reductions, and the column removes them again for display.
-                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & canh(i).dd & Space(8 - Len(canh(i).dd)) & "|" & canh(i).dc & Space(8 - Len(canh(i).dc)) & "|" & Xau & VB6.Format((canh(i).s - ds1(i) - ds2(i)), "0.000") & " | " & xau2 & VB6.Format(ds1(i), "0.000") & " |" & xau4 & VB6.Format(ds2(i), "0.000") & " |" & xau3 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format((canh(i).s + V(i + ngoc)), "0.000") & " |")
+                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & canh(i).dd & Space(Math.Max(0, 8 - Len(canh(i).dd))) & "|" & canh(i).dc & Space(Math.Max(0, 8 - Len(canh(i).dc))) & "|" & Xau & VB6.Format((canh(i).s - ds1(i) - ds2(i)), "0.000") & " | " & xau2 & VB6.Format(ds1(i), "0.000") & " |" & xau4 & VB6.Format(ds2(i), "0.000") & " |" & xau3 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format((canh(i).s + V(i + ngoc)), "0.000") & " |")
             Next i
             PrintLine(2, "   *=========================================================================*" & vbCrLf)
         End If
@@ -231,7 +231,7 @@ Partial Friend Class frmBsmbtd
                 If V(i + ngoc) > 0 Then xau2 = VB.Space(4 - Len(Str(Fix(V(i + ngoc))))) & "+"
                 If V(i + ngoc) < 0 Then xau2 = VB.Space(4 - Len(Str(Fix(V(i + ngoc)))))
                 If VB6.Format(V(i + ngoc), "0.000") = 0 Then xau2 = VB.Space(4 - Len(Str(Fix(V(i + ngoc))))) & " "
-                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & canh(i).dd & Space(8 - Len(canh(i).dd)) & " | " & canh(i).dc & Space(8 - Len(canh(i).dc)) & "  |" & Xau & VB6.Format(canh(i).s, "0.000") & " |" & xau2 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format((canh(i).s + V(i + ngoc)), "0.000") & " |")
+                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & canh(i).dd & Space(Math.Max(0, 8 - Len(canh(i).dd))) & " | " & canh(i).dc & Space(Math.Max(0, 8 - Len(canh(i).dc))) & "  |" & Xau & VB6.Format(canh(i).s, "0.000") & " |" & xau2 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format((canh(i).s + V(i + ngoc)), "0.000") & " |")
             Next i
             PrintLine(2, "   *================================================================*" & vbCrLf)
         End If
@@ -277,7 +277,7 @@ Partial Friend Class frmBsmbtd
             ' The last column is mo * Sqrt(fs + Fa * s / rho^2), with rho = 206264.806247097
             ' seconds per radian. Fa is in square seconds and s is the squared length, so the
             ' azimuth term becomes square metres.
-            PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(8 - Len(diem(dohinh(i).dd).Ten)) & "|" & diem(dohinh(i).dc).Ten & Space(8 - Len(diem(dohinh(i).dc).Ten)) & "|" & Space(7 - Xau) & VB6.Format(Sqrt(s), "0.000") & " | " & VB6.Format(mo * Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Sqrt(s) / (mo * Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), "0.000") & "|")
+            PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dd).Ten))) & "|" & diem(dohinh(i).dc).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dc).Ten))) & "|" & Space(7 - Xau) & VB6.Format(Sqrt(s), "0.000") & " | " & VB6.Format(mo * Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Sqrt(s) / (mo * Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), "0.000") & "|")
             'TÌM SONG TUYEN NGAN NHAT DE XAC DINH DOAN CANH YEU NHAT .
             If min > Sqrt(s) / (mo * Sqrt(fs)) Then min = Sqrt(s) / (mo * Sqrt(fs)) : d1 = dohinh(i).dd : c1 = dohinh(i).dc
             'Tim moA lon nhat .
