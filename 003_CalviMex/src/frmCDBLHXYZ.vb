@@ -147,7 +147,7 @@ Friend Class frmCDBLHXYZ
 
                 ' Str(i + 1) includes the sign space, so row 1 gets 3 spaces and fills the 5-wide
                 ' STT column. Names are padded to the 8-wide name column.
-                PrintLine(2, "    | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & b & VB6.Format(diem(i).X, "#0.0000") & "|" & c & VB6.Format(diem(i).Y, "#0.0000") & "|" & d & VB6.Format(diem(i).Z, "#0.0000") & "|")
+                PrintLine(2, "    | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & b & VB6.Format(diem(i).X, "#0.0000") & "|" & c & VB6.Format(diem(i).Y, "#0.0000") & "|" & d & VB6.Format(diem(i).Z, "#0.0000") & "|")
             Next
 
             PrintLine(2, "    *========================================================*" & vbNewLine)
@@ -186,7 +186,7 @@ Friend Class frmCDBLHXYZ
                 d = a & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.000000")
                 If diem(i).H > 0 Then c = Space(9 - Len(Str(Fix(diem(i).H))))
                 If diem(i).H < 0 Then c = Space(8 - Len(Str(Fix(diem(i).H))))
-                PrintLine(2, "    | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & b & "|" & d & "|" & c & VB6.Format(diem(i).H, "#0.0000") & "|")
+                PrintLine(2, "    | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & b & "|" & d & "|" & c & VB6.Format(diem(i).H, "#0.0000") & "|")
             Next
 
             PrintLine(2, "    *==============================================================*" & vbNewLine)
@@ -444,20 +444,20 @@ Friend Class frmCDBLHXYZ
                     ' H of this pass, so these three lines must stay in this order.
                     diem(i).B = Atan(diem(i).Z / (p * (1 - EPS2 * NN / (NN + diem(i).H))))
 
-                    ' The loop has no pass limit and ends only when B changes by 1e-10 rad or
-                    ' less. On the ellipsoid that is about 6378137 × 1e-10 ≈ 0.64 mm.
+                    ' The loop has no pass limit and ends when B changes by 1e-10 rad or
+                    ' less, or when B is not a number. On the ellipsoid that is about 6378137 × 1e-10 ≈ 0.64 mm.
                     If Abs(diem(i).B - Lat0) <= 0.0000000001 Then
                         Check = True
                     Else
                         Lat0 = diem(i).B
                         Check = False
                     End If
-                Loop Until Check = True
-                ' Atan returns values in -π/2..π/2. Negative results get PI added, so L always
-                ' ends up in 0..π.
-                diem(i).L = Atan(diem(i).Y / diem(i).X)
+                Loop Until Check = True Or Double.IsNaN(diem(i).B)
+                ' Atan2 returns values in -π..π. Negative results get 2·PI added, so L always
+                ' ends up in 0..2π.
+                diem(i).L = Atan2(diem(i).Y, diem(i).X)
                 If diem(i).L < 0 Then
-                    diem(i).L = diem(i).L + PI
+                    diem(i).L = diem(i).L + 2 * PI
                 End If
             Next i
         End If
@@ -585,6 +585,7 @@ Friend Class frmCDBLHXYZ
             .Title = "Mở tệp số liệu chuyển đổi BLH sang XYZ và ngược lại "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
             If DlgCommonDialogOpen.FileName <> "" Then
                 Dim cacDong() As String = System.IO.File.ReadAllLines(DlgCommonDialogOpen.FileName)
