@@ -126,9 +126,9 @@ Friend Class frmCDBLXY
                 If diem(i).X < 0 Then b = Space(8 - Len(Str(Fix(diem(i).X))))
                 If diem(i).Y > 0 Then d = Space(9 - Len(Str(Fix(diem(i).Y))))
                 If diem(i).Y < 0 Then d = Space(8 - Len(Str(Fix(diem(i).Y))))
-                ' Names are padded to 8 characters. A longer name makes Space raise an error, and
-                ' under Resume Next that point's line is left out.
-                PrintLine(2, "           | " & (i + 1) & Space(5 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & b & VB6.Format(diem(i).X, "#0.0000") & " |" & d & VB6.Format(diem(i).Y, "#0.0000") & " |")
+                ' Names are padded to 8 characters. A longer name is written in full without
+                ' padding.
+                PrintLine(2, "           | " & (i + 1) & Space(5 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & b & VB6.Format(diem(i).X, "#0.0000") & " |" & d & VB6.Format(diem(i).Y, "#0.0000") & " |")
             Next i
             PrintLine(2, "           *============================================*" & vbNewLine)
             PrintLine(2, "          ----------------------ooo0ooo------------------", vbNewLine)
@@ -165,7 +165,7 @@ Friend Class frmCDBLXY
                 If Len(Str(de)) = 3 Then a = " "
                 If Len(Str(de)) = 4 Then a = ""
                 d = a & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00000")
-                PrintLine(2, "    | " & (i + 1) & Space(5 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & b & " | " & d & " |")
+                PrintLine(2, "    | " & (i + 1) & Space(5 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & b & " | " & d & " |")
             Next i
             PrintLine(2, "    *=================================================*" & vbNewLine)
             PrintLine(2, "       ----------------------ooo0ooo------------------", vbNewLine)
@@ -340,8 +340,8 @@ Friend Class frmCDBLXY
                 dong = Table1.Rows(i).Cells(1).Value.ToString
                 TachXau(dong)
                 de = Val(MangXau(0))
-                mi = Val(MangXau(1))
-                se = Val(MangXau(2))
+                mi = If(UBound(MangXau) >= 1, Val(MangXau(1)), 0)
+                se = If(UBound(MangXau) >= 2, Val(MangXau(2)), 0)
                 ' Degrees, minutes and seconds become radians, for example 21 01 30 gives 21.025°,
                 ' about 0.366955 rad. de and mi are Short, so any fraction in the degree or minute
                 ' field is rounded off; only the seconds keep decimals.
@@ -351,8 +351,8 @@ Friend Class frmCDBLXY
                 dong = Table1.Rows(i).Cells(2).Value.ToString
                 TachXau(dong)
                 de = Val(MangXau(0))
-                mi = Val(MangXau(1))
-                se = Val(MangXau(2))
+                mi = If(UBound(MangXau) >= 1, Val(MangXau(1)), 0)
+                se = If(UBound(MangXau) >= 2, Val(MangXau(2)), 0)
                 diem(i).L = ((de + mi / 60 + se / 3600) * Math.PI) / 180
             Next i
             aa = Val(txta.Text) : bb = Val(txtb.Text)
@@ -502,7 +502,7 @@ Friend Class frmCDBLXY
                 Do
                     t0 = t1
                     t1 = Xo / A0 + (A2 * Math.Sin(2 * t0) / 2 - A4 * Math.Sin(4 * t0) / 4 + A6 * Math.Sin(6 * t0) / 6 - A8 * Math.Sin(8 * t0) / 8) / A0
-                Loop Until Math.Abs(t1 - t0) <= 0.00000000000001   'Sai so (epsilon)
+                Loop Until Math.Abs(t1 - t0) <= 0.00000000000001 Or Double.IsNaN(t1 - t0)   'Sai so (epsilon)
                 Bo = t1 'Xap xi ban dau
                 ' From here Bo is the footpoint latitude. The B and L series below are in powers
                 ' of Y/(mo*NN), up to the 8th and 7th power. NN, MM, W and y = tan Bo are all
@@ -512,7 +512,7 @@ Friend Class frmCDBLXY
                 MM = (1 - e2) * NN / (1 - e2 * Math.Sin(Bo) * Math.Sin(Bo))
                 W = (1 - e2 * Math.Sin(Bo) * Math.Sin(Bo)) / (1 - e2)
                 'tinh toa do B THEO Bo 
-                diem(i).b = Bo + (y / (mo * MM)) * (-(diem(i).Y ^ 2) / (2 * mo * NN) + ((diem(i).Y ^ 4) / (24 * mo ^ 3 * NN ^ 3)) * (-4 * W ^ 2 + 9 * W * (1 - y ^ 2) + 12 * y ^ 2) - ((diem(i).Y ^ 6) / (720 * mo ^ 5 * NN ^ 5)) * (8 * W ^ 4 * (11 - 24 * y ^ 2) - 12 * W ^ 3 * (21 - 71 * y ^ 2) + 15 * W ^ 2 * (15 - 98 * y ^ 2 - 15 * y ^ 4) + 180 * W * (5 * y ^ 2 - 3 * y ^ 4) + 360 * y ^ 4) + ((diem(i).Y ^ 8) / (40320 * mo ^ 7 * NN ^ 7)) * (1385 + 3633 * y ^ 2 + 4095 * y ^ 4 + 1575 * y ^ 6))
+                diem(i).b = Bo + (y / (mo * MM)) * (-(diem(i).Y ^ 2) / (2 * mo * NN) + ((diem(i).Y ^ 4) / (24 * mo ^ 3 * NN ^ 3)) * (-4 * W ^ 2 + 9 * W * (1 - y ^ 2) + 12 * y ^ 2) - ((diem(i).Y ^ 6) / (720 * mo ^ 5 * NN ^ 5)) * (8 * W ^ 4 * (11 - 24 * y ^ 2) - 12 * W ^ 3 * (21 - 71 * y ^ 2) + 15 * W ^ 2 * (15 - 98 * y ^ 2 + 15 * y ^ 4) + 180 * W * (5 * y ^ 2 - 3 * y ^ 4) + 360 * y ^ 4) + ((diem(i).Y ^ 8) / (40320 * mo ^ 7 * NN ^ 7)) * (1385 + 3633 * y ^ 2 + 4095 * y ^ 4 + 1575 * y ^ 6))
                 'tinh toa do L theo Bo 
                 diem(i).L = Lo + (diem(i).Y / (mo * NN) - ((diem(i).Y ^ 3) / (6 * mo ^ 3 * NN ^ 3)) * (W + 2 * y ^ 2) + ((diem(i).Y ^ 5) / (120 * mo ^ 5 * NN ^ 5)) * (-4 * W ^ 3 * (1 - 6 * y ^ 2) + W ^ 2 * (9 - 68 * y ^ 2) + 72 * W * y ^ 2 + 24 * y ^ 4) - ((diem(i).Y ^ 7) / (5040 * mo ^ 7 * NN ^ 7)) * (61 + 662 * y ^ 2 + 1320 * y ^ 4 + 720 * y ^ 6)) / Math.Cos(Bo)
                 diem(i).Y = diem(i).Y + 500000
@@ -669,6 +669,9 @@ Loi:
             PrintLine(1, Table1.Rows(i).Cells(0).Value, Table1.Rows(i).Cells(1).Value, Table1.Rows(i).Cells(2).Value)
         Next i
         FileClose(1)
+        If Err.Number <> 0 And DlgCommonDialogSave.FileName <> "" Then
+            MsgBox("Không lưu được tệp số liệu.", 16, "Thông báo lỗi")
+        End If
     End Sub
 
     Public Sub mnuHuongdan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHuongdan.Click
@@ -710,15 +713,15 @@ Loi:
     Private Sub CboEllips_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboEllips.SelectedIndexChanged
         Select Case CboEllips.Text
             Case "WGS-84"
-                ' The Double is turned into text using the current culture, and Val later reads
-                ' only "." as the decimal point.
-                txta.Text = 6378137.0
-                txtb.Text = 6356752.31424783
+                ' The values are set as text with "." as the decimal point, because Val later
+                ' reads only "." as the decimal point.
+                txta.Text = "6378137"
+                txtb.Text = "6356752.31424783"
                 txta.Enabled = False
                 txtb.Enabled = False
             Case "Krasovski"
-                txta.Text = 6378245.0
-                txtb.Text = 6356863.01877305
+                txta.Text = "6378245"
+                txtb.Text = "6356863.01877305"
                 txta.Enabled = False
                 txtb.Enabled = False
             Case "Ellips khác"
