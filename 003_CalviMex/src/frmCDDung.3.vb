@@ -12,9 +12,8 @@ Partial Friend Class frmCDDung
     ''' Writes the whole report to KQQTLun.kq in the current directory, replacing any existing file.
     ''' </summary>
     Private Sub VietKetQuaRaTep()
-        ' Any runtime error skips only the failing statement, so the report is still written and
-        ' closed, but that line may be missing or wrong.
-        On Error Resume Next
+        ' Any runtime error is shown, closes the report file and sets Coloi for the caller.
+        On Error GoTo LoiGhiTep
         Dim s As String = ""
         Dim dong1 As String = ""
         Dim dong As String = ""
@@ -47,7 +46,7 @@ Partial Friend Class frmCDDung
             If diem(i).H < 0 Then dong1 = Space(7 - Len(Str(Fix(diem(i).H))))
             ' Shows the height before adjustment. For example, H = 12.3456 m and X = 2.0 mm give
             ' 12.3436 m.
-            s = "                 | " & CStr(i + 1 - nxd) & Space(5 - Len(Str(i + 1 - nxd))) & "|  " & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "  |" & dong1 & Format(Math.Round(diem(i).H - X(i) / 1000, 4), "#0.0000#") & " |"
+            s = "                 | " & CStr(i + 1 - nxd) & Space(5 - Len(Str(i + 1 - nxd))) & "|  " & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "  |" & dong1 & Format(Math.Round(diem(i).H - X(i) / 1000, 4), "#0.0000#") & " |"
             PrintLine(2, s)
         Next i
         PrintLine(2, "                 #=====o============o=============#" & vbCrLf)
@@ -72,7 +71,7 @@ Partial Friend Class frmCDDung
             ' mo = 1.20 and R = 0.25 give 0.60 mm.
             PrintLine(2,
                      "   | " & CStr(i + 1) & Space(5 - (Len(Str(i + 1)))) &
-                     "| " & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & " |" & Space(7 - Len(Str(Fix(diem(i).H)))) & Format(diem(i).H, "0.0000") & " |" &
+                     "| " & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & " |" & Space(7 - Len(Str(Fix(diem(i).H)))) & Format(diem(i).H, "0.0000") & " |" &
                      Space(5 - Len(Str(Fix(X(i))))) & s & Format(X(i), "0.00") & " |" & Space(5 - Len(Str(CDbl(Format(Fix(mo * Math.Sqrt(R(i + ir(i)))), "0.0"))))) & Format((mo * Math.Sqrt(R(i + ir(i)))), "0.00") & " |" &
                      mdString.dong & "|")
         Next i
@@ -120,8 +119,8 @@ Partial Friend Class frmCDDung
                     dong2 = Space(5 - Len(Str(Fix(trido(i).hi + V(i) / 1000))))
                 End If
                 'mhi
-                s = "  | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(8 - Len(trido(i).ds)) _
-                & "-" & Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & "|" & dong1 & Format(trido(i).hi, "0.0000") & " | " & dong & Format(V(i), "0.00") & "| " & dong2 _
+                s = "  | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(Math.Max(0, 8 - Len(trido(i).ds))) _
+                & "-" & Space(Math.Max(0, 8 - Len(RTrim(trido(i).dt)))) & RTrim(trido(i).dt) & "|" & dong1 & Format(trido(i).hi, "0.0000") & " | " & dong & Format(V(i), "0.00") & "| " & dong2 _
                 & Format(trido(i).hi + V(i) / 1000, "0.0000") & " | " & Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) & Format(mo * Math.Sqrt(P(i)), "0.00") & " |"
             Else
                 If trido(i).hi * 1000 > 0 Then
@@ -147,8 +146,8 @@ Partial Friend Class frmCDDung
                     dong2 = Space(8 - Len(Str(Fix(trido(i).hi * 1000 + V(i)))))
                 End If
                 'mhi
-                s = "  | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(8 - Len(trido(i).ds)) _
-           & "-" & Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & "|" & dong1 & Format(trido(i).hi * 1000, "0.0") & " | " & dong & Format(V(i), "0.00") & "| " & dong2 _
+                s = "  | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(Math.Max(0, 8 - Len(trido(i).ds))) _
+           & "-" & Space(Math.Max(0, 8 - Len(RTrim(trido(i).dt)))) & RTrim(trido(i).dt) & "|" & dong1 & Format(trido(i).hi * 1000, "0.0") & " | " & dong & Format(V(i), "0.00") & "| " & dong2 _
            & Format(trido(i).hi * 1000 + V(i), "0.0") & " | " & Space(4 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) & Format(mo * Math.Sqrt(P(i)), "0.00") & " |"
             End If
             PrintLine(2, s)
@@ -185,6 +184,11 @@ Partial Friend Class frmCDDung
         ' Prints only the major and minor parts of the assembly version.
         PrintLine(2, "        KÕt qu¶ ®" & ChrW(173) & "îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & vbCrLf)
         PrintLine(2, "     ----------------------ooo0ooo -------------------------")
+        FileClose(2)
+        Exit Sub
+LoiGhiTep:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi")
+        Coloi = True
         FileClose(2)
     End Sub
 End Class
