@@ -9,10 +9,11 @@ Partial Friend Class frmCDDung
 #Region " TOP MENU "
 
     Private Sub VietKetQuaRaTepWord()
-        ' With Resume Next, a failing statement is passed over and writing continues with the next
-        ' one.
-        On Error Resume Next
+        ' A failing statement stops the writing; the handler at the end closes the file and reports
+        ' the error.
+        On Error GoTo LoiGhiTep
 
+        Dim daMoTep As Boolean = False
         Dim M1 As String = ""
         Dim D1 As String = ""
         Dim V1 As String = ""
@@ -20,6 +21,7 @@ Partial Friend Class frmCDDung
         ' Output mode creates the file or truncates an existing one. File number 3 must not
         ' already be open elsewhere.
         FileOpen(3, "KQQTLun.doc", OpenMode.Output)
+        daMoTep = True
 
         ' RTF ignores line breaks, so Print versus PrintLine only changes the file layout. Where
         ' two writes meet, a control word must still end in a space, backslash or brace. Groups
@@ -291,6 +293,10 @@ Partial Friend Class frmCDDung
         PrintLine(3, "\par }}")
         ' Releases file number 3 so it can be reused.
         FileClose(3)
+        Exit Sub
+LoiGhiTep:
+        If daMoTep Then FileClose(3)
+        MsgBox(Err.Description)
     End Sub
 
 
