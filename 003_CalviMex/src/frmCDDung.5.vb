@@ -231,9 +231,10 @@ Partial Friend Class frmCDDung
             Else
                 ' In millimetre mode the observation is scaled from metres, while V is already in
                 ' mm and is added unchanged.
-                Print(3, Format(trido(i).hi * 1000, cboDCX.Text) & " \cell \pard \qr\intbl ")
-                PrintLine(3, Format(V(i), cboDCX.Text) & " \cell \pard\qr\intbl " & Format(trido(i).hi * 1000 + V(i), cboDCX.Text) & "\cell " & _
-                "\pard\qr\intbl " & Format(mo * Math.Sqrt(P(i)), cboDCX.Text) & " \cell ")
+                ktu = New String() {"##0", "##0.0", "##0.00"}(cboDCX.SelectedIndex)
+                Print(3, Format(trido(i).hi * 1000, ktu) & " \cell \pard \qr\intbl ")
+                PrintLine(3, Format(V(i), ktu) & " \cell \pard\qr\intbl " & Format(trido(i).hi * 1000 + V(i), ktu) & "\cell " & _
+                "\pard\qr\intbl " & Format(mo * Math.Sqrt(P(i)), ktu) & " \cell ")
 
             End If
 
@@ -258,11 +259,11 @@ Partial Friend Class frmCDDung
         PrintLine(3, "\par       -----------------------------------------------------")
 
 
-        If Len(Today.Day) = 2 Then slngay = "0"
-        If Len(Today.Day) = 3 Then slngay = ""
+        If Len(Str(Today.Day)) = 2 Then slngay = "0"
+        If Len(Str(Today.Day)) = 3 Then slngay = ""
 
-        If Len(Today.Month) = 2 Then slthang = "0"
-        If Len(Today.Month) = 3 Then slthang = ""
+        If Len(Str(Today.Month)) = 2 Then slthang = "0"
+        If Len(Str(Today.Month)) = 3 Then slthang = ""
 
         PrintLine(3, UnicodeToRTF("\par                               Ngày " & slngay & Today.Day & " tháng " & slthang & Month(Today) & " năm " & Year(Today)))
         PrintLine(3, UnicodeToRTF("\par        Người  thực  hiện   đo :........................"))

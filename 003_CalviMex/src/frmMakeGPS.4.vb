@@ -804,16 +804,16 @@ Partial Friend Class frmMakeGPS
         PrintLine(5, UnicodeToRTF("\par" & vbTab & vbTab & vbTab & "Trung bình : " & "Stb = " _
         & Format(stb, crms) & "m"))
         PrintLine(5, "\par ---------------------------------------------------------")
-        If Len(Today.Day) = 2 Then
+        If Len(Str(Today.Day)) = 2 Then
             cTKD = "0"
         End If
-        If Len(Today.Day) = 3 Then
+        If Len(Str(Today.Day)) = 3 Then
             cTKD = ""
         End If
-        If Len(Today.Month) = 2 Then
+        If Len(Str(Today.Month)) = 2 Then
             cTHD = "0"
         End If
-        If Len(Today.Month) = 3 Then
+        If Len(Str(Today.Month)) = 3 Then
             cTHD = ""
         End If
         PrintLine(5, UnicodeToRTF("\par                                            Ngày " _
