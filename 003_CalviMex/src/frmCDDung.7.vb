@@ -58,7 +58,7 @@ Partial Class frmCDDung
                     Exit For
                 End If
             Next
-            If lstTendiem.SelectedIndex < lstTendiem.Items.Count Then
+            If lstTendiem.SelectedIndex < lstTendiem.Items.Count - 1 Then
                 ' Moves the list selection ahead, so pressing Enter repeatedly enters the stations
                 ' in list order.
                 lstTendiem.SetSelected(lstTendiem.SelectedIndex + 1, True)
