@@ -166,6 +166,7 @@ loi:    Coloi = True
         On Error Resume Next
         ii = 0
         Do
+            Dim iitruoc As Integer = ii
             For i = 0 To ndo - 1 Step 1
                 st(trido(i).ds, trido(i).dt)
                 If (diem(i1).ma + diem(i2).ma) = 1 And diem(i1).ma = 1 Then
@@ -181,6 +182,11 @@ loi:    Coloi = True
                     End If
                 End If
             Next i
+            If ii = iitruoc And ii < nxd Then
+                Coloi = True
+                MsgBox("Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
+                Exit Do
+            End If
         Loop Until ii = nxd
     End Sub
     ''' <summary>
