@@ -146,7 +146,7 @@ Friend Class frmCDMuichieu
             ' The row number is padded to a 5-character column. Str(1) is " 1", so three spaces
             ' follow "1". Names are padded to 8 characters.
             PrintLine(2, "  | " & i + 1 & Space(5 - Len(Str(i + 1))) & _
-            "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & X & VB6.Format(x1, "#0.000") & _
+            "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & X & VB6.Format(x1, "#0.000") & _
             " |" & y & VB6.Format(y1, "#0.000") & " |" & Xm & VB6.Format(diem(i).X, "#0.000") & _
             " |" & ym & VB6.Format(diem(i).Y, "#0.000") & " |")
         Next
@@ -809,6 +809,7 @@ Friend Class frmCDMuichieu
             .Title = "Mở tệp số liệu chuyển đổi BL sang XY và ngược lại"
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
@@ -848,7 +849,7 @@ Err_Renamed:
     End Sub
 
     Private Sub tbSaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbSaveFile.Click
-        On Error Resume Next
+        On Error GoTo Err_Renamed
         With DlgCommonDialogSave
             .Title = "Hộp thoại lưu tệp tin "
             .Filter = "Tệp số liệu (*.sl)|*.sl|Tệp số liệu (*.xy)|*.xy|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
@@ -858,14 +859,21 @@ Err_Renamed:
             .FileName = ""
             .ShowDialog()
         End With
+        If DlgCommonDialogSave.FileName = "" Then Exit Sub
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
         PrintLine(1, txtMota.Text)
         For i = 0 To Table1.RowCount - 1
             ' PrintLine puts each field in its own print zone, so name, X and Y come out separated
-            ' by spaces, below the description line.
-            PrintLine(1, Table1.Rows(i).Cells(0).Value.ToString, Table1.Rows(i).Cells(1).Value.ToString, Table1.Rows(i).Cells(2).Value.ToString)
+            ' by spaces, below the description line. An empty row is left out, as the reader stops at a
+            ' blank line.
+            If Trim(Convert.ToString(Table1.Rows(i).Cells(0).Value) & Convert.ToString(Table1.Rows(i).Cells(1).Value) & Convert.ToString(Table1.Rows(i).Cells(2).Value)) = "" Then Continue For
+            PrintLine(1, Convert.ToString(Table1.Rows(i).Cells(0).Value), Convert.ToString(Table1.Rows(i).Cells(1).Value), Convert.ToString(Table1.Rows(i).Cells(2).Value))
         Next
         FileClose(1)
+        Exit Sub
+Err_Renamed:
+        FileClose(1)
+        MsgBox("Không ghi được tệp số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
 
     Private Sub tbExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbExit.Click
