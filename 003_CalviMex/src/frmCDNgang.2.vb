@@ -92,14 +92,14 @@ Partial Friend Class frmCDNgang
         For i = 0 To BangNhapdiemgoc.RowCount - 1
             ' A row is complete only if all three cells are set. Because the comparison is with
             ' Nothing, a cell holding 0 also ends the count.
-            If BangNhapdiemgoc.Rows(i).Cells(0).Value <> Nothing And BangNhapdiemgoc.Rows(i).Cells(1).Value <> Nothing And BangNhapdiemgoc.Rows(i).Cells(2).Value <> Nothing Then
+            If CoGiatri(BangNhapdiemgoc.Rows(i).Cells(0).Value) And CoGiatri(BangNhapdiemgoc.Rows(i).Cells(1).Value) And CoGiatri(BangNhapdiemgoc.Rows(i).Cells(2).Value) Then
                 sdg = sdg + 1
             Else
                 Exit For
             End If
         Next i
         For i = 0 To BangNhappvigoc.RowCount - 1
-            If BangNhappvigoc.Rows(i).Cells(0).Value <> Nothing And BangNhappvigoc.Rows(i).Cells(1).Value <> Nothing And BangNhappvigoc.Rows(i).Cells(2).Value <> Nothing Then
+            If CoGiatri(BangNhappvigoc.Rows(i).Cells(0).Value) And CoGiatri(BangNhappvigoc.Rows(i).Cells(1).Value) And CoGiatri(BangNhappvigoc.Rows(i).Cells(2).Value) Then
                 npvi = npvi + 1
             Else
                 Exit For
@@ -108,14 +108,14 @@ Partial Friend Class frmCDNgang
         For i = 0 To BangNhapgocdo.RowCount - 1
             ' The angle table needs all four cells: left, middle and right point, and the measured
             ' angle.
-            If BangNhapgocdo.Rows(i).Cells(0).Value <> Nothing And BangNhapgocdo.Rows(i).Cells(1).Value <> Nothing And BangNhapgocdo.Rows(i).Cells(2).Value <> Nothing And BangNhapgocdo.Rows(i).Cells(3).Value <> Nothing Then
+            If CoGiatri(BangNhapgocdo.Rows(i).Cells(0).Value) And CoGiatri(BangNhapgocdo.Rows(i).Cells(1).Value) And CoGiatri(BangNhapgocdo.Rows(i).Cells(2).Value) And CoGiatri(BangNhapgocdo.Rows(i).Cells(3).Value) Then
                 ngoc = ngoc + 1
             Else
                 Exit For
             End If
         Next i
         For i = 0 To BangNhapcanhdo.RowCount - 1
-            If BangNhapcanhdo.Rows(i).Cells(0).Value <> Nothing And BangNhapcanhdo.Rows(i).Cells(1).Value <> Nothing And BangNhapcanhdo.Rows(i).Cells(2).Value <> Nothing Then
+            If CoGiatri(BangNhapcanhdo.Rows(i).Cells(0).Value) And CoGiatri(BangNhapcanhdo.Rows(i).Cells(1).Value) And CoGiatri(BangNhapcanhdo.Rows(i).Cells(2).Value) Then
                 ncanh = ncanh + 1
             Else
                 Exit For

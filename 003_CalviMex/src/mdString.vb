@@ -153,4 +153,9 @@ Module mdString
         tSheet.Range(tRange).Value = tValue
     End Sub
 
+    ''' <summary>True when a grid cell holds a value: an empty or cleared cell holds Nothing or DBNull.</summary>
+    Friend Function CoGiatri(ByVal v As Object) As Boolean
+        Return Not IsDBNull(v) AndAlso v <> Nothing
+    End Function
+
 End Module
