@@ -10,6 +10,7 @@ Partial Friend Class frmCDNgang
                 goc(i).dt = BangNhapgocdo.Rows(i).Cells(0).Value.ToString
                 goc(i).dg = BangNhapgocdo.Rows(i).Cells(1).Value.ToString
                 goc(i).dp = BangNhapgocdo.Rows(i).Cells(2).Value.ToString
+                dong = "" : de = 0 : mi = 0 : se = 0
                 dong = Trim(BangNhapgocdo.Rows(i).Cells(3).Value.ToString)
                 TachXau(dong)
                 de = Val(MangXau(0))
@@ -31,6 +32,7 @@ Partial Friend Class frmCDNgang
             For i = 0 To npvi - 1
                 pvi(i).dd = BangNhappvigoc.Rows(i).Cells(0).Value.ToString
                 pvi(i).dc = BangNhappvigoc.Rows(i).Cells(1).Value.ToString
+                dong = "" : de = 0 : mi = 0 : se = 0
                 dong = Trim(BangNhappvigoc.Rows(i).Cells(2).Value.ToString)
                 TachXau(dong)
                 de = Val(MangXau(0))
@@ -138,7 +140,7 @@ L7:     Coloi = True
                     ' Only the last match is kept, which is enough when k ends at 1. Just the
                     ' first such name is shown before leaving.
                     jj = i
-                    kk = 1
+                    kk = 0
                     dong = "bangdiemgoc"
                     k = k + 1
                 End If
