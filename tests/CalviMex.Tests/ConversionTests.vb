@@ -210,6 +210,17 @@ Public Class ConversionTests
         Assert.Contains("2327198.229", t)
     End Sub
 
+    <Fact>
+    Public Sub ZoneChangeCancelledOpenKeepsTheEditedGrid()
+        Dim f = CType(ByMenu(Doc().mnuChuyenXYgiuacacmuichieu, "frmCDMuichieu"), frmCDMuichieu)
+        TypeIn(TempFile(Folder, "mc.sl", "Mo ta", "P1 2326000.000 589000.000"), Sub() f.tbOpenFile.PerformButtonClick())
+        f.Table1.Rows(0).Cells(1).Value = "2326111.000"
+        Answer(Sub() f.tbOpenFile.PerformButtonClick(), Function(d) ClickButton(d, "Cancel"))
+        Dim x = f.Table1.Rows(0).Cells(1).Value
+        Done(f)
+        Assert.Equal("2326111.000", x)
+    End Sub
+
     ' ---- Xử lý lưới: field books, GPS ----
 
     <Fact>
@@ -383,6 +394,8 @@ Public Class ConversionTests
         ' KV1 to KV2 is the zero direction (north); P1 lies at 45°, 14.142 m away and 1.05 m up with the
         ' instrument and target heights: slope 14.181 at zenith 85°45'14".
         Assert.Contains("SD      45.0000,85.4514,14.181", t)
+        ' The backsight's slope distance keeps its decimals: 100 m level plus 0.55 m up.
+        Assert.Contains("SD      0.0000,89.4106,100.002", t)
     End Sub
 
     <Fact>

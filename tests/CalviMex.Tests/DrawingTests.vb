@@ -242,6 +242,10 @@ Public Class DrawingTests
         Assert.Equal(9, tn.Select(Function(t) f.Draw.TextGetX(t) & "," & f.Draw.TextGetY(t)).Distinct().Count())
         Assert.Equal(" 12.12", f.Draw.TextGetText(tn.Single(Function(t) f.Draw.TextGetX(t) = 5 And f.Draw.TextGetY(t) = 5)))
         Assert.Equal(9, Texts("OV_ChenhCao").Where(Function(t) t = " 1.00").Count())
+        ' A node on a surveyed point (0, 0, 10) takes that point's height.
+        k.txtXmin.Text = "0" : k.txtYmin.Text = "0"
+        CloseDialogs(Sub() Press(k.CmdTinhKL))
+        Assert.Equal(" 10.00", f.Draw.TextGetText(Ents("OV_CaodoTN", 5).Single(Function(t) f.Draw.TextGetX(t) = 0 And f.Draw.TextGetY(t) = 0)))
         Done(k)
         CloseDrw(f)
     End Sub

@@ -12,6 +12,11 @@ Public Class IxvoRiaFormTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Shared ReadOnly MyDocs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex")
 
+    ''' <summary>The plug-in runs where CalviMex is installed: its start has made the reports folder.</summary>
+    Public Sub New()
+        Directory.CreateDirectory(MyDocs)
+    End Sub
+
     ''' <summary>Calls a (private) routine of a form.</summary>
     Private Shared Function Goi(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object) As List(Of String)
         Dim m = o.GetType().GetMethod(name, Flags)
@@ -85,6 +90,15 @@ Public Class IxvoRiaFormTests
         Assert.Contains(seen, Function(s) s.Contains("không thể tính toạ độ gần đúng"))
         Dim r = DocRtf(KetQua)
         Assert.Matches("P\s+1400\.000\s+1300\.000", r)
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub BsmbIntersectsFromTheAnglesAtTwoKnownPoints()
+        ' Angles at A and at B, both turning from P: P is intersected forward from A and B.
+        Dim f = MoBsmb(Luoi("giao.MB", "2 3 0 0", "P A B 53 7 48.4", "P B A 296 33 54.2", "B P A 63 26 5.8"))
+        BinhSai(f)
+        Assert.Matches("P\s+1400\.000\s+1300\.000", DocRtf(KetQua))
         Done(f)
     End Sub
 
@@ -175,6 +189,11 @@ Public Class IxvoRiaFormTests
         Assert.Contains("Tuyến 1: , A, P, Q, B", r)
         Assert.Matches("fx = 0\.000", r)
         Done(f)
+        ' Without the side P-Q the route cannot be checked.
+        f = MoBsmb(Luoi("tuyen2.MB", "2 2 2 0", Traverse.Where(Function(d) d <> "P Q 403.113").Concat({"A P Q B"}).ToArray()))
+        Bam(f, "cmdKiemtraTuyen")
+        Assert.Contains("kiểm tra được tuyến 1", DocRtf(rtf))
+        Done(f)
     End Sub
 
     ' ---- sld (frmChitiet) ----
@@ -251,7 +270,7 @@ Public Class IxvoRiaFormTests
     <InlineData("Leica GSI 8")>
     Public Sub SldConvertsCoordinatesBackToRawObservations(ByVal may As String)
         Dim f = PlugIn(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
-        Dim slc = TempFile(Tmp, "conv.SLC", "T1 1000.000 1000.000 10.000 MOC", "T2 1000.000 1100.000 10.000", "END", "TRAM T1 T2 1.450 1.500", "1 900.000 1000.000 10.000 1.450 NHA")
+        Dim slc = TempFile(Tmp, "conv.SLC", "T1 1000.000 1000.000 10.000 MOC", "T2 1000.000 1100.000 10.000", "END", "TRAM T1 T2 1.450 1.500", "1 900.000 1000.000 10.000 1.450 NHA", "2 826.067 1984.757 10.000 1.450")
         Bam(f, "btOpen", slc)
         Dim g1 As DataGridView = Ctl(f, "Grid1")
         Assert.Equal("MOC", g1.Rows(0).Cells(4).Value)
@@ -263,6 +282,9 @@ Public Class IxvoRiaFormTests
         ' Point 1 lies at 90° from the backsight, 100 m away, level.
         If may = "Topcon SSS" Then
             Assert.Contains("SD      90.0000,90.0000,100.000", t)
+            ' The backsight keeps the slope distance's decimals; point 2 at 10°00'59.7" rounds up to 10°01'00".
+            Assert.Contains("SD      0.0000,89.5817,100.000", t)
+            Assert.Contains("SD      10.0100,", t)
         Else
             Assert.Contains("110001+00000001 21.024+09000000 22.024+09000000 31...0+00100000", t)
         End If
@@ -305,6 +327,30 @@ Public Class IxvoRiaFormTests
                                                           Return TypeFile(d, out)
                                                       End Function)
         Assert.Matches(expected, File.ReadAllText(Path.Combine(Tmp, written)))
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub RdSavesANegativeHeightToGsiOnceWithItsSign()
+        Dim f = MoRaidiem("P1 2345678.123 567890.456 -1.500")
+        Dim out = Path.Combine(Tmp, "am.GSI")
+        File.Delete(out)
+        Answer(Sub() Ctl(f, "mnuSave").PerformClick(), Function(d)
+                                                          AllControls(d).OfType(Of ComboBox)().First(Function(c) c.Text.Contains("(*.TXT)")).SelectedIndex = 2
+                                                          Return TypeFile(d, out)
+                                                      End Function)
+        Dim lines = File.ReadAllLines(out)
+        Assert.Single(lines)
+        Assert.EndsWith(" 83..16-0000000000015000", lines(0))
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub RdSplitsTheRoundedElevationOfStyle2()
+        Dim f = MoRaidiem("P1 2345678.123 567890.456 12.999 NHA")
+        Ctl(f, "rdPointStyle2").Checked = True
+        Dim ents = Them(Sub() Bam(f, "cmdRaidiem"))
+        Assert.Contains("Elt=13 Elp=.00", ents.Single())
         Done(f)
     End Sub
 

@@ -79,6 +79,16 @@ Public Class IxvoRiaFormatTests
     End Sub
 
     <Fact>
+    Public Sub SldReadsAStationLineAtTheEndOfTheFile()
+        Dim f = PlugIn(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
+        f.GetType().GetMethod("OpenFileSLD", Flags).Invoke(f, {TempFile(Tmp, "cuoi.SL", "tram T1 T2 0.0000 1.450", "1 100.000 90.0000 90.0000 1.450", "tram T2 T1 0.0000 1.500")})
+        Dim d As DataGridView = Ctl(f, "Bangdiemdo")
+        Dim tram = String.Join(" ", d.Rows(2).Cells(0).Value, d.Rows(2).Cells(1).Value, d.Rows(2).Cells(4).Value)
+        Done(f)
+        Assert.Equal("tram T2 1.500", tram)
+    End Sub
+
+    <Fact>
     Public Sub SldSavesKnownAndMeasuredDataThatItReadsBack()
         Dim f = PlugIn(Sub() Call New ClsCommandMethod().Chitiet(), "frmChitiet")
         Bam(f, "mnuCoordStandard", TempFile(Tmp, "goc.TXT", "T1 1000.000 1000.000 10.000 MOC", "T2 1000.000 1100.000 10.000"))

@@ -95,6 +95,7 @@ Public Class LevellingTests
     <Theory>
     <InlineData("LuoiTD|1 4|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|P2 A1 -1.244 5|P1 A1 -0.513 4|", "mo = 0.61")>
     <InlineData("LuoiTD|1 4|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|P2 A1 -1.244 5|P1 A1 -0.513 4|A1 P1 P2 A1|P1 P2 A1|", "11.2453")>
+    <InlineData("LuoiTD|1 4|A1 10.000|A1 P1 0.512 4|P1 MOCPHU-002 0.734 3|MOCPHU-002 A1 -1.244 5|P1 A1 -0.513 4|", "| MOCPHU-002 |        11.2453")>
     Public Sub AdjustmentOfFreeNetWritesKQBSDCTD(ByVal data As String, ByVal expected As String)
         Dim f = Open(Of frmBsdctd)("mnuBsdctd")
         Assert.DoesNotContain(TypeIn(Write(data, ".DC"), Sub() f.mnudocsolieututep.PerformClick()), Function(s) s.Contains("định dạng"))

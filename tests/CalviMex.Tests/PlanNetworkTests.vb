@@ -132,9 +132,13 @@ Public Class PlanNetworkTests
 
     ' P seen only from itself (angles B P A and C P D) and one side: no chaining method fits, so the program asks for
     ' an approximate-coordinates file; with three known points and three sides it asks on which side P lies.
+    ' Q(900,1100) is fixed from A by angles on both arms (counted once), then P from Q in the next pass.
+    ' P is intersected forward from A and B by the angles at both, each turning from P.
     <Theory>
     <InlineData("LuoiGD|4 2 1 0|D 1200.000 1000.000|B P A 45 00 00|C P D 45 00 00|A P 141.421", "Chương trình không thể tính toạ độ gần đúng")>
     <InlineData("LuoiTP|3 0 3 0|A P 141.421|B P 100.000|C P 100.000", "Đứng tại điểm A nhìn về điểm B điểm P ở bên trái hay bên phải?")>
+    <InlineData("LuoiDD|3 3 2 0|B A Q 45 00 00|Q A C 225 00 00|A Q P 45 00 00|Q P 200.000|A Q 141.4214", "Word")>
+    <InlineData("LuoiGG|3 3 0 0|P A B 45 00 00|P B A 270 00 00|B P A 45 00 00", "Word")>
     Public Sub ToaDoGanDung(ByVal data As String, ByVal hoi As String)
         Dim d = data.Split("|"c)
         Dim lines = {d(0), d(1), "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1000.000"}.Concat(d.Skip(2)).ToArray()
@@ -170,6 +174,18 @@ Public Class PlanNetworkTests
         Assert.Matches("3\s+C\s+1250\.007\d\s+1320\.01[56]\d", BaoCao())
     End Sub
 
+    ' The free net with azimuth B→C 359°59'55" (ma 5"), where the coordinates give 0°: its misclosure is 5", not
+    ' 720°, so C moves by millimetres only.
+    <Fact>
+    Public Sub BinhSaiLuoiTuDoPhuongViQuaPhuongBac()
+        Dim f = Mo(Of frmBsmbtd)("mnuBsmbtd")
+        Dim lines = {TD(0), "3 3 3 1", "5 2 3 5"}.Concat(TD.Skip(3)).Concat({"B C 359 59 55"}).ToArray()
+        Tra(Sub() f.mnunhaptutep.PerformClick(), TempFile(Tmp, "pv.MB", lines))
+        Tra(Sub() f.Command1.PerformClick(), dinhDang:="Text")
+        Dong(f)
+        Assert.Matches("C\s+\|\s*1100\.00\d\|\s*1099\.99\d", BaoCao())
+    End Sub
+
     ' Triangle closure before adjustment: 90° + 45° + 45°00'06" - 180° = 6".
     <Theory>
     <InlineData("mnuBsmbpt")>
@@ -191,6 +207,16 @@ Public Class PlanNetworkTests
                 Tra(Sub() f.mnunhaptutep.PerformClick(), p)
                 Tra(Sub() f.mnuKiemtrakhep.PerformClick()) : Dong(f)
         End Select
+        Assert.Matches("[ABC]\s+-\s+[ABC]\s+-\s+[ABC]\s+6\.00", BaoCao())
+    End Sub
+
+    ' The same closure when the angle at A is measured in parts (C A D, D A B) and the round at A is closed by B A C.
+    <Fact>
+    Public Sub KiemTraKhepHinhGocGhep()
+        Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
+        Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "khg.MB", "LuoiKHG", "3 5 0 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000",
+                                          "C 1100.000 1100.000", "A B C 90 00 00", "B C A 45 00 00", "C A D 20 00 00", "D A B 25 00 06", "B A C 314 59 54"))
+        Tra(Sub() f.tbKhephinh.PerformClick()) : Dong(f)
         Assert.Matches("[ABC]\s+-\s+[ABC]\s+-\s+[ABC]\s+6\.00", BaoCao())
     End Sub
 
