@@ -640,26 +640,17 @@ Partial Public Class Grid
             End If
             ' Initiate drag-and-drop
             MyBase.DoDragDrop(Me.Item(m_AutoFillColumnStartIndex, m_AutoFillRowStartIndex), DragDropEffects.Copy)
-            ' The drag has ended, with or without a drop; clear the fill state and the outline.
-            m_AutoFillMultipleCells = False
-            m_AutoFillRowStartIndex = -1
-            m_AutoFillColumnStartIndex = -1
-            m_AutoFillRowEndIndex = -1
-            m_AutoFillColumnEndIndex = -1
-            m_AutoFillColumnStartIndex2 = -1
-            m_AutoFillRowStartIndex2 = -1
             Me.Invalidate()
-        Else
-            ' Any other click clears the fill state, which also stops OnCellPainting from drawing
-            ' the outline.
-            m_AutoFillMultipleCells = False
-            m_AutoFillRowStartIndex = -1
-            m_AutoFillColumnStartIndex = -1
-            m_AutoFillRowEndIndex = -1
-            m_AutoFillColumnEndIndex = -1
-            m_AutoFillColumnStartIndex2 = -1
-            m_AutoFillRowStartIndex2 = -1
         End If
+        ' Any other click, and a drag once it has ended (with or without a drop), clears the fill
+        ' state, which also stops OnCellPainting from drawing the outline.
+        m_AutoFillMultipleCells = False
+        m_AutoFillRowStartIndex = -1
+        m_AutoFillColumnStartIndex = -1
+        m_AutoFillRowEndIndex = -1
+        m_AutoFillColumnEndIndex = -1
+        m_AutoFillColumnStartIndex2 = -1
+        m_AutoFillRowStartIndex2 = -1
         MyBase.OnMouseDown(e)
     End Sub
 

@@ -602,25 +602,16 @@ Public Class Grid : Inherits DataGridView
             End If
             'start the DragDrop
             DoDragDrop(Me.Item(m_AutoFillColumnStartIndex, m_AutoFillRowStartIndex), DragDropEffects.Copy)
-            ' The drag has ended, with or without a drop; clear the fill state and the outline.
-            m_AutoFillMultipleCells = False
-            m_AutoFillRowStartIndex = -1
-            m_AutoFillColumnStartIndex = -1
-            m_AutoFillRowEndIndex = -1
-            m_AutoFillColumnEndIndex = -1
-            m_AutoFillColumnStartIndex2 = -1
-            m_AutoFillRowStartIndex2 = -1
             Me.Invalidate()
-        Else 'not a cell mouse down so reset to clear out any rect that was drawn.
-            ' Any other press clears the fill state, so no stale rectangle is painted.
-            m_AutoFillMultipleCells = False
-            m_AutoFillRowStartIndex = -1
-            m_AutoFillColumnStartIndex = -1
-            m_AutoFillRowEndIndex = -1
-            m_AutoFillColumnEndIndex = -1
-            m_AutoFillColumnStartIndex2 = -1
-            m_AutoFillRowStartIndex2 = -1
         End If
+        ' Any other press, and a drag once it has ended, clears the fill state, so no stale rectangle is painted.
+        m_AutoFillMultipleCells = False
+        m_AutoFillRowStartIndex = -1
+        m_AutoFillColumnStartIndex = -1
+        m_AutoFillRowEndIndex = -1
+        m_AutoFillColumnEndIndex = -1
+        m_AutoFillColumnStartIndex2 = -1
+        m_AutoFillRowStartIndex2 = -1
         ' DoDragDrop blocks until the drop ends, so the base mouse-down handling runs only after
         ' the fill.
         MyBase.OnMouseDown(e)
