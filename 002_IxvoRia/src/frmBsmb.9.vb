@@ -334,6 +334,7 @@ Partial Friend Class frmBsmb
         If Check1.CheckState = CheckState.Checked And (ncanh <> 0) Then Call CaiChinhTriDo()
         If mdString.Coloi Then ProgressBar1.Visible = False : Exit Sub
         Call TinhToanMaTran()
+        If mdString.Coloi Then ProgressBar1.Visible = False : Exit Sub
         ' The report language follows optVi, and both writers must produce the file opened below.
         If optVi.Checked = True Then
             Call GhiKetQuaRaTepWordUNi()

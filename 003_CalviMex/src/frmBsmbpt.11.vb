@@ -436,6 +436,10 @@ Partial Friend Class frmBsmbpt
         End If
 
         TinhToanMaTran()
+        If Coloi = True Then
+            ProgressBar1.Visible = False
+            Exit Sub
+        End If
 
         If Me.optVi.Checked = True Then
             GhiKetQuaRaTepWordUNi()

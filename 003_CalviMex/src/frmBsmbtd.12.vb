@@ -459,8 +459,12 @@ Partial Friend Class frmBsmbtd
 
         Call TinhToanMaTran()
         ProgressBar1.Value = 45
-
-        ' coloi is checked only after both reports are written.
+        ' coloi is checked before the reports are written, so a failed matrix step writes none,
+        ' and again after them for a failed report.
+        If coloi = True Then
+            ProgressBar1.Visible = False
+            Exit Sub
+        End If
         Call GhiKetQuaRaTepText()
         Call GhiKetQuaRaTepWord()
         ProgressBar1.Value = 100

@@ -89,10 +89,12 @@ Partial Class frmCDNgang
         ' Networks with angles and azimuths but no distances are not computed.
         If (ngoc <> 0 And ncanh = 0 And npvi <> 0) Then
             MsgBox("Không tính trường hợp lưới chỉ đo góc và phương vị", MsgBoxStyle.Information, "Thông báo")
+            ProgressBar1.Visible = False
             Exit Sub
         End If
         If (ngoc = 0 And ncanh <> 0 And npvi <> 0) Then
             MsgBox("Không tính trường hợp lưới chỉ đo cạnh và phương vị", MsgBoxStyle.Information, "Thông báo")
+            ProgressBar1.Visible = False
             Exit Sub
         End If
         '------------------------------------------------------------------
@@ -125,16 +127,16 @@ Partial Class frmCDNgang
 
         TinhToanMaTran()
         ProgressBar1.Value = 45
-
-        GhiKetQuaRaTepText()
-        GhiKetQuaRaTepWord()
-        ProgressBar1.Value = 100
-        ' Coloi is tested only after both reports are written, so they are written even if the
+        ' Coloi is tested before the reports are written, so they are not written if the
         ' matrix step set it.
         If Coloi Then
             ProgressBar1.Visible = False
             Exit Sub
         End If
+
+        GhiKetQuaRaTepText()
+        GhiKetQuaRaTepWord()
+        ProgressBar1.Value = 100
         ProgressBar1.Visible = False
         If MsgBox("Đã bình sai xong: Bạn có muốn xem kết quả không?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then
             My.Forms.frmFormatFile.Label1.Text = "Chọn định dạng tệp tin cần mở."
@@ -150,7 +152,7 @@ Partial Class frmCDNgang
             My.Forms.frmDocument.Text = "CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & " - Đang mở tệp " & sFile
             Me.WindowState = FormWindowState.Minimized
             If MsgBox("Bạn có muốn xem kết quả trên nền phần mềm Word không?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then
-                Call System.Diagnostics.Process.Start("winword.exe", System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDNgang.doc")
+                Call System.Diagnostics.Process.Start("winword.exe", Chr(34) & System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDNgang.doc" & Chr(34))
             End If
         End If
         If MsgBox("Bạn có muốn xem đồ hình không?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then XemDoHinh()
