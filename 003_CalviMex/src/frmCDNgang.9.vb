@@ -13,10 +13,10 @@ Partial Friend Class frmCDNgang
     ''' document breaks.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWord()
-        ' From here on any runtime error is ignored and execution goes on at the next
-        ' statement. A failed open, a bad grid cell or a bad format pattern leaves gaps in the
-        ' file rather than stopping the report.
-        On Error Resume Next
+        ' From here on any runtime error stops the report, closes the file and shows the
+        ' error text. A failed open, a bad grid cell or a bad format pattern ends the report
+        ' at that point.
+        On Error GoTo LoiGhiTep
         ' OpenMode.Output replaces any earlier report. The CalviMex folder under Documents
         ' must already exist for the open to succeed. File number 5 must not be open elsewhere
         ' while this runs.
@@ -478,6 +478,10 @@ Partial Friend Class frmCDNgang
         ' the file to be complete on disk.
         PrintLine(5, "\par}}")
         FileClose(5)
+        Exit Sub
+LoiGhiTep:
+        FileClose(5)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 #End Region
 
