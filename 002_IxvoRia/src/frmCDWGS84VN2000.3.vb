@@ -1,9 +1,10 @@
 Partial Class frmCDWGS84VN2000
     Inherits System.Windows.Forms.Form
 
-    Sub OpenFileCoordinate(ByVal FileName As String)
+    Function OpenFileCoordinate(ByVal FileName As String) As Boolean
         ' An error jumps to the handler at Errh, which closes the file and shows a message, so
-        ' a short or unreadable line raises a message instead of leaving cells empty.
+        ' a short or unreadable line raises a message instead of leaving cells empty. Returns True
+        ' once a file of a known format has been read.
         On Error GoTo Errh
         ' Uses the fixed file number 1, so no other file may hold that number while this runs.
         FileOpen(1, FileName, OpenMode.Input)
@@ -18,6 +19,7 @@ Partial Class frmCDWGS84VN2000
         Loop
         ' The first line alone picks the layout of every later line. The match is exact and case
         ' sensitive.
+        OpenFileCoordinate = True
         Select Case dong
             Case "WGS84(XY)"
                 cboHecu.Text = "WGS84 (XY)"
@@ -237,12 +239,14 @@ Partial Class frmCDWGS84VN2000
             ' For an unknown header the file is closed without touching the grid.
             Case Else
                 MsgBox("Không nhận ra dạng tọa độ, dòng đầu tiên phải định dạng tọa độ.", MsgBoxStyle.Exclamation, "Thông báo")
+                OpenFileCoordinate = False
         End Select
         FileClose(1)
-        Exit Sub
+        Exit Function
 Errh:
+        OpenFileCoordinate = False
         FileClose(1)
         MsgBox("Tệp số liệu nhập không đúng định dạng.", MsgBoxStyle.Critical, "Thông báo lỗi")
         FileClose(1)
-    End Sub
+    End Function
 End Class

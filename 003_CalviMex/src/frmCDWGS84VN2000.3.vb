@@ -3,10 +3,10 @@ Partial Friend Class frmCDWGS84VN2000
 
     ''' <summary>
     ''' Reads the first line as the format name, then fills Table1 from the remaining lines and sets
-    ''' cboHecu to match that format.
+    ''' cboHecu to match that format. Returns True once a file of a known format has been read.
     ''' </summary>
-    Public Sub OpenFileCoordinate(ByVal FileName As String)
-        On Error Resume Next
+    Public Function OpenFileCoordinate(ByVal FileName As String) As Boolean
+        On Error GoTo LoiDocFile
         FileOpen(1, FileName, OpenMode.Input)
         ' The file joins the recent list before its header is checked, so files with an
         ' unrecognised header are listed too.
@@ -19,6 +19,7 @@ Partial Friend Class frmCDWGS84VN2000
             dong = Replace(dong, " ", "")
         Loop
 
+        OpenFileCoordinate = True
         Select Case dong
             Case "WGS84(XY)"
                 cboHecu.Text = "WGS84 (XY)"
@@ -177,12 +178,13 @@ Partial Friend Class frmCDWGS84VN2000
                         Table1.Rows(i - 1).Cells(3).Value = Format(Val(mangxau(10)) * 0.3048, "0.000")
                     End If
                 Loop
-            ' Every line up to end of file becomes a row, blank ones included.
             Case "WGS84-Lat/Lon-decimal"
                 cboHecu.Text = "WGS84 (BLH)"
                 i = 0
                 Do While Not EOF(1)
                     dong = LineInput(1)
+                    ' A blank line ends the data here too, so a trailing one is not read as a point.
+                    If Trim(dong) = "" Then Exit Do
                     TachXau(dong)
                     i = i + 1
                     Table1.RowCount = i + 1
@@ -214,8 +216,14 @@ Partial Friend Class frmCDWGS84VN2000
             Case Else
                 MsgBox("Không nhận ra dạng tọa độ, dòng đầu tiên phải định dạng tọa độ.", MsgBoxStyle.Exclamation, _
                 "Thông báo")
+                OpenFileCoordinate = False
         End Select
 
         FileClose(1)
-    End Sub
+        Exit Function
+LoiDocFile:
+        OpenFileCoordinate = False
+        FileClose(1)
+        MsgBox("Không đọc được tệp tọa độ.", MsgBoxStyle.Exclamation, "Thông báo")
+    End Function
 End Class
