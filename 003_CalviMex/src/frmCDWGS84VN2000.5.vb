@@ -93,6 +93,7 @@ Partial Friend Class frmCDWGS84VN2000
                 End If
             Case "VN2000 (BLH)"
                 If e.KeyCode = Keys.Enter Then
+                    If Table1.CurrentCell.ColumnIndex = 4 Then Table1.CurrentCell = Table1.Item(0, Table1.CurrentCell.RowIndex)
                 End If
         End Select
     End Sub
