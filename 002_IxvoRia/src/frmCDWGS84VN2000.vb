@@ -38,15 +38,10 @@ Partial Friend Class frmCDWGS84VN2000
         CboMuichieumoi.Text = "6*"
     End Sub
     Private Sub MruFileClicked(ByVal mruPath As String) Handles mruList.mruItemClick
-        ' OpenFileCoordinate reports a file it cannot read; any other error is reported here, and
-        ' the title then keeps its previous text.
-        Try
-            OpenFileCoordinate(mruPath)
-        Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message)
-            Exit Sub
-        End Try
-        Me.Text = "CHUYỂN ĐỔI TỌA ĐỘ " + mruPath : Me.Select()
+        ' OpenFileCoordinate reports a file it cannot read, and the title then keeps its previous
+        ' text.
+        If OpenFileCoordinate(mruPath) Then Me.Text = "CHUYỂN ĐỔI TỌA ĐỘ " + mruPath
+        Me.Select()
     End Sub
     ''' <summary>
     ''' Keeps the table filling the window with fixed margins. For example, a 715 x 517 form gives a

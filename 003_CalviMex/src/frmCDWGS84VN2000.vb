@@ -40,10 +40,9 @@ Partial Friend Class frmCDWGS84VN2000
         CboMuichieumoi.Text = "6*"
     End Sub
     Private Sub MruFileClicked(ByVal mruPath As String) Handles mruList.mruItemClick
-        ' A failed open is not reported, and the title still shows the clicked path.
-        On Error Resume Next
-        OpenFileCoordinate(mruPath)
-        Me.Text = "CHUYỂN ĐỔI TỌA ĐỘ " & mruPath
+        ' OpenFileCoordinate reports a file it cannot read; the title shows the clicked path only
+        ' once the file has been read.
+        If OpenFileCoordinate(mruPath) Then Me.Text = "CHUYỂN ĐỔI TỌA ĐỘ " & mruPath
         Me.Select()
     End Sub
     ''' <summary>
