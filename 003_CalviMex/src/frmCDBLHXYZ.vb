@@ -504,7 +504,7 @@ Friend Class frmCDBLHXYZ
             .ShowDialog()
         End With
         ' A cancelled dialog leaves FileName empty. The FileOpen error is then skipped, and so are
-        ' the writes.
+        ' the writes; any other failure is reported.
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
         PrintLine(1, txtMota.Text)
         For i = 0 To Table1.RowCount - 1
@@ -513,6 +513,9 @@ Friend Class frmCDBLHXYZ
             PrintLine(1, Table1.Rows.Item(i).Cells(0).Value, Table1.Rows.Item(i).Cells(1).Value, Table1.Rows.Item(i).Cells(2).Value, Table1.Rows.Item(i).Cells(3).Value)
         Next
         FileClose(1)
+        If Err.Number <> 0 And DlgCommonDialogSave.FileName <> "" Then
+            MsgBox("Không lưu được tệp số liệu.", 16, "Thông báo lỗi")
+        End If
     End Sub
 
     Public Sub mnuHuongdan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHuongdan.Click

@@ -558,7 +558,7 @@ Friend Class frmCDBLXY
             .Title = "Mở tệp số liệu chuyển đổi BL sang XY và ngược lại"
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input)

@@ -275,7 +275,7 @@ Friend Class frmCDXY
             Else
                 Print(5, "\intbl \row \qc\intbl {\f0\fs28 ")
             End If
-            Print(5, VB6.Format(i + 1, "###") & " \cell \qc\intbl " & diem1(i).ten & " \cell \qc\intbl " & VB6.Format(diem1(i).X, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem1(i).Y, "#0.000"))
+            Print(5, VB6.Format(i + 1, "###") & " \cell \qc\intbl " & UnicodeToRTF(diem1(i).ten) & " \cell \qc\intbl " & VB6.Format(diem1(i).X, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem1(i).Y, "#0.000"))
             Print(5, " \cell \qc\intbl " & VB6.Format(diem2(i).X + x0, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem2(i).Y + y0, "#0.000") & " \cell }")
         Next i
         PrintLine(5, "\intbl\row \pard {\f0\fs28")
@@ -333,7 +333,7 @@ Friend Class frmCDXY
             End If
             ' nxd counts all table-2 points, so the common points also appear here with their
             ' converted values, next to their table-1 coordinates in the table above.
-            Print(5, VB6.Format(i + 1, "###") & " \cell \qc\intbl " & diem2(i).ten & " \cell \qc\intbl " & VB6.Format(diem2(i).X + x0, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem2(i).Y + y0, "#0.000"))
+            Print(5, VB6.Format(i + 1, "###") & " \cell \qc\intbl " & UnicodeToRTF(diem2(i).ten) & " \cell \qc\intbl " & VB6.Format(diem2(i).X + x0, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem2(i).Y + y0, "#0.000"))
             Print(5, " \cell \qc\intbl " & VB6.Format(XX, "#0.000") & " \cell \qc\intbl " & VB6.Format(YY, "#0.000") & " \cell }")
         Next i
         PrintLine(5, "\intbl\row \pard {\f0\fs28")
@@ -507,7 +507,7 @@ Friend Class frmCDXY
             .Title = "Mở tệp số liệu chuyển đổi hệ toạ độ vuông góc phẳng"
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         If DlgCommonDialogOpen.FileName = "" Then Exit Sub
         FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input)
@@ -556,13 +556,13 @@ L0:
         MsgBox("Tệp số liệu nhập không đúng định dạng.", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
     Public Sub mnughisolieuratep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnughisolieuratep.Click
-        On Error Resume Next
+        On Error GoTo L0
         With DlgCommonDialogSave
             .Title = "Hộp thoại lưu tệp tin "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
             .FileName = ""
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
         Dim Tenluoi As String
@@ -579,6 +579,10 @@ L0:
             PrintLine(1, MFCTable2.Rows(i - 1).Cells(0).Value, MFCTable2.Rows(i - 1).Cells(1).Value, MFCTable2.Rows(i - 1).Cells(2).Value)
         Next i
         FileClose(1)
+        Exit Sub
+L0:
+        FileClose(1)
+        MsgBox("Không ghi được tệp số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
 
     Public Sub mnuHuongdan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHuongdan.Click

@@ -256,7 +256,7 @@ Friend Class frmCDXYZ
             Else
                 Print(5, "\intbl \row \qc\intbl {\f0\fs28 ")
             End If
-            Print(5, VB6.Format(i + 1, "###") & " \cell \qc\intbl " & diem1(i).Ten & " \cell \qc\intbl " & VB6.Format(diem1(i).X, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem1(i).Y, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem1(i).Z, "#0.000"))
+            Print(5, VB6.Format(i + 1, "###") & " \cell \qc\intbl " & UnicodeToRTF(diem1(i).Ten) & " \cell \qc\intbl " & VB6.Format(diem1(i).X, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem1(i).Y, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem1(i).Z, "#0.000"))
             Print(5, " \cell \qc\intbl " & VB6.Format(diem2(i).X + x0, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem2(i).Y + y0, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem2(i).Z + z0, "#0.000") & " \cell }")
         Next
         PrintLine(5, "\intbl\row \pard {\f0\fs28")
@@ -296,7 +296,7 @@ Friend Class frmCDXYZ
             Else
                 Print(5, "\intbl \row \qc\intbl {\f0\fs28 ")
             End If
-            Print(5, VB6.Format(i + 1, "###") & " \cell \qc\intbl " & diem2(i).Ten & " \cell \qc\intbl " & VB6.Format(diem2(i).X + x0, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem2(i).Y + y0, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem2(i).Z + z0, "#0.000"))
+            Print(5, VB6.Format(i + 1, "###") & " \cell \qc\intbl " & UnicodeToRTF(diem2(i).Ten) & " \cell \qc\intbl " & VB6.Format(diem2(i).X + x0, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem2(i).Y + y0, "#0.000") & " \cell \qc\intbl " & VB6.Format(diem2(i).Z + z0, "#0.000"))
             Print(5, " \cell \qc\intbl " & VB6.Format(XX, "#0.000") & " \cell \qc\intbl " & VB6.Format(YY, "#0.000") & " \cell \qc\intbl " & VB6.Format(ZZ, "#0.000") & " \cell }")
         Next
         PrintLine(5, "\intbl\row \pard {\f0\fs28")
@@ -457,7 +457,7 @@ Friend Class frmCDXYZ
 			.Title = "Mở tệp số liệu chuyển đổi hệ toạ độ vuông góc không gian"
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             ' File layout: the description, then nst and nxd, then nst rows for table 1 and nxd
@@ -514,7 +514,7 @@ Err_CloseFile:
     End Sub
 	
     Public Sub mnughisolieuratep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnughisolieuratep.Click
-        On Error Resume Next
+        On Error GoTo Err_Save
         Dim MTLD2 As String
         Dim Mcd As String
         Dim MToadocV As String
@@ -526,9 +526,8 @@ Err_CloseFile:
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
             .FileName = ""
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
-        ' FileName was reset above, so after Cancel FileOpen fails and nothing is written.
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
         MTLD2 = txtMota.Text
         'KiÓm tra số liệu từ hai bảng
@@ -542,6 +541,10 @@ Err_CloseFile:
             PrintLine(1, MFCTable2.Rows(i - 1).Cells(0).Value, MFCTable2.Rows(i - 1).Cells(1).Value, MFCTable2.Rows(i - 1).Cells(2).Value, MFCTable2.Rows(i - 1).Cells(3).Value)
         Next
         FileClose(1)
+        Exit Sub
+Err_Save:
+        FileClose(1)
+        MsgBox("Không ghi được tệp số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
 
     Public Sub mnuHuongdan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHuongdan.Click
