@@ -14,10 +14,12 @@ Partial Friend Class frmChitiet
         Inherits System.Windows.Forms.Form
 #Region "DPVHS"
         Public Sub OpenFileIDX(ByVal FileName As String)
-            On Error Resume Next
+            ' A failing statement, such as one on a short or malformed line, stops the import and
+            ' the file is closed.
 
             ' Both readers use file number 1, so they must not run at the same time.
             FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
+            Try
 
             ' The file is added to the recent list before parsing, so it stays listed even if
             ' parsing stops early.
@@ -25,6 +27,7 @@ Partial Friend Class frmChitiet
 
             Dim thisLine As String
             ndo = 0
+            Madiem = ""
             Do Until EOF(1)
                 dong = LineInput(1)
                 dong = Trim(dong)
@@ -109,6 +112,8 @@ Partial Friend Class frmChitiet
                         Bangdiemdo.Rows(ndo - 1).Cells(3).Value = Format(Val(MangXau(3)), "00.0000")
                         Bangdiemdo.Rows(ndo - 1).Cells(4).Value = Format(Cmay, "0.000")
                         Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
+                    Else
+                        Continue Do
                     End If
                     dong = LineInput(1)
 86:                 If InStr(dong, vbTab) Then
@@ -124,9 +129,9 @@ Partial Friend Class frmChitiet
                         GoTo 92
                     End If
                     dong = Trim(dong)
-                    ' Every SETUP block must end with a line that trims to exactly END SLOPE,
-                    ' since that is the only exit from this loop. Target rows put field 5 in
-                    ' column 1 and fields 3, 4 and 6 in columns 2 to 4.
+                    ' A SETUP block ends with a line that trims to exactly END SLOPE, or at the
+                    ' end of the file. Target rows put field 5 in column 1 and fields 3, 4 and 6
+                    ' in columns 2 to 4.
                     Do Until dong = "END SLOPE"
                         thisLine = dong
                         TachXau(thisLine)
@@ -145,6 +150,7 @@ Partial Friend Class frmChitiet
                         Bangdiemdo.Rows(ndo - 1).Cells(4).Value = Format(Ctieu, "0.000")
                         Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
 
+                        If EOF(1) Then Exit Do
                         dong = LineInput(1)
                         dong = Trim(dong)
 83:                     If InStr(dong, vbTab) Then
@@ -163,7 +169,9 @@ Partial Friend Class frmChitiet
                     Loop
                 End If
             Loop
-            FileClose(1)
+            Finally
+                FileClose(1)
+            End Try
         End Sub
 
         Private Sub mnuLeicaIDX_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLeicaIDX.Click
@@ -187,6 +195,7 @@ Partial Friend Class frmChitiet
         ''' </summary>
         Public Sub OpenFileRAW(ByVal FileName As String)
             FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
+            Try
             mruList.AddItem(FileName)
 
             ndo = 0
@@ -262,7 +271,9 @@ Partial Friend Class frmChitiet
                     Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
                 End If
             Loop
-            FileClose(1)
+            Finally
+                FileClose(1)
+            End Try
         End Sub
 
         Private Sub mnuNikonRAW_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNikonRAW.Click

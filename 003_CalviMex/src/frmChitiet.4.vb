@@ -5,12 +5,13 @@ Partial Friend Class frmChitiet
 
     'Cắt đuôi Số liệu IDX Leica đo toàn đạc
     Sub OpenFileIDX(ByVal FileName As String)
-        ' Any failing statement is skipped and reading goes on, so a short or malformed line
-        ' leaves the fields from the line before in use.
-        On Error Resume Next
+        ' A failing statement, such as one on a short or malformed line, stops the import and
+        ' the file is closed.
         FileOpen(1, FileName, OpenMode.Input)
+        Try
         mruList.AddItem(FileName) 'add to recent file
         ndo = 0
+        Madiem = ""
         Do While Not (EOF(1))
             dong = LineInput(1)
             dong = Trim(dong)
@@ -68,7 +69,7 @@ Partial Friend Class frmChitiet
                 Loop
                 dong = Trim(dong)
                 TachXau(dong)
-                If dong = "END SLOPE" Then GoTo Exit_Sub
+                If dong = "END SLOPE" Then Continue Do
 
                 TenDH = MangXau(1)
                 ' If the first sight is named the same as the station, it is recorded with the
@@ -134,6 +135,7 @@ Exit_Sub:
                     Bangdiemdo.Rows(ndo - 1).Cells(4).Value = VB6.Format(Ctieu, "0.000")
                     Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
 
+                    If EOF(1) Then Exit Do
                     dong = LineInput(1)
                     dong = Trim(dong)
 
@@ -151,8 +153,10 @@ Exit_Sub:
 
             End If
         Loop
-        ' Both readers use file number 1, so one must close it before the other opens.
-        FileClose(1)
+        Finally
+            ' Both readers use file number 1, so one must close it before the other opens.
+            FileClose(1)
+        End Try
     End Sub
     Private Sub mnuLeicaIDX_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuLeicaIDX.Click
         With Me.dlgCommonDialogOpen
@@ -172,6 +176,7 @@ Exit_Sub:
     End Sub
     Sub OpenFileRAW(ByVal FileName As String)
         FileOpen(1, FileName, OpenMode.Input)
+        Try
         mruList.AddItem(FileName) 'add to recent file
         ' With the counters back at 0, the first row sets RowCount to 2, which drops rows left
         ' from an earlier file.
@@ -251,7 +256,9 @@ Exit_Sub:
                 Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
             End If
         Loop
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
     End Sub
     Private Sub mnuNikonRAW_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuNikonRAW.Click
         With Me.dlgCommonDialogOpen
