@@ -131,8 +131,9 @@ Partial Friend Class frmChitiet
         Me.ProgressBar1.Maximum = Me.ndo + 1
         Me.ProgressBar1.Value = 0
         ' Appends an empty row, so looking ahead at Rows(i) after the last observation reads a
-        ' blank name and ends the block.
-        Me.Bangdiemdo.RowCount = Me.Bangdiemdo.RowCount + 1
+        ' blank name and ends the block. The row is added only when the last row is not already
+        ' blank.
+        If Me.Bangdiemdo.Rows(Me.Bangdiemdo.RowCount - 1).Cells(0).Value <> Nothing Then Me.Bangdiemdo.RowCount = Me.Bangdiemdo.RowCount + 1
         For i = 1 To Me.ngoc
             Me.ndiem = Me.ndiem + 1
             ReDim Preserve Me.diem(UBound(Me.diem) + 1)
@@ -201,10 +202,10 @@ Partial Friend Class frmChitiet
                 'Nếu tên đường định hướng nhập dạng *d.p hoặc *d.pp thì tính góc định hướng theo công thức
                 '--------------------------------------------------------------------------------
                 Me.Xau = Mid(Me.TenDH, 2, Len(Me.TenDH))
+                Me.Xau = Me.Xau & IIf(InStr(1, Me.Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
                 Me.ii = InStr(1, Me.Xau, ".", CompareMethod.Text)
                 ' d.mmss parsing: "123.4530" gives 123 + 45/60 + 30/3600 = 123.758333 degrees.
-                ' "123.5" reads as 5 minutes, not 50. Missing seconds read as 0. With no dot,
-                ' degrees read as 0 and the first two characters become minutes.
+                ' Zeros are padded on, so "123.5" reads as 50 minutes and "123" as 123 degrees.
                 do1 = Val(Mid(Me.Xau, 1, Me.ii))
                 p1 = Val(Mid(Me.Xau, Me.ii + 1, 2))
                 g1 = Val(Mid(Me.Xau, Me.ii + 3, 2))
@@ -222,6 +223,7 @@ Partial Friend Class frmChitiet
             '--------------------------------------------------------------------------------
             If Me.OptDegMiSe.Checked Then
                 Me.Xau = Trim(CStr(Me.Bangdiemdo.Rows(i - 1).Cells(3).Value))
+                Me.Xau = Me.Xau & IIf(InStr(1, Me.Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
                 Me.ii = InStr(1, Me.Xau, ".", CompareMethod.Text)
                 do1 = Val(Mid(Me.Xau, 1, Me.ii))
                 p1 = Val(Mid(Me.Xau, Me.ii + 1, 2))
@@ -248,6 +250,7 @@ Partial Friend Class frmChitiet
                 Me.Kcach = Val((Me.Bangdiemdo.Rows(i - 1).Cells(1).Value))
                 If Me.OptDegMiSe.Checked Then
                     Me.Xau = Trim(CStr(Me.Bangdiemdo.Rows(i - 1).Cells(2).Value))
+                    Me.Xau = Me.Xau & IIf(InStr(1, Me.Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
                     Me.ii = InStr(1, Me.Xau, ".", CompareMethod.Text)
                     do1 = Val(Mid(Me.Xau, 1, Me.ii))
                     p1 = Val(Mid(Me.Xau, Me.ii + 1, 2))
@@ -268,6 +271,7 @@ Partial Friend Class frmChitiet
                 If g > 2 Then GoTo Tiep1
                 If Me.OptDegMiSe.Checked Then
                     Me.Xau = Trim(CStr(Me.Bangdiemdo.Rows(i - 1).Cells(3).Value))
+                    Me.Xau = Me.Xau & IIf(InStr(1, Me.Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
                     Me.ii = InStr(1, Me.Xau, ".", CompareMethod.Text)
                     do1 = Val(Mid(Me.Xau, 1, Me.ii))
                     p1 = Val(Mid(Me.Xau, Me.ii + 1, 2))
@@ -319,6 +323,7 @@ Tiep2:
                     If Me.Bangdiemdo.Rows(i - 1).Cells(5).Value <> Nothing Then Me.diem(Me.ndiem).ma = Me.Bangdiemdo.Rows(i - 1).Cells(5).Value.ToString
                     If Me.OptDegMiSe.Checked Then
                         Me.Xau = Trim(CStr(Me.Bangdiemdo.Rows(i - 1).Cells(3).Value))
+                        Me.Xau = Me.Xau & IIf(InStr(1, Me.Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
                         Me.ii = InStr(1, Me.Xau, ".", CompareMethod.Text)
                         do1 = Val(Mid(Me.Xau, 1, Me.ii))
                         p1 = Val(Mid(Me.Xau, Me.ii + 1, 2))
@@ -332,6 +337,7 @@ Tiep2:
                     Me.Gbang = Me.Gbang + Me.al
                     If Me.OptDegMiSe.Checked Then
                         Me.Xau = Trim(CStr(Me.Bangdiemdo.Rows(i - 1).Cells(4).Value))
+                        Me.Xau = Me.Xau & IIf(InStr(1, Me.Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
                         Me.ii = InStr(1, Me.Xau, ".", CompareMethod.Text)
                         do1 = Val(Mid(Me.Xau, 1, Me.ii))
                         p1 = Val(Mid(Me.Xau, Me.ii + 1, 2))
@@ -343,7 +349,7 @@ Tiep2:
                     If Me.OptGocthiendinh.Checked Then Me.Gdung = pi / 2 - Me.Gdung
 
                     If g = 5 Then
-                        Me.Kcach = Me.Kcach * Cos(Me.Gdung)
+                        Me.Kcach = Me.Kcach * Cos(Me.Gdung) * Cos(Me.Gdung)
                         Me.diem(Me.ndiem).X = Me.diem(iTram).X + Me.Kcach * Cos(Me.Gbang)
                         Me.diem(Me.ndiem).Y = Me.diem(iTram).Y + Me.Kcach * Sin(Me.Gbang)
                         Me.diem(Me.ndiem).H = Me.diem(iTram).H + Me.Kcach * Tan(Me.Gdung) + Me.Cmay - Me.Ctieu

@@ -35,8 +35,10 @@ Partial Friend Class frmChitiet
         ProgressBar1.Maximum = ndo + 1
         ProgressBar1.Value = 0
         ' Adds a blank trailing row so that the Rows(i) look-ahead after the last observation
-        ' finds an empty name. Each click adds one more row.
-        Bangdiemdo.RowCount = Bangdiemdo.RowCount + 1
+        ' finds an empty name. The row is added only when the last row is not already blank.
+        If Not (Bangdiemdo.Rows(Bangdiemdo.RowCount - 1).Cells(0).Value = Nothing) Then
+            Bangdiemdo.RowCount = Bangdiemdo.RowCount + 1
+        End If
 		
 		For i = 1 To ngoc
 			ndiem = ndiem + 1
@@ -111,6 +113,7 @@ Partial Friend Class frmChitiet
 				al = alfa(DX, DY)
 			Else
 				Xau = Mid(TenDH, 2, Len(TenDH))
+				Xau = Xau & IIf(InStr(1, Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
 				ii = InStr(1, Xau, ".", CompareMethod.Text)
 				' The slice includes the dot; Val stops at it.
 				d = Val(Mid(Xau, 1, ii))
@@ -129,6 +132,7 @@ Partial Friend Class frmChitiet
 			
 			If OptDegMiSe.Checked Then
 				Xau = Trim(Bangdiemdo.Rows(i - 1).Cells(3).Value)
+				Xau = Xau & IIf(InStr(1, Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
 				ii = InStr(1, Xau, ".", CompareMethod.Text)
 				d = Val(Mid(Xau, 1, ii))
 				ph = Val(Mid(Xau, ii + 1, 2))
@@ -159,6 +163,7 @@ Partial Friend Class frmChitiet
 					Kcach = Val(Bangdiemdo.Rows(i - 1).Cells(1).Value)
 					If OptDegMiSe.Checked Then
 						Xau = Trim(Bangdiemdo.Rows(i - 1).Cells(2).Value)
+						Xau = Xau & IIf(InStr(1, Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
 						ii = InStr(1, Xau, ".", CompareMethod.Text)
 						d = Val(Mid(Xau, 1, ii))
 						ph = Val(Mid(Xau, ii + 1, 2))
@@ -177,6 +182,7 @@ Partial Friend Class frmChitiet
 					If n <= 2 Then
 						If OptDegMiSe.Checked Then
 							Xau = Trim(Bangdiemdo.Rows(i - 1).Cells(3).Value)
+							Xau = Xau & IIf(InStr(1, Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
 							ii = InStr(1, Xau, ".", CompareMethod.Text)
 							d = Val(Mid(Xau, 1, ii))
 							ph = Val(Mid(Xau, ii + 1, 2))
@@ -242,6 +248,7 @@ Partial Friend Class frmChitiet
 					
 					If OptDegMiSe.Checked Then
 						Xau = Trim(Bangdiemdo.Rows(i - 1).Cells(3).Value)
+						Xau = Xau & IIf(InStr(1, Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
 						ii = InStr(1, Xau, ".", CompareMethod.Text)
 						d = Val(Mid(Xau, 1, ii))
 						ph = Val(Mid(Xau, ii + 1, 2))
@@ -256,6 +263,7 @@ Partial Friend Class frmChitiet
 					
 					If OptDegMiSe.Checked Then
 						Xau = Trim(Bangdiemdo.Rows(i - 1).Cells(4).Value)
+						Xau = Xau & IIf(InStr(1, Xau, ".", CompareMethod.Text) = 0, ".", "") & "0000"
 						ii = InStr(1, Xau, ".", CompareMethod.Text)
 						d = Val(Mid(Xau, 1, ii))
 						ph = Val(Mid(Xau, ii + 1, 2))
@@ -268,7 +276,7 @@ Partial Friend Class frmChitiet
 						Gdung = Pi / 2 - Gdung
 					End If
 					If n = 5 Then
-						Kcach = Kcach * Cos(Gdung)
+						Kcach = Kcach * Cos(Gdung) * Cos(Gdung)
 						diem(ndiem).X = (diem(jtram).X) + (Kcach * Cos(Gbang))
 						diem(ndiem).Y = (diem(jtram).Y) + (Kcach * Sin(Gbang))
 						diem(ndiem).H = (diem(jtram).H) + (Kcach * Tan(Gdung)) + (Cmay) - (Ctieu)
