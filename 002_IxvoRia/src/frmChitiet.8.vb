@@ -1361,8 +1361,9 @@ Partial Friend Class frmChitiet
                             ' to tdiem adds a vertex and goes on, tdiem & "-" adds a last vertex
                             ' and leaves the line open, and tdiem & "+-" adds a last vertex and
                             ' closes it. With tdiem = "BR", the rows BR+, BR, BR, BR- give an open
-                            ' line through four points. If no end code follows, every later
-                            ' matching row up to the end of the table is taken.
+                            ' line through four points. A later tdiem & "+" row ends the line open
+                            ' before it. If no end code follows, every later matching row up to the
+                            ' end of the table is taken.
                             If gRight(scGhichu, 1) = "+" Then
                                 Dim tdiem As String
                                 x = Val(BangXYH.Rows(i - 1).Cells(1).Value)
@@ -1382,6 +1383,7 @@ Partial Friend Class frmChitiet
                                     ' chain of their own.
                                     For j = i + 1 To BangXYH.RowCount
                                         scGhichu = BangXYH.Rows(j - 1).Cells(4).Value
+                                        If scGhichu = tdiem & "+" Then Exit For
                                         If scGhichu = tdiem Then
                                             x = Val(BangXYH.Rows(j - 1).Cells(1).Value)
                                             y = Val(BangXYH.Rows(j - 1).Cells(2).Value)

@@ -981,9 +981,10 @@ Partial Friend Class frmRaidiem
                             ' vertex. dLayer1 & "-" adds the last vertex and leaves the run open.
                             ' dLayer1 & "+-" adds the last vertex and closes the polyline. Rows
                             ' with any other code are passed over, so runs of different codes can
-                            ' interleave. With no ending row, the run goes on to the end of the
-                            ' grid. Example with dLayer1 "DT": the codes DT+, DT, X, DT, DT- give
-                            ' one open polyline of four vertices, and X is skipped.
+                            ' interleave. A row coded dLayer1 & "+" ends the run open before it.
+                            ' With no ending row, the run goes on to the end of the grid. Example
+                            ' with dLayer1 "DT": the codes DT+, DT, X, DT, DT- give one open
+                            ' polyline of four vertices, and X is skipped.
                             If gRight(sMadiavat, 1) = "+" Then
                                 dNorth = Val(Grid.Rows(i - 1).Cells(id(1).id).Value)
                                 dEast = Val(Grid.Rows(i - 1).Cells(id(2).id).Value)
@@ -998,6 +999,7 @@ Partial Friend Class frmRaidiem
                                     ' row.
                                     For j = i + 1 To Grid.RowCount
                                         sMadiavat = Grid.Rows(j - 1).Cells(id(4).id).Value
+                                        If sMadiavat = dLayer1 & "+" Then Exit For
                                         If sMadiavat = dLayer1 Then
                                             dNorth = Val(Grid.Rows(j - 1).Cells(id(1).id).Value)
                                             dEast = Val(Grid.Rows(j - 1).Cells(id(2).id).Value)

@@ -485,10 +485,11 @@ Partial Friend Class frmChitiet
                     End If
                     ' At the last point, or at another start code with the same base, the vertices
                     ' gathered so far are emitted as an open polyline. At the start code the j
-                    ' loop does not stop.
+                    ' loop stops.
                     If j = ndiem Or diem(j).ma = tung & "+" Then
                         n = frmDrawing.Draw.AddPolyline(0, 0)
                         frmDrawing.Draw.EntityPutLayerID(n, midCG)
+                        Exit For
                     End If
                 Next j
             End If

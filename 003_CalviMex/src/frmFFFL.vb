@@ -516,7 +516,7 @@ Partial Friend Class frmFFFL
             ' row. Later rows with the bare code add vertices in grid order. The first row
             ' coded with "-" in place of "+" adds the last vertex, emits the polyline and stops.
             ' Reaching the last row, or a row with the "+" code, emits the polyline built so far
-            ' without stopping. Example: A+, A, B, A, A- joins A+, the two A points and A-,
+            ' and stops. Example: A+, A, B, A, A- joins A+, the two A points and A-,
             ' skipping B.
             If gRight(diem(i).ma, 1) = "+" Then
                 frmDrawing.Draw.ClearVertices()
@@ -535,6 +535,7 @@ Partial Friend Class frmFFFL
                     If j = ndiem Or diem(j).ma = str & "+" Then
                         ident = frmDrawing.Draw.AddPolyline(0, 0)
                         frmDrawing.Draw.EntityPutLayerID(ident, tlayer)
+                        Exit For
                     End If
                 Next
             End If

@@ -651,10 +651,11 @@ Friend Class frmRaidiem
                     End If
 
                     ' Reaching the last point, or another start of the same base code, emits the
-                    ' polyline gathered so far without stopping the scan.
+                    ' polyline gathered so far and stops the scan.
                     If j = ndiem Or diem(j).ma = ma & "+" Then
                         Idtext = frmDrawing.Draw.AddPolyline(0, 0)
                         Call frmDrawing.Draw.EntityPutLayerID(Idtext, Idlayer)
+                        Exit For
                     End If
 
                 Next j
