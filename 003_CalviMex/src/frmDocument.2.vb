@@ -225,7 +225,7 @@ Partial Friend Class frmDocument
                     End If
                     ' Errors here are swallowed by On Error Resume Next at the top, so a file that
                     ' cannot be read gives no message.
-                    fs = New IO.FileStream(Filename, IO.FileMode.Open)
+                    fs = New IO.FileStream(Filename, IO.FileMode.Open, IO.FileAccess.Read)
                     If FormatFile = "Text" Then
                         rtfText.LoadFile(fs, RichTextBoxStreamType.PlainText)
                     End If
@@ -280,7 +280,7 @@ Partial Friend Class frmDocument
         'OPEN FILE
 
         On Error GoTo Errorhandler
-        Dim fs As IO.FileStream
+        Dim fs As IO.FileStream = Nothing
         With dlgCommonDialogOpen
             .Title = "Hộp thoại mở tệp tin văn bản"
             .Filter = "Tệp dữ liệu (*.SL,*.KQ)|*.SL;*.KQ|Tệp văn bản (*.TXT)|*.TXT|Tệp định dạng (*.DOC,*.RTF)|*.doc;*.rtf|Tất cả các tệp (*.*)|*.*"
@@ -301,7 +301,7 @@ Partial Friend Class frmDocument
                 ' The path goes on the recent list before the file is loaded, so a file that then
                 ' fails to load still shows up in the list.
                 mruList.AddItem(dlgCommonDialogOpen.FileName)
-                fs = New IO.FileStream(sFile, IO.FileMode.Open)
+                fs = New IO.FileStream(sFile, IO.FileMode.Open, IO.FileAccess.Read)
                 If FormatFile = "Text" Then
                     rtfText.LoadFile(fs, RichTextBoxStreamType.PlainText)
                 End If
@@ -318,6 +318,8 @@ Partial Friend Class frmDocument
 ' Every error raised in this method lands here and shows the same message.
 Errorhandler:
         MsgBox("Tệp tin " & System.IO.Path.GetFileName(sFile) & " đang được mở bởi chương trình khác", MsgBoxStyle.Exclamation, "Cảnh báo")
+        FileClose(1)
+        If fs IsNot Nothing Then fs.Close()
     End Sub
 
     ''' <summary>
@@ -336,7 +338,7 @@ Errorhandler:
             FileClose(1)
         End If
 
-        Dim fs As New IO.FileStream(sFile, IO.FileMode.Open)
+        Dim fs As New IO.FileStream(sFile, IO.FileMode.Open, IO.FileAccess.Read)
         If FormatFile = "Text" Then
             rtfText.LoadFile(fs, RichTextBoxStreamType.PlainText)
         End If

@@ -211,7 +211,7 @@ Partial Friend Class frmDocument
     Private Sub mnuHuongdansudung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHuongdansudung.Click
         Dim sHelpDir As String = My.Application.Info.DirectoryPath + "\help.chm"
         ' hh.exe is the Windows HTML Help viewer. help.chm is expected in the program folder.
-        Shell("hh.exe " & sHelpDir, AppWinStyle.NormalFocus)
+        Shell("hh.exe """ & sHelpDir & """", AppWinStyle.NormalFocus)
     End Sub
 
     Private Sub mnuHelpOnline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpOnline.Click
@@ -287,14 +287,14 @@ Partial Friend Class frmDocument
 
     Private Sub ChangeFontName(ByVal FontName As String)
         On Error Resume Next
-        ' The new Font takes only the name and the current size. Bold, italic and underline flags
-        ' are not carried over.
-        rtfText.SelectionFont = New Font(FontName, rtfText.SelectionFont.Size)
+        ' The new Font takes the name, the current size and the current bold, italic and
+        ' underline flags.
+        rtfText.SelectionFont = New Font(FontName, rtfText.SelectionFont.Size, rtfText.SelectionFont.Style)
     End Sub
 
     Private Sub ChangeFontSize(ByVal FontSize As Single)
         On Error Resume Next
-        rtfText.SelectionFont = New Font(rtfText.SelectionFont.Name, FontSize)
+        rtfText.SelectionFont = New Font(rtfText.SelectionFont.Name, FontSize, rtfText.SelectionFont.Style)
     End Sub
 
     Private Sub SetStatus()
@@ -376,6 +376,7 @@ Partial Friend Class frmDocument
 
     Private Sub File1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles File1.DoubleClick
         On Error GoTo Handler
+        Dim vInStream As IO.FileStream = Nothing
         ' Answering No leaves the current text and title unchanged.
         If MsgBox("Ban muon mo lai tap tin cu?", vbQuestion + vbYesNo, "Mo tap tin") = vbNo Then Exit Sub
         If Trim(Dir1.Path & "\" & File1.FileName) <> "" Then
@@ -395,9 +396,9 @@ Partial Friend Class frmDocument
                 FileClose(1)
             End If
 
-            ' This FileStream constructor requests read-write access. A read-only file, or one
-            ' locked by another process, fails here and jumps to Handler.
-            Dim vInStream As New IO.FileStream(sFile, IO.FileMode.Open)
+            ' This FileStream constructor requests read access only. A file locked by another
+            ' process fails here and jumps to Handler.
+            vInStream = New IO.FileStream(sFile, IO.FileMode.Open, IO.FileAccess.Read)
 
             If FormatFile = "Text" Then rtfText.LoadFile(vInStream, RichTextBoxStreamType.PlainText)
             If FormatFile = "RichTextFormat" Then rtfText.LoadFile(vInStream, RichTextBoxStreamType.RichText)
@@ -407,7 +408,9 @@ Partial Friend Class frmDocument
         End If
         Exit Sub
 Handler:
-        MsgBox("Tệp tin " & System.IO.Path.GetFileName(sFile) & " đang được mở bởi chương trình khác", vbExclamation, "Cảnh báo")
+        MsgBox("Tệp tin " & System.IO.Path.GetFileName(sFile) & ": " & Err.Description, vbExclamation, "Cảnh báo")
+        FileClose(1)
+        If vInStream IsNot Nothing Then vInStream.Close()
     End Sub
 
     Private Sub cboPattern_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPattern.SelectedIndexChanged
