@@ -76,6 +76,17 @@ Public Class frmDraw
 
     End Sub
 
+    Private Sub Draw_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If hVecWnd <> 0 Then
+            CadWndDelete(CInt(hVecWnd))
+            hVecWnd = 0
+        End If
+        If hDwg <> 0 Then
+            CadDelete(CInt(hDwg))
+            hDwg = 0
+        End If
+    End Sub
+
     Private Sub Grid1_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid1.CellContentClick
 
     End Sub

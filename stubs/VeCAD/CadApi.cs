@@ -30,6 +30,10 @@ namespace VECAD_OCXLib
             return view.Handle.ToInt32();
         }
 
+        /// <summary>Closes drawing window hWnd and frees drawing hDwg; their handles are not used again.</summary>
+        public static void CadWndDelete(int hWnd) => Control.FromHandle((IntPtr)hWnd)?.Dispose();
+        public static void CadDelete(int hDwg) => drawings[hDwg - 1] = null;
+
         public static int CadExecute(int hDwg, int hWnd, int code) { drawings[hDwg - 1].Execute(code); return 1; }
 
         class View : Control
