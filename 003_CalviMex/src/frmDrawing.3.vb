@@ -76,6 +76,9 @@ Partial Friend Class frmDrawing
                 Draw.CmdPrompt("Invalid point", "")
             End If
         Loop
+        If (resultCode <> 1 And resultCode <> 3) Then
+            Return 0
+        End If
 
         'Second point
         Do
@@ -111,6 +114,9 @@ Partial Friend Class frmDrawing
                 Draw.CmdPrompt("Invalid point", "")
             End If
         Loop
+        If (resultCode <> 1 And resultCode <> 3) Then
+            Return 0
+        End If
 
         'Finish
         Draw.ClearVertices()
