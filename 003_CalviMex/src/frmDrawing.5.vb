@@ -169,7 +169,7 @@ Partial Friend Class frmDrawing
                 Dim check As Boolean
                 check = False
                 If (check = False) Then
-                    If UBound(frmKhoiluong.hEntLT) = 1 Then
+                    If UBound(frmKhoiluong.hEntLT) = 1 AndAlso frmKhoiluong.hEntLT(1) = 0 Then
                         frmKhoiluong.hEntLT(UBound(frmKhoiluong.hEntLT)) = e.hEnt
                     Else
                         ReDim Preserve frmKhoiluong.hEntLT(UBound(frmKhoiluong.hEntLT) + 1)
@@ -187,7 +187,7 @@ Partial Friend Class frmDrawing
                 Do
                     i = i + 1
                     If frmKhoiluong.hEntLT(i) = e.hEnt Then
-                        frmKhoiluong.hEntLT(i) = frmKhoiluong.hEntLT(UBound(frmKhoiluong.hEntLT) - 1)
+                        frmKhoiluong.hEntLT(i) = frmKhoiluong.hEntLT(UBound(frmKhoiluong.hEntLT))
                         dem = dem - 1
                         ReDim Preserve frmKhoiluong.hEntLT(UBound(frmKhoiluong.hEntLT) - 1)
                         Exit Do
@@ -614,11 +614,11 @@ Partial Friend Class frmDrawing
 
         If LENH = 12 Then
             If Draw.EntityGetType(e.hEnt) = 3 Then
-                i = 0
+                i = -1
                 Do
                     i = i + 1
                     ' Xdd and Ydd must already be allocated, since UBound of Nothing throws. Each
-                    ' vertex is appended with X and Y swapped, starting from vertex index 1.
+                    ' vertex is appended with X and Y swapped, starting from vertex index 0.
                     ReDim Preserve Xdd(UBound(Xdd) + 1)
                     ReDim Preserve Ydd(UBound(Ydd) + 1)
                     Xdd(UBound(Xdd)) = Draw.PlineGetY(e.hEnt, i)
@@ -633,7 +633,7 @@ Partial Friend Class frmDrawing
                             Exit Do
                         End If
                     End If
-                Loop While i <> 0
+                Loop While i < Draw.PlineGetNumVers(e.hEnt) - 1
             End If
         End If
 
