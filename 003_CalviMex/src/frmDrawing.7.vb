@@ -189,11 +189,15 @@ Partial Friend Class frmDrawing
                 ang = ang * 180 / 3.14159265358979
 
                 ' Decimal degrees are split into degrees, minutes and seconds. For 123.5125°, c =
-                ' 123, ts = 30 and d = 45, shown as "123 30 45". Seconds are rounded by the "00"
-                ' format, so 59.6 is shown as 60 and is not carried into minutes.
+                ' 123, ts = 30 and d = 45, shown as "123 30 45". Seconds are rounded to whole
+                ' seconds first, so 59.6 carries into minutes rather than showing as 60.
                 c = Fix(ang)
                 ts = Fix((ang - c) * 60)
                 d = ((ang - c) * 60 - ts) * 60
+                d = Math.Round(d, MidpointRounding.AwayFromZero)
+                If d >= 60 Then d -= 60 : ts += 1
+                If ts >= 60 Then ts -= 60 : c += 1
+                If c >= 360 Then c -= 360
                 frmKhoiluong.txtalfa.Text = (c & " " & Format$(ts, "00") & " " & Format$(d, "00"))
                 Draw.Execute(911)
                 frmKhoiluong.Veluoi()

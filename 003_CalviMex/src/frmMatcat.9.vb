@@ -646,6 +646,10 @@ tt1:            If i = nCoc Then Coc(i).H = frmDrawing.Draw.PlineGetZ(EntPolylin
             a = Fix(KTIM)
             b = Fix((KTIM - a) * 60)
             d = ((KTIM - a) * 60 - b) * 60
+            d = Math.Round(d, MidpointRounding.AwayFromZero)
+            If d >= 60 Then d -= 60 : b += 1
+            If b >= 60 Then b -= 60 : a += 1
+            If a >= 360 Then a -= 360
 
             BangTD.Rows(i - 1).Cells(BangTD.ColumnCount - 2).Value = CStr(a) & " " & Format(b, "00") & " " & Format(d, "00")
             BangTD.Rows(i - 1).Cells(BangTD.ColumnCount - 1).Value = Format(0, txtDCX_TD.Text)
