@@ -10,13 +10,13 @@ Partial Friend Class frmDrawing
 
 #Region "MENU FILE"
     Private Sub mnuLuuMoHinhFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLuuMoHinhFile.Click
-        On Error Resume Next
+        On Error GoTo LoiLuuTep
         With dlgCommonDialogSave
             .Title = "Lưu tệp tin mô hình TIN"
             .Filter = "Tệp mô hình TIN (*.tin)|*.tin|Tệp văn bản TXT(*.TXT)|*.TXT"
             .FileName = ""
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
         ' Points are numbered from 1 and written before the triangles, so each triangle's corner
@@ -29,6 +29,10 @@ Partial Friend Class frmDrawing
             PrintLine(1, Tgiac(i).d1, Tgiac(i).d2, Tgiac(i).d3)
         Next
         FileClose(1)
+        Exit Sub
+LoiLuuTep:
+        FileClose(1)
+        MsgBox("Không lưu được tệp tin: " & Err.Description, MsgBoxStyle.Critical)
     End Sub
 #End Region
 
