@@ -33,6 +33,7 @@ Partial Public Class frmGoogleMaps
     Private Sub frmGoogleMaps_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim regKey As Microsoft.Win32.RegistryKey
         regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\", True)
+        If regKey IsNot Nothing Then regKey.Close()
         ' CreateSubKey opens the key if it already exists, so repeated closes overwrite the same
         ' values. Including Me.Name in the key gives each form its own settings.
         regKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\App\" + "CalviMex-" & Me.Name)
@@ -60,8 +61,8 @@ Partial Public Class frmGoogleMaps
         Table1.Columns(0).HeaderCell.Value = "Tên điểm"
         Dim regKey As Microsoft.Win32.RegistryKey
         ' A missing key means no earlier session, so the Else branch applies the fixed defaults.
-        If Not Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\" + "CalviMex-" & Me.Name, True) Is Nothing Then
-            regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\" + "CalviMex-" & Me.Name, True)
+        regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\App\" + "CalviMex-" & Me.Name, True)
+        If Not regKey Is Nothing Then
             _GMapControl1.Position = New PointLatLng(regKey.GetValue("SetDefaultPositionLat"), regKey.GetValue("SetDefaultPositionLng"))
             tbCbGMapsType.Text = regKey.GetValue("GMapsType")
             _GMapControl1.Zoom = CInt(regKey.GetValue("zoom"))
