@@ -39,11 +39,11 @@ Partial Public Class frmGoogleMaps
                 Else
                     m = 0.9996
                 End If
-                ' txtDoPhut must hold degrees and minutes separated by a space. Without the second
-                ' part, MangXau(1) is out of range. For example, "105 30" gives 105.5 degrees,
+                ' txtDoPhut holds degrees and minutes separated by a space; without the second
+                ' part it is read as whole degrees. For example, "105 30" gives 105.5 degrees,
                 ' which is then turned into radians.
                 MangXau = Split(txtDoPhut.Text, " ")
-                dphut = (Val(MangXau(0)) + Val(MangXau(1)) / 60)
+                dphut = (Val(MangXau(0)) + If(UBound(MangXau) >= 1, Val(MangXau(1)), 0) / 60)
                 dphut = (dphut * 3.14159265358979) / 180
                 MangXau = Split(BLtoXY(a, bAxis, m, B, L, dphut), " ")
                 X = Val(MangXau(0))
@@ -85,7 +85,7 @@ Partial Public Class frmGoogleMaps
                     m = 0.9996
                 End If
                 MangXau = Split(txtDoPhut.Text, " ")
-                dphut = (Val(MangXau(0)) + Val(MangXau(1)) / 60)
+                dphut = (Val(MangXau(0)) + If(UBound(MangXau) >= 1, Val(MangXau(1)), 0) / 60)
                 dphut = (dphut * 3.14159265358979) / 180
                 MangXau = Split(BLtoXY(a, bAxis, m, B, L, dphut), " ")
                 X = Val(MangXau(0))

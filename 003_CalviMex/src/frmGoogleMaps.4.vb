@@ -3,7 +3,7 @@ Partial Public Class frmGoogleMaps
 
   Private Sub Table1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Table1.CellDoubleClick
     ' The conversion runs only for a double-click in the last column.
-    If e.ColumnIndex = Table1.ColumnCount - 1 Then
+    If e.ColumnIndex = Table1.ColumnCount - 1 AndAlso e.RowIndex >= 0 Then
       ' WGS84 semi-major and semi-minor axes in metres, used here for both datums.
       Dim a As Double = 6378137.0
       Dim bb As Double = 6356752.31424783
@@ -16,10 +16,10 @@ Partial Public Class frmGoogleMaps
         k0 = 0.9996
       End If
       ' txtDoPhut must hold degrees and minutes separated by one space, as tcboTinh sets it. For
-      ' example, "105 45" gives 105.75° = 1.84568 rad. Text with no space makes MangXau(1) throw
-      ' IndexOutOfRangeException.
+      ' example, "105 45" gives 105.75° = 1.84568 rad. Text with no space is read as whole
+      ' degrees.
       MangXau = Split(txtDoPhut.Text, " ")
-      l0 = Val(MangXau(0)) + (Val(MangXau(1)) / 60)
+      l0 = Val(MangXau(0)) + (If(UBound(MangXau) >= 1, Val(MangXau(1)), 0) / 60)
       l0 = l0 * 3.14159265358979 / 180
       Select Case tcboHetoado.Text
         Case "WGS84 (XY)"
@@ -37,6 +37,7 @@ Partial Public Class frmGoogleMaps
 
         Case "WGS84 (BL)"
           'dong WGS84 (BL)
+          If Table1.Rows(e.RowIndex).Cells(1).Value Is Nothing OrElse Table1.Rows(e.RowIndex).Cells(2).Value Is Nothing Then Exit Sub
           dong = Table1.Rows(e.RowIndex).Cells(1).Value.ToString
           TachXau(dong)
           ' WGS84 geographic input needs no datum shift, only degrees-minutes-seconds to decimal
@@ -75,6 +76,7 @@ Partial Public Class frmGoogleMaps
 
         Case "VN2000 (BL)"
           'dong VN2000 (BL)
+          If Table1.Rows(e.RowIndex).Cells(1).Value Is Nothing OrElse Table1.Rows(e.RowIndex).Cells(2).Value Is Nothing Then Exit Sub
           dong = Table1.Rows(e.RowIndex).Cells(1).Value.ToString
           TachXau(dong)
           B = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
