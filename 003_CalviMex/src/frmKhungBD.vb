@@ -31,6 +31,10 @@ Friend Class frmKhungBD
 
         ' Skips the leading "1/" of the scale text, so "1/500" gives 500.
         Tl = Val(Mid(CboTyleBD.Text, 3, Len(CboTyleBD.Text)))
+        If Tl = 0 Then
+            MsgBox("Chú ý: Tỷ lệ bản đồ không hợp lệ", MsgBoxStyle.Information, "Thông báo")
+            Exit Sub
+        End If
 
         ' One paper millimetre in ground metres, which is 0.5 at 1:500. The sizes and offsets
         ' below are multiples of it.
@@ -92,16 +96,16 @@ Friend Class frmKhungBD
         End While
 
         ' Counts grid lines from X1 up to Ymax. With X1 = 1250, a step of 50 and Ymax = 1420, j
-        ' ends at 4, covering 1250 to 1400. j stays 0 when no line after X1 fits, and the
+        ' ends at 4, covering 1250 to 1400. j stays 0 when X1 itself lies beyond Ymax, and the
         ' X-direction count below behaves the same.
-        i = 1
+        i = 0
         'Ve thanh ngang
         While X1 + i * Tl / 10 <= Ymax
             i = i + 1
             j = i
         End While
 
-        i = 1
+        i = 0
 
         ' Ve thanh doc
         While X2 + i * Tl / 10 <= Xmax
