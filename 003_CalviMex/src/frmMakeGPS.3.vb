@@ -10,6 +10,7 @@ Partial Friend Class frmMakeGPS
             .Title = "Mở tệp số liệu bình sai mặt bằng "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
@@ -88,7 +89,7 @@ Loi:
     End Sub
 
     Private Sub mnuSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSave.Click
-        On Error Resume Next
+        On Error GoTo Loi
         With dlgCommonDialogSave
             .Title = "Hộp thoại lưu tệp tin "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
@@ -96,13 +97,14 @@ Loi:
             .FileName = ""
             .ShowDialog()
         End With
+        If dlgCommonDialogSave.FileName = "" Then Exit Sub
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
         ' The counts written below are ndiem and ncanh as they stand after Soluong.
         Call Soluong()
         PrintLine(1, CStr(ndiem) & " " & CStr(ncanh))
         ' Val stops at the first character that isn't part of a number and always reads a period
         ' as the decimal point, so "2.5mm" is saved as 2.5 and "abc" as 0.
-        PrintLine(1, CStr(Val(txtms.Text)) & " " & CStr(Val(txtRMS.Text)) & " " & CStr(Val(txtRATIO.Text)) & " " & CStr(Val(txtmx.Text)) & " " & CStr(Val(txtmy.Text)) & " " & CStr(Val(txtmh.Text)))
+        PrintLine(1, Val(txtms.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & Val(txtRMS.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & Val(txtRATIO.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & Val(txtmx.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & Val(txtmy.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & Val(txtmh.Text).ToString(System.Globalization.CultureInfo.InvariantCulture))
         For i = 0 To ndiem - 1
             ' An empty column 4 writes four fields instead of five, the two point layouts mnuOpen
             ' accepts.
@@ -120,6 +122,10 @@ Loi:
         Next i
 KetThuc:
         FileClose(1)
+        Exit Sub
+Loi:
+        FileClose(1)
+        MsgBox("Không lưu được tệp số liệu", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
 
     Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
