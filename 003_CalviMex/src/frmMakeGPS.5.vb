@@ -49,7 +49,7 @@ Partial Friend Class frmMakeGPS
                 ' nguyen sets the underline length in tlstb units from the text length of the name
                 ' or elevation.
                 nguyen = Len(diem(i).Ten)
-                If nguyen < Len(Format(diem(i).h, "0.000")) Then nguyen = Len(Format(diem(i).h, "0.00"))
+                If nguyen < Len(Format(diem(i).h, "0.000")) Then nguyen = Len(Format(diem(i).h, "0.000"))
                 nguyen = nguyen - 1
                 idc = frmDrawing.Draw.AddLine(diem(i).Y2D + tlstb, diem(i).X2D, 0, diem(i).Y2D + tlstb + nguyen * tlstb, diem(i).X2D, 0)
                 frmDrawing.Draw.EntityPutLayerID(idc, idview)
@@ -76,7 +76,7 @@ Partial Friend Class frmMakeGPS
                 idc = frmDrawing.Draw.AddLine(diem(i).Y2D, diem(i).X2D - 0.4 * tlstb, 0, diem(i).Y2D, diem(i).X2D - 0.8 * tlstb, 0)
                 frmDrawing.Draw.EntityPutLayerID(idc, idview)
                 nguyen = Len(diem(i).Ten)
-                If nguyen < Len(Format(diem(i).h, "0.000")) Then nguyen = Len(Format(diem(i).h, "0.00"))
+                If nguyen < Len(Format(diem(i).h, "0.000")) Then nguyen = Len(Format(diem(i).h, "0.000"))
                 nguyen = nguyen - 1
                 idc = frmDrawing.Draw.AddLine(diem(i).Y2D + tlstb, diem(i).X2D, 0, diem(i).Y2D + tlstb + nguyen * tlstb, diem(i).X2D, 0)
                 frmDrawing.Draw.EntityPutLayerID(idc, idview)
