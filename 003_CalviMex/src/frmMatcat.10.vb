@@ -14,6 +14,7 @@ Partial Friend Class frmMatcat
         Dim kTDC As Short
         Dim hCC As Integer
         Dim flag As Boolean
+        Dim sTen As String
         ' With Resume Next, any failing call, such as a missing BangTD row, is skipped silently
         ' and the loop carries on.
         On Error Resume Next
@@ -226,7 +227,7 @@ Tieptuc:
                                     ' Station name is whole kilometres plus the remaining metres
                                     ' formatted with txtDCX_TD. For example, 1234.5 gives "Km1+"
                                     ' followed by 234.5 in that format.
-                                    Coc(nCoc).Name = "Km" & CStr(CLng(Coc(nCoc).Scdon) \ 1000) & "+" & Format(((Coc(nCoc).Scdon / 1000) - Fix((Coc(nCoc).Scdon / 1000))) * 1000, txtDCX_TD.Text)
+                                    Coc(nCoc).Name = "Km" & CStr(CLng(Fix(Coc(nCoc).Scdon)) \ 1000) & "+" & Format(((Coc(nCoc).Scdon / 1000) - Fix((Coc(nCoc).Scdon / 1000))) * 1000, txtDCX_TD.Text)
                                     nCC(j) = -10000
                                 End If
                             ElseIf Sc < Sd Then
@@ -235,7 +236,7 @@ Tieptuc:
                                 Coc(nCoc).hEnt = nCC(j)
                                 Coc(nCoc).Scdon = Ld + Sc
                                 Coc(nCoc).Rad = 3.14159265358979
-                                Coc(nCoc).Name = "Km" & CStr(CLng(Coc(nCoc).Scdon) \ 1000) & "+" & Format(((Coc(nCoc).Scdon / 1000) - Fix((Coc(nCoc).Scdon / 1000))) * 1000, txtDCX_TD.Text)
+                                Coc(nCoc).Name = "Km" & CStr(CLng(Fix(Coc(nCoc).Scdon)) \ 1000) & "+" & Format(((Coc(nCoc).Scdon / 1000) - Fix((Coc(nCoc).Scdon / 1000))) * 1000, txtDCX_TD.Text)
                                 nCC(j) = -10000
                             End If
                         End If
@@ -246,8 +247,8 @@ Tieptuc:
         Next
         ReDim nCC(0)
         ProgressBar1.Visible = False
-        ' Selection sort into ascending distance along the route. Only hEnt and Scdon are
-        ' exchanged; Rad and Name keep their original slots.
+        ' Selection sort into ascending distance along the route. hEnt, Scdon, Rad and Name
+        ' are exchanged together.
         For i = 1 To nCoc - 1
             kTDC = i
             For j = i + 1 To nCoc
@@ -255,10 +256,16 @@ Tieptuc:
             Next
             hCC = Coc(kTDC).hEnt
             Sd = Coc(kTDC).Scdon
+            alfa1 = Coc(kTDC).Rad
+            sTen = Coc(kTDC).Name
             Coc(kTDC).hEnt = Coc(i).hEnt
             Coc(kTDC).Scdon = Coc(i).Scdon
+            Coc(kTDC).Rad = Coc(i).Rad
+            Coc(kTDC).Name = Coc(i).Name
             Coc(i).hEnt = hCC
             Coc(i).Scdon = Sd
+            Coc(i).Rad = alfa1
+            Coc(i).Name = sTen
         Next
         'Str
         hf = 0
