@@ -205,7 +205,9 @@ Public Class Grid : Inherits DataGridView
         End If
     End Sub
     Public Overridable Sub Clear()
-        ' Drops every row but one, then adds one, leaving two rows with the first cell current.
+        ' Drops every row, then leaves two empty rows with the first cell current. Without a new-row
+        ' line, RowCount = 1 alone would keep row 0 and its values.
+        If Not AllowUserToAddRows Then RowCount = 0
         RowCount = 1
         Rows.Add()
         CurrentCell = Item(0, 0)

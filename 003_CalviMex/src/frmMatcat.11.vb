@@ -138,10 +138,11 @@ Partial Friend Class frmMatcat
                         End If
                         hEnt = frmDrawing.Draw.LayerGetNextEntity(hLayer, hEnt)
                     End While
-                    ' A "_GOC" layer with no such entity exits at once and leaves the box checked.
-                    ' The other failures uncheck it.
+                    ' A "_GOC" layer with no such entity exits at once and unchecks the box, as
+                    ' the other failures do.
                     If dem = 0 Then
                         MsgBox("Gốc tuyến chưa được chọn, Hãy chỉ gốc tuyến.", vbExclamation, "Cảnh báo")
+                        chkXemcoc.Checked = False
                         Exit Sub
                     End If
                 End If
@@ -303,9 +304,11 @@ Partial Friend Class frmMatcat
         BangTNPhai.Clear()
         DataSTrai.Clear()
         DataHTrai.Clear()
+        DataMaTrai.Clear()
         DataMTTrai.Clear()
         DataSPhai.Clear()
         DataHPhai.Clear()
+        DataMaPhai.Clear()
         DataMTPhai.Clear()
     End Sub
     Sub OpenNTD(ByVal FileName As String)
@@ -317,8 +320,19 @@ Partial Friend Class frmMatcat
 
         ' File number 1 is fixed, so only one file can be read at a time.
         FileOpen(1, FileName, OpenMode.Input)
+        ' A file that cannot be opened (a recent entry since deleted) leaves the tables as they are.
+        If Err.Number <> 0 Then Exit Sub
         ' The file joins the recent list before reading, even if reading then fails.
         mruList.AddItem(FileName)
+        BangTD.Clear()
+        DataSTrai.Clear()
+        DataHTrai.Clear()
+        DataMaTrai.Clear()
+        DataMTTrai.Clear()
+        DataSPhai.Clear()
+        DataHPhai.Clear()
+        DataMaPhai.Clear()
+        DataMTPhai.Clear()
         ii = 0
         Do Until EOF(1)
             dong = LineInput(1)
@@ -390,7 +404,15 @@ Partial Friend Class frmMatcat
                     ' seconds as well.
                     SectionDo = Fix(SectionCD)
                     SectionPhut = Fix((SectionCD - SectionDo) * 60)
-                    SectionGiay = ((SectionCD - SectionDo) * 60 - SectionPhut) * 60
+                    SectionGiay = Math.Round(((SectionCD - SectionDo) * 60 - SectionPhut) * 60, 0, MidpointRounding.AwayFromZero)
+                    If Math.Abs(SectionGiay) >= 60 Then
+                        SectionGiay = 0
+                        SectionPhut = SectionPhut + Math.Sign(SectionCD)
+                        If Math.Abs(SectionPhut) >= 60 Then
+                            SectionPhut = 0
+                            SectionDo = SectionDo + Math.Sign(SectionCD)
+                        End If
+                    End If
                     ' The last two columns hold the angle in degrees, minutes and seconds, then
                     ' field 5.
                     BangTD.Rows(ii - 1).Cells(BangTD.ColumnCount - 2).Value = CStr(SectionDo) + " " + Format(SectionPhut, "00") + " " + Format(SectionGiay, "00")
@@ -449,7 +471,7 @@ Partial Friend Class frmMatcat
             .Title = "Mở tệp số liệu ntd "
             .Filter = "Tệp Nova (*.ntd)|*.ntd|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             Call OpenNTD(DlgCommonDialogOpen.FileName)
