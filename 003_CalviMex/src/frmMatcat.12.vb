@@ -15,7 +15,7 @@ Partial Friend Class frmMatcat
             ' Filter indices count from 1, so 3 preselects the .ntd entry.
             .FilterIndex = 3
             .FileName = ""
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
 
         ' File number 10 must match every PrintLine and the FileClose below.
