@@ -52,10 +52,11 @@ Partial Class frmMatcat
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(nLayers)
                 While hEnt <> 0
                     If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
-                        ' The counter goes up once for each type 3 entity, not once per layer.
+                        ' The counter goes up once per layer that holds a type 3 entity.
                         nLayerTuyen = nLayerTuyen + 1
                         Me.cboPlineName.Items.Add(frmDrawing.Draw.LayerGetName(nLayers))
                         hEnt = frmDrawing.Draw.LayerGetNextEntity(nLayers, hEnt)
+                        Exit While
                     Else
                         hEnt = frmDrawing.Draw.LayerGetNextEntity(nLayers, hEnt)
                     End If
