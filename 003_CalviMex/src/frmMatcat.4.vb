@@ -463,7 +463,7 @@ Partial Friend Class frmMatcat
                     t1 = frmDrawing.Draw.AddText2(BangTD.Rows(i - 1).Cells(0).Value.ToString, X0 - hText + Congdon, (y3 + y4) / 2, 0, 4, hText, 1, Pi / 2, 1)
                     frmDrawing.Draw.EntityPutLayerID(t1, LyrTDo)
                 Else
-                    If Len(Kcachle) * hText / 1.5 < Kcachle Then
+                    If Len(Format(Val(BangTD.Rows(i - 1).Cells(1).Value), MAU)) * hText / 1.5 < Val(BangTD.Rows(i - 1).Cells(1).Value) Then
                         t1 = frmDrawing.Draw.AddText2(BangTD.Rows(i - 1).Cells(0).Value.ToString, X0 + Congdon, (y3 + y4) / 2, 0, 4, hText, 1, 0, 1)
                         frmDrawing.Draw.EntityPutLayerID(t1, LyrTDo)
                     Else
