@@ -299,7 +299,7 @@ Friend Partial Class frmMatcat
                 If jj = 1 Then
                     hEnt = frmDrawing.Draw.AddText2(Mota(jj), X0 + h + Congdon, (Y3 + Y4) / 2, 0, 4, h, 1, 0, 1)
                     frmDrawing.Draw.EntityPutLayerID(hEnt, M)
-                ElseIf jj = nt + np Then
+                ElseIf jj = nt + np + 1 Then
                     hEnt = frmDrawing.Draw.AddText2(Mota(jj), X0 - h + Congdon, (Y3 + Y4) / 2, 0, 4, h, 1, 1.570796326794895, 1)
                     frmDrawing.Draw.EntityPutLayerID(hEnt, M)
                 Else
