@@ -6,6 +6,7 @@ Partial Class frmMatcat
         ' Row k of all eight data grids belongs to row k of BangTD, so every grid gets a row at
         ' the same index. On Error Resume Next lets the remaining inserts run if one of them
         ' fails.
+        For k As Integer = 1 To e.RowCount
         DataSTrai.Rows.Insert(e.RowIndex, "")
         DataHTrai.Rows.Insert(e.RowIndex, "")
         DataMaTrai.Rows.Insert(e.RowIndex, "")
@@ -14,12 +15,14 @@ Partial Class frmMatcat
         DataHPhai.Rows.Insert(e.RowIndex, "")
         DataMaPhai.Rows.Insert(e.RowIndex, "")
         DataMTPhai.Rows.Insert(e.RowIndex, "")
+        Next
     End Sub
 
     Private Sub BangTD_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles BangTD.RowsRemoved
         ' Rows are removed at the same index in all eight grids to keep them aligned with BangTD.
         ' Mono's grid also removes its rows while the closing form is disposed: nothing to align then.
         If Me.Disposing Then Exit Sub
+        For k As Integer = 1 To e.RowCount
         DataSTrai.Rows.RemoveAt(e.RowIndex)
         DataHTrai.Rows.RemoveAt(e.RowIndex)
         DataMaTrai.Rows.RemoveAt(e.RowIndex)
@@ -28,6 +31,7 @@ Partial Class frmMatcat
         DataHPhai.Rows.RemoveAt(e.RowIndex)
         DataMaPhai.Rows.RemoveAt(e.RowIndex)
         DataMTPhai.Rows.RemoveAt(e.RowIndex)
+        Next
     End Sub
 
     Private Sub BangTNTrai_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles BangTNTrai.Leave
