@@ -224,7 +224,7 @@ Partial Friend Class frmMatcat
                     If j = 0 Then
                         canhTrai = Val(DataSTrai.Rows(0).Cells(j).Value)
                     Else
-                        canhTrai = Val(DataSTrai.Rows(0).Cells(j).Value) - Val(DataSTrai.Rows(0).Cells(j - 1).Value)
+                        canhTrai = Val(DataSTrai.Rows(0).Cells(j).Value) - s
                     End If
 
                 Else
@@ -251,7 +251,7 @@ Partial Friend Class frmMatcat
                     If j = 0 Then
                         canhPhai = Val(DataSPhai.Rows(0).Cells(j).Value)
                     Else
-                        canhPhai = Val(DataSPhai.Rows(0).Cells(j).Value) - Val(DataSPhai.Rows(0).Cells(j - 1).Value)
+                        canhPhai = Val(DataSPhai.Rows(0).Cells(j).Value) - s
                     End If
 
                 Else
@@ -360,7 +360,7 @@ Partial Friend Class frmMatcat
                             If j = 0 Then
                                 canhTrai = Val(DataSTrai.Rows(i).Cells(j).Value)
                             Else
-                                canhTrai = Val(DataSTrai.Rows(i).Cells(j).Value) - Val(DataSTrai.Rows(i).Cells(j - 1).Value)
+                                canhTrai = Val(DataSTrai.Rows(i).Cells(j).Value) - s
                             End If
 
                         Else
@@ -388,7 +388,7 @@ Partial Friend Class frmMatcat
                             If j = 0 Then
                                 canhPhai = Val(DataSPhai.Rows(i).Cells(j).Value)
                             Else
-                                canhPhai = Val(DataSPhai.Rows(i).Cells(j).Value) - Val(DataSPhai.Rows(i).Cells(j - 1).Value)
+                                canhPhai = Val(DataSPhai.Rows(i).Cells(j).Value) - s
                             End If
 
                         Else
@@ -433,7 +433,7 @@ Partial Friend Class frmMatcat
                             If j = 0 Then
                                 canhTrai = Val(DataSTrai.Rows(i).Cells(j).Value)
                             Else
-                                canhTrai = Val(DataSTrai.Rows(i).Cells(j).Value) - Val(DataSTrai.Rows(i).Cells(j - 1).Value)
+                                canhTrai = Val(DataSTrai.Rows(i).Cells(j).Value) - s
                             End If
 
                         Else
@@ -458,7 +458,7 @@ Partial Friend Class frmMatcat
                             If j = 0 Then
                                 canhPhai = Val(DataSPhai.Rows(i).Cells(j).Value)
                             Else
-                                canhPhai = Val(DataSPhai.Rows(i).Cells(j).Value) - Val(DataSPhai.Rows(i).Cells(j - 1).Value)
+                                canhPhai = Val(DataSPhai.Rows(i).Cells(j).Value) - s
                             End If
 
                         Else
