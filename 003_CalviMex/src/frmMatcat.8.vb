@@ -161,8 +161,6 @@ Partial Friend Class frmMatcat
                         End If
                     Loop
                     Exit Do
-                Else
-                    frmDrawing.Draw.EntityErase(hLayer, 1)
                 End If
                 hLayer = frmDrawing.Draw.GetNextLayer(hLayer)
             Loop
@@ -246,6 +244,7 @@ Partial Friend Class frmMatcat
         Limitus = Val(txtSmin.Text)
         chieudaivevao = Val(txtSmax.Text)
         Le = Val(txtds.Text)
+        If Le <= 0 Then MsgBox("Khoảng cách cọc phải lớn hơn 0.", MsgBoxStyle.Exclamation, "Cảnh báo") : Exit Sub
         'nham lay khoang cach
         For i = 0 To frmDrawing.Draw.PlineGetNumVers(EntPolyline) - 2
             'xac dinh toa do
@@ -291,8 +290,8 @@ ketmat:
             ' 10 it lands 60 along the route.
             dynamic_granu = dynamic_granu + Le
 
-            ' Le must be positive. With zero, or a non-numeric txtds that Val turns into 0, the
-            ' offset never grows and this loop does not end.
+            ' Le must be positive. Zero, negative or non-numeric txtds values are rejected above,
+            ' since the offset would never grow and this loop would not end.
             While dynamic_granu < dliso
                 ' huong was restarted at zero, so this is the stake's distance from the start of
                 ' segment soc, compared with txtSmax. The GoTo leaves both loops at once.
