@@ -45,7 +45,13 @@ Friend Class frmPageSetup
         ' A failing assignment is skipped, the later ones still run, and the form closes either
         ' way.
         On Error Resume Next
-        frmDocument.PrintPageSettings.PaperSize.PaperName = Trim(cboPaperSize.Text)
+        Dim i As Integer
+        For i = 0 To frmDocument.PrintPageSettings.PrinterSettings.PaperSizes.Count - 1
+            If frmDocument.PrintPageSettings.PrinterSettings.PaperSizes(i).Kind.ToString() = Trim(cboPaperSize.Text) Then
+                frmDocument.PrintPageSettings.PaperSize = frmDocument.PrintPageSettings.PrinterSettings.PaperSizes(i)
+                Exit For
+            End If
+        Next i
         ' Converts millimetres to hundredths of an inch, rounded. For example, 25 mm * 10 / 2.54 =
         ' 98.4, which is stored as 98.
         frmDocument.PrintPageSettings.Margins.Left = CInt(Val(txtTrai.Text) * 10 / 2.54)
@@ -88,7 +94,7 @@ Friend Class frmPageSetup
     ''' raises no ValueChanged, which ends the round trip between text and bar.
     ''' </summary>
     Private Sub txtTrai_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTrai.TextChanged
-        VScrollBarLeft.Value = CInt(-Val(txtTrai.Text))
+        VScrollBarLeft.Value = CInt(Math.Max(VScrollBarLeft.Minimum, Math.Min(VScrollBarLeft.Maximum, -Val(txtTrai.Text))))
     End Sub
 
     Private Sub txtTren_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtTren.MouseWheel
@@ -106,7 +112,7 @@ Friend Class frmPageSetup
     End Sub
 
     Private Sub txtTren_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTren.TextChanged
-        VScrollBarTop.Value = CInt(-Val(txtTren.Text))
+        VScrollBarTop.Value = CInt(Math.Max(VScrollBarTop.Minimum, Math.Min(VScrollBarTop.Maximum, -Val(txtTren.Text))))
     End Sub
 
     Private Sub txtPhai_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtPhai.MouseWheel
@@ -124,7 +130,7 @@ Friend Class frmPageSetup
     End Sub
 
     Private Sub txtPhai_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPhai.TextChanged
-        VScrollBarRight.Value = CInt(-Val(txtPhai.Text))
+        VScrollBarRight.Value = CInt(Math.Max(VScrollBarRight.Minimum, Math.Min(VScrollBarRight.Maximum, -Val(txtPhai.Text))))
     End Sub
 
     Private Sub txtDuoi_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtDuoi.MouseWheel
@@ -142,6 +148,6 @@ Friend Class frmPageSetup
     End Sub
 
     Private Sub txtDuoi_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDuoi.TextChanged
-        VScrollBarBottom.Value = CInt(-Val(txtDuoi.Text))
+        VScrollBarBottom.Value = CInt(Math.Max(VScrollBarBottom.Minimum, Math.Min(VScrollBarBottom.Maximum, -Val(txtDuoi.Text))))
     End Sub
 End Class
