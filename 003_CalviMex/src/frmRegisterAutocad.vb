@@ -172,10 +172,10 @@ Public Class frmRegisterAutocad
 
     Private Sub btUnloadAssemblies_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btUnloadAssemblies.Click
         On Error GoTo L0
-        Dim RegKey As Microsoft.Win32.RegistryKey
+        Dim RegKey As Microsoft.Win32.RegistryKey = Nothing
         ' Write access is needed for DeleteSubKey.
-        If Not (Registry.CurrentUser.OpenSubKey(KeyFromAutoCADVersion(CADVersion), True) Is Nothing) Then
-            RegKey = Registry.CurrentUser.OpenSubKey(KeyFromAutoCADVersion(CADVersion), True)
+        RegKey = Registry.CurrentUser.OpenSubKey(KeyFromAutoCADVersion(CADVersion), True)
+        If Not (RegKey Is Nothing) Then
             ' This throws if the add-in subkey does not exist. On Error then sends it to L0, which
             ' shows the same "not registered" message as a missing version key.
             RegKey.DeleteSubKey(System.IO.Path.GetFileNameWithoutExtension(pathAsemblies))
@@ -187,6 +187,7 @@ Public Class frmRegisterAutocad
         ' This keeps the success path from falling through into the error handler's message.
         Exit Sub
 L0:
+        If Not (RegKey Is Nothing) Then RegKey.Close()
         MessageBox.Show("Đã khởi tạo đâu mà hủy!", "Lỗi", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 End Class
