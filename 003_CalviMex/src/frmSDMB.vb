@@ -70,7 +70,7 @@ Friend Class frmSDMB
       .Title = "Mở tệp số liệu bình sai mặt bằng "
       .Filter = "Tệp số liệu mặt bằng (*.MB)|*.MB|Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
       .FilterIndex = 1
-      .ShowDialog()
+      If .ShowDialog() <> DialogResult.OK Then Exit Sub
     End With
 
     If dlgCommonDialogOpen.FileName <> "" Then
@@ -121,6 +121,7 @@ Friend Class frmSDMB
         Next i
       End If
       FileClose(1)
+      If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo")
     End If
   End Sub
 
@@ -176,9 +177,14 @@ Friend Class frmSDMB
     obj.Quit()
 
     System.Threading.Thread.CurrentThread.CurrentCulture = cultinfo
+    Dim loiXuat As Boolean = Err.Number <> 0
+    If loiXuat Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo")
+    If sheet IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet)
+    If book IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(book)
+    If obj IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(obj)
 
     ' The saved copy is opened only after Excel has quit.
-    Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\SMB.xls")
+    If Not loiXuat Then Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\SMB.xls")
 
   End Sub
 
