@@ -190,7 +190,7 @@ Partial Class frmSDTC
                     Loop While tramdo(i).dK Mod 2 <> 0
                 ElseIf Math.Abs(Fix(tramdo(i).chenhcao) - tramdo(i).chenhcao) = 0.5 Then
                     Do
-                        tramdo(i).dK = rand.Next(-Val(txtdhDen_Do.Text), Val(txtdhDen_Do.Text))
+                        tramdo(i).dK = rand.Next(-Math.Max(1, CInt(Val(txtdhDen_Do.Text))), Math.Max(1, CInt(Val(txtdhDen_Do.Text))))
                     Loop While tramdo(i).dK Mod 2 = 0
                 End If
                 tramdo(i).chenhcao_den = tramdo(i).chenhcao + 0.5 * tramdo(i).dK
@@ -198,8 +198,19 @@ Partial Class frmSDTC
                 ' 4474/4574 that offset is -100; with equal invar constants it is 0.
                 tramdo(i).chenhcao_do = tramdo(i).chenhcao - 0.5 * tramdo(i).dK + gcach2
                 '================= chong S - T
+                ' A K box that is empty, zero or too small for this dK has no draw that ends the
+                ' loop below.
+                Dim coTri As Boolean = False
+                For kThu As Integer = -CInt(Math.Ceiling(Val(txtK.Text))) To CInt(Math.Ceiling(Val(txtK.Text))) - 1
+                    If Math.Abs(kThu - tramdo(i).dK) < Val(txtK.Text) Then coTri = True
+                Next
+                If Not coTri Then
+                    MsgBox("Trị đo thứ  " & i + 1 & " không tạo được K với giá trị K đã nhập." & vbCrLf & " Hãy kiểm tra lại giá trị K", MsgBoxStyle.Exclamation, "Thông báo")
+                    Grid1.CurrentCell = Grid1(1, i)
+                    Exit Sub
+                End If
                 Do
-                    tramdo(i).KSau = rand.Next(-Val(txtK.Text), Val(txtK.Text))
+                    tramdo(i).KSau = rand.Next(-CInt(Math.Ceiling(Val(txtK.Text))), CInt(Math.Ceiling(Val(txtK.Text))))
                     ' Tying KTruoc to KSau - dK makes KSau - KTruoc equal dK exactly, so the red
                     ' readings below reproduce chenhcao_do.
                     tramdo(i).KTruoc = tramdo(i).KSau - tramdo(i).dK
