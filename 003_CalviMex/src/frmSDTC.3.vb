@@ -114,7 +114,7 @@ Partial Class frmSDTC
                     Do
                         tramdo(i).dK = CInt(rand.Next(-Val(txtdhDen_Do.Text) * heso, Val(txtdhDen_Do.Text) * heso))
                     Loop While tramdo(i).dK Mod 2 <> 0
-                ElseIf Fix(tramdo(i).chenhcao) - tramdo(i).chenhcao = 0.5 Then
+                ElseIf Math.Abs(Fix(tramdo(i).chenhcao) - tramdo(i).chenhcao) = 0.5 Then
                     Do
                         tramdo(i).dK = CInt(rand.Next(-Val(txtdhDen_Do.Text) * heso, Val(txtdhDen_Do.Text) * heso))
                     Loop While tramdo(i).dK Mod 2 = 0
@@ -125,6 +125,15 @@ Partial Class frmSDTC
                 tramdo(i).chenhcao_do = tramdo(i).chenhcao - 0.5 * tramdo(i).dK + j1
                 ' KSau − KTruoc always equals dK. A draw is repeated until KTruoc also lies
                 ' strictly within ±K·heso.
+                Dim coTri As Boolean = False
+                For kThu As Integer = CInt(-Val(txtK.Text) * heso) To Math.Max(CInt(-Val(txtK.Text) * heso), CInt(Val(txtK.Text) * heso) - 1)
+                    If Math.Abs(kThu - tramdo(i).dK) < Val(txtK.Text) * heso Then coTri = True
+                Next
+                If Not coTri Then
+                    MsgBox("Trị đo thứ  " & i + 1 & " không tạo được K với giá trị K đã nhập." & vbCrLf & " Hãy kiểm tra lại giá trị K", MsgBoxStyle.Exclamation, "Thông báo")
+                    Grid1.CurrentCell = Grid1.Item(1, i)
+                    Exit Sub
+                End If
                 Do
                     tramdo(i).KSau = CInt(rand.Next(-Val(txtK.Text) * heso, Val(txtK.Text) * heso))
                     tramdo(i).KTruoc = tramdo(i).KSau - tramdo(i).dK
@@ -350,6 +359,12 @@ Partial Class frmSDTC
         Book.Close()
         App.Quit()
         Threading.Thread.CurrentThread.CurrentCulture = CultureStorage
-        Process.Start(System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\STC.xls")
+        ' A failed step (no template, no folder, no Excel) is told, and nothing is opened.
+        Dim loiXuat As Boolean = Err.Number <> 0
+        If loiXuat Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Thông báo")
+        If Sheet IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(Sheet)
+        If Book IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(Book)
+        If App IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(App)
+        If Not loiXuat Then Process.Start(System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\STC.xls")
     End Sub
 End Class
