@@ -68,16 +68,15 @@ Partial Friend Class frmSDTC
     End Sub
 
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
-        ' Any read error moves on to the next statement, so a short or malformed file leaves a
-        ' partly filled table.
-        On Error Resume Next
+        ' Any read error stops the load, closes the file and shows a message.
+        On Error GoTo LoiDocTep
         Dim sdong, SDiemmax, SdongLuoimax As Integer
 
         With dlgCommonDialogOpen
             .Title = "Mở tệp số liệu bình sai độ cao "
             .Filter = "Tệp số liệu độ cao (*.DC)|*.DC|" & "Tệp số liệu (*.SDC)|*.SDC|" & "Tệp văn bản (*.TXT)|*.TXT|" & "Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         If dlgCommonDialogOpen.FileName <> "" Then
@@ -130,7 +129,8 @@ Partial Friend Class frmSDTC
                         Bang1.RowCount = SdongLuoimax + 1
                     End If
 
-                    ' *.SDC lines also carry the three per-segment station columns.
+                    ' *.SDC lines also carry the three per-segment station columns; a line
+                    ' without them (a .sdc of the adjustment forms) leaves them empty.
                     For sdong = 1 To SdongLuoimax
                         dong = LineInput(1) 'Đoc 1 dòng từ tệp
                         TachXau(dong) 'Tách thành phần của 1 dòng
@@ -139,16 +139,20 @@ Partial Friend Class frmSDTC
                         Bang1.Rows(sdong - 1).Cells(1).Value = MangXau(1)
                         Bang1.Rows(sdong - 1).Cells(2).Value = MangXau(2)
                         Bang1.Rows(sdong - 1).Cells(3).Value = MangXau(3)
-                        Bang1.Rows(sdong - 1).Cells(4).Value = MangXau(4)
-                        Bang1.Rows(sdong - 1).Cells(5).Value = MangXau(5)
-                        Bang1.Rows(sdong - 1).Cells(6).Value = MangXau(6)
+                        Bang1.Rows(sdong - 1).Cells(4).Value = If(UBound(MangXau) >= 4, MangXau(4), Nothing)
+                        Bang1.Rows(sdong - 1).Cells(5).Value = If(UBound(MangXau) >= 5, MangXau(5), Nothing)
+                        Bang1.Rows(sdong - 1).Cells(6).Value = If(UBound(MangXau) >= 6, MangXau(6), Nothing)
                     Next sdong
                     FileClose(1)
 
             End Select
             SSTab1.SelectedIndex = 0
         End If
+        Exit Sub
 
+LoiDocTep:
+        FileClose(1)
+        MsgBox("Không đọc được tệp số liệu: " & Err.Description)
     End Sub
 
     Private Sub Bang1_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles Bang1.RowsAdded
@@ -209,7 +213,7 @@ Partial Friend Class frmSDTC
                 ' Station count is segment length over nominal sight length, rounded by the
                 ' Integer conversion. Example: S 1.23 km = 12300 dm, sight 75 m = 750 dm, 16.4
                 ' becomes 16.
-                Dim nD As Integer = (KC_sau_truoc_dm / IIDo)
+                Dim nD As Integer = If(IIDo = 0, 0, KC_sau_truoc_dm / IIDo)
                 If nD = 0 Then
                     nD = 2
                     IIDo = KC_sau_truoc_dm / 2
@@ -345,7 +349,7 @@ Partial Friend Class frmSDTC
                     SoCMAX = (Val(Me.tbtxtdSi.Text) * 10)
                 End If
 
-                Dim nD As Integer = (KC_sau_truoc_dm / IIDo) '(IIDo=Bang1 hay dm)
+                Dim nD As Integer = If(IIDo = 0, 0, KC_sau_truoc_dm / IIDo) '(IIDo=Bang1 hay dm)
                 ' Without chkSotrammay a short segment may become a single station, and odd counts
                 ' are kept.
                 If nD = 0 Then
@@ -398,7 +402,7 @@ Partial Friend Class frmSDTC
 
                 ' Same rounding and remainder step as the technical-grade generator.
                 If KC_sau_truoc_m - SaiSoDo <> 0 Then
-                    MangDouble(1) = MangDouble(1) + (KC_sau_truoc_m - SaiSoDo)
+                    MangDouble(Math.Min(1, nD - 1)) = MangDouble(Math.Min(1, nD - 1)) + (KC_sau_truoc_m - SaiSoDo)
                 End If
 
                 'Tao mang biên dô
@@ -418,7 +422,7 @@ Partial Friend Class frmSDTC
                 Next
 
                 If KC_sau_truoc_dm - SaiSo <> 0 Then
-                    MangD(1) = MangD(1) + (KC_sau_truoc_dm - SaiSo)
+                    MangD(Math.Min(1, nD - 1)) = MangD(Math.Min(1, nD - 1)) + (KC_sau_truoc_dm - SaiSo)
                 End If
 
                 For j = 0 To nD - 1
