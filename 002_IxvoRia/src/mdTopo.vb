@@ -107,10 +107,13 @@ Module mdTopo
                 End If
             End If
         End If
-        ' r is the squared distance from p2 to the centre, not the radius.
-        dx = x2 - xc
-        dy = y2 - yc
-        r = dx * dx + dy * dy
+        ' r is the squared distance from p2 to the centre, not the radius. Collinear points keep
+        ' the large r set above.
+        If i Then
+            dx = x2 - xc
+            dy = y2 - yc
+            r = dx * dx + dy * dy
+        End If
         Return i
     End Function
 

@@ -328,9 +328,11 @@ Public Class frmTIN
             End If
         End If
 
-        dx = x2 - xc
-        dy = y2 - yc
-        r = (dx * dx) + (dy * dy)
+        If circum Then
+            dx = x2 - xc
+            dy = y2 - yc
+            r = (dx * dx) + (dy * dy)
+        End If
     End Function
     ''' <summary>
     ''' Bowyer-Watson triangulation over dinh(1..ndinh), in plan (X,Y) only. Needs Tgiac(1) to exist
@@ -521,7 +523,7 @@ Public Class frmTIN
         Loop
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btMakeTriangle.Click
-        On Error Resume Next  ''Neu doan ma non co loi thi thoai mai qua cau lenh sau roi tiep tuc chay
+        On Error GoTo LoiTaoTIN  ''Neu co loi thi bao loi va dung lai
         Dim ketqua, IDLtg As Integer
         ReDim Tgiac(1)
 
@@ -686,6 +688,10 @@ Public Class frmTIN
         End If
         frmDrawing.Draw.Update()
         frmDrawing.Draw.Execute(102)
+        Exit Sub
+LoiTaoTIN:
+        Me.ProgressBar1.Visible = False
+        MsgBox("Lỗi khi tạo lưới tam giác: " & Err.Description, vbExclamation, "Cảnh báo")
     End Sub
 
     Private Sub mnuHuongdan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHuongdan.Click
