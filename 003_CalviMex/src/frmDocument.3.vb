@@ -28,7 +28,7 @@ Partial Class frmDocument
                 .Filter = "Tệp dữ liệu (*.SL,*.KQ)|*.SL;*.KQ|Tệp văn bản (*.TXT)|*.TXT|Tệp định dạng (*.DOC,*.RTF)|*.doc;*.rtf|Tất cả các tệp (*.*)|*.*"
                 .FilterIndex = 2
 
-                .ShowDialog()
+                If .ShowDialog() <> DialogResult.OK Then Exit Sub
 
                 'Chở thực hiện tiếp khi có tên tệp tin
                 If Len(Trim(.FileName)) = 0 Then
@@ -81,6 +81,11 @@ Partial Class frmDocument
                 rtfText.SaveFile(sFile, RichTextBoxStreamType.RichText)
             End If
 
+        End If
+        ' A save that failed is told, and the file is not listed or named in the title.
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Cảnh báo")
+            Exit Sub
         End If
 
         'Đưa vào danh sách Viewer mos file gần đây
@@ -151,9 +156,9 @@ Partial Class frmDocument
     End Sub
 
     Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
-        Dim RtfFont As New Font(rtfText.SelectionFont.Name, rtfText.SelectionFont.SizeInPoints)
         Dim DialogResult As DialogResult
         Try
+            Dim RtfFont As New Font(rtfText.SelectionFont.Name, rtfText.SelectionFont.SizeInPoints)
 
             ' Applied before every print, so changes made in page setup are picked up.
             PrintDocument1.DefaultPageSettings = PrintPageSettings
@@ -173,11 +178,11 @@ Partial Class frmDocument
     End Sub
 
     Private Sub mnuPageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPageSetup.Click
-        Dim RtfFont As New Font(rtfText.SelectionFont.Name, rtfText.SelectionFont.SizeInPoints)
         ' frmPageSetup is shown modally first. The standard page-setup dialog opens only after it
         ' closes.
         frmPageSetup.ShowDialog()
         Try
+            Dim RtfFont As New Font(rtfText.SelectionFont.Name, rtfText.SelectionFont.SizeInPoints)
             PageSetupDialog1.PageSettings = PrintPageSettings
             PageSetupDialog1.ShowDialog()
 
@@ -187,8 +192,8 @@ Partial Class frmDocument
     End Sub
 
     Private Sub mnuPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrintPreview.Click
-        Dim RtfFont As New Font(rtfText.SelectionFont.Name, rtfText.SelectionFont.SizeInPoints)
         Try
+            Dim RtfFont As New Font(rtfText.SelectionFont.Name, rtfText.SelectionFont.SizeInPoints)
 
             PrintDocument1.DefaultPageSettings = PrintPageSettings
             StringToPrint = rtfText.Text
@@ -214,8 +219,9 @@ Partial Class frmDocument
         Dim AFormat As New StringFormat()
 
         ' Every page uses the font of the current selection, and only rtfText.Text is drawn, so
-        ' the rich-text formatting is not printed.
-        Dim RtfFont As New Font(rtfText.SelectionFont.Name, rtfText.SelectionFont.SizeInPoints)
+        ' the rich-text formatting is not printed. A selection over several fonts has none, and the
+        ' editor's font is used.
+        Dim RtfFont As New Font(If(rtfText.SelectionFont, rtfText.Font).Name, If(rtfText.SelectionFont, rtfText.Font).SizeInPoints)
         Dim PrintRect As New RectangleF(e.MarginBounds.Left, e.MarginBounds.Top,
                                        e.MarginBounds.Width, e.MarginBounds.Height)
         Dim PrintSize As New SizeF(e.MarginBounds.Width, e.MarginBounds.Height)
@@ -302,7 +308,7 @@ Partial Class frmDocument
         ' Starts the dialog from the selection's current name and size.
         dlgCommonDialogFont.Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeName(dlgCommonDialogFont.Font, rtfText.SelectionFont.Name)
         dlgCommonDialogFont.Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeSize(dlgCommonDialogFont.Font, rtfText.SelectionFont.SizeInPoints)
-        dlgCommonDialogFont.ShowDialog() 'Hiển thị hộp thoại font
+        If dlgCommonDialogFont.ShowDialog() <> DialogResult.OK Then Exit Sub 'Hiển thị hộp thoại font
         With rtfText
             ' Each FontChange call returns a new font with one attribute changed. The calls are
             ' chained on .SelectionFont, so each one keeps the changes before it.

@@ -75,7 +75,7 @@ Friend Class frmTrut
             "|Tệp văn bản (*.TXT)|*.TXT" & _
             "|Tệp định dạng (*.DOC,*.RTF)|*.doc;*.rtf" & _
             "|Tất cả các tệp (*.*)|*.*"
-            .ShowDialog()
+            If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             If Trim(.FileName) <> "" Then
                 sFile = .FileName
                 FileOpen(1, sFile, OpenMode.Input)
@@ -92,9 +92,9 @@ Friend Class frmTrut
                     FormatFile = "Text"
                     FileClose(1)
                 End If
-                ' FileMode.Open alone asks for read and write access, so a read-only file or one
-                ' another program holds ends at L0.
-                r = New System.IO.FileStream(sFile, System.IO.FileMode.Open)
+                ' The file is opened for reading only, so one that another program holds for
+                ' writing ends at L0.
+                r = New System.IO.FileStream(sFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 If FormatFile = "Text" Then
                     rtfText.LoadFile(r, System.Windows.Forms.RichTextBoxStreamType.PlainText)
                 End If
@@ -108,6 +108,8 @@ Friend Class frmTrut
         End With
         Exit Sub
 L0:
+        FileClose(1)
+        If r IsNot Nothing Then r.Close()
         MsgBox("Tệp tin " & System.IO.Path.GetFileName(sFile) & " đang được mở bởi chương trình khác", _
             MsgBoxStyle.Exclamation, "Cảnh báo")
     End Sub
@@ -134,13 +136,13 @@ L0:
                 "|Tất cả các tệp (*.*)|*.*"
                 ' FilterIndex counts from 1, so 2 preselects the *.TXT entry.
                 .FilterIndex = 2
-                .ShowDialog()
+                If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                 If Len(Trim(.FileName)) = 0 Then Exit Sub
                 sFile = .FileName
                 If Dir(sFile) <> "" Then
                     If MsgBox("Tệp tin " & sFile & " đã tồn tại. Bạn có ghi đè không ?", _
-                        MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "Thông báo") = MsgBoxResult.Yes Then
-                        sFile = .FileName
+                        MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "Thông báo") <> MsgBoxResult.Yes Then
+                        Exit Sub
                     End If
                 End If
             End With
@@ -159,6 +161,10 @@ L0:
             If FormatFile = "Text" Then rtfText.SaveFile(sFile, System.Windows.Forms.RichTextBoxStreamType.PlainText)
             If FormatFile = "RichTextFormat" Then rtfText.SaveFile(sFile, System.Windows.Forms.RichTextBoxStreamType.RichText)
         End If
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Cảnh báo")
+            Exit Sub
+        End If
         Me.Text = "CalviMex " + My.Application.Info.Version.Major.ToString + "." + My.Application.Info.Version.Minor.ToString + _
                " - Đang mở tệp " + sFile
     End Sub
@@ -173,13 +179,13 @@ L0:
             "|Tất cả các tệp (*.*)|*.*"
             .FilterIndex = 2
             .FileName = "Tệp tin "
-            .ShowDialog()
+            If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             If Len(Trim(.FileName)) = 0 Then Exit Sub
             sFile = .FileName
             If Dir(sFile) <> "" Then
                 If MsgBox("Tệp tin " & sFile & " đã tồn tại. Bạn có ghi đè không ?", _
-                    MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "Thông báo") = MsgBoxResult.Yes Then
-                    sFile = .FileName
+                    MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "Thông báo") <> MsgBoxResult.Yes Then
+                    Exit Sub
                 End If
             End If
         End With
@@ -194,10 +200,10 @@ L0:
     End Sub
 
     Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
-        Dim prnFont As New Font(rtfText.SelectionFont.Name, _
-            rtfText.SelectionFont.SizeInPoints)
         Dim drPrint As DialogResult
         Try
+            Dim prnFont As New Font(rtfText.SelectionFont.Name, _
+                rtfText.SelectionFont.SizeInPoints)
             PrintDocument1.DefaultPageSettings = PrintPageSettings
             StringToPrint = rtfText.Text
             PrintDialog1.Document = PrintDocument1
@@ -209,10 +215,10 @@ L0:
     End Sub
 
     Private Sub mnuPageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPageSetup.Click
-        Dim prnFont As New Font(rtfText.SelectionFont.Name, _
-            rtfText.SelectionFont.SizeInPoints)
         frmPageSetup.ShowDialog()
         Try
+            Dim prnFont As New Font(rtfText.SelectionFont.Name, _
+                rtfText.SelectionFont.SizeInPoints)
             ' The dialog edits PrintPageSettings in place, so there is nothing to copy back
             ' afterwards.
             PageSetupDialog1.PageSettings = PrintPageSettings
@@ -223,9 +229,9 @@ L0:
     End Sub
 
     Private Sub mnuPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrintPreview.Click
-        Dim prnFont As New Font(rtfText.SelectionFont.Name, _
-            rtfText.SelectionFont.SizeInPoints)
         Try
+            Dim prnFont As New Font(rtfText.SelectionFont.Name, _
+                rtfText.SelectionFont.SizeInPoints)
             PrintDocument1.DefaultPageSettings = PrintPageSettings
             StringToPrint = rtfText.Text
             PrintPreviewDialog1.Document = PrintDocument1
@@ -242,8 +248,8 @@ L0:
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim printFormat As New StringFormat
         ' The font is taken from the selection when the page is drawn, not when printing was
-        ' requested.
-        Dim printFont As New Font(rtfText.SelectionFont.Name, rtfText.SelectionFont.SizeInPoints)
+        ' requested. A selection over several fonts has none, and the editor's font is used.
+        Dim printFont As New Font(If(rtfText.SelectionFont, rtfText.Font).Name, If(rtfText.SelectionFont, rtfText.Font).SizeInPoints)
         Dim rectPrintingArea As RectangleF
         Dim charactersOnPage As Integer
         Dim linesPerPage As Integer
@@ -312,7 +318,7 @@ L0:
             ' name and size.
             .Font = VB6.FontChangeName(.Font, rtfText.SelectionFont.Name)
             .Font = VB6.FontChangeSize(.Font, rtfText.SelectionFont.SizeInPoints)
-            .ShowDialog()
+            If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             With rtfText
                 .SelectionFont = VB6.FontChangeName(.SelectionFont, dlgCommonDialogFont.Font.Name)
                 .SelectionFont = VB6.FontChangeBold(.SelectionFont, dlgCommonDialogFont.Font.Bold)
