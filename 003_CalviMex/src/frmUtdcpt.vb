@@ -366,7 +366,7 @@ L0:     Coloi = True
         FileClose(2)
     End Sub
     Private Sub VietKetQuaRaTepWord()
-        On Error Resume Next
+        On Error GoTo L0
         Dim ngay As String = "" : Dim thang As String = "" : Dim nam As String = ""
         FileOpen(3, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQUTDCPT.doc", OpenMode.Output)
         ' Written as RTF under a .doc name so Word opens it as a document. The report text is
@@ -477,6 +477,10 @@ L0:     Coloi = True
         PrintLine(3, "\par     ----------------------ooo0ooo -------------------------")
         PrintLine(3, "\par }}")
         FileClose(3)
+        Exit Sub
+L0:     Coloi = True
+        FileClose(3)
+        MsgBox("Có lỗi ghi tệp kết quả.", 16, "Thông báo lỗi")
     End Sub
     ''' <summary>
     ''' The order matters here. DocTriDo sets the counts that size the arrays, TinhToanMaTran needs
@@ -565,7 +569,7 @@ L0:     Coloi = True
             ' layout mnughisolieuratep writes. Any read error closes the file and shows the format
             ' message.
             FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input)
-            Input(1, dong)
+            dong = LineInput(1)
             txttenluoi.Text = dong
             Input(1, ng) : Input(1, ndo)
             ' Leaves one empty row after the data; Soluong stops there, so it is not counted.

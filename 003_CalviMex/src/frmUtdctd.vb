@@ -603,8 +603,8 @@ L2:
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input)
-            ' Input reads one delimited field, so a comma ends the network name.
-            Input(1, dong)
+            ' The whole first line is the network name, commas included.
+            dong = LineInput(1)
             txttenluoi.Text = dong
             Input(1, ng)
             Input(1, ndo)
