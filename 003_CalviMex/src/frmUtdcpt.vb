@@ -342,7 +342,7 @@ L0:     Coloi = True
         PrintLine(2, "                |=====o=================o==========|")
         For i = 0 To ndo - 1
             Dim Vct As String
-            Vct = "                | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(8 - Len(trido(i).ds)) & "-" & Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & "| " & Space(5 - Len(Str(Fix(P(i))))) & VB6.Format(mo * System.Math.Sqrt(P(i)), "0.0") & "   |"
+            Vct = "                | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(8 - Len(trido(i).ds)) & "-" & Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & "| " & Space(5 - Len(Str(Fix(mo * System.Math.Sqrt(P(i)))))) & VB6.Format(mo * System.Math.Sqrt(P(i)), "0.0") & "   |"
             PrintLine(2, Vct)
         Next i
         PrintLine(2, "                #=====o=================o==========#" & vbCrLf)
@@ -546,7 +546,7 @@ L0:     Coloi = True
             Me.WindowState = FormWindowState.Minimized
             Dim Ans2 As MsgBoxResult
             Ans2 = MsgBox("Bạn có muốn xem kết quả trên nền phần mềm Word không?", vbYesNo + vbInformation, "Thông báo")
-            If Ans2 = MsgBoxResult.Yes Then Process.Start("winword.exe", Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQUTDCPT.doc")
+            If Ans2 = MsgBoxResult.Yes Then Process.Start("winword.exe", Chr(34) & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQUTDCPT.doc" & Chr(34))
         Else
             Exit Sub
         End If
@@ -621,10 +621,13 @@ L0:     FileClose(1)
             PrintLine(1, Bang2.Rows(i - 1).Cells(0).Value.ToString(), Bang2.Rows(i - 1).Cells(1).Value, Bang2.Rows(i - 1).Cells(2).Value.ToString())
         Next i
         FileClose(1)
+        If Err.Number <> 0 And DlgCommonDialogSave.FileName <> "" Then
+            MsgBox("Không ghi được tệp số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
+        End If
     End Sub
     Public Sub mnuHuongdan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHuongdan.Click
         Dim TD As String = My.Application.Info.DirectoryPath & "\help.chm"
-        Process.Start("hh.exe", TD)
+        Process.Start("hh.exe", Chr(34) & TD & Chr(34))
     End Sub
     Public Sub mnutaoluoimoi_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnutaoluoimoi.Click
         On Error Resume Next

@@ -332,6 +332,11 @@ L2:
         ' The CalviMex folder under Documents must already exist. Errors while writing are skipped
         ' by On Error Resume Next.
         FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQUTDCTD.KQ", OpenMode.Output)
+        If Err.Number <> 0 Then
+            Coloi = True
+            MsgBox("Không ghi được tệp kết quả, đề nghị kiểm tra lại thư mục CalviMex.", MsgBoxStyle.Critical, "Thông báo lỗi")
+            Exit Sub
+        End If
         PrintLine(2, "                  KÕt Qña ¦íc TÝnh L­íi §é Cao Tù do ")
         Tenluoi = txttenluoi.Text
         ' Centres the name. A 64-character name gives Space(33 − 32) = 1; beyond 67 characters the
@@ -380,7 +385,7 @@ L2:
         PrintLine(2, "                | STT |  Sau -- Tr­íc   | mhi'(mm) |")
         PrintLine(2, "                |=====o=================o==========|")
         For i = 0 To ndo - 1
-            dong = "                | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(8 - Len(trido(i).ds)) & "-" & Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & "| " & Space(5 - Len(Str(Fix(P(i))))) & VB6.Format(mo * Math.Sqrt(P(i)), "0.0") & "   |"
+            dong = "                | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & trido(i).ds & Space(8 - Len(trido(i).ds)) & "-" & Space(8 - Len(RTrim(trido(i).dt))) & RTrim(trido(i).dt) & "| " & Space(5 - Len(Str(Fix(mo * Math.Sqrt(P(i)))))) & VB6.Format(mo * Math.Sqrt(P(i)), "0.0") & "   |"
             PrintLine(2, dong)
         Next i
         PrintLine(2, "                #=====o=================o==========#" & vbCrLf)
@@ -584,7 +589,7 @@ L2:
             frmDocument.Text = "CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & " - Đang mở tệp " & sFile
             WindowState = Windows.Forms.FormWindowState.Minimized
             If MsgBox("Bạn có muốn xem kết quả trên nền phần mềm Word không?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then
-                System.Diagnostics.Process.Start("winword.exe", Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQUTDCTD.doc")
+                System.Diagnostics.Process.Start("winword.exe", Chr(34) & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQUTDCTD.doc" & Chr(34))
             End If
         End If
     End Sub
@@ -656,12 +661,15 @@ L0:
             PrintLine(1, Bang2.Rows(i - 1).Cells(0).Value.ToString, Bang2.Rows(i - 1).Cells(1).Value, Bang2.Rows(i - 1).Cells(2).Value.ToString)
         Next i
         FileClose(1)
+        If Err.Number <> 0 And DlgCommonDialogSave.FileName <> "" Then
+            MsgBox("Không ghi được tệp số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
+        End If
     End Sub
 
     Public Sub mnuHuongdan_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuHuongdan.Click
         Dim PathHelper As String
         PathHelper = My.Application.Info.DirectoryPath & "\help.chm"
-        System.Diagnostics.Process.Start("hh.exe", PathHelper)
+        System.Diagnostics.Process.Start("hh.exe", Chr(34) & PathHelper & Chr(34))
     End Sub
 
     Public Sub mnutaoluoimoi_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnutaoluoimoi.Click
