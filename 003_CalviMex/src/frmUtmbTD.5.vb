@@ -4,8 +4,8 @@ Partial Friend Class frmUtmbtd
 	Inherits System.Windows.Forms.Form
 	
 	Private Sub GhiKetQuaRaTep()
-        ' Any failing statement is skipped and the next one runs, so errors here never reach the
-        ' user.
+        ' Any failing statement is skipped and the next one runs; the last error is shown to the
+        ' user once the file is closed.
         On Error Resume Next
 
         Dim kho, vita, vite As String
@@ -170,10 +170,10 @@ Partial Friend Class frmUtmbtd
 			' sqrt((qxx−qyy)²+4qxy²))/2).
 			Major(i) = Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) + (Math.Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1))))) / Math.Sqrt(2)
 			Minor(i) = Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) - (Math.Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1))))) / Math.Sqrt(2)
-			' Atan returns twice the ellipse bearing, folded into 0..2π here; the printout
+			' Atan2 returns twice the ellipse bearing, folded into 0..2π here; the printout
 			' multiplies by 90/π, so it shows the bearing itself in degrees, 0 to 180. Example: 2φ
 			' = π/2 prints 45.0.
-			MajorAngle(i) = Math.Atan(2 * R(2 * i + ir(2 * i + 1)) / (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
+			MajorAngle(i) = Math.Atan2(2 * R(2 * i + ir(2 * i + 1)), R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1)))
 
 			If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * 3.14159265358979
 
@@ -265,6 +265,7 @@ Partial Friend Class frmUtmbtd
 		PrintLine(2, "        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & vbCrLf)
 		PrintLine(2, "     ----------------------ooo0ooo -------------------------")
 		FileClose(2)
+		If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 
 End Class
