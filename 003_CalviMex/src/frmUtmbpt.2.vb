@@ -171,7 +171,7 @@ Partial Friend Class frmUtmbpt
         On Error Resume Next
 
         If npvi <> 0 Then
-            For i = 0 To BangNhappvido.RowCount - 1
+            For i = 0 To npvi - 1
                 For j = 0 To 1
                     k = 0
                     ' Names are compared after trimming the cell, matching the trimmed names that
@@ -193,7 +193,7 @@ Partial Friend Class frmUtmbpt
             Next i
         End If
         If ngoc <> 0 Then
-            For i = 0 To BangNhapgocdo.RowCount - 1
+            For i = 0 To ngoc - 1
                 For j = 0 To 2
                     k = 0
                     For ii = 0 To nd - 1
@@ -210,7 +210,7 @@ Partial Friend Class frmUtmbpt
             Next i
         End If
         If ncanh <> 0 Then
-            For i = 0 To BangNhapcanhdo.RowCount - 1
+            For i = 0 To ncanh - 1
                 For j = 0 To 1
                     k = 0
                     For ii = 0 To nd - 1
