@@ -157,11 +157,11 @@ Partial Friend Class frmBsmb
             ' Same formula with the minus sign. In the example Minor = sqrt(2)/sqrt(2) = 1. Minor
             ' is never larger than Major.
             Minor(i) = mo * Math.Sqrt((R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) - Math.Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1))))) / Math.Sqrt(2)
-            ' This is atan of 2Qxy/(Qxx-Qyy), the tangent of twice the orientation angle. Atan
-            ' only returns values between -π/2 and π/2.
-            MajorAngle(i) = Math.Atan(2 * R(2 * i + ir(2 * i + 1)) / (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
+            ' This is atan2 of 2Qxy and Qxx-Qyy, twice the orientation angle in its own quadrant,
+            ' between -π and π.
+            MajorAngle(i) = Math.Atan2(2 * R(2 * i + ir(2 * i + 1)), R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1)))
 
-            ' Adding 2π moves a negative atan result into the 0..2π range.
+            ' Adding 2π moves a negative atan2 result into the 0..2π range.
             If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * Math.PI
             If i = 0 Then Print(5, "\qc\intbl {\f0\fs28 ") Else Print(5, "\intbl \row \qc\intbl {\f0\fs28 ")
             Print(5, Format(i + 1, "###"))

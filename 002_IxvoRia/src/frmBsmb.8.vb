@@ -155,9 +155,8 @@ Partial Friend Class frmBsmb
             ' and qNE=0 this yields 0.03 and 0.02.
             Major(i) = mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) + Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1)))) / Sqrt(2)
             Minor(i) = mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) - Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1)))) / Sqrt(2)
-            MajorAngle(i) = Atan((2 * R(2 * i + ir(2 * i + 1))) / (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
-            ' Atan returns a value in (-pi/2, pi/2), so after this shift the angle lies in [0,
-            ' pi/2) or (3pi/2, 2pi).
+            MajorAngle(i) = Atan2(2 * R(2 * i + ir(2 * i + 1)), R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1)))
+            ' Atan2 returns a value in (-pi, pi], so after this shift the angle lies in [0, 2pi).
             If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * PI
             If i = 0 Then
                 Print(5, "\qc\intbl {\f0\fs28 ")

@@ -179,10 +179,9 @@ Partial Friend Class frmBsmbpt
             ' 2.828, so Major is 1.848 and Minor on the next line is 0.765.
             Major(i) = mo * Sqrt(R(2 * i + IR(2 * i)) + R(2 * i + 1 + IR(2 * i + 1)) + Sqrt((R(2 * i + IR(2 * i)) - R(2 * i + 1 + IR(2 * i + 1))) * (R(2 * i + IR(2 * i)) - R(2 * i + 1 + IR(2 * i + 1))) + 4 * R(2 * i + IR(2 * i + 1)) * R(2 * i + IR(2 * i + 1)))) / Sqrt(2)
             Minor(i) = mo * Sqrt(R(2 * i + IR(2 * i)) + R(2 * i + 1 + IR(2 * i + 1)) - Sqrt((R(2 * i + IR(2 * i)) - R(2 * i + 1 + IR(2 * i + 1))) * (R(2 * i + IR(2 * i)) - R(2 * i + 1 + IR(2 * i + 1))) + 4 * R(2 * i + IR(2 * i + 1)) * R(2 * i + IR(2 * i + 1)))) / Sqrt(2)
-            ' Single-argument Atan of 2*qNE/(qNN-qEE) returns a value in (-pi/2, pi/2). When qNN
-            ' equals qEE the quotient is infinite or NaN instead of raising an error. The next
-            ' line moves negative values into [0, 2*pi).
-            MajorAngle(i) = Atan(2 * R(2 * i + IR(2 * i + 1)) / (R(2 * i + IR(2 * i)) - R(2 * i + 1 + IR(2 * i + 1))))
+            ' Atan2 of 2*qNE and qNN-qEE returns a value in (-pi, pi], keeping the quadrant. The
+            ' next line moves negative values into [0, 2*pi).
+            MajorAngle(i) = Atan2(2 * R(2 * i + IR(2 * i + 1)), R(2 * i + IR(2 * i)) - R(2 * i + 1 + IR(2 * i + 1)))
             If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * System.Math.PI
             If i = 0 Then
                 Print(FileNum, "\qc\intbl {\f0\fs28 ")

@@ -162,11 +162,10 @@ Partial Friend Class frmBsmbpt
             ' Sqrt(2) = 1.
             Major(i) = mo * Math.Sqrt((R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) + Math.Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1))))) / Math.Sqrt(2)
             Minor(i) = mo * Math.Sqrt((R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) - Math.Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1))))) / Math.Sqrt(2)
-            ' When the two variances are equal the Double division gives an infinity and Atan
-            ' returns plus or minus pi/2 without raising an error. If the covariance is also 0 the
-            ' result is NaN and the check below leaves it unchanged.
-            MajorAngle(i) = Math.Atan(2 * R(2 * i + ir(2 * i + 1)) / (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
-            ' Atan returns values between -pi/2 and pi/2, so adding 2*pi makes every stored angle
+            ' Atan2 keeps the quadrant of twice the angle. When the two variances are equal it
+            ' returns plus or minus pi/2, or 0 if the covariance is also 0.
+            MajorAngle(i) = Math.Atan2(2 * R(2 * i + ir(2 * i + 1)), R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1)))
+            ' Atan2 returns values between -pi and pi, so adding 2*pi makes every stored angle
             ' non-negative.
             If MajorAngle(i) < 0 Then MajorAngle(i) += 6.28318530717958
             If i = 0 Then

@@ -75,7 +75,7 @@ Partial Friend Class frmCDNgang
             ' 1, the root term is 3, so A = sqrt(8)/sqrt(2) = 2 and B = sqrt(2)/sqrt(2) = 1.
             Major(i) = mo * Math.Sqrt((R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) + Math.Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1))))) / (Math.Sqrt(2))
             Minor(i) = mo * Math.Sqrt((R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1)) - Math.Sqrt((R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) * (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))) + 4 * R(2 * i + ir(2 * i + 1)) * R(2 * i + ir(2 * i + 1))))) / (Math.Sqrt(2))
-            MajorAngle(i) = Math.Atan(2 * R(2 * i + ir(2 * i + 1)) / (R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1))))
+            MajorAngle(i) = Math.Atan2(2 * R(2 * i + ir(2 * i + 1)), R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1)))
             If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * pi
             If diem(CInt(i)).X >= 0 Then xau1 = Space(9 - Len(Str(Fix(diem(CInt(i)).X))))
             If diem(CInt(i)).X < 0 Then xau1 = Space(8 - Len(Str(Fix(diem(CInt(i)).X))))

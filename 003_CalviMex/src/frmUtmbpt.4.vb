@@ -8,7 +8,7 @@ Partial Friend Class frmUtmbpt
 	'===========================================================
 	Private Sub GhiKetQuaRaTep()
 		' Errors are skipped, not raised. If the CalviMex folder is missing, FileOpen fails and
-		' every later write to file number 2 fails without notice.
+		' the routine shows the error and stops without writing.
 		On Error Resume Next
 		Dim Bu As String = ""
 		Dim Khoang, Hoa As String
@@ -17,6 +17,10 @@ Partial Friend Class frmUtmbpt
 		' Output mode replaces any earlier report. File number 2 stays open until FileClose at the
 		' end.
 		FileOpen(2, System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\CalviMex\" + "KQUTMBPT.KQ", OpenMode.Output)
+		If Err.Number <> 0 Then
+			MsgBox(Err.Description, MsgBoxStyle.Critical)
+			Exit Sub
+		End If
 		PrintLine(2, "                        KÕt Qu¶ ¦íc TÝnh L" & ChrW(173) & "íi MÆt B»ng ")
 		' This centres the network name on column 38. A 10-character name gets 38 - 5 = 33 leading
 		' spaces.
@@ -169,9 +173,9 @@ Partial Friend Class frmUtmbpt
 			' this gives A = 0.020, B = 0.010 and Mp = 0.0224.
 			Major(i) = Math.Sqrt(r(2 * i + ir(2 * i)) + r(2 * i + 1 + ir(2 * i + 1)) + Math.Sqrt((r(2 * i + ir(2 * i)) - r(2 * i + 1 + ir(2 * i + 1))) * (r(2 * i + ir(2 * i)) - r(2 * i + 1 + ir(2 * i + 1))) + 4 * r(2 * i + ir(2 * i + 1)) * r(2 * i + ir(2 * i + 1)))) / Math.Sqrt(2)
 			Minor(i) = Math.Sqrt(r(2 * i + ir(2 * i)) + r(2 * i + 1 + ir(2 * i + 1)) - Math.Sqrt((r(2 * i + ir(2 * i)) - r(2 * i + 1 + ir(2 * i + 1))) * (r(2 * i + ir(2 * i)) - r(2 * i + 1 + ir(2 * i + 1))) + 4 * r(2 * i + ir(2 * i + 1)) * r(2 * i + ir(2 * i + 1)))) / Math.Sqrt(2)
-			' Atan returns twice the axis direction, and adding 2π keeps it in [0, 2π). If qxx =
-			' qyy and qxy is not 0, the division gives infinity and Atan returns ±π/2.
-			MajorAngle(i) = Math.Atan(2 * r(2 * i + ir(2 * i + 1)) / (r(2 * i + ir(2 * i)) - r(2 * i + 1 + ir(2 * i + 1))))
+			' Atan2 returns twice the axis direction, and adding 2π keeps it in [0, 2π). If qxx =
+			' qyy and qxy is not 0, Atan2 returns ±π/2.
+			MajorAngle(i) = Math.Atan2(2 * r(2 * i + ir(2 * i + 1)), r(2 * i + ir(2 * i)) - r(2 * i + 1 + ir(2 * i + 1)))
 			If MajorAngle(i) < 0 Then
 				MajorAngle(i) = MajorAngle(i) + 2 * 3.14159265358979
 			End If
