@@ -43,7 +43,7 @@ Partial Friend Class frmUtmbpt
         Me.Dispose()
     End Sub
     Public Sub mnughisolieuratep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnughisolieuratep.Click
-        On Error Resume Next
+        On Error GoTo ErrorHandler
         With dlgCommonDialogSave
             .Title = "Hộp thoại lưu tệp tin "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
@@ -51,8 +51,8 @@ Partial Friend Class frmUtmbpt
             .FileName = ""
             .ShowDialog()
         End With
-        ' Under On Error Resume Next, a cancelled dialog leaves FileName empty. The failing
-        ' FileOpen and every later write to file 1 are then skipped without a message.
+        ' A cancelled dialog leaves FileName empty, and nothing is written then.
+        If dlgCommonDialogSave.FileName = "" Then Exit Sub
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
         Dim tenluoi As String
         tenluoi = txttenluoi.Text
@@ -91,6 +91,10 @@ Partial Friend Class frmUtmbpt
             Next i
         End If
         FileClose(1)
+        Exit Sub
+ErrorHandler:
+        FileClose(1)
+        MsgBox("Không ghi được tệp số liệu", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Thông báo lỗi")
     End Sub
 
     Public Sub mnuHuongdan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHuongdan.Click
@@ -110,7 +114,7 @@ Partial Friend Class frmUtmbpt
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
-            Input(1, tenluoi)
+            tenluoi = LineInput(1)
             Input(1, sdg)
             Input(1, sdm)
             Input(1, ngoc)
@@ -130,13 +134,13 @@ Partial Friend Class frmUtmbpt
             If sdm > 0 Then
                 BangNhapdiemmoi.RowCount = sdm + 1
             End If
-            If ngoc > 0 Then
+            If ngoc >= 0 Then
                 BangNhapgocdo.RowCount = ngoc + 1
             End If
-            If ncanh > 0 Then
+            If ncanh >= 0 Then
                 BangNhapcanhdo.RowCount = ncanh + 1
             End If
-            If npvi > 0 Then
+            If npvi >= 0 Then
                 BangNhappvido.RowCount = npvi + 1
             End If
             txttenluoi.Text = tenluoi

@@ -98,6 +98,9 @@ Partial Friend Class frmUtmbtd
             Next
         End If
         FileClose(1)
+        If Err.Number <> 0 And dlgCommonDialogSave.FileName <> "" Then
+            MsgBox("Không ghi được tệp số liệu", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Thông báo lỗi")
+        End If
     End Sub
 
     Public Sub mnuHuongdan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHuongdan.Click
@@ -124,7 +127,7 @@ Partial Friend Class frmUtmbtd
         ' An empty name leaves the form unchanged.
         If dlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
-            Input(1, Tenluoi)
+            Tenluoi = LineInput(1)
             Input(1, sdg)
             Input(1, sdm)
             Input(1, ngoc)
@@ -136,13 +139,14 @@ Partial Friend Class frmUtmbtd
             Input(1, ma)
             ' nd is the total point count, known points plus new points.
             nd = sdm + sdg
-            ' Grids are resized only for positive counts, so a zero count leaves that grid's
-            ' existing rows in place. Otherwise the grid gets one row more than the count.
+            ' The point grids are resized only for positive counts, so a zero count leaves that
+            ' grid's existing rows in place; the measurement grids always are. Each grid gets one
+            ' row more than the count.
             If sdg > 0 Then Me.BangNhapdiemgoc.RowCount = sdg + 1
             If sdm > 0 Then Me.BangNhapdiemmoi.RowCount = sdm + 1
-            If ngoc > 0 Then Me.BangNhapgocdo.RowCount = ngoc + 1
-            If ncanh > 0 Then Me.BangNhapcanhdo.RowCount = ncanh + 1
-            If npvi > 0 Then Me.BangNhappvido.RowCount = npvi + 1
+            If ngoc >= 0 Then Me.BangNhapgocdo.RowCount = ngoc + 1
+            If ncanh >= 0 Then Me.BangNhapcanhdo.RowCount = ncanh + 1
+            If npvi >= 0 Then Me.BangNhappvido.RowCount = npvi + 1
             'doc du lieu vao bang nhap. Quy trinh nhap ca ba bang la tương tự nhau
             Me.txttenluoi.Text = Tenluoi
             ' Option Strict Off turns these Doubles into text.
