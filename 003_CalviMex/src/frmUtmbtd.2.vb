@@ -187,15 +187,18 @@ Partial Friend Class frmUtmbtd
     ''' </summary>
     Private Sub KiemtraTendiem()
 
+        Dim Trung As Boolean
         On Error Resume Next
         If npvi <> 0 Then
-            ' Loops over every grid row, not only the npvi rows counted by Soluong.
-            For i = 0 To BangNhappvido.RowCount - 1
+            ' Loops over the npvi rows counted by Soluong.
+            For i = 0 To npvi - 1
                 For j = 0 To 1
                     k = 0
                     ' A linear search over all nd points. Any single match is enough.
                     For ii = 0 To nd - 1
-                        If Trim$(BangNhappvido.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten Then
+                        Trung = False
+                        Trung = (Trim$(BangNhappvido.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten)
+                        If Trung Then
                             k = 1
                         End If
                     Next ii
@@ -215,11 +218,13 @@ Partial Friend Class frmUtmbtd
             Next i
         End If
         If ngoc <> 0 Then
-            For i = 0 To BangNhapgocdo.RowCount - 1
+            For i = 0 To ngoc - 1
                 For j = 0 To 2
                     k = 0
                     For ii = 0 To nd - 1
-                        If Trim$(BangNhapgocdo.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten Then
+                        Trung = False
+                        Trung = (Trim$(BangNhapgocdo.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten)
+                        If Trung Then
                             k = 1
                         End If
                     Next ii
@@ -234,11 +239,13 @@ Partial Friend Class frmUtmbtd
             Next i
         End If
         If ncanh <> 0 Then
-            For i = 0 To BangNhapcanhdo.RowCount - 1
+            For i = 0 To ncanh - 1
                 For j = 0 To 1
                     k = 0
                     For ii = 0 To nd - 1
-                        If Trim$(BangNhapcanhdo.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten Then
+                        Trung = False
+                        Trung = (Trim$(BangNhapcanhdo.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten)
+                        If Trung Then
                             k = 1
                         End If
                     Next ii
