@@ -100,7 +100,7 @@ ErrorHandler:
     Public Sub mnuHuongdan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHuongdan.Click
         Dim tenTep As String = My.Application.Info.DirectoryPath & "\help.chm"
         ' The help file is expected beside the executable and is opened with the HTML Help viewer.
-        Process.Start("hh.exe", tenTep)
+        Process.Start("hh.exe", Chr(34) & tenTep & Chr(34))
     End Sub
 
     Public Sub mnuDocSLtutep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDocSLtutep.Click
@@ -110,6 +110,7 @@ ErrorHandler:
             .Title = "Mở tệp số liệu ước tính lưới mặt bằng "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         If dlgCommonDialogOpen.FileName <> "" Then

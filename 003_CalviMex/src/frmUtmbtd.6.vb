@@ -75,26 +75,26 @@ Partial Friend Class frmUtmbtd
         ' The accuracy order mb, msa, msb, ma must match the Input calls on load.
         PrintLine(1, mb & " " & msa & " " & msb & " " & ma)
         For i = 0 To sdg - 1 Step 1
-            PrintLine(1, Me.BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString, Me.BangNhapdiemgoc.Rows(i).Cells(1).Value.ToString, Me.BangNhapdiemgoc.Rows(i).Cells(2).Value.ToString)
+            PrintLine(1, Convert.ToString(Me.BangNhapdiemgoc.Rows(i).Cells(0).Value), Convert.ToString(Me.BangNhapdiemgoc.Rows(i).Cells(1).Value), Convert.ToString(Me.BangNhapdiemgoc.Rows(i).Cells(2).Value))
         Next
         For i = 0 To sdm - 1 Step 1
-            PrintLine(1, Me.BangNhapdiemmoi.Rows(i).Cells(0).Value.ToString, Me.BangNhapdiemmoi.Rows(i).Cells(1).Value.ToString, Me.BangNhapdiemmoi.Rows(i).Cells(2).Value.ToString)
+            PrintLine(1, Convert.ToString(Me.BangNhapdiemmoi.Rows(i).Cells(0).Value), Convert.ToString(Me.BangNhapdiemmoi.Rows(i).Cells(1).Value), Convert.ToString(Me.BangNhapdiemmoi.Rows(i).Cells(2).Value))
         Next
         ' Any nonzero count counts as True here.
         If ngoc Then ' Ghi so lieu do goc
             For i = 0 To ngoc - 1 Step 1
-                PrintLine(1, Me.BangNhapgocdo.Rows(i).Cells(0).Value.ToString, Me.BangNhapgocdo.Rows(i).Cells(1).Value.ToString, Me.BangNhapgocdo.Rows(i).Cells(2).Value.ToString)
+                PrintLine(1, Convert.ToString(Me.BangNhapgocdo.Rows(i).Cells(0).Value), Convert.ToString(Me.BangNhapgocdo.Rows(i).Cells(1).Value), Convert.ToString(Me.BangNhapgocdo.Rows(i).Cells(2).Value))
             Next i
         End If
         If ncanh Then 'Ghi do Canh
             For i = 0 To ncanh - 1 Step 1
-                PrintLine(1, Me.BangNhapcanhdo.Rows(i).Cells(0).Value.ToString, Me.BangNhapcanhdo.Rows(i).Cells(1).Value.ToString)
+                PrintLine(1, Convert.ToString(Me.BangNhapcanhdo.Rows(i).Cells(0).Value), Convert.ToString(Me.BangNhapcanhdo.Rows(i).Cells(1).Value))
             Next
         End If
 
         If npvi Then
             For i = 0 To npvi - 1 Step 1
-                PrintLine(1, Me.BangNhappvido.Rows(i).Cells(0).Value.ToString, Me.BangNhappvido.Rows(i).Cells(1).Value.ToString)
+                PrintLine(1, Convert.ToString(Me.BangNhappvido.Rows(i).Cells(0).Value), Convert.ToString(Me.BangNhappvido.Rows(i).Cells(1).Value))
             Next
         End If
         FileClose(1)
@@ -108,7 +108,7 @@ Partial Friend Class frmUtmbtd
         Dim Tep As String
         ' The help file is expected next to the executable.
         Tep = My.Application.Info.DirectoryPath & "\help.chm" 'Mo tep dien tu
-        Shell("hh.exe " & Tep, AppWinStyle.NormalFocus)
+        Shell("hh.exe """ & Tep & """", AppWinStyle.NormalFocus)
     End Sub
 
     Public Sub mnunhaptutep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnunhaptutep.Click
@@ -122,6 +122,7 @@ Partial Friend Class frmUtmbtd
             .Title = "Mở tệp số liệu ước tính lưới mặt bằng "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
+            .FileName = ""
             .ShowDialog()
         End With
         ' An empty name leaves the form unchanged.
