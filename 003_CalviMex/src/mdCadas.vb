@@ -34,17 +34,17 @@ Module mdCadas
         End If
     End Function
     ''' <summary>
-    ''' Exchange sort of DS_Points(iStart..iEnd) by ascending X, bounds inclusive, not stable.
+    ''' Exchange sort of the parcel centres Ds_Tam(iStart..iEnd) by ascending X, bounds inclusive, not stable.
     ''' </summary>
     Public Sub SelSortX(iStart As Long, iEnd As Long)
         Dim i, j As Long
         For i = iStart To iEnd - 1
             For j = i + 1 To iEnd
-                If DS_Points(i).X > DS_Points(j).X Then
-                    Dim t As mdTopo.Point_2D
-                    t = DS_Points(i)
-                    DS_Points(i) = DS_Points(j)
-                    DS_Points(j) = t
+                If Ds_Tam(i).Po.X > Ds_Tam(j).Po.X Then
+                    Dim t As AreaCenter
+                    t = Ds_Tam(i)
+                    Ds_Tam(i) = Ds_Tam(j)
+                    Ds_Tam(j) = t
                 End If
             Next
         Next
@@ -53,11 +53,11 @@ Module mdCadas
         Dim i, j As Long
         For i = iStart To iEnd - 1
             For j = i + 1 To iEnd
-                If DS_Points(i).X < DS_Points(j).X Then
-                    Dim t As mdTopo.Point_2D
-                    t = DS_Points(i)
-                    DS_Points(i) = DS_Points(j)
-                    DS_Points(j) = t
+                If Ds_Tam(i).Po.X < Ds_Tam(j).Po.X Then
+                    Dim t As AreaCenter
+                    t = Ds_Tam(i)
+                    Ds_Tam(i) = Ds_Tam(j)
+                    Ds_Tam(j) = t
                 End If
             Next
         Next
@@ -111,6 +111,7 @@ Module mdCadas
                 i = i - 1
             End If
         Loop
+        mdCadas.PointsCount = PointsCount
     End Sub
     ''' <summary>
     ''' Lists are 1-based: the count equals the last used index and slot 0 stays empty. Each add
@@ -274,6 +275,7 @@ Module mdCadas
                 i = i - 1
             End If
         Loop
+        mdCadas.TopoEdgesCount = TopoEdgesCount
     End Sub
     Public Sub KhoanhVung(Ds_TopoEdges() As TopoEdge, TopoEdgesCount As Long, Ds_Areas() As Area, Areascount As Long, DS_Points() As mdTopo.Point_2D)
         Dim i As Long, P1 As Long, p2 As Long, j As Long, k As Long, Xp1 As Double, TBY As Double
@@ -306,7 +308,7 @@ Module mdCadas
                             k = k + 1
                         Else
                             Dim i2 As Long
-                            For i2 = k To 1 Step -1
+                            For i2 = k To 0 Step -1
                                 If Not Ds_TopoEdges(i2).Id1 = p2 Then
                                     k = i2 + 1
                                     Exit For
@@ -315,7 +317,7 @@ Module mdCadas
                         End If
                     Else
                         Dim i2 As Long
-                        For i2 = k To 1 Step -1
+                        For i2 = k To 0 Step -1
                             If Not Ds_TopoEdges(i2).Id1 = p2 Then
                                 k = i2 + 1
                                 Exit For
@@ -369,6 +371,8 @@ Module mdCadas
                 End With
             End If
         Next
+        mdCadas.Ds_Areas = Ds_Areas
+        mdCadas.Areascount = Areascount
 
     End Sub
     Public Sub VeTamVung()
@@ -438,6 +442,7 @@ Module mdCadas
         cel = 20
         Dim Ymax As Double, Ymin As Double
         Ymax = Ds_Tam(SoTamVung).Po.Y
+        If SoTamVung > 0 Then TMax = Ds_Tam(1).Po.Y
         KHau = 0
         Iset = 0
         Ymin = TMax - 20
@@ -461,7 +466,6 @@ Module mdCadas
 
         If Iset > 0 Then
             Dem = SoTamVung
-            idSet = idSet - 1
             If KHau Mod 2 <> 0 Then
                 SelSortX(idSet, Dem)
             Else
@@ -525,6 +529,7 @@ Module mdCadas
         PointsCount = 0 : ReDim DS_Points(PointsCount)
         Areascount = 0 : ReDim Ds_Areas(Areascount)
         TopoEdgesCount = 0 : ReDim Ds_TopoEdges(TopoEdgesCount)
+        SoTamVung = 0 : ReDim Ds_Tam(SoTamVung)
 
         ' Order matters: points must be sorted and deduplicated before GetEdgeId so each
         ' coordinate maps to one id, and edges must be grouped by Id1 and sorted by angle before
@@ -607,7 +612,7 @@ Module mdCadas
         ' Val reads the leading number of the text; non-numeric input gives 0.
         NangXuYet = InputBox(" Chọn số hiệu vùng cần chọn", "Chọn theo số hiệu thửa")
 
-        If Ds_Areas(i).Sothua > Val(NangXuYet) Then
+        If SoTamVung < Val(NangXuYet) Then
             MsgBox("Không tìm thấy thửa", vbInformation)
             Exit Sub
         End If
