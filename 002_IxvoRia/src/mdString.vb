@@ -71,7 +71,7 @@ Module mdString
         sOut = ""
         For i = 1 To Len(sUni)
             If AscW(Mid$(sUni, i, 1)) > 255 Then
-                sOut = sOut & "\u" & AscW(Mid$(sUni, i, 1)) & "?"
+                sOut = sOut & "\u" & (AscW(Mid$(sUni, i, 1)) - If(AscW(Mid$(sUni, i, 1)) > 32767, 65536, 0)) & "?"
             ElseIf AscW(Mid$(sUni, i, 1)) < 0 Then
                 sOut = sOut & "\u" & CHexToDec(Hex(AscW(Mid$(sUni, i, 1)))) & "?"
             Else

@@ -79,7 +79,7 @@ Module mdString
         sOutput = ""
         For i = 1 To Len(sUni)
             If AscW(Mid(sUni, i, 1)) > 255 Then
-                sOutput = sOutput & "\u" & AscW(Mid(sUni, i, 1)) & "?"
+                sOutput = sOutput & "\u" & (AscW(Mid(sUni, i, 1)) - If(AscW(Mid(sUni, i, 1)) > 32767, 65536, 0)) & "?"
             ElseIf AscW(Mid(sUni, i, 1)) < 0 Then
                 sOutput = sOutput & "\u" & CHexToDec(Hex(AscW(Mid(sUni, i, 1)))) & "?"
             Else
