@@ -608,6 +608,7 @@ thoat:
             If MsgBox("Chương trình không thể tính toạ độ gần đúng, đề nghị đọc toạ độ gần đúng từ tệp", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Thông báo") = vbYes Then
                 With dlgCommonDialogOpen
                     .Title = "Mở tệp toạ độ gần đúng của các điểm mới "
+                    .FileName = ""
                     .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
                     .FilterIndex = 1
                     .ShowDialog()

@@ -376,13 +376,13 @@ canhbao1:
             If MsgBox("Chương trình không thể tính toạ độ gần đúng, đề nghị đọc toạ độ gần đúng từ tệp", MsgBoxStyle.Information Or MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then
                 With dlgCommonDialogOpen
                     .Title = "Mở tệp toạ độ gần đúng của các điểm mới "
+                    .FileName = ""
                     .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
                     .FilterIndex = 1
                     .ShowDialog()
                 End With
-                ' An empty name ends the routine without reading anything and without setting
-                ' Coloi.
-                If dlgCommonDialogOpen.FileName = "" Then Exit Sub
+                ' An empty name sets Coloi and ends the routine without reading anything.
+                If dlgCommonDialogOpen.FileName = "" Then Coloi = True : Exit Sub
                 FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
                 Dim soDiem As Short
                 ' The first value of the file is the number of point lines that follow. Each line

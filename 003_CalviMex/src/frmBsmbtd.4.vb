@@ -487,12 +487,13 @@ tl:
             If MsgBox("Chương trình không thể tính toạ độ gần đúng, đề nghị đọc toạ độ gần đúng từ tệp", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then
                 With dlgCommonDialogOpen
                     .Title = "Mở tệp toạ độ gần đúng của các điểm mới "
+                    .FileName = ""
                     .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
                     .FilterIndex = 1
                     .ShowDialog()
                 End With
-                ' An empty file name means the dialog was cancelled; the routine then ends without
-                ' setting Coloi.
+                ' An empty file name means the dialog was cancelled; the routine then sets Coloi
+                ' and ends.
                 If dlgCommonDialogOpen.FileName <> "" Then
 
                     FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
@@ -528,6 +529,7 @@ tl:
                         Throw
                     End Try
                 Else
+                    Coloi = True
                     GoTo ketthucCD2
                 End If
             Else

@@ -189,8 +189,8 @@ Partial Friend Class frmCDNgang
                         End If
                     Next j
                 End If
-                ' The known end here is jc, so jd is placed from jc with the same bearing and
-                ' distance.
+                ' The known end here is jc, so jd is placed from jc with the bearing turned by pi
+                ' and the same distance.
                 If diem(jd).ma = 0 And diem(jc).ma = 1 Then
                     For j = 0 To ncanh - 1
                         With canh(j)
@@ -644,14 +644,16 @@ Errol1:
             MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Thông báo") = MsgBoxResult.Yes Then
                 With dlgCommonDialogOpen
                     .Title = "Mở tệp toạ độ gần đúng của các điểm mới"
+                    .FileName = ""
                     .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT" + _
                     "|Tất cả tệp ( *.* )|*.*"
                     .FilterIndex = 1
                     .ShowDialog()
                 End With
-                ' An empty file name ends the routine without setting Coloi or showing a failure
+                ' An empty file name sets Coloi and ends the routine without showing a failure
                 ' message.
                 If dlgCommonDialogOpen.FileName = "" Then
+                    Coloi = True
                     Exit Sub
                 Else
                     'Nhập toạ độ gần đúng của các điểm mới
