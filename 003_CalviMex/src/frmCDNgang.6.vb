@@ -474,9 +474,10 @@ Partial Friend Class frmCDNgang
             If max > mQ And dem = 2 Then
                 kt = 1
                 MsgBox("Lưới không đảm bảo kỹ thuật", MsgBoxStyle.Information, "Thông báo")
-                Exit Do
+                Coloi = True
+                Exit Sub
             End If
-            ' kt is only set just before Exit Do, so this line never runs inside the loop.
+            ' kt is only set just before Exit Sub, so this line never runs inside the loop.
             If kt = 1 Then Exit Sub
         Loop Until max < mQ
 
