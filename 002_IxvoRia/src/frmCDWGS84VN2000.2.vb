@@ -5,11 +5,10 @@ Partial Friend Class frmCDWGS84VN2000
 
     ''' <summary>
     ''' Writes the conversion report as RTF into a .doc file that Word opens. Each run overwrites
-    ''' the file. Because of On Error Resume Next, a failing statement is skipped and the rest still
-    ''' runs, so a failed open leaves every later write without effect.
+    ''' the file. A failing statement stops the report, closes file 5 and tells the user the reason.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWord()
-        On Error Resume Next
+        On Error GoTo LoiGhiTep
         ' VB arrays take an upper bound, so indexes 0..ColumnCount exist. Index 0 stays unused and
         ' the header row reads temp(1) onward.
         Dim temp(Table1.ColumnCount) As String
@@ -172,7 +171,7 @@ Partial Friend Class frmCDWGS84VN2000
                 ' starting with column 0 under "điểm".
                 dem = CStr(i + 1)
                 For j = 0 To Table1.ColumnCount - 1
-                    dem = dem & "\cell \qc\intbl " & Table1.Rows(i).Cells(j).Value
+                    dem = dem & "\cell \qc\intbl " & ChuoiRTF(Table1.Rows(i).Cells(j).Value)
                 Next
                 Print(5, UnicodeToRTF(dem & "\cell }"))
 
@@ -245,7 +244,7 @@ Partial Friend Class frmCDWGS84VN2000
                 End If
                 dem = CStr(i + 1)
                 For j = 0 To Table1.ColumnCount - 1
-                    dem = dem & "\cell \qc\intbl " & Table1.Rows(i).Cells(j).Value
+                    dem = dem & "\cell \qc\intbl " & ChuoiRTF(Table1.Rows(i).Cells(j).Value)
                 Next
                 Print(5, UnicodeToRTF(dem & "\cell }"))
 
@@ -270,5 +269,16 @@ Partial Friend Class frmCDWGS84VN2000
         PrintLine(5, "\par}}")
         ' Releases file number 5 so the next report can reuse it.
         FileClose(5)
+        Exit Sub
+LoiGhiTep:
+        FileClose(5)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Thông báo")
     End Sub
+
+    ''' <summary>
+    ''' Cell text with backslashes and braces escaped, so it cannot end or open an RTF group.
+    ''' </summary>
+    Private Function ChuoiRTF(ByVal GiaTri As Object) As String
+        Return Convert.ToString(GiaTri).Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
+    End Function
 End Class

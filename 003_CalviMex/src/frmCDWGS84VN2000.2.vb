@@ -6,9 +6,8 @@ Partial Friend Class frmCDWGS84VN2000
 #Region "Đưa kết quả vào Word"
 
     Private Sub GhiKetQuaRaTepWord()
-        ' Any failing statement is skipped and execution continues. If FileOpen fails, every later
-        ' write to file 5 fails the same way, and no error reaches the caller.
-        On Error Resume Next
+        ' A failing statement stops the report, tells the user the reason and closes file 5.
+        On Error GoTo LoiGhiTep
         Dim Vtu, d, m, Muf As String
         Dim A() As String
         Vtu = "" : d = "" : m = "" : Muf = ""
@@ -158,7 +157,7 @@ Partial Friend Class frmCDWGS84VN2000
                 ' one cell more than Table1 has columns.
                 Vtu = i + 1
                 For j = 0 To Table1.ColumnCount - 1
-                    Vtu = Vtu & "\cell \qc\intbl " & Table1.Rows(i).Cells(j).Value
+                    Vtu = Vtu & "\cell \qc\intbl " & ChuoiRTF(Table1.Rows(i).Cells(j).Value)
                 Next
                 Print(5, UnicodeToRTF(Vtu & "\cell }"))
             Next
@@ -222,7 +221,7 @@ Partial Friend Class frmCDWGS84VN2000
                 End If
                 Vtu = i + 1
                 For j = 0 To Table1.ColumnCount - 1
-                    Vtu = Vtu & "\cell \qc\intbl " & Table1.Rows(i).Cells(j).Value
+                    Vtu = Vtu & "\cell \qc\intbl " & ChuoiRTF(Table1.Rows(i).Cells(j).Value)
                 Next
                 Print(5, UnicodeToRTF(Vtu & "\cell }"))
             Next
@@ -243,6 +242,17 @@ Partial Friend Class frmCDWGS84VN2000
         ' report stays incomplete on disk.
         PrintLine(5, "\par}}")
         FileClose(5)
+        Exit Sub
+LoiGhiTep:
+        FileClose(5)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Thông báo")
     End Sub
+
+    ''' <summary>
+    ''' Cell text with backslashes and braces escaped, so it cannot end or open an RTF group.
+    ''' </summary>
+    Private Function ChuoiRTF(ByVal GiaTri As Object) As String
+        Return Convert.ToString(GiaTri).Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
+    End Function
 #End Region
 End Class
