@@ -10,12 +10,10 @@ Partial Friend Class frmCDWGS84VN2000
     ''' written here. Afterwards the method offers to open the Word report.
     ''' </summary>
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-        ' Any statement that throws is skipped and the next one runs, with no message. Apart
-        ' from the meridians of a grid side, a bad box or cell never stops the run. The
-        ' failed assignment just does not happen, so its
-        ' variable keeps its earlier value. That is 0 for the locals declared below, or
-        ' whatever an earlier row left in B, L, H, X, Y, Z and MangXau. The row's output cells
-        ' may then be written from those values or not written at all.
+        ' Until the meridians have been read, any statement that throws is skipped and the
+        ' next one runs. After that, an error stops the conversion and is reported at
+        ' LoiChuyenDoi, so no row is written from an earlier row's values. The report step at
+        ' the end again skips past errors.
         On Error Resume Next
         ProgressBar1.Visible = True
         ProgressBar1.Minimum = 0
@@ -60,6 +58,7 @@ Partial Friend Class frmCDWGS84VN2000
         ' a is the input side's central meridian in radians. It is passed as the last argument
         ' of XYtoBL for every grid-input row; bMoi plays the same role on the output side.
         a = a * Math.PI / 180
+        On Error GoTo LoiChuyenDoi
         ' The outer Select picks how the input columns are read, and the inner Select on
         ' cboHemoi.Text picks how the output is written. Both match the combo text exactly.
         ' Text outside the listed cases runs no branch and leaves every row untouched, but
@@ -1439,8 +1438,9 @@ Partial Friend Class frmCDWGS84VN2000
                     End If
                 Next
         End Select
-        ' Reached unless a meridian check above stopped the run.
+        ' Reached unless a meridian check or a conversion error above stopped the run.
         ProgressBar1.Visible = False
+        On Error Resume Next
         ' Runs whether or not any row was converted.
         Soluong()
         ' The report is written and offered only when nd is above 0 after Soluong() runs.
@@ -1453,5 +1453,9 @@ Partial Friend Class frmCDWGS84VN2000
             ' message.
             sFile = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQCDWGS84VN2000.doc" : If MsgBox("Bạn có muốn xem kết quả trên nền phần mềm Word không?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Thông báo") = MsgBoxResult.Yes Then System.Diagnostics.Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQCDWGS84VN2000.doc")
         End If
+        Exit Sub
+LoiChuyenDoi:
+        ProgressBar1.Visible = False
+        MsgBox("Lỗi khi chuyển đổi: " & Err.Description, MsgBoxStyle.Critical, "Thông báo")
     End Sub
 End Class

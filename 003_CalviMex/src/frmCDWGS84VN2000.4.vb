@@ -13,9 +13,10 @@ Partial Friend Class frmCDWGS84VN2000
 	''' </summary>
 	Private Sub Command1_Click(ByVal sender As System.Object, _
 						  ByVal e As System.EventArgs) Handles Command1.Click
-		' From here on, any runtime error resumes at the next statement. A failing call leaves
-		' MangXau, B, L, X, Y, Z or H holding their earlier values, later statements carry on with
-		' them, and the loop never stops early.
+		' Until the meridians have been read, any runtime error resumes at the next statement.
+		' After that, a runtime error stops the conversion and is reported at LoiChuyenDoi, so no
+		' row is written from an earlier row's values. The report step at the end again resumes
+		' past errors.
 		On Error Resume Next
 		
 		' L0 and scale0 describe the source zone and are set once. LoMoi and scaleMoi describe the
@@ -56,6 +57,7 @@ Partial Friend Class frmCDWGS84VN2000
 			Exit Sub
 		End If
 		L0 = L0 * 3.14159265358979 / 180
+		On Error GoTo LoiChuyenDoi
 		
 		'+ TÍNH KINH TUYẾN MỚI +
 		Select Case cboHecu.Text
@@ -1740,6 +1742,7 @@ Partial Friend Class frmCDWGS84VN2000
 		
 		' Hidden only after every row has been visited, whichever branch ran.
 		ProgressBar1.Visible = False
+		On Error Resume Next
 		
 		' The report is written and shown only when nd is positive after Soluong has run.
 		Soluong()
@@ -1759,6 +1762,11 @@ Partial Friend Class frmCDWGS84VN2000
 				System.Diagnostics.Process.Start(System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQCDWGS84VN2000.doc")
 			End If
 		End If
+		Exit Sub
+		
+LoiChuyenDoi:
+		ProgressBar1.Visible = False
+		MsgBox("Lỗi khi chuyển đổi: " & Err.Description, MsgBoxStyle.Critical, "Thông báo")
 		
 	End Sub
 	
