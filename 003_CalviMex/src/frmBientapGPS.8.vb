@@ -227,9 +227,10 @@ Partial Public Class frmBientapGPS
 
             ' SumS3D/fS is the N of a relative closure 1/N. A 3000 m perimeter closing by 0.015 m
             ' gives 200000, printed as 1/200000. Triangles with fS of zero take no part in the
-            ' extremes, and if triangle 0 has fS of zero the seed stays 0.
+            ' extremes and are printed without a ratio.
             If tgiac(0).fS > 0 Then MinRatioTg = tgiac(0).SumS3D / tgiac(0).fS
             MaxRatioTg = MinRatioTg
+            If tgiac(0).fS <= 0 Then MinRatioTg = 1000000000
             For i = 0 To ntgiac - 1
                 If tgiac(i).fS > 0 Then
                     If tgiac(i).SumS3D / tgiac(i).fS > MaxRatioTg Then
@@ -249,7 +250,7 @@ Partial Public Class frmBientapGPS
                 Print(5, Format(i + 1, "###") & " \cell \qc\intbl ")
                 Print(5, tgiac(i).D1 & "\cell \qc\intbl " & tgiac(i).D2 & "\cell \qc\intbl " & tgiac(i).D3 & " \cell \qr\intbl ")
                 Print(5, Format(tgiac(i).dX, mstr3) & " \cell \qr\intbl " & Format(tgiac(i).dY, mstr3) & " \cell \qr\intbl " & Format(tgiac(i).dZ, mstr3))
-                PrintLine(5, " \cell \qr\intbl " & Format(tgiac(i).fS, mstr3) & " \cell \qr\intbl " & Format(tgiac(i).SumS3D, "0.0") & " \cell \qr\intbl 1/" & Format(tgiac(i).SumS3D / tgiac(i).fS, "0") & " \cell }")
+                PrintLine(5, " \cell \qr\intbl " & Format(tgiac(i).fS, mstr3) & " \cell \qr\intbl " & Format(tgiac(i).SumS3D, "0.0") & " \cell \qr\intbl " & If(tgiac(i).fS > 0, "1/" & Format(tgiac(i).SumS3D / tgiac(i).fS, "0"), "--------") & " \cell }")
             Next i
             PrintLine(5, "\intbl\row \pard {\f0\fs24")
 

@@ -169,6 +169,7 @@ Partial Public Class frmBientapGPS
             Sum4 = tgiac(0).SumS3D / tgiac(0).fS
         End If
         tgmax = Sum4
+        If tgiac(0).fS <= 0 Then Sum4 = 1000000000
         For i = 0 To ntgiac - 1
             ' Triangles with fS <= 0 are skipped when picking the extremes, so no ratio with a
             ' zero divisor enters Sum4 or tgmax.
@@ -185,7 +186,7 @@ Partial Public Class frmBientapGPS
             Print(5, Format(tgiac(i).dX, DTF) & " \cell \qr\intbl " & Format(tgiac(i).dY, DTF) & " \cell \qr\intbl " & Format(tgiac(i).dZ, DTF))
             ' The closure ratio is printed as 1/N with N rounded to a whole number, and [S] is
             ' printed with one decimal.
-            PrintLine(5, " \cell \qr\intbl " & Format(tgiac(i).fS, DTF) & " \cell \qr\intbl " & Format(tgiac(i).SumS3D, "0.0") & " \cell \qr\intbl 1/" & Format(tgiac(i).SumS3D / tgiac(i).fS, "0") & " \cell }")
+            PrintLine(5, " \cell \qr\intbl " & Format(tgiac(i).fS, DTF) & " \cell \qr\intbl " & Format(tgiac(i).SumS3D, "0.0") & " \cell \qr\intbl " & If(tgiac(i).fS > 0, "1/" & Format(tgiac(i).SumS3D / tgiac(i).fS, "0"), "--------") & " \cell }")
         Next
 
         PrintLine(5, "\intbl\row \pard {\f0\fs24")

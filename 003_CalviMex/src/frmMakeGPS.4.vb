@@ -10,9 +10,9 @@ Partial Friend Class frmMakeGPS
     ''' before their loops, so each of these arrays must hold at least one entry.
     ''' </summary>
     Private Sub InKQBS()
-        ' Any runtime error is passed over and the next statement runs. A failure part way through
-        ' can therefore still leave a partly written file that is then loaded and shown.
-        On Error Resume Next
+        ' Any runtime error jumps to the handler at the end, which closes the file and reports it,
+        ' so a partly written file is not loaded or shown.
+        On Error GoTo InKQBSError
         Dim dX, dY As Double
         Dim Sxy, afa, SSTP As Double
         Dim T, T2, H, Sxym As Double
@@ -221,6 +221,7 @@ Partial Friend Class frmMakeGPS
         ' m give 1/500000.
         If tgiac(0).fS > 0 Then S3Dtb = tgiac(0).SumS3D / tgiac(0).fS
         smisD = S3Dtb
+        If tgiac(0).fS <= 0 Then S3Dtb = 999999999999999.0
         For i = 0 To ntgiac - 1
             If tgiac(i).fS > 0 Then
                 If tgiac(i).SumS3D / tgiac(i).fS > smisD Then
@@ -247,10 +248,15 @@ Partial Friend Class frmMakeGPS
             Print(5, Format(tgiac(i).dX, cduongcap) & " \cell " _
             & "\qr\intbl " & Format(tgiac(i).dY, cduongcap) & " \cell " _
             & "\qr\intbl " & Format(tgiac(i).dZ, cduongcap))
-            PrintLine(5, " \cell " _
+            Print(5, " \cell " _
             & "\qr\intbl " & Format(tgiac(i).fS, cduongcap) & " \cell " _
             & "\qr\intbl " & Format(tgiac(i).SumS3D, "0.0") & " \cell " _
-            & "\qr\intbl 1/" & Format(tgiac(i).SumS3D / tgiac(i).fS, "0") & " \cell }")
+            & "\qr\intbl ")
+            If tgiac(i).fS > 0 Then
+                PrintLine(5, "1/" & Format(tgiac(i).SumS3D / tgiac(i).fS, "0") & " \cell }")
+            Else
+                PrintLine(5, "-------- \cell }")
+            End If
         Next i
         PrintLine(5, "\intbl\row \pard {\f0\fs24")
         PrintLine(5, UnicodeToRTF("\par }" & "{\f0\fs24 Tổng số tam giác: " & ntgiac))
@@ -329,6 +335,10 @@ Partial Friend Class frmMakeGPS
             SSTP = Baseline(0).S / Baseline(0).mS
         End If
         smisSTP = SSTP
+        If Baseline(0).mS <= 0 Then
+            smin = 999999999999999.0
+            SSTP = 999999999999999.0
+        End If
         For i = 0 To nBaselines - 1
             Sxy = Math.Sqrt((Baseline(i).DXbs - Baseline(i).DX) * (Baseline(i).DXbs - Baseline(i).DX) _
             + (Baseline(i).DYbs - Baseline(i).DY) * (Baseline(i).DYbs - Baseline(i).DY) _
@@ -742,8 +752,8 @@ Partial Friend Class frmMakeGPS
                 End If
             End If
         Next
-        ' stb becomes the mean side length shown as Stb.
-        stb = stb / ncanh ' Tinh chieu dai trung binh)
+        ' stb becomes the mean length of the tam sides written to the table, shown as Stb.
+        If tam > 0 Then stb = stb / tam ' Tinh chieu dai trung binh)
         PrintLine(5, "\intbl\row \pard {\f0\fs24")
         'Danh gia do chinh xac-------------------------------------------------------
         PrintLine(5, UnicodeToRTF("\par }" & "{\b\f0\fs24 KẾT QUẢ ĐÁNH" _
@@ -833,11 +843,17 @@ Partial Friend Class frmMakeGPS
         My.Forms.frmDocument.Text = "CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & " - Đang mở tệp " & sFile
         Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
         ' Process.Start opens the file with whatever program is associated with the .doc
-        ' extension.
+        ' extension. The report is made by now, so a failure to open it is not reported.
+        On Error Resume Next
         If MsgBox("Bạn có muốn xem kết quả trên nền phần mềm Word không?", vbInformation + vbYesNo, "Thông báo") = vbYes Then
             Call Process.Start(sFile)
         End If
         ProgressBar1.Value = 100
         ProgressBar1.Visible = False
+        Exit Sub
+InKQBSError:
+        FileClose(5)
+        ProgressBar1.Visible = False
+        MsgBox(Err.Description, vbExclamation, "Thông báo")
     End Sub
 End Class
