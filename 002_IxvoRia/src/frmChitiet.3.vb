@@ -104,7 +104,7 @@ Partial Friend Class frmChitiet
 
     ''' <summary>
     ''' Relabels the observation columns for the chosen input style. Column 3 follows the
-    ''' vertical-angle choice only in styles 1 and 2, which are the only styles that enable
+    ''' vertical-angle choice in styles 1 and 2, column 4 in style 5; these styles enable
     ''' fraGDung.
     ''' </summary>
     Private Sub Change()
@@ -157,7 +157,7 @@ Partial Friend Class frmChitiet
             Bangdiemdo.Columns(3).HeaderCell.Value = "  Góc bằng"
             If OptGocdung.Checked Then Bangdiemdo.Columns(4).HeaderCell.Value = " Góc đứng" Else Bangdiemdo.Columns(4).HeaderCell.Value = " Góc T.Đỉnh"
             Bangdiemdo.Columns(5).HeaderCell.Value = " Mã điểm"
-            fraGDung.Enabled = False
+            fraGDung.Enabled = True
         End If
     End Sub
 
@@ -208,7 +208,7 @@ Partial Friend Class frmChitiet
             Bangdiemdo.Rows(ndo - 1).Cells(2).Value = TenDH
             Bangdiemdo.Rows(ndo - 1).Cells(3).Value = Format((Gquy0), "0.0000")
             Bangdiemdo.Rows(ndo - 1).Cells(4).Value = Format((Cmay), "0.000")
-            If UBound(mdString.MangXau) = 5 Then Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
+            Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
 
             Do While Not EOF(1)
                 mdString.dong = LineInput(1)   'Trong file this that o dong cuoi va dong nay cach nhau 2 dong trong
@@ -233,7 +233,7 @@ Partial Friend Class frmChitiet
                 Bangdiemdo.Rows(ndo - 1).Cells(2).Value = Format((Gbang), "00.0000")
                 Bangdiemdo.Rows(ndo - 1).Cells(3).Value = Format((Gdung), "00.0000")
                 Bangdiemdo.Rows(ndo - 1).Cells(4).Value = Format((Ctieu), "0.000")
-                If UBound(mdString.MangXau) = 5 Then Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
+                Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
             Loop
         Loop
         FileClose(1)

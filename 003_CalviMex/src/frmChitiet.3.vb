@@ -68,7 +68,7 @@ Partial Class frmChitiet
                 Bangdiemdo.Columns(4).HeaderCell.Value = " Góc T.Đỉnh"
             End If
             Bangdiemdo.Columns(5).HeaderCell.Value = " Mã điểm"
-            fraGDung.Enabled = False
+            fraGDung.Enabled = True
         End If
     End Sub
 
@@ -118,9 +118,8 @@ Partial Class frmChitiet
             Bangdiemdo.Rows(ndo - 1).Cells(2).Value = TenDH
             Bangdiemdo.Rows(ndo - 1).Cells(3).Value = VB6.Format(Gquy0, "0.0000")
             Bangdiemdo.Rows(ndo - 1).Cells(4).Value = VB6.Format(Cmay, "0.000")
-            ' Cell 5 is only written when a sixth field exists. Otherwise a code left from an
-            ' earlier load stays in that row.
-            If UBound(MangXau) = 5 Then Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
+            ' Cell 5 is always written, and it is empty when no sixth field exists.
+            Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
             Do While Not EOF(1)
                 dong = LineInput(1)
                 dong = Trim(dong)
@@ -148,7 +147,7 @@ Partial Class frmChitiet
                 Bangdiemdo.Rows(ndo - 1).Cells(2).Value = VB6.Format(Gbang, "00.0000")
                 Bangdiemdo.Rows(ndo - 1).Cells(3).Value = VB6.Format(Gdung, "00.0000")
                 Bangdiemdo.Rows(ndo - 1).Cells(4).Value = VB6.Format(Ctieu, "0.000")
-                If UBound(MangXau) = 5 Then Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
+                Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
             Loop
         Loop
         FileClose(1)
