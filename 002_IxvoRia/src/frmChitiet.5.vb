@@ -15,6 +15,7 @@ Partial Friend Class frmChitiet
         If FileName <> "" Then
 
             FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
             ndo = 0
             Xau = ""
             Do While Not EOF(1)
@@ -39,6 +40,7 @@ Partial Friend Class frmChitiet
                     Tentram = Mid(Xau, ii + 2, j - ii - 2)
                     Xau = gRight(Xau, Len(Xau) - j)
                     i = InStr(1, Xau, ")", CompareMethod.Text)
+                    Cmay = 0
                     Cmay = Mid(Xau, i + 1, 5)
                     Xau = gRight(Xau, Len(Xau) - i - 5)
                 End If
@@ -55,15 +57,14 @@ Partial Friend Class frmChitiet
                     Xau = gRight(Xau, Len(Xau) - j)
                     i = InStr(1, Xau, "+", CompareMethod.Text)
                     j = InStr(1, Xau, "m", CompareMethod.Text)
-                    Kcach = 0
+                    Kcach = 0 : Gdung = 0 : Gbang = 0 : Ctieu = 0
                     ' CompareMethod.Text makes these searches ignore case, so "m" also matches "M"
                     ' and "d" matches "D". An "m" before position 20 means the record has a
                     ' distance. Otherwise only the horizontal angle is read and Kcach stays 0.
                     If j < 20 Then
                         ' With Option Strict Off these substrings are converted implicitly. Text
                         ' that is not a number raises an error that On Error Resume Next skips, so
-                        ' the variable keeps its previous value. Val, used on the other branch,
-                        ' gives 0 instead.
+                        ' the variable stays at the 0 set above, as Val gives on the other branch.
                         Kcach = Mid(Xau, i, j - i)
                         Xau = gRight(Xau, Len(Xau) - j)
                         i = InStr(1, Xau, "+", CompareMethod.Text)
@@ -123,7 +124,7 @@ Partial Friend Class frmChitiet
                         Xau = gRight(Xau, Len(Xau) - j)
                         i = InStr(1, Xau, "+", CompareMethod.Text)
                         j = InStr(1, Xau, "m", CompareMethod.Text)
-                        Kcach = 0
+                        Kcach = 0 : Gdung = 0 : Gbang = 0 : Ctieu = 0
                         If j < 20 Then
                             Kcach = Mid(Xau, i, j - i)
                             Xau = gRight(Xau, Len(Xau) - j)
@@ -157,7 +158,7 @@ Partial Friend Class frmChitiet
                         End If
                     Loop While jj
                 End If
-            Loop While ii
+            Loop While InStr(1, Xau, "_'", CompareMethod.Text) > 0
         End If
 
     End Sub
@@ -182,6 +183,7 @@ Partial Friend Class frmChitiet
         On Error Resume Next
 
         FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         ' The file goes into the recent list before parsing, even if nothing is read from it.
         mruList.AddItem(FileName)
         ndo = 0 : ngoc = 0
@@ -210,6 +212,7 @@ Partial Friend Class frmChitiet
                     ' This reads the line after a station. Another STN is reprocessed from label
                     ' 1. An XYZ puts this station into the control point table, and the line after
                     ' it continues at label 2.
+                    If EOF(1) Then Exit Do
                     dong = LineInput(1)
                     TachXau(dong)
                     If MangXau(0) = "STN" Then
@@ -251,7 +254,7 @@ Partial Friend Class frmChitiet
                     Gquy0 = Val(MangXau(3))
                 End If
                 If MangXau(0) = "BS" Then
-                    If UBound(MangXau) = 4 Then
+                    If UBound(MangXau) >= 3 Then
                         Madiem = MangXau(3)
                     Else
                         Madiem = ""
@@ -337,6 +340,7 @@ Partial Friend Class frmChitiet
     Public Sub OpenFileSDR(ByVal FileName As String)
         On Error Resume Next
         FileOpen(1, FileName, Microsoft.VisualBasic.OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         mruList.AddItem(FileName)
         ndo = 0
         Do While Not EOF(1)

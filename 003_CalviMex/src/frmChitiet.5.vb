@@ -10,10 +10,11 @@ Partial Friend Class frmChitiet
     ''' </summary>
     Public Sub OpenFileGT6(ByVal FileName As String)
         ' Any statement that fails is skipped and the method carries on. A failed conversion
-        ' leaves the variable holding the previous record's value.
+        ' leaves the number at 0.
         On Error Resume Next
         If FileName <> "" Then
             FileOpen(1, FileName, OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
             ndo = 0
             Xau = ""
 
@@ -46,6 +47,7 @@ Partial Friend Class frmChitiet
                 i = InStr(1, Xau, ")", CompareMethod.Text)
                 ' The instrument height is the 5 characters after ")", converted implicitly from
                 ' text.
+                Cmay = 0
                 Cmay = Mid(Xau, i + 1, 5)
                 Xau = gRight(Xau, Len(Xau) - i - 5)
 
@@ -68,7 +70,7 @@ Partial Friend Class frmChitiet
 
             ' Reset so that a missing or unreadable distance stays 0, which suppresses the
             ' measured-point row below.
-            Kcach = 0
+            Kcach = 0 : Gdung = 0 : Gbang = 0 : Ctieu = 0
             ' Distance is only present when its "m" falls within the first 20 characters.
             ' Otherwise only a horizontal angle follows.
             If j < 20 Then
@@ -134,7 +136,7 @@ Partial Friend Class frmChitiet
             Xau = gRight(Xau, Len(Xau) - j)
             i = InStr(1, Xau, "+", CompareMethod.Text)
             j = InStr(1, Xau, "m", CompareMethod.Text)
-            Kcach = 0
+            Kcach = 0 : Gdung = 0 : Gbang = 0 : Ctieu = 0
             If j < 20 Then
                 Kcach = Mid(Xau, i, j - i)
                 Xau = gRight(Xau, Len(Xau) - j)
@@ -167,11 +169,11 @@ Partial Friend Class frmChitiet
                 Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
             End If
             ' Loops while a target marker remains. Once none remains, it returns to label 1 while
-            ' a station marker position is still set.
+            ' a station marker still remains in the text.
             If (jj) Then
                 GoTo 3
             End If
-            If (ii) Then
+            If InStr(1, Xau, "_'", CompareMethod.Text) > 0 Then
                 GoTo 1
             End If
         End If
@@ -202,6 +204,7 @@ Partial Friend Class frmChitiet
     Public Sub OpenFileTOP(ByVal FileName As String)
         On Error Resume Next
         FileOpen(1, FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         mruList.AddItem(FileName)
         ndo = 0
         ngoc = 0
@@ -228,6 +231,7 @@ Partial Friend Class frmChitiet
                     End If
                     ' The line after STN is read here. Another STN restarts at label 1 with that
                     ' line. An XYZ line gives the station's reference-point row.
+                    If EOF(1) Then Exit Do
                     dong = LineInput(1)
 
                     TachXau(dong)
@@ -271,7 +275,7 @@ Partial Friend Class frmChitiet
                 ' BS carries the code in field 3, and takes the angle from field 1 of the
                 ' following line.
                 If MangXau(0) = "BS" Then
-                    If UBound(MangXau) = 4 Then
+                    If UBound(MangXau) >= 3 Then
                         Madiem = MangXau(3)
                     Else
                         Madiem = ""
