@@ -25,8 +25,8 @@ Partial Friend Class frmChitiet
 
     End Sub
     Private Sub mnuSouthTXT_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSouthGT6.Click
-        ' Errors are skipped, so a field that fails to convert keeps its value from the previous
-        ' sighting instead of stopping the import.
+        ' Errors are skipped, so a number that fails to convert is left at 0 instead of stopping
+        ' the import.
         On Error Resume Next
         With dlgCommonDialogOpen
             .Title = "Mở tệp số liệu đo toàn đạc Topcon (GT6) hoặc South (txt)"
@@ -68,6 +68,7 @@ Partial Friend Class frmChitiet
                 Tentram = Mid(Xau, ii + 2, j - ii - 2)
                 Xau = gRight(Xau, Len(Xau) - j)
                 i = InStr(1, Xau, ")", CompareMethod.Text)
+                Cmay = 0
                 Cmay = Mid(Xau, i + 1, 5)
                 Xau = gRight(Xau, Len(Xau) - i - 5)
             End If
@@ -90,7 +91,7 @@ Partial Friend Class frmChitiet
             ' "+16.131m+  146.859+__*A.244J6,+20113"
             i = InStr(1, Xau, "+", CompareMethod.Text)
             j = InStr(1, Xau, "m", CompareMethod.Text)
-            Kcach = 0
+            Kcach = 0 : Gdung = 0 : Gbang = 0 : Ctieu = 0
             ' An "m" before position 20 means a value is read from the first "+" up to it;
             ' otherwise only the seven characters after the next "+" are read and Kcach stays 0.
             If j < 20 Then
@@ -157,7 +158,7 @@ Partial Friend Class frmChitiet
             ' "+16.131m+  146.859+__*A.244J6,+20113"
             i = InStr(1, Xau, "+", CompareMethod.Text)
             j = InStr(1, Xau, "m", CompareMethod.Text)
-            Kcach = 0
+            Kcach = 0 : Gdung = 0 : Gbang = 0 : Ctieu = 0
             If j < 20 Then
                 Kcach = Mid(Xau, i, j - i)
                 Xau = gRight(Xau, Len(Xau) - j)
@@ -196,10 +197,10 @@ Partial Friend Class frmChitiet
                 Bangdiemdo.Rows(ndo - 1).Cells(4).Value = Format(Ctieu, "0.000")
                 Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
             End If
-            ' Parsing continues while "_+" markers remain, then while a station marker was found;
-            ' it ends once both searches return 0.
+            ' Parsing continues while "_+" markers remain, then while a station marker remains in
+            ' the text; it ends once neither is left.
             If Not (jj = 0) Then GoTo 4
-            If Not (ii = 0) Then GoTo 1
+            If InStr(1, Xau, "_'", CompareMethod.Text) > 0 Then GoTo 1
         End If
     End Sub
     Private Sub mnuSouthTOP_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSouthTOP.Click
@@ -214,6 +215,7 @@ Partial Friend Class frmChitiet
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
             FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
+            Try
             ' Giai ma ban 
             ndo = 0
             While Not EOF(1)
@@ -250,13 +252,13 @@ Partial Friend Class frmChitiet
                 If MangXau(0) = "BKB" Or MangXau(0) = "BS" Then
                     TenDH = MangXau(1)
                     If MangXau(0) = "BKB" Then
-                        ' The code field is taken only when the line has exactly five fields; BKB
-                        ' holds it in field 4, BS in field 3.
+                        ' BKB holds the code in field 4 and gives it only when the line has exactly
+                        ' five fields; BS holds it in field 3.
                         If UBound(MangXau) = 4 Then Madiem = MangXau(4) Else Madiem = ""
                         Gquy0 = Val(MangXau(3))
                     End If
                     If MangXau(0) = "BS" Then
-                        If UBound(MangXau) = 4 Then Madiem = MangXau(3) Else Madiem = ""
+                        If UBound(MangXau) >= 3 Then Madiem = MangXau(3) Else Madiem = ""
                         ' For BS the angle comes from the third field of the following line, which
                         ' is consumed here.
                         If EOF(1) Then Exit While
@@ -319,7 +321,9 @@ Partial Friend Class frmChitiet
 
                 End If
             End While
-            FileClose(1)
+            Finally
+                FileClose(1)
+            End Try
         End If
     End Sub
     Private Sub MruFileClicked(ByVal mruPath As String) Handles mruList.mruItemClick

@@ -9,6 +9,7 @@ Partial Friend Class frmChitiet
         ' malformed record can leave a field holding the value from an earlier record.
         On Error Resume Next
         FileOpen(1, FileName, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         mruList.AddItem(FileName)
         ndo = 0
         Do While Not EOF(1)
@@ -139,6 +140,7 @@ Partial Friend Class frmChitiet
 
                     i = InStr(1, Xau, ")", CompareMethod.Text)
                     ' The instrument height is the 5 characters that follow ")".
+                    Cmay = 0
                     Cmay = Mid(Xau, i + 1, 5)
                     Xau = gRight(Xau, Len(Xau) - i - 5)
                 End If
@@ -157,7 +159,7 @@ Partial Friend Class frmChitiet
                     j = InStr(1, Xau, "m", CompareMethod.Text)
                     ' Reset before parsing, so when the distance text fails to convert and the
                     ' error is skipped, the distance stays 0 and no point row is added.
-                    Kcach = 0
+                    Kcach = 0 : Gdung = 0 : Gbang = 0 : Ctieu = 0
                     ' A distance is read only when "m" comes within the first 19 characters;
                     ' otherwise only the horizontal angle is read.
                     If j < 20 Then
@@ -222,7 +224,7 @@ Partial Friend Class frmChitiet
                         ' Kc xien
                         i = InStr(1, Xau, "+", CompareMethod.Text)
                         j = InStr(1, Xau, "m", CompareMethod.Text)
-                        Kcach = 0
+                        Kcach = 0 : Gdung = 0 : Gbang = 0 : Ctieu = 0
                         If j < 20 Then
                             Kcach = Mid(Xau, i, j - i)
                             Xau = gRight(Xau, Len(Xau) - j)
@@ -261,7 +263,7 @@ Partial Friend Class frmChitiet
                         End If
                     Loop While jj <> 0
                 End If
-            Loop While ii <> 0
+            Loop While InStr(1, Xau, "_'", CompareMethod.Text) > 0
         End If
     End Sub
     Private Sub mnuSouthTOP_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSouthTOP.Click
@@ -275,6 +277,7 @@ Partial Friend Class frmChitiet
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            Try
             ndo = 0
             ngoc = 0
             Do While Not EOF(1)
@@ -297,7 +300,7 @@ Partial Friend Class frmChitiet
                         ngoc = ngoc + 1
                         ' The control table grows by one row per XYZ record, separately from the
                         ' measurement table.
-                        BangDiemgoc.RowCount = BangDiemgoc.RowCount + 1
+                        BangDiemgoc.RowCount = ngoc + 1
                         BangDiemgoc.Rows(ngoc - 1).HeaderCell.Value = CStr(ngoc)
                         BangDiemgoc.Rows(ngoc - 1).Cells(0).Value = Tentram
                         BangDiemgoc.Rows(ngoc - 1).Cells(1).Value = MangXau(1)
@@ -361,7 +364,9 @@ Partial Friend Class frmChitiet
                     Bangdiemdo.Rows(ndo - 1).Cells(5).Value = Madiem
                 End If
             Loop
-            FileClose(1)
+            Finally
+                FileClose(1)
+            End Try
 
         End If
     End Sub
