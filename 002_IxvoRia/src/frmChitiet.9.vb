@@ -16,6 +16,7 @@ Partial Friend Class frmChitiet
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
             FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
         Dim tenDiem As String
         Dim Caomay As String
         i = 0
@@ -63,6 +64,7 @@ Partial Friend Class frmChitiet
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
             FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
         Dim chuoi As String
         Dim MangDiem() As String
 
@@ -136,6 +138,7 @@ Partial Friend Class frmChitiet
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
             FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
         Dim chuoi As String
         Dim MangDiem() As String
 
@@ -196,6 +199,7 @@ Partial Friend Class frmChitiet
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
             FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
         i = 0
         Do While Not EOF(1)
             dong = LineInput(1)
@@ -264,6 +268,7 @@ Partial Friend Class frmChitiet
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub Else
             FileOpen(1, dlgCommonDialogOpen.FileName, Microsoft.VisualBasic.OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
         i = 0
         ' The file holds the Grid1 section, then an "END" line, then the Grid2 section.
         Do While Not EOF(1)
@@ -319,6 +324,7 @@ Partial Friend Class frmChitiet
             .FileName = ""
             .ShowDialog()
         End With
+        If dlgCommonDialogSave.FileName = "" Then Exit Sub
         FileOpen(2, dlgCommonDialogSave.FileName, Microsoft.VisualBasic.OpenMode.Output)
         For i = 0 To Grid1.RowCount - 1
             For j = 0 To Grid1.ColumnCount - 1
@@ -337,6 +343,7 @@ Partial Friend Class frmChitiet
             Print(2, vbCrLf)
         Next
         FileClose(2)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, dlgCommonDialogSave.Title)
     End Sub
 
 End Class

@@ -39,6 +39,7 @@ Partial Friend Class frmChitiet
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
             i = 0
             Do While Not EOF(1)
                 dong = LineInput(1)
@@ -80,6 +81,7 @@ Partial Friend Class frmChitiet
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
             ghi1 = ""
             Do While Not EOF(1)
                 dong = LineInput(1)
@@ -150,6 +152,7 @@ Partial Friend Class frmChitiet
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
             ghi1 = ""
             Do While Not EOF(1)
                 dong = LineInput(1)
@@ -208,6 +211,7 @@ Partial Friend Class frmChitiet
         End With
         If Not (dlgCommonDialogOpen.FileName = "") Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
             i = 0
             Do While Not EOF(1)
                 dong = LineInput(1)
@@ -274,6 +278,7 @@ Partial Friend Class frmChitiet
         If dlgCommonDialogOpen.FileName <> "" Then
             ' Mở tệp tin mới chon
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
 
             i = 0
             ' The file holds Grid1 rows, then a line "END", then Grid2 rows. A blank line also
@@ -332,6 +337,7 @@ Partial Friend Class frmChitiet
             .FileName = ""
             .ShowDialog()
         End With
+        If dlgCommonDialogSave.FileName = "" Then Exit Sub
         FileOpen(2, dlgCommonDialogSave.FileName, OpenMode.Output)
         ' Writes the layout btOpen reads: Grid1 rows, "END", then Grid2 rows, tab-separated with
         ' no tab after the last column.
@@ -349,6 +355,7 @@ Partial Friend Class frmChitiet
             Print(2, vbCrLf)
         Next
         FileClose(2)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, dlgCommonDialogSave.Title)
     End Sub
 
 End Class
