@@ -159,6 +159,30 @@ Public Class ConversionTests
     End Sub
 
     <Fact>
+    Public Sub GeotoolParametersThereAndBackKeepTheHeight()
+        Dim f = CType(ByMenu(Doc().mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
+        TypeIn(TempFile(Folder, "g.blh", "WGS84 (BLH)", "P1 21 01 30.1234 105 48 12.3456 10.000"), Sub() f.mnuOpenFile.PerformButtonClick())
+        ' The Geotool set's way back must undo its scale change, which moves a point along its
+        ' radius and so shows in the height (0.24 m when it is applied twice).
+        CloseDialogs(Sub()
+                         f.optTSBTNMT.Checked = True
+                         f.cboHemoi.Text = "VN2000 (XYH)"
+                         f.txtDomoi.Text = "105" : f.txtPhutmoi.Text = "45" : f.CboMuichieumoi.Text = "3*"
+                         f.Command1.PerformClick()
+                     End Sub)
+        Dim xyh = String.Join(" ", Enumerable.Range(4, 3).Select(Function(c) CStr(f.Table1.Rows(0).Cells(c).Value)))
+        TypeIn(TempFile(Folder, "g.xyh", "VN2000 (XYH)", "P1 " & xyh), Sub() f.mnuOpenFile.PerformButtonClick())
+        CloseDialogs(Sub()
+                         f.cboHemoi.Text = "WGS84 (BLH)"
+                         f.txtDocu.Text = "105" : f.txtPhutcu.Text = "45" : f.CboMuichieucu.Text = "3*"
+                         f.Command1.PerformClick()
+                     End Sub)
+        Dim h = Val(f.Table1.Rows(0).Cells(6).Value)
+        Done(f)
+        Assert.Equal(10.0, h, 2)
+    End Sub
+
+    <Fact>
     Public Sub DecimalLatLonAndGarminWaypointsLoadAsWGS84BLHAndConvert()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
@@ -190,6 +214,24 @@ Public Class ConversionTests
         Dim msgs = TypeIn(p, Sub() f.mnuOpenFile.PerformButtonClick())
         Done(f)
         Assert.Equal({"Thông báo: Không nhận ra dạng tọa độ, dòng đầu tiên phải định dạng tọa độ."}, msgs.Skip(1))
+    End Sub
+
+    <Fact>
+    Public Sub WGS84VN2000StopsAtARowItCannotRead()
+        Dim f = CType(ByMenu(Doc().mnuCDWGS84VN2000, "frmCDWGS84VN2000"), frmCDWGS84VN2000)
+        TypeIn(TempFile(Folder, "w2.bl", "WGS84 (BL)", "P1 21 01 30.1234 105 48 12.3456", "P2 21 02 00.0000 105 49 00.0000"), Sub() f.mnuOpenFile.PerformButtonClick())
+        ' Row 2's latitude holds degrees alone, so it cannot be read; it must not be converted from
+        ' the values row 1 left behind.
+        f.Table1.Rows(1).Cells(1).Value = "21"
+        Dim msgs = CloseDialogs(Sub()
+                                    f.txtDomoi.Text = "105" : f.txtPhutmoi.Text = "45"
+                                    f.Command1.PerformClick()
+                                End Sub)
+        Dim x1 = f.Table1.Rows(0).Cells(3).Value, x2 = f.Table1.Rows(1).Cells(3).Value
+        Done(f)
+        Assert.Contains(msgs, Function(m) m.Contains("Lỗi khi chuyển đổi"))
+        Assert.NotNull(x1)
+        Assert.Null(x2)
     End Sub
 
     <Fact>
@@ -257,6 +299,31 @@ Public Class ConversionTests
                                 End Sub)
         Done(f)
         Assert.Contains(msgs, Function(m) m.Contains("Số lượng trị đo không quá 5 trị đo."))
+    End Sub
+
+    <Fact>
+    Public Sub LevellingFieldBookEndsWithoutSightLengthAndWithTightLimits()
+        Dim f = CType(ByMenu(Doc().mnuSodoTC, "frmSDTC"), frmSDTC)
+        ' hij 0.5125 m is 512.5 mm, so one of the stations gets a half-millimetre difference.
+        Dim p = TempFile(Folder, "tc3.dc", "Test", "1 1", "A1 10.000", "A1 P1 0.5125 0.2")
+        TypeIn(p, Sub() f.mnuOpen.PerformClick())
+        ' No sight length in the toolbar: the stations come from S alone (the division by 0 threw).
+        f.tbtxtSii.Text = ""
+        ' Black-red and K limits of 0.5 (grade I values) on the technical-grade book: a half-millimetre
+        ' station needs an odd dK, which both bounds rounded to 0 never gave (the loop never ended).
+        f.txtdhDen_Do.Text = "0.5" : f.txtK.Text = "0.5"
+        Dim msgs = CloseDialogs(Sub()
+                                    Press(f.btTaotramdo)
+                                    Press(f.btTaosodo)
+                                End Sub)
+        Assert.Empty(msgs)
+        Assert.Equal(2, Enumerable.Range(0, f.Grid1.RowCount).Count(Function(r) f.Grid1.Rows(r).Cells(3).Value IsNot Nothing))
+        Assert.True(f.Grid2.RowCount > 8, f.Grid2.RowCount & " rows")
+        ' A K of 0 admits no reading: it is refused instead of drawing for ever.
+        f.txtK.Text = "0"
+        msgs = CloseDialogs(Sub() Press(f.btTaosodo))
+        Done(f)
+        Assert.Contains(msgs, Function(m) m.Contains("không tạo được K"))
     End Sub
 
     <Fact>

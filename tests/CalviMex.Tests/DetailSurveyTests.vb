@@ -64,11 +64,45 @@ Public Class DetailSurveyTests
     End Sub
 
     <Fact>
+    Public Sub StadiaOnASlopeAndTypedShortAnglesComputeAsByHand()
+        Dim f = Open()
+        Known(f)
+        f.OptInputStyle5.Checked = True
+        TypeIn(TempFile(Folder, "st2.sl", "TRAM KV1 KV2 30.0000 1.450", "P1 1.500 1.250 75.3000 80.0000"), Sub() f.mnuTheodolite.PerformClick())
+        ' Typed D.MMSS angles: "30" is 30°, "75.3" is 75°30'.
+        f.Bangdiemdo.Rows(0).Cells(3).Value = "30"
+        f.Bangdiemdo.Rows(1).Cells(3).Value = "75.3"
+        Dim msgs As List(Of String) = Nothing
+        Dim r = Compute(f, msgs)
+        Done(f)
+        ' Zenith 80°: horizontal distance 50 x cos²(10°), height difference that times tan(10°).
+        Assert.Empty(msgs)
+        Dim v = 10 * Math.PI / 180, a = 45.5 * Math.PI / 180, hd = 50 * Math.Cos(v) ^ 2
+        Dim p1 = r.First(Function(x) x(0) = "P1")
+        Assert.Equal(1000 + hd * Math.Cos(a), Val(p1(1)), 3)
+        Assert.Equal(2000 + hd * Math.Sin(a), Val(p1(2)), 3)
+        Assert.Equal(10 + hd * Math.Tan(v) + 1.45 - 1.25, Val(p1(3)), 2)
+    End Sub
+
+    <Fact>
     Public Sub LeicaIdxComputesAsByHand()
         Dim f = Open()
         Known(f)
         ' The IDX and RAW menu handlers clear the dialog's name first; the routine they call is called here.
         f.OpenFileIDX(TempFile(Folder, "do.idx", "SETUP", "  STN_ID", "  STATION ""KV1""", "  INST_HT 1.450;", "  SLOPE", "  (ID, PT, TIME, HZ, V, SD, TH)",
+                              "  0, ""KV2"", 0, 0.0000, 90.0000, 100.000, 1.500;", "  1, ""P1"", 0, 45.3000, 90.1500, 25.300, 1.500;", "END SLOPE"))
+        Dim msgs As List(Of String) = Nothing
+        Dim r = Compute(f, msgs)
+        Done(f)
+        CheckP1(r, msgs)
+    End Sub
+
+    <Fact>
+    Public Sub LeicaIdxSkipsASetupWithoutSights()
+        Dim f = Open()
+        Known(f)
+        f.OpenFileIDX(TempFile(Folder, "do2.idx", "SETUP", "  STN_ID", "  STATION ""KV9""", "  INST_HT 1.400;", "  SLOPE", "  (ID, PT, TIME, HZ, V, SD, TH)", "END SLOPE",
+                              "SETUP", "  STN_ID", "  STATION ""KV1""", "  INST_HT 1.450;", "  SLOPE", "  (ID, PT, TIME, HZ, V, SD, TH)",
                               "  0, ""KV2"", 0, 0.0000, 90.0000, 100.000, 1.500;", "  1, ""P1"", 0, 45.3000, 90.1500, 25.300, 1.500;", "END SLOPE"))
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
@@ -134,6 +168,8 @@ Public Class DetailSurveyTests
         Known(f)
         TypeIn(TempFile(Folder, "gt6.txt", "@_'KV1_(S)1.45012345", "@_+KV2_ +100000m0900000+0000000d_*bs_,1.50012345",
                                "@_+P1_ +25300m0901500+0453000d_*nha_,1.50012345"), Sub() Call If(menu = "South", f.mnuSouthGT6, f.mnuTopconGT6).PerformClick())
+        ' One station row: nothing is added after the last target.
+        Assert.Equal(1, Enumerable.Range(0, f.Bangdiemdo.RowCount).Count(Function(i) CStr(f.Bangdiemdo.Rows(i).Cells(0).Value) = "TRAM"))
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
         Done(f)

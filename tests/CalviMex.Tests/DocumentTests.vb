@@ -164,15 +164,19 @@ Public Class DocumentTests
         Dim f = Doc()
         f.rtfText.Text = "Printed line"
         ' Page setup: frmPageSetup (margins in mm, orientation), then the page-setup dialog.
+        Dim held As String = Nothing
         Dim seen = Answer(Sub() Menu("mnuPageSetup").PerformClick(), Function(d)
                                                                             Dim ps = TryCast(d, frmPageSetup)
                                                                             If ps Is Nothing Then Return False
+                                                                            ' A margin past the bar's 100 mm is held at 100.
+                                                                            ps.txtTren.Text = "150" : held = ps.txtTren.Text
                                                                             ps.txtTrai.Text = "20"
                                                                             ps.optNgang.Checked = True
                                                                             ps.Command1.PerformClick()
                                                                             Return True
                                                                         End Function)
         Assert.Equal("Thiết lập trang in", seen(0))
+        Assert.Equal("100", held)
         Assert.True(f.Enabled)
         ' Preview and print: with no printer installed Mono's printing answers "No printers are installed."
         Dim noPrinter = Printing.PrinterSettings.InstalledPrinters.Count = 0

@@ -278,6 +278,22 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
+    Public Sub ParcelTopologyTracesEachParcelOnce()
+        Dim f = Drw()
+        ' Two 10 m squares side by side as lines, the middle one drawn twice, as Form1 collects them.
+        Dim l = {0, 0, 10, 0, 10, 0, 20, 0, 0, 10, 10, 10, 10, 10, 20, 10, 0, 0, 0, 10, 10, 0, 10, 10, 20, 0, 20, 10, 10, 10, 10, 0}
+        mdCadas.LinesCount = l.Length \ 4 : ReDim mdCadas.DS_Lines(CInt(mdCadas.LinesCount))
+        For i = 1 To CInt(mdCadas.LinesCount)
+            mdCadas.DS_Lines(i).P1.X = l(4 * i - 4) : mdCadas.DS_Lines(i).P1.Y = l(4 * i - 3) : mdCadas.DS_Lines(i).P2.X = l(4 * i - 2) : mdCadas.DS_Lines(i).P2.Y = l(4 * i - 1)
+        Next
+        MakeTopology(mdCadas.DS_Lines, mdCadas.LinesCount)
+        ' Six points, seven lines each way, and two parcels of 100 m2 besides the outside.
+        Assert.Equal({6L, 14L}, {mdCadas.PointsCount, mdCadas.TopoEdgesCount})
+        Assert.Equal({100.0, 100.0}, mdCadas.Ds_Areas.Skip(1).Take(CInt(mdCadas.Areascount)).Where(Function(a) a.p > 0).Select(Function(a) a.p))
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
     Public Sub TinRefusesNoDataAndTrialLimit()
         Dim f = Drw()
         f.mnuTaoLuoiTamGiac.PerformClick() : Pump()
@@ -490,6 +506,11 @@ Public Class DrawingTests
                      End Sub)
         f.Draw.Execute(911)
         m.WindowState = FormWindowState.Normal
+        ' A stake spacing of 0 is refused (the next stake never moved on and the loop never ended).
+        m.txtds.Text = "0"
+        Assert.Contains("Khoảng cách cọc phải lớn hơn 0.", String.Join("|", CloseDialogs(Sub() Press(m.cmdPSCoctheoKC))))
+        Assert.Empty(Ents("Tuyen1_COC"))
+        m.txtds.Text = "20"
         CloseDialogs(Sub() Press(m.cmdPSCoctheoKC))
         Assert.NotEmpty(Ents("Tuyen1_COC"))
         Dim msgs = String.Join("|", CloseDialogs(Sub() Press(m.CmdCapnhat)))
@@ -511,6 +532,14 @@ Public Class DrawingTests
         Assert.Contains(frames, Function(p) f.Draw.PlineGetX(p, 0) = 589000 And f.Draw.PlineGetY(p, 0) = 2326000 And f.Draw.PlineGetX(p, 2) = 589250 And f.Draw.PlineGetY(p, 2) = 2326250)
         Assert.Contains(frames, Function(p) f.Draw.PlineGetX(p, 0) = 589000 - 6 And f.Draw.PlineGetY(p, 0) = 2326000 - 6)
         Assert.NotEmpty(Texts("Khung"))
+        ' A frame narrower than two grid steps (10 cm on paper, 50 m at 1:500) still labels its one grid line: Y 589050, X 2326150.
+        k.txtXmin.Text = "2326120" : k.txtYmin.Text = "589010" : k.txtXmax.Text = "2326180" : k.txtYmax.Text = "589070"
+        CloseDialogs(Sub() k.Command1.PerformClick())
+        Assert.Contains("050", Texts("Khung"))
+        Assert.Contains("150", Texts("Khung"))
+        ' No scale: a message, not an endless search for the first grid line.
+        k.CboTyleBD.Text = ""
+        Assert.Equal({"Thông báo: Chú ý: Tỷ lệ bản đồ không hợp lệ"}, CloseDialogs(Sub() k.Command1.PerformClick()))
         Done(k)
         CloseDrw(f)
     End Sub
@@ -572,6 +601,10 @@ Public Class DrawingTests
                      {0, 1}.SelectMany(Function(r) {0, 1, 2, 3}.Select(Function(c) CStr(m.BangTD.Rows(r).Cells(c).Value))))
         Assert.Equal({5.0, 10.8, 6.0, 10.2}, {m.DataSTrai, m.DataHTrai, m.DataSPhai, m.DataHPhai}.Select(Function(g) CDbl(g.Rows(0).Cells(0).Value)))
         Assert.Equal("K1", CStr(m.DataMaPhai.Rows(0).Cells(0).Value))
+        ' A second, shorter file in the same form keeps nothing of the first.
+        CloseDialogs(Sub() m.OpenNTD(TempFile(Dir, "ngan.ntd", "TDN", "TYPEINPUT 0 0 0 0 0", "POLE C9 0 9.00 900000 0 3.14159265358979")))
+        Assert.Equal({"C9", ""}, {0, 1}.Select(Function(r) CStr(m.BangTD.Rows(r).Cells(0).Value) & ""))
+        Assert.Equal({"", "", ""}, {m.DataSTrai, m.DataSPhai, m.DataMaPhai}.Select(Function(g) CStr(g.Rows(0).Cells(0).Value) & ""))
         m.WindowState = FormWindowState.Normal : CloseDialogs(Sub() m.Close()) : Pump()
         CloseDrw(f)
     End Sub

@@ -83,7 +83,12 @@ Public Class MapTests
         Assert.Equal("P1", Markers(f)(0).ToolTipText)
         ' The table's point back to the map: its row centres the map on it.
         f.GMapControl1.Position = New GMap.NET.PointLatLng(0, 0)
-        f.GetType().GetMethod("Table1_CellDoubleClick", Flags).Invoke(f, {f.Table1, New DataGridViewCellEventArgs(3, 0)})
+        Dim dbl = Sub(row As Integer) f.GetType().GetMethod("Table1_CellDoubleClick", Flags).Invoke(f, {f.Table1, New DataGridViewCellEventArgs(3, row)})
+        ' The meridian typed as whole degrees is 105°00' too; the header and a blank row of a BL table move nothing.
+        f.txtDoPhut.Text = "105"
+        dbl(0) : dbl(-1)
+        f.tcboHetoado.Text = "WGS84 (BL)" : f.Table1.RowCount = 3
+        dbl(2)
         Assert.InRange(f.GMapControl1.Position.Lat, 20.99999, 21.00001)
         Assert.InRange(f.GMapControl1.Position.Lng, 105.79999, 105.80001)
         Done(f)

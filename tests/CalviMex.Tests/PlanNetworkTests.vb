@@ -73,11 +73,14 @@ Public Class PlanNetworkTests
     End Sub
 
     ' Pre-analysis: the design's mutual-position table gives each side's length and azimuth (A→P 45°, P→Q 270°).
+    ' P fixed by the 100 m side A P along X and the 1100 m side B P along Y: the longer side's larger error lays the
+    ' ellipse along Y, bearing 90°.
     <Theory>
     <InlineData("mnuUtmbpt", "2 1 2 2 0|A 1000 1000|B 1000 1100|P 1100 1100|A B P|B P A|B P|A P", "A\s*\|P\s*\|\s*141\.421.*\|\s*45 00 00\.00\|")>
     <InlineData("mnuUtmbpt", "2 2 0 5 0|A 1000 1000|B 1000 1100|P 1100 1100|Q 1100 1000|A Q|B P|P Q|A P|B Q", "P\s*\|Q\s*\|\s*100\.000.*\|270 00 00\.00\|")>
     <InlineData("mnuUtmbtd", "2 1 2 2 0|A 1000 1000|B 1000 1100|P 1100 1100|A B P|B P A|B P|A P", "A\s*\|P\s*\|\s*141\.421.*\|\s*45 00 00\.00\|")>
     <InlineData("mnuUtmbtd", "2 2 0 5 0|A 1000 1000|B 1000 1100|P 1100 1100|Q 1100 1000|A Q|B P|P Q|A P|B Q", "P\s*\|Q\s*\|\s*100\.000.*\|270 00 00\.00\|")>
+    <InlineData("mnuUtmbpt", "2 1 0 2 0|A 1000 1000|B 1100 2100|P 1100 1000|A P|B P", "\|P\s*\|.*\|90\.0\|")>
     Public Sub UocTinhLuoiMatBang(ByVal item As String, ByVal data As String, ByVal mau As String)
         Dim lines = {"LuoiUT"}.Concat({data.Split("|"c)(0), "5 2 3 0.01"}).Concat(data.Split("|"c).Skip(1)).ToArray()
         Dim f As Form, seen As List(Of String)
@@ -300,6 +303,7 @@ Public Class PlanNetworkTests
 
     ' Mistakes the code checks for give their message and stop the job: nothing "done" (xong), no diagram offered.
     ' Settlement marks (lun): M2 +3 mm and M3 +10 mm against M1 (mt 1 mm), M3 drops out, then M1 and M2 differ by 3 mm.
+    ' Horizontal marks (cdn): of the square A B C D, C moved 2 cm north and D 3 cm west; both drop out, leaving two.
     <Theory>
     <InlineData("mo", "Dòng nhập góc đo ""A B P 90 00"" nhập sai định dạng")>
     <InlineData("mb", "Bạn chưa nhập sai số đo góc")>
@@ -307,6 +311,7 @@ Public Class PlanNetworkTests
     <InlineData("ut", "Bạn chưa nhập sai số đo góc")>
     <InlineData("utd", "Bạn chưa nhập sai số đo góc")>
     <InlineData("lun", "Lưới có sở không đảm bảo kỹ thuật ")>
+    <InlineData("cdn", "Lưới không đảm bảo kỹ thuật")>
     <InlineData("chuky", "Hai chu kỳ không có điểm chung")>
     Public Sub LoiSoLieu(ByVal loi As String, ByVal thongBao As String)
         Dim seen As List(Of String)
@@ -334,6 +339,12 @@ Public Class PlanNetworkTests
             Case "lun"
                 Dim f = Mo(Of frmCDDung)("mnuDanhgia_doondinh_moclun")
                 Tra(Sub() f.mnudocsolieututep.PerformClick(), TempFile(Tmp, "lun.SL", "MocLun", "3 3", "M1 10.000", "M2 11.000", "M3 12.000", "M1 M2 1.003 1", "M2 M3 1.007 1", "M1 M3 2.010 2"))
+                seen = Tra(Sub() f.Command1.PerformClick())
+                Dong(f)
+            Case "cdn"
+                Dim f = Mo(Of frmCDNgang)("mnuDanhgia_doondinh_mocCDngang")
+                Tra(Sub() f.mnunhaptutep.PerformClick(), TempFile(Tmp, "cdn2.MB", "LuoiQT", "4 0 6 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000",
+                    "C 1100.000 1100.000", "D 1100.000 1000.000", "A B 100.000", "B C 100.020", "C D 100.030", "D A 100.000", "A C 141.435", "B D 141.443"))
                 seen = Tra(Sub() f.Command1.PerformClick())
                 Dong(f)
             Case Else
