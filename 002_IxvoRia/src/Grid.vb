@@ -644,6 +644,14 @@ Partial Public Class Grid
         End If
         ' Any other click, and a drag once it has ended (with or without a drop), clears the fill
         ' state, which also stops OnCellPainting from drawing the outline.
+        ResetAutoFill()
+        MyBase.OnMouseDown(e)
+    End Sub
+
+    ''' <summary>
+    ''' Clears the fill state, so OnCellPainting draws no fill rectangle.
+    ''' </summary>
+    Private Sub ResetAutoFill()
         m_AutoFillMultipleCells = False
         m_AutoFillRowStartIndex = -1
         m_AutoFillColumnStartIndex = -1
@@ -651,7 +659,6 @@ Partial Public Class Grid
         m_AutoFillColumnEndIndex = -1
         m_AutoFillColumnStartIndex2 = -1
         m_AutoFillRowStartIndex2 = -1
-        MyBase.OnMouseDown(e)
     End Sub
 
     Protected Overloads Overrides Sub OnDragOver(ByVal drgevent As System.Windows.Forms.DragEventArgs)
@@ -807,13 +814,7 @@ Partial Public Class Grid
             End If
         End If
         ' Resets the fill state for the next drag and repaints to remove the outline.
-        m_AutoFillMultipleCells = False
-        m_AutoFillRowStartIndex = -1
-        m_AutoFillColumnStartIndex = -1
-        m_AutoFillRowEndIndex = -1
-        m_AutoFillColumnEndIndex = -1
-        m_AutoFillColumnStartIndex2 = -1
-        m_AutoFillRowStartIndex2 = -1
+        ResetAutoFill()
         Me.Invalidate()
         Me.EndEdit()
         MyBase.OnDragDrop(drgevent)

@@ -607,6 +607,16 @@ Public Class Grid : Inherits DataGridView
             Me.Invalidate()
         End If
         ' Any other press, and a drag once it has ended, clears the fill state, so no stale rectangle is painted.
+        ResetAutoFill()
+        ' DoDragDrop blocks until the drop ends, so the base mouse-down handling runs only after
+        ' the fill.
+        MyBase.OnMouseDown(e)
+    End Sub
+
+    ''' <summary>
+    ''' Clears the fill state, so OnCellPainting draws no fill rectangle.
+    ''' </summary>
+    Private Sub ResetAutoFill()
         m_AutoFillMultipleCells = False
         m_AutoFillRowStartIndex = -1
         m_AutoFillColumnStartIndex = -1
@@ -614,9 +624,6 @@ Public Class Grid : Inherits DataGridView
         m_AutoFillColumnEndIndex = -1
         m_AutoFillColumnStartIndex2 = -1
         m_AutoFillRowStartIndex2 = -1
-        ' DoDragDrop blocks until the drop ends, so the base mouse-down handling runs only after
-        ' the fill.
-        MyBase.OnMouseDown(e)
     End Sub
     Protected Overrides Sub OnDragOver(ByVal drgevent As System.Windows.Forms.DragEventArgs)
         On Error Resume Next
@@ -794,15 +801,9 @@ Public Class Grid : Inherits DataGridView
         End If
 
         'reset our control state
-        m_AutoFillMultipleCells = False
         ' State is cleared before Invalidate, so the repaint drops the rectangle. EndEdit then
         ' commits any open edit.
-        m_AutoFillRowStartIndex = -1
-        m_AutoFillColumnStartIndex = -1
-        m_AutoFillRowEndIndex = -1
-        m_AutoFillColumnEndIndex = -1
-        m_AutoFillColumnStartIndex2 = -1
-        m_AutoFillRowStartIndex2 = -1
+        ResetAutoFill()
         'invalidate the grid to remove the fill rectangle
         Me.Invalidate()
         Me.EndEdit()
