@@ -297,11 +297,17 @@ Partial Friend Class frmMatcat
     End Sub
 
     Private Sub tbNewFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbNewFile.Click
-        BangTD.Clear()
+        XoaBangTuyen()
         BangTD.CurrentCell = BangTD(0, 0)
         ListBoxTD.Items.Clear()
         BangTNTrai.Clear()
         BangTNPhai.Clear()
+    End Sub
+    ''' <summary>
+    ''' Empties the stake table and the four side tables of each side.
+    ''' </summary>
+    Private Sub XoaBangTuyen()
+        BangTD.Clear()
         DataSTrai.Clear()
         DataHTrai.Clear()
         DataMaTrai.Clear()
@@ -324,15 +330,7 @@ Partial Friend Class frmMatcat
         If Err.Number <> 0 Then Exit Sub
         ' The file joins the recent list before reading, even if reading then fails.
         mruList.AddItem(FileName)
-        BangTD.Clear()
-        DataSTrai.Clear()
-        DataHTrai.Clear()
-        DataMaTrai.Clear()
-        DataMTTrai.Clear()
-        DataSPhai.Clear()
-        DataHPhai.Clear()
-        DataMaPhai.Clear()
-        DataMTPhai.Clear()
+        XoaBangTuyen()
         ii = 0
         Do Until EOF(1)
             dong = LineInput(1)
