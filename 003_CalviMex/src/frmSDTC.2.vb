@@ -200,15 +200,7 @@ Partial Class frmSDTC
                 '================= chong S - T
                 ' A K box that is empty, zero or too small for this dK has no draw that ends the
                 ' loop below.
-                Dim coTri As Boolean = False
-                For kThu As Integer = -CInt(Math.Ceiling(Val(txtK.Text))) To CInt(Math.Ceiling(Val(txtK.Text))) - 1
-                    If Math.Abs(kThu - tramdo(i).dK) < Val(txtK.Text) Then coTri = True
-                Next
-                If Not coTri Then
-                    MsgBox("Trị đo thứ  " & i + 1 & " không tạo được K với giá trị K đã nhập." & vbCrLf & " Hãy kiểm tra lại giá trị K", MsgBoxStyle.Exclamation, "Thông báo")
-                    Grid1.CurrentCell = Grid1(1, i)
-                    Exit Sub
-                End If
+                If Not CoKHopLe(i, -CInt(Math.Ceiling(Val(txtK.Text))), CInt(Math.Ceiling(Val(txtK.Text))), Val(txtK.Text)) Then Exit Sub
                 Do
                     tramdo(i).KSau = rand.Next(-CInt(Math.Ceiling(Val(txtK.Text))), CInt(Math.Ceiling(Val(txtK.Text))))
                     ' Tying KTruoc to KSau - dK makes KSau - KTruoc equal dK exactly, so the red

@@ -125,15 +125,7 @@ Partial Class frmSDTC
                 tramdo(i).chenhcao_do = tramdo(i).chenhcao - 0.5 * tramdo(i).dK + j1
                 ' KSau − KTruoc always equals dK. A draw is repeated until KTruoc also lies
                 ' strictly within ±K·heso.
-                Dim coTri As Boolean = False
-                For kThu As Integer = CInt(-Val(txtK.Text) * heso) To Math.Max(CInt(-Val(txtK.Text) * heso), CInt(Val(txtK.Text) * heso) - 1)
-                    If Math.Abs(kThu - tramdo(i).dK) < Val(txtK.Text) * heso Then coTri = True
-                Next
-                If Not coTri Then
-                    MsgBox("Trị đo thứ  " & i + 1 & " không tạo được K với giá trị K đã nhập." & vbCrLf & " Hãy kiểm tra lại giá trị K", MsgBoxStyle.Exclamation, "Thông báo")
-                    Grid1.CurrentCell = Grid1.Item(1, i)
-                    Exit Sub
-                End If
+                If Not CoKHopLe(i, CInt(-Val(txtK.Text) * heso), CInt(Val(txtK.Text) * heso), Val(txtK.Text) * heso) Then Exit Sub
                 Do
                     tramdo(i).KSau = CInt(rand.Next(-Val(txtK.Text) * heso, Val(txtK.Text) * heso))
                     tramdo(i).KTruoc = tramdo(i).KSau - tramdo(i).dK
@@ -259,6 +251,19 @@ Partial Class frmSDTC
         SSTab1.SelectedIndex = 2
     End Sub
 
+    ''' <summary>
+    ''' True when some KSau that Random.Next(tu, den) can draw leaves KTruoc = KSau - dK of row i
+    ''' strictly within gioiHan. Otherwise the draw loop would never end: the row is shown with a
+    ''' message instead.
+    ''' </summary>
+    Private Function CoKHopLe(ByVal i As Integer, ByVal tu As Integer, ByVal den As Integer, ByVal gioiHan As Double) As Boolean
+        For kThu As Integer = tu To Math.Max(tu, den - 1)
+            If Math.Abs(kThu - tramdo(i).dK) < gioiHan Then Return True
+        Next
+        MsgBox("Trị đo thứ  " & i + 1 & " không tạo được K với giá trị K đã nhập." & vbCrLf & " Hãy kiểm tra lại giá trị K", MsgBoxStyle.Exclamation, "Thông báo")
+        Grid1.CurrentCell = Grid1.Item(1, i)
+        Return False
+    End Function
     Private Sub btTaotramdo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTaotramdo.Click
         Select Case cboLuoi.Text
             Case "Thủy chuẩn kỹ thuật"
