@@ -153,35 +153,10 @@ Public Class GpsReportTests
     <Fact>
     Public Sub CompassReportKeepsTrianglesWhoseNamesRunTogether()
         ' Triangles 1-2-12 and 1-2-21: "21" occurs inside "1" & "2" & "12" joined, yet it is a triangle of its own.
+        ' 1-2-12 closes exactly; 1-2-21 misses by 0.010 m over 341.428 m, and it is the worst.
         Dim sub1 = Path.Combine(Folder, "compass2", "Report")
         Dim adj = TempFile(sub1, "adj.html",
             "<HTML><HEAD><TITLE>PROJ3 Adjustment Report</TITLE></HEAD>", "<BODY><P>Error Ellipse</P><TABLE>",
-            Row("L0", "=", "105:45", "Central meridian"), "</TABLE><P>RMS/Relative error</P><TABLE>",
-            Row("1->2", "100.000", "0.000", "0.000", "100.000", "0.002", "1/50000"), Row("0", "0", "0", "0"),
-            Row("2->12", "0.000", "100.000", "0.000", "100.000", "0.002", "1/50000"), Row("0", "0", "0", "0"),
-            Row("12->1", "-100.010", "-100.000", "0.000", "141.428", "0.002", "1/70000"), Row("0", "0", "0", "0"),
-            Row("2->21", "0.000", "0.000", "100.000", "100.000", "0.002", "1/50000"), Row("0", "0", "0", "0"),
-            Row("21->1", "-100.000", "0.000", "-100.010", "141.428", "0.002", "1/70000"), Row("0", "0", "0", "0"),
-            "</TABLE><P>Table of 2D Coordinate</P><TABLE>",
-            Row("1", "1000.000", "0.010", "2000.000", "0.010", "0.014"), Row("12", "1100.000", "0.010", "2000.000", "0.010", "0.014"),
-            Row("2", "1000.000", "0.010", "2100.000", "0.010", "0.014"), Row("21", "1100.000", "0.010", "2100.000", "0.010", "0.014"),
-            "</TABLE><P>Go to top</P><P>Height fitting Coordinate</P><TABLE>", Row("1", "10.000", "0.020"), Row("12", "11.000", "0.020"),
-            Row("2", "12.000", "0.020"), Row("21", "13.000", "0.020"), "</TABLE><P>Go to top</P></BODY></HTML>")
-        Dim f = Gps()
-        TypeIn(adj, Sub() Press(f.btAdjustmentCompass))
-        CloseDialogs(Sub() Press(f.CmdBientapCompass))
-        Dim t = Doc().rtfText.Text
-        Lines()
-        Done(f)
-        Assert.Contains("Tổng số tam giác: 2", t)
-    End Sub
-
-    <Fact>
-    Public Sub CompassReportRatesTheWorstTriangleWhenTheFirstClosesExactly()
-        ' Triangle 1-2-12 closes exactly; 1-2-21 misses by 0.010 m over 341.428 m.
-        Dim sub1 = Path.Combine(Folder, "compass3", "Report")
-        Dim adj = TempFile(sub1, "adj.html",
-            "<HTML><HEAD><TITLE>PROJ4 Adjustment Report</TITLE></HEAD>", "<BODY><P>Error Ellipse</P><TABLE>",
             Row("L0", "=", "105:45", "Central meridian"), "</TABLE><P>RMS/Relative error</P><TABLE>",
             Row("1->2", "100.000", "0.000", "0.000", "100.000", "0.002", "1/50000"), Row("0", "0", "0", "0"),
             Row("2->12", "0.000", "100.000", "0.000", "100.000", "0.002", "1/50000"), Row("0", "0", "0", "0"),
@@ -199,6 +174,7 @@ Public Class GpsReportTests
         Dim t = Doc().rtfText.Text
         Lines()
         Done(f)
+        Assert.Contains("Tổng số tam giác: 2", t)
         Assert.Contains("tam giác lớn nhất: (1--2--21) = 1/34143", t)
     End Sub
 
