@@ -26,13 +26,13 @@ Partial Friend Class frmBsmbtd
         DX = Xc - Xd
         DY = Yc - Yd
         al = alfa(DX, DY)
-        al = 180 * al / 3.14159265358979
+        al = 180 * al / Pi
         s = DX * DX + DY * DY
         ' 206264.806247097 is arcseconds per radian, and s here is the squared length. Example: DX
         ' = 0, DY = 100 gives s = 10000 and b = 2062.648 arcseconds per unit of X.
         b = 206264.806247097 * DY / s
         e = -206264.806247097 * DX / s
-        a(2 * nd) = al - pvi(i).rad * 180 / 3.14159265358979
+        a(2 * nd) = al - pvi(i).rad * 180 / Pi
         If Math.Abs(a(2 * nd)) > 180 Then
             a(2 * nd) = a(2 * nd) - 360 * Math.Sign(a(2 * nd))
         End If
@@ -94,7 +94,7 @@ Partial Friend Class frmBsmbtd
             a(j) = 0
         Next
 		al = alfa(DX, DY)
-		al = 180 * al / 3.14159265358979
+		al = 180 * al / Pi
 		de = Fix(al)
 		mi = Fix((al - de) * 60)
 		se = ((al - de) * 60 - mi) * 60
@@ -434,8 +434,8 @@ Partial Friend Class frmBsmbtd
 				b = alfaP - alfaT
 				' Brings the angle into 0 to 2π before comparing it with the observed value in
 				' radians. The factor 648000/π converts radians to arcseconds.
-				If b < 0 Then b = b + 2 * 3.14159265358979
-				V(i) = (b - goc(i).rad) * 648000 / 3.14159265358979
+				If b < 0 Then b = b + 2 * Pi
+				V(i) = (b - goc(i).rad) * 648000 / Pi
 			Next 
 		End If
 		If ncanh <> 0 Then
@@ -462,8 +462,8 @@ Partial Friend Class frmBsmbtd
                 DX = Xc - Xd
                 DY = Yc - Yd
                 al = alfa(DX, DY)
-                al = 180 * al / 3.14159265358979
-                V(i + ngc) = al - pvi(i).rad * 180 / 3.14159265358979
+                al = 180 * al / Pi
+                V(i + ngc) = al - pvi(i).rad * 180 / Pi
                 If Math.Abs(V(i + ngc)) > 180 Then
                     V(i + ngc) = V(i + ngc) - 360 * Math.Sign(V(i + ngc))
                 End If

@@ -89,7 +89,7 @@ Partial Public Class frmBientapGPS
         If InStr(dong, "45", CompareMethod.Text) > 0 Then String4 = "45'"
         ' For example, 105 and "45'" give 105.75°, which is about 1.84569 rad.
         Central_meridian = Val(String3) + Val(String4) / 60.0
-        Central_meridian = Central_meridian * 3.14159265358979 / 180.0 '-----------------------------------------
+        Central_meridian = Central_meridian * Pi / 180.0 '-----------------------------------------
         Zone = String3 & "°" & String4
         ' Text before the heading is dropped, keeping the first character, so the "<a>" searches
         ' start inside this section. If the heading is missing, nothing is removed.
@@ -150,14 +150,14 @@ Partial Public Class frmBientapGPS
             Phut = Val(MangXau(1))
             Bien_tam = Val(MangXau(2))
             mdTransfer.B = d + Phut / 60.0 + Bien_tam / 3600.0
-            mdTransfer.B = mdTransfer.B * 3.14159265358979 / 180.0
+            mdTransfer.B = mdTransfer.B * Pi / 180.0
             '----------------------------
             MangXau = Split(diem(i).L.Replace("°", " ").Replace("'", " ").Replace("""", ""))
             d = Val(MangXau(0))
             Phut = Val(MangXau(1))
             Bien_tam = Val(MangXau(2))
             mdTransfer.L = d + Phut / 60.0 + Bien_tam / 3600.0
-            mdTransfer.L = mdTransfer.L * 3.14159265358979 / 180.0
+            mdTransfer.L = mdTransfer.L * Pi / 180.0
             '--------------------------------------------------
             MangXau = Split(BLHtoXYZ(a, b, mdTransfer.B, mdTransfer.L, diem(i).H2D))
             diem(i).X3D = Val(MangXau(0))

@@ -62,7 +62,7 @@ Partial Public Class frmBientapGPS
         sPhut = MangXau(1)
         ' For example, "107:45" gives 107 + 45/60 = 107.75°, which is then converted to radians.
         L0 = Val(sDo) + Val(sPhut) / 60
-        L0 = L0 * 3.14159265358979 / 180
+        L0 = L0 * Pi / 180
         Zone = sDo & "°" & sPhut & "'"
         ProgressBar1.Value() = 50
         '-------------------------------------------------------------------------------------------------------------------------------'
@@ -324,11 +324,11 @@ Partial Public Class frmBientapGPS
             B = Val(MangXau(0)) : L = Val(MangXau(1)) : H = Val(MangXau(2))
             ' Degrees, minutes and seconds come from truncation. For example, 21.5125° gives d=21,
             ' c=Fix(30.75)=30 and sd=0.75*60=45.0.
-            gt = B * 180 / 3.14159265358979
+            gt = B * 180 / Pi
             d = Fix(gt) : c = Fix((gt - d) * 60)
             sd = ((gt - d) * 60 - c) * 60
             diem(i).B = Format(d, "00") & "° " & Format(c, "00") & "' " & Format(sd, "00.00000""")
-            gt = L * 180 / 3.14159265358979
+            gt = L * 180 / Pi
             d = Fix(gt) : c = Fix((gt - d) * 60)
             sd = ((gt - d) * 60 - c) * 60
             diem(i).L = Format(d, "00") & "° " & Format(c, "00") & "' " & Format(sd, "00.00000""")

@@ -652,7 +652,7 @@ Partial Public Class frmBientapGPS
                 A2D = A2D / S2D
                 alfa = mdTopo.alfa(dX1, dY1)
                 ' Converts from radians to degrees.
-                alfa = alfa * 180 / 3.14159265358979
+                alfa = alfa * 180 / Pi
                 ' Fix truncates toward zero, splitting the azimuth into whole degrees, whole
                 ' minutes and decimal seconds. 53.1301 degrees gives 53, 7 and 48.37, printed "53
                 ' 07 48.37".

@@ -561,7 +561,7 @@ Partial Public Class frmBientapGPS
                 ' The result of alfa is multiplied by 180/π, so it is taken as radians. It is then
                 ' split into degrees, minutes and seconds as in Table 3.1. Here the parts are
                 ' separated by spaces only, since the units sit in the header row.
-                az = alfa(m1, m2) : az = az * 180 / 3.14159265358979 : dosg = Fix(az) : phg = Fix((az - dosg) * 60) : ip = (((az - dosg) * 60) - phg) * 60
+                az = alfa(m1, m2) : az = az * 180 / Pi : dosg = Fix(az) : phg = Fix((az - dosg) * 60) : ip = (((az - dosg) * 60) - phg) * 60
                 ' Azimuth variance from both end points. The x errors are weighted by ΔY and the y
                 ' errors by ΔX, each divided by S⁴ (sai squared) and scaled by the constant
                 ' factor. The two ends are treated as uncorrelated. Sqrt(ds) fills the mα column,

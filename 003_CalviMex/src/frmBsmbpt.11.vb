@@ -61,12 +61,12 @@ Partial Friend Class frmBsmbpt
                 ' beta is the turn from the back point it to the forward point ip, wrapped into
                 ' the range 0 to 2π.
                 beta = alfaP - alfaT
-                If beta < 0 Then beta = beta + 2 * 3.14159265358979
+                If beta < 0 Then beta = beta + 2 * Pi
 
                 ' The start direction goes through the same π/2 minus angle turn as the swapped
                 ' axes, and is then wrapped to be non-negative.
-                alfaP = 3.14159265358979 / 2 - alfaP
-                If alfaP < 0 Then alfaP = alfaP + 2 * 3.14159265358979
+                alfaP = Pi / 2 - alfaP
+                If alfaP < 0 Then alfaP = alfaP + 2 * Pi
 
                 ' Wider angles get smaller arcs. With stb = 800 and beta = π/2 the radius is
                 ' 800/(8 + 12.57), about 38.9.
@@ -80,8 +80,8 @@ Partial Friend Class frmBsmbpt
             ' each ellipse a second time. The conversion is π/2 minus the angle, wrapped to be
             ' non-negative.
             For i = 0 To sdm - 1
-                MajorAngle(i) = 3.14159265358979 / 2 - MajorAngle(i)
-                If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * 3.14159265358979
+                MajorAngle(i) = Pi / 2 - MajorAngle(i)
+                If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * Pi
                 ' Both ellipse axes are scaled by stb and halved.
                 ObjID = .AddEllipse(diem(i).Y, diem(i).X, 0, stb * Major(i) / 2, stb * Minor(i) / 2, MajorAngle(i))
                 .EntityPutLayerID(ObjID, 5)

@@ -162,7 +162,7 @@ Partial Friend Class frmBsmbpt
                     ' Misclosure is (sum of the three angles − π), converted from radians to arc
                     ' seconds by 648000/π (≈206264.8). For example, an angle sum of π + 0.00001
                     ' rad gives W ≈ 2.06".
-                    gi(g).W = (goc(i).rad + cx_do + goc(kk).rad - 3.14159265358979) * 648000 / 3.14159265358979
+                    gi(g).W = (goc(i).rad + cx_do + goc(kk).rad - Pi) * 648000 / Pi
                     'TÝnh sai sè khÐp trªn c¹nh 1-3
 khong_tam_giac_1_2:
                 ElseIf jj >= 0 And kk < 0 Then
@@ -191,7 +191,7 @@ khong_tam_giac_1_2:
                     gi(g).Dinh1 = goc(i).it
                     gi(g).Dinh2 = goc(i).ig
                     gi(g).Dinh3 = goc(i).ip
-                    gi(g).W = (goc(i).rad + cx_do + goc(jj).rad - 3.14159265358979) * 648000 / 3.14159265358979
+                    gi(g).W = (goc(i).rad + cx_do + goc(jj).rad - Pi) * 648000 / Pi
                     'Sai sè khÐp 1-2 vµ 1-3
 khong_tam_giac_2_3:
                 ElseIf jj >= 0 And kk >= 0 Then
@@ -203,7 +203,7 @@ khong_tam_giac_2_3:
                     gi(g).Dinh1 = goc(i).it
                     gi(g).Dinh2 = goc(i).ig
                     gi(g).Dinh3 = goc(i).ip
-                    gi(g).W = (goc(i).rad + goc(jj).rad + goc(kk).rad - 3.14159265358979) * 648000 / 3.14159265358979
+                    gi(g).W = (goc(i).rad + goc(jj).rad + goc(kk).rad - Pi) * 648000 / Pi
                 End If
 tam_giac_xac_dinh:
             Next i

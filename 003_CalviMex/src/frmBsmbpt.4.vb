@@ -36,7 +36,7 @@ Partial Friend Class frmBsmbpt
                                 al = mdTopo.alfa(dx, dy)
                                 ' The bearing it->id, turned by the angle and reversed by pi,
                                 ' gives id->ic. For example, 0.5 + 1.2 + 3.1416 = 4.8416 rad.
-                                al = al + goc(j).rad + 3.14159265358979
+                                al = al + goc(j).rad + Pi
                                 ' One subtraction brings the bearing back under 2pi: 5.0 + 1.5 +
                                 ' 3.1416 = 9.6416 becomes 3.3584.
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
@@ -55,7 +55,7 @@ Partial Friend Class frmBsmbpt
                                 xb = diem(id).X : yb = diem(id).Y
                                 dx = xb - xa : dy = yb - ya : s = canh(i).s
                                 al = mdTopo.alfa(dx, dy)
-                                al = al - goc(j).rad + 3.14159265358979
+                                al = al - goc(j).rad + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 tdt(xb, yb, al, s) : diem(ic).X = xi : diem(ic).Y = yi : diem(ic).ma = 1 : j = ngoc : m = m + 1
                             End If
@@ -70,7 +70,7 @@ Partial Friend Class frmBsmbpt
                                 xb = diem(ic).X : yb = diem(ic).Y
                                 dx = xb - xa : dy = yb - ya : s = canh(i).s
                                 al = mdTopo.alfa(dx, dy)
-                                al = al + goc(j).rad + 3.14159265358979
+                                al = al + goc(j).rad + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 tdt(xb, yb, al, s) : diem(id).X = xi : diem(id).Y = yi : diem(id).ma = 1 : j = ngoc : m = m + 1
                             End If
@@ -82,7 +82,7 @@ Partial Friend Class frmBsmbpt
                                 xb = diem(ic).X : yb = diem(ic).Y
                                 dx = xb - xa : dy = yb - ya : s = canh(i).s
                                 al = mdTopo.alfa(dx, dy)
-                                al = al - goc(j).rad + 3.14159265358979
+                                al = al - goc(j).rad + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 tdt(xb, yb, al, s) : diem(id).X = xi : diem(id).Y = yi : diem(id).ma = 1 : j = ngoc : m = m + 1
                             End If
@@ -120,7 +120,7 @@ Partial Friend Class frmBsmbpt
                                 xb = diem(jc).X : yb = diem(jc).Y
                                 ' Starting from jc, the azimuth points the other way, hence the
                                 ' added pi.
-                                s = canh(j).s : al = pvi(i).rad : al = al + 3.14159265358979
+                                s = canh(j).s : al = pvi(i).rad : al = al + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 tdt(xb, yb, al, s) : diem(jd).X = xi : diem(jd).Y = yi : diem(jd).ma = 1 : j = ncanh : m = m + 1
                             End If
@@ -129,7 +129,7 @@ Partial Friend Class frmBsmbpt
                             id = canh(j).id : ic = canh(j).ic
                             If jd = ic And jc = id Then
                                 xb = diem(jc).X : yb = diem(jc).Y
-                                s = canh(j).s : al = pvi(i).rad : al = al + 3.14159265358979
+                                s = canh(j).s : al = pvi(i).rad : al = al + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 tdt(xb, yb, al, s) : diem(jd).X = xi : diem(jd).Y = yi : diem(jd).ma = 1 : j = ncanh : m = m + 1
                             End If
@@ -176,7 +176,7 @@ Partial Friend Class frmBsmbpt
                         Next j
                         If Songoc = 0 Then
                             xb = diem(jc).X : yb = diem(jc).Y
-                            s = 1 : al = pvi(i).rad : al = al + 3.14159265358979
+                            s = 1 : al = pvi(i).rad : al = al + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s) : diem(jd).X = xi : diem(jd).Y = yi : diem(jd).ma = 1
                             Tinhtoadoluoidogoc()
@@ -184,7 +184,7 @@ Partial Friend Class frmBsmbpt
                             Yd = diem(id).Y : Yc = diem(ic).Y
                             dx = Xc - Xd : dy = Yc - Yd : s = dx * dx + dy * dy : s = Math.Sqrt(s)
                             s = canh(0).s / s
-                            xb = diem(jc).X : yb = diem(jc).Y : al = pvi(i).rad : al = al + 3.14159265358979
+                            xb = diem(jc).X : yb = diem(jc).Y : al = pvi(i).rad : al = al + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s) : diem(jd).X = xi : diem(jd).Y = yi : diem(jd).ma = 1 : m = m + 1
                         End If
@@ -242,7 +242,7 @@ Partial Friend Class frmBsmbpt
                             If it = jp And ig = jt And ip = jg Then
                                 ' The third angle of the triangle follows from the angle sum. With
                                 ' 1.0 and 0.8 rad measured, 3.1416 - 1.8 = 1.3416.
-                                gocphai = 3.14159265358979 - goc(j).rad - goc(i).rad
+                                gocphai = Pi - goc(j).rad - goc(i).rad
                                 ght(xa, ya, xb, yb, goctrai, gocphai) : diem(jt).X = xi : diem(jt).Y = yi
                                 diem(jt).ma = 1 : j = ngoc : m = m + 1
                             End If
@@ -254,7 +254,7 @@ Partial Friend Class frmBsmbpt
                         For j = 0 To ngoc - 1
                             it = goc(j).it : ig = goc(j).ig : ip = goc(j).ip
                             If it = jg And ig = jp And ip = jt Then
-                                goctrai = 3.14159265358979 - goc(j).rad - goc(i).rad
+                                goctrai = Pi - goc(j).rad - goc(i).rad
                                 ght(xa, ya, xb, yb, goctrai, gocphai) : diem(jp).X = xi : diem(jp).Y = yi
                                 diem(jp).ma = 1 : j = ngoc : m = m + 1
                             End If

@@ -41,7 +41,7 @@ Partial Friend Class frmBsmbpt
                         For jj = 0 To ngoc - 1
                             it = goc(jj).it : ig = goc(jj).ig : ip = goc(jj).ip
                             If (it = jp) And (ig = jt) And (ip = jg) Then
-                                gocphai = 3.14159265358979 - goc(jj).rad - goc(ii).rad
+                                gocphai = Pi - goc(jj).rad - goc(ii).rad
                                 ght(xa, ya, xb, yb, goctrai, gocphai)
                                 diem(jt).X = xi : diem(jt).Y = yi : diem(jt).ma = 1
                                 jj = ngoc : d += 1
@@ -56,7 +56,7 @@ Partial Friend Class frmBsmbpt
                         For jj = 0 To ngoc - 1
                             it = goc(jj).it : ig = goc(jj).ig : ip = goc(jj).ip
                             If (it = jg) And (ig = jp) And (ip = jt) Then
-                                goctrai = 3.14159265358979 - goc(jj).rad - goc(ii).rad
+                                goctrai = Pi - goc(jj).rad - goc(ii).rad
                                 ght(xa, ya, xb, yb, goctrai, gocphai)
                                 diem(jp).X = xi : diem(jp).Y = yi : diem(jp).ma = 1
                                 jj = ngoc : d += 1
@@ -177,12 +177,12 @@ Partial Friend Class frmBsmbpt
                         If (it = Tuyen(i - 1)) And (ig = Tuyen(i)) And (ip = Tuyen(i + 1)) Then
                             ' Next azimuth = previous + angle + pi, reduced below 2 pi; an angle
                             ' measured the other way round is subtracted instead.
-                            al = (al + goc(j).rad) + 3.14159265358979
+                            al = (al + goc(j).rad) + Pi
                             If al >= 6.28318530717958 Then al -= 6.28318530717958
                             GoTo line2
                         End If
                         If (it = Tuyen(i + 1)) And (ig = Tuyen(i)) And (ip = Tuyen(i - 1)) Then
-                            al = al - goc(j).rad + 3.14159265358979
+                            al = al - goc(j).rad + Pi
                             If al >= 6.28318530717958 Then al -= 6.28318530717958
                             GoTo line2
                         End If
@@ -233,7 +233,7 @@ line2:
         io = 6
         ' Computed minus observed angle in seconds; 648000/pi is about 206264.8 seconds per
         ' radian, matching the coefficients.
-        a(io) = (gd - goc(i).rad) * 648000.0# / 3.14159265358979
+        a(io) = (gd - goc(i).rad) * 648000.0# / Pi
         ia(io) = 2 * sdm
         st = dxt * dxt + dyt * dyt : sp = dxp * dxp + dyp * dyp
         tgt = (206264.806247097 * dyt) / st : tgp = (206264.806247097 * dyp) / sp
@@ -296,11 +296,11 @@ line2:
         Dim t1, t2 As Double
         If ma > 0 Then Po = 1.0# / (ma * ma)
         P(i + ngc) = Po
-        dx = diem(ic).X - diem(id).X : dy = diem(ic).Y - diem(id).Y : al = alfa(dx, dy) : al = 180 * al / 3.14159265358979 : s = dx * dx + dy * dy
+        dx = diem(ic).X - diem(id).X : dy = diem(ic).Y - diem(id).Y : al = alfa(dx, dy) : al = 180 * al / Pi : s = dx * dx + dy * dy
         t1 = (206264.806247097 * dy) / s : t2 = -(206264.806247097 * dx) / s
         io = 6
         ' Free term in degrees here, converted to seconds below.
-        a(io) = al - pvi(i).rad * 180 / 3.14159265358979
+        a(io) = al - pvi(i).rad * 180 / Pi
         ia(io) = 2 * sdm
         If Abs(a(io)) > 180 Then a(io) = a(io) - 360 * Math.Sign(a(io))
         a(io) *= 3600
@@ -383,7 +383,7 @@ line2:
         Next 'Tinh gio goc va do dai 168 de
         ' Example: al = 123.5125 degrees gives de = 123, mi = 30, se = 45. After s *= s, ca and sa
         ' become azimuth coefficients in seconds per unit.
-        al = alfa(dx, dy) : al = 180 * al / 3.14159265358979 : de = Fix(al) : mi = Fix((al - de) * 60) : se = ((al - de) * 60 - mi) * 60 : s *= s : ca = (206264.806247097 * dy) / s : sa = -(206264.806247097 * dx) / s 'de mi se
+        al = alfa(dx, dy) : al = 180 * al / Pi : de = Fix(al) : mi = Fix((al - de) * 60) : se = ((al - de) * 60 - mi) * 60 : s *= s : ca = (206264.806247097 * dy) / s : sa = -(206264.806247097 * dx) / s 'de mi se
         'tuong ho h, k theo gio goc 166 de
         For j = 0 To io : n(j) = 0.0# : Next
         If id < ic Then

@@ -146,10 +146,10 @@ Partial Friend Class frmBsmbpt
 
                 ma = alfaP - alfaT
                 ' Wraps the angle into [0, 2π) before comparing it with the measured value.
-                If ma < 0 Then ma = 2 * 3.14159265358979 + ma
+                If ma < 0 Then ma = 2 * Pi + ma
                 ' The angle residual is in arc seconds, because 648000/π = 180·3600/π. For
                 ' example, 1e-5 rad gives about 2.06".
-                V(i) = (ma - goc(i).rad) * 648000 / 3.14159265358979
+                V(i) = (ma - goc(i).rad) * 648000 / Pi
             Next i
         End If
 
@@ -184,10 +184,10 @@ Partial Friend Class frmBsmbpt
                 dx = Xc - Xd
                 dy = Yc - Yd
                 al = alfa(dx, dy)
-                al = 180 * al / 3.14159265358979
+                al = 180 * al / Pi
                 ' The azimuth residual is worked out in degrees, folded when its size exceeds 180,
                 ' and then multiplied by 3600 to give seconds.
-                V(i + ngc) = al - pvi(i).rad * 180 / 3.14159265358979
+                V(i + ngc) = al - pvi(i).rad * 180 / Pi
                 If (V(i + ngc) > 180) Then V(i + ngc) = V(i + ngc) - 360
                 If (V(i + ngc) < -180) Then V(i + ngc) = V(i + ngc) + 360
                 V(i + ngc) = V(i + ngc) * 3600

@@ -108,7 +108,7 @@ Partial Friend Class frmBsmbpt
             For i = 0 To npvi - 1
                 ' Fix truncates toward zero when splitting into degrees, minutes and seconds.
                 ' Example: 45.5125° gives 45°, 30.75' and therefore 30' 45".
-                deg = pvi(i).rad * 180 / 3.14159265358979
+                deg = pvi(i).rad * 180 / Pi
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60
@@ -210,7 +210,7 @@ Partial Friend Class frmBsmbpt
             PrintLine(5, "\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx8200")
             PrintLine(5, "\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx9950")
             For i = 0 To ngoc - 1
-                deg = goc(i).rad * 180 / 3.14159265358979
+                deg = goc(i).rad * 180 / Pi
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60

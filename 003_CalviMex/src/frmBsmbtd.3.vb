@@ -63,7 +63,7 @@ Partial Class frmBsmbtd
                 de = Val(MangXau(0))
                 mi = Val(MangXau(1))
                 se = Val(MangXau(2))
-                goc(i).rad = (de + mi / 60 + se / 3600) * 3.14159265358979 / 180
+                goc(i).rad = (de + mi / 60 + se / 3600) * Pi / 180
             Next i
         End If
         If ncanh <> 0 Then
@@ -83,7 +83,7 @@ Partial Class frmBsmbtd
                 de = Val(MangXau(0))
                 mi = Val(MangXau(1))
                 se = Val(MangXau(2))
-                pvi(i).rad = (de + mi / 60 + se / 3600) * 3.14159265358979 / 180
+                pvi(i).rad = (de + mi / 60 + se / 3600) * Pi / 180
             Next i
         End If
     End Sub

@@ -31,7 +31,7 @@ DauCD2:
                             ' Bearing from the back-sight to the known vertex, plus the angle,
                             ' plus pi, gives the bearing from the vertex to the unknown point. For
                             ' example 1.0 + 2.5 + 3.1416 = 6.6416, which wraps once to 0.3584.
-                            al = al + goc(j).rad + 3.14159265358979
+                            al = al + goc(j).rad + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s)
                             diem(ic).X = xi : diem(ic).Y = yi : diem(ic).ma = 1
@@ -50,7 +50,7 @@ DauCD2:
                             al = alfa(DX, DY)
                             ' Here the unknown point is the back-sight of the angle, so the angle
                             ' is subtracted rather than added.
-                            al = al - goc(j).rad + 3.14159265358979
+                            al = al - goc(j).rad + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s)
                             diem(ic).X = xi : diem(ic).Y = yi : diem(ic).ma = 1
@@ -67,7 +67,7 @@ DauCD2:
                             DX = xb - xa : DY = yb - ya
                             s = canh(i).s
                             al = alfa(DX, DY)
-                            al = al + goc(j).rad + 3.14159265358979
+                            al = al + goc(j).rad + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s)
                             diem(id).X = xi : diem(id).Y = yi : diem(id).ma = 1
@@ -82,7 +82,7 @@ DauCD2:
                             DX = xb - xa : DY = yb - ya
                             s = canh(i).s
                             al = alfa(DX, DY)
-                            al = al - goc(j).rad + 3.14159265358979
+                            al = al - goc(j).rad + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s)
                             diem(id).X = xi : diem(id).Y = yi : diem(id).ma = 1
@@ -139,7 +139,7 @@ DauCD2:
                             yb = diem(jc).Y
                             s = canh(j).s
                             al = pvi(i).rad
-                            al = al + 3.14159265358979
+                            al = al + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s)
                             diem(jd).X = xi
@@ -156,7 +156,7 @@ DauCD2:
                             yb = diem(jc).Y
                             s = canh(j).s
                             al = pvi(i).rad
-                            al = al + 3.14159265358979
+                            al = al + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             tdt(xb, yb, al, s)
                             diem(jd).X = xi
@@ -225,7 +225,7 @@ DauCD2:
                         al = pvi(i).rad
                         ' The bearing runs from jd to jc, so it is reversed by pi to go from the
                         ' known jc back to jd.
-                        al = al + 3.14159265358979
+                        al = al + Pi
                         If al > 6.28318530717958 Then al = al - 6.28318530717958
                         tdt(xb, yb, al, s)
                         diem(jd).X = xi
@@ -242,7 +242,7 @@ DauCD2:
                         xb = diem(jc).X
                         yb = diem(jc).Y
                         al = pvi(i).rad
-                        al = al + 3.14159265358979
+                        al = al + Pi
                         If al > 6.28318530717958 Then al = al - 6.28318530717958
                         tdt(xb, yb, al, s)
                         diem(jd).X = xi
@@ -326,7 +326,7 @@ DauCD2:
                         If it = jp And ig = jt And ip = jg Then
                             ' The third angle of the triangle, because the angles of a triangle
                             ' sum to pi. For example 3.1416 - 1.0 - 1.2 = 0.9416.
-                            gocphai = 3.14159265358979 - goc(j).rad - goc(i).rad
+                            gocphai = Pi - goc(j).rad - goc(i).rad
                             ght(xa, ya, xb, yb, goctrai, gocphai)
                             diem(jt).X = xi
                             diem(jt).Y = yi
@@ -343,7 +343,7 @@ DauCD2:
                     For j = 0 To ngoc - 1
                         tgp(goc(j).dt, goc(j).dg, goc(j).dp)
                         If it = jg And ig = jp And ip = jt Then
-                            goctrai = 3.14159265358979 - goc(j).rad - goc(i).rad
+                            goctrai = Pi - goc(j).rad - goc(i).rad
                             ght(xa, ya, xb, yb, goctrai, gocphai)
                             diem(jp).X = xi
                             diem(jp).Y = yi

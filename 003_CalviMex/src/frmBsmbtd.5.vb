@@ -43,7 +43,7 @@ ttt:
                         If it = jp And ig = jt And ip = jg Then
                             ' The missing angle of the triangle comes from the angle sum, pi minus
                             ' the other two.
-                            gocphai = 3.14159265358979 - goc(jj).rad - goc(ii).rad
+                            gocphai = Pi - goc(jj).rad - goc(ii).rad
                             ght(xa, ya, xb, yb, goctrai, gocphai)
                             diem(jt).X = xi : diem(jt).Y = yi : diem(jt).ma = 1 : jj = ngoc : Dem = Dem + 1
                         End If
@@ -54,7 +54,7 @@ ttt:
                     For jj = 0 To ngoc - 1
                         tgp(goc(jj).dt, goc(jj).dg, goc(jj).dp)
                         If it = jg And ig = jp And ip = jt Then
-                            goctrai = 3.14159265358979 - goc(jj).rad - goc(ii).rad
+                            goctrai = Pi - goc(jj).rad - goc(ii).rad
                             ght(xa, ya, xb, yb, goctrai, gocphai)
                             diem(jp).X = xi : diem(jp).Y = yi : diem(jp).ma = 1 : jj = ngoc : Dem = Dem + 1
                         End If
@@ -169,14 +169,14 @@ thoat_for3:
                     For j = 0 To ngoc - 1
                         tgp(goc(j).dt, goc(j).dg, goc(j).dp)
                         If it = Tuyen(i - 1) And ig = Tuyen(i) And ip = Tuyen(i + 1) Then
-                            al = al + goc(j).rad + 3.14159265358979
+                            al = al + goc(j).rad + Pi
                             If al >= 6.28318530717958 Then al = al - 6.28318530717958
                             Exit For
                         End If
                         ' An angle read in the opposite direction of travel is subtracted instead
                         ' of added.
                         If it = Tuyen(i + 1) And ig = Tuyen(i) And ip = Tuyen(i - 1) Then
-                            al = al - goc(j).rad + 3.14159265358979
+                            al = al - goc(j).rad + Pi
                             If al >= 6.28318530717958 Then al = al - 6.28318530717958
                             Exit For
                         End If
@@ -242,13 +242,13 @@ thoat_for3:
                         If it = Tuyen(i - 1) And ig = Tuyen(i) And ip = Tuyen(i + 1) Then
                             ' Adding the angle and subtracting pi gives the same azimuth modulo 2
                             ' pi as adding pi; both bounds are then checked.
-                            al = al + goc(j).rad - 3.14159265358979
+                            al = al + goc(j).rad - Pi
                             If al >= 6.28318530717958 Then al = al - 6.28318530717958
                             If al < 0 Then al = 6.28318530717958 + al
                             Exit For
                         End If
                         If it = Tuyen(i + 1) And ig = Tuyen(i) And ip = Tuyen(i - 1) Then
-                            al = al - goc(j).rad + 3.14159265358979
+                            al = al - goc(j).rad + Pi
                             If al >= 6.28318530717958 Then al = al - 6.28318530717958
                             If al < 0 Then al = 6.28318530717958 + al
                             Exit For
@@ -299,13 +299,13 @@ thoat_for3:
                 For j = 0 To ngoc - 1
                     tgp(goc(j).dt, goc(j).dg, goc(j).dp)
                     If it = Tuyen(i - 1) And ig = Tuyen(i) And ip = Tuyen(i + 1) Then
-                        al = al + goc(j).rad - 3.14159265358979
+                        al = al + goc(j).rad - Pi
                         If al >= 6.28318530717958 Then al = al - 6.28318530717958
                         If al < 0 Then al = 6.28318530717958 + al
                         Exit For
                     End If
                     If it = Tuyen(i + 1) And ig = Tuyen(i) And ip = Tuyen(i - 1) Then
-                        al = al - goc(j).rad + 3.14159265358979
+                        al = al - goc(j).rad + Pi
                         If al >= 6.28318530717958 Then al = al - 6.28318530717958
                         If al < 0 Then al = 6.28318530717958 + al
                         Exit For
@@ -348,13 +348,13 @@ thoat_for3:
                 For j = 0 To ngoc - 1
                     tgp(goc(j).dt, goc(j).dg, goc(j).dp)
                     If it = Tuyen(i - 1) And ig = Tuyen(i) And ip = Tuyen(i + 1) Then
-                        al = al + goc(j).rad - 3.14159265358979
+                        al = al + goc(j).rad - Pi
                         If al >= 6.28318530717958 Then al = al - 6.28318530717958
                         If al < 0 Then al = 6.28318530717958 + al
                         Exit For
                     End If
                     If it = Tuyen(i + 1) And ig = Tuyen(i) And ip = Tuyen(i - 1) Then
-                        al = al - goc(j).rad + 3.14159265358979
+                        al = al - goc(j).rad + Pi
                         If al >= 6.28318530717958 Then al = al - 6.28318530717958
                         If al < 0 Then al = 6.28318530717958 + al
                         Exit For
@@ -385,8 +385,8 @@ thoat_for3:
             ' This difference is reduced to the range from minus pi to pi, so a small misclosure
             ' stays small.
             Fa = al - alphaC
-            If Fa > 3.14159265358979 Then Fa = Fa - 6.28318530717958
-            If Fa < -3.14159265358979 Then Fa = Fa + 6.28318530717958
+            If Fa > Pi Then Fa = Fa - 6.28318530717958
+            If Fa < -Pi Then Fa = Fa + 6.28318530717958
         End If
     End Sub
     Private Sub hcg(ByRef it As Short, ByRef ig As Short, ByRef ip As Short)
@@ -406,7 +406,7 @@ thoat_for3:
         Dim Gtp As Double
         Gtp = alfaP - alfaT : If Gtp < 0 Then Gtp = 6.28318530717958 + Gtp
         '--------------Dong goc ---------------
-        a(2 * nd) = (Gtp - goc(i).rad) * 648000.0# / 3.14159265358979
+        a(2 * nd) = (Gtp - goc(i).rad) * 648000.0# / Pi
         st = dxt * dxt + dyt * dyt : sp = dxp * dxp + dyp * dyp
         Dim gct, gcp, gvt, gvp As Double
         ' The coefficients use the same seconds-per-radian factor, so they match the free term's

@@ -209,7 +209,7 @@ vtchm:
             PrintLine(2, "             - Sai sè khÐp t­¬ng ®èi fs/[S]= 1/" & VB6.Format(TongS / fs, "00"))
             PrintLine(2, "             - Sai sè khÐp t­¬ng ®èi giíi h¹n fs/[S](gh)= 1/" & VB6.Format(fsgh, "00"))
             ' 648000/π converts radians to arc seconds. For example, Fa = 1e-5 gives 2.1".
-            If Fa <> 0 Then PrintLine(2, "             - Sai sè khÐp ph­¬ng vÞ Wh = " & VB6.Format(Fa * 648000 / 3.14159265358979, "0.0") & """")
+            If Fa <> 0 Then PrintLine(2, "             - Sai sè khÐp ph­¬ng vÞ Wh = " & VB6.Format(Fa * 648000 / Pi, "0.0") & """")
             ' The limit grows with the square root of the point count. For example, ps=5 and N=9
             ' give 15".
             If Fa <> 0 Then PrintLine(2, "             - Sai sè khÐp ph­¬ng vÞ giíi h¹n Wh(gh) = " & VB6.Format(ps * Math.Sqrt(ntuyen), "0.0") & """ ")

@@ -104,7 +104,7 @@ Partial Friend Class frmBsmbtd
                 ' This converts radians to degrees, minutes and seconds by truncation. For
                 ' example, 1.0 rad = 57.2957795°, which gives de 57, mi 17 and se ≈ 44.81. Fix
                 ' truncates toward zero, so a negative angle gives all three parts negative.
-                deg = pvi(i).rad * 180 / 3.14159265358979
+                deg = pvi(i).rad * 180 / Pi
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60
@@ -210,7 +210,7 @@ Partial Friend Class frmBsmbtd
             PrintLine(5, "\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx8200")
             PrintLine(5, "\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx9950")
             For i = 0 To ngoc - 1
-                deg = goc(i).rad * 180 / 3.14159265358979
+                deg = goc(i).rad * 180 / Pi
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60

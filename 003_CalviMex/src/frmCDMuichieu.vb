@@ -397,7 +397,7 @@ Friend Class frmCDMuichieu
         If UBound(MangXau) = 0 Then Lo = Val(MangXau(0))
         If UBound(MangXau) = 1 Then Lo = Val(MangXau(0)) + Val(MangXau(1)) / 60
         If UBound(MangXau) = 2 Then Lo = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-        Lo = Lo * 3.14159265358979 / 180
+        Lo = Lo * Pi / 180
         ' Coefficients of the meridian arc series. N is aa(1 - m), and each next term multiplies
         ' the previous one by m and by 3/2, 5/4, 7/6, then 9/8. a, b, D, E and H then weight B,
         ' sin 2B, sin 4B, sin 6B and sin 8B. Here X is a coefficient, unrelated to a point's X.
@@ -471,7 +471,7 @@ Friend Class frmCDMuichieu
         If UBound(MangXau) = 0 Then Lo = Val(MangXau(0))
         If UBound(MangXau) = 1 Then Lo = Val(MangXau(0)) + Val(MangXau(1)) / 60
         If UBound(MangXau) = 2 Then Lo = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-        Lo = Lo * 3.14159265358979 / 180
+        Lo = Lo * Pi / 180
         N = aa * (1 - m)
         O1 = 3 * m * N / 2
         R = 5 * m * O1 / 4

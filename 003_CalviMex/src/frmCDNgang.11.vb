@@ -145,7 +145,7 @@ Partial Friend Class frmCDNgang
                     tgS(w).Dinh3 = goc(i).dp
                     ' 648000 / pi converts radians to arc seconds. For example, an angle sum
                     ' 1e-5 rad over pi gives about 2.06".
-                    tgS(w).W = (goc(i).rad + goc(o).rad + goc(r).rad + goc(kk).rad - 3.14159265358979) * 648000 / 3.14159265358979
+                    tgS(w).W = (goc(i).rad + goc(o).rad + goc(r).rad + goc(kk).rad - Pi) * 648000 / Pi
                 End If
 B15:
                 o = -1
@@ -176,7 +176,7 @@ B15:
                     tgS(w).Dinh1 = goc(i).dt
                     tgS(w).Dinh2 = goc(i).dg
                     tgS(w).Dinh3 = goc(i).dp
-                    tgS(w).W = (goc(i).rad + goc(o).rad + goc(r).rad + goc(jj).rad - 3.14159265358979) * 648000 / 3.14159265358979
+                    tgS(w).W = (goc(i).rad + goc(o).rad + goc(r).rad + goc(jj).rad - Pi) * 648000 / Pi
 
                 End If
 B20:
@@ -190,7 +190,7 @@ B20:
                     tgS(w).Dinh1 = goc(i).dt
                     tgS(w).Dinh2 = goc(i).dg
                     tgS(w).Dinh3 = goc(i).dp
-                    tgS(w).W = (goc(i).rad + goc(jj).rad + goc(kk).rad - 3.14159265358979) * 648000 / 3.14159265358979
+                    tgS(w).W = (goc(i).rad + goc(jj).rad + goc(kk).rad - Pi) * 648000 / Pi
                 End If
 B25:
             Next i

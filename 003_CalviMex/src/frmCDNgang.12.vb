@@ -50,8 +50,8 @@ Partial Friend Class frmCDNgang
             ' the horizontal axis, then wraps it into 0 to 2π. For example, 2.0 gives 1.5708 - 2.0
             ' = -0.429, which wraps to 5.854. The value is overwritten in place, so it is
             ' converted again on a later call unless it is refilled first.
-            MajorAngle(i) = 3.14159265358979 / 2 - MajorAngle(i)
-            If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * 3.14159265358979
+            MajorAngle(i) = Pi / 2 - MajorAngle(i)
+            If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * Pi
             ' Semi-axes are the errors scaled by stb; for example, stb = 1000 and Major = 0.02
             ' gives 10.
             idElipseSS = frmDrawing.Draw.AddEllipse(diem(i).Y, diem(i).X, 0, (stb * Major(i) / 2), (stb * Minor(i) / 2), MajorAngle(i))

@@ -18,7 +18,7 @@ Partial Friend Class frmCDNgang
                 se = Val(MangXau(2))
                 ' Degrees, minutes and seconds from the cell become radians, e.g. 30 15 36 gives
                 ' 30.26° or about 0.52814 rad.
-                goc(i).rad = (de + mi / 60 + se / 3600) * 3.14159265358979 / 180
+                goc(i).rad = (de + mi / 60 + se / 3600) * Pi / 180
             Next
         End If
         If ncanh <> 0 Then
@@ -38,7 +38,7 @@ Partial Friend Class frmCDNgang
                 de = Val(MangXau(0))
                 mi = Val(MangXau(1))
                 se = Val(MangXau(2))
-                pvi(i).rad = (de + mi / 60 + se / 3600) * 3.14159265358979 / 180
+                pvi(i).rad = (de + mi / 60 + se / 3600) * Pi / 180
             Next
         End If
     End Sub

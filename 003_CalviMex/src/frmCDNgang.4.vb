@@ -48,7 +48,7 @@ Partial Friend Class frmCDNgang
                             ' onward from Id. One subtraction of 2*pi brings the sum back into
                             ' range only while it stays below 4*pi. For example, 5.0 + 2.0 +
                             ' 3.1416 = 10.1416 becomes 3.8584.
-                            alfa = alfa + goc(j).rad + 3.14159265358979
+                            alfa = alfa + goc(j).rad + Pi
                             If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                             tdt(xb, yb, alfa, s)
                             diem(ic).X = xi
@@ -76,7 +76,7 @@ Partial Friend Class frmCDNgang
                             t = yb - ya
                             s = canh(i).s
                             alfa = mdTopo.alfa(sqrt, t)
-                            alfa = alfa - goc(j).rad + 3.14159265358979
+                            alfa = alfa - goc(j).rad + Pi
                             If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                             tdt(xb, yb, alfa, s)
                             diem(ic).X = xi
@@ -103,7 +103,7 @@ Partial Friend Class frmCDNgang
                             t = yb - ya
                             s = canh(i).s
                             alfa = mdTopo.alfa(sqrt, t)
-                            alfa = alfa + goc(j).rad + 3.14159265358979
+                            alfa = alfa + goc(j).rad + Pi
                             If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                             tdt(xb, yb, alfa, s)
                             diem(Id).X = xi
@@ -126,7 +126,7 @@ Partial Friend Class frmCDNgang
                             t = yb - ya
                             s = canh(i).s
                             alfa = mdTopo.alfa(sqrt, t)
-                            alfa = alfa - goc(j).rad + 3.14159265358979
+                            alfa = alfa - goc(j).rad + Pi
                             If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                             tdt(xb, yb, alfa, s)
                             diem(Id).X = xi
@@ -201,7 +201,7 @@ Partial Friend Class frmCDNgang
                             yb = diem(jc).Y
                             s = canh(j).s
                             alfa = pvi(i).rad
-                            alfa = alfa + 3.14159265358979
+                            alfa = alfa + Pi
                             If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                             tdt(xb, yb, alfa, s)
                             diem(jd).X = xi
@@ -220,7 +220,7 @@ Partial Friend Class frmCDNgang
                             yb = diem(jc).Y
                             s = canh(j).s
                             alfa = pvi(i).rad
-                            alfa = alfa + 3.14159265358979
+                            alfa = alfa + Pi
                             If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                             tdt(xb, yb, alfa, s)
                             diem(jd).X = xi
@@ -303,7 +303,7 @@ Partial Friend Class frmCDNgang
                         alfa = pvi(i).rad
                         ' The bearing runs from jd to jc, so starting from jc needs it turned by
                         ' pi, with one wrap past 2*pi.
-                        alfa = alfa + 3.14159265358979
+                        alfa = alfa + Pi
                         If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                         tdt(xb, yb, alfa, s)
                         diem(jd).X = xi
@@ -324,7 +324,7 @@ Partial Friend Class frmCDNgang
                         xb = diem(jc).X
                         yb = diem(jc).Y
                         alfa = pvi(i).rad
-                        alfa = alfa + 3.14159265358979
+                        alfa = alfa + Pi
                         If alfa > 6.28318530717958 Then alfa = alfa - 6.28318530717958
                         tdt(xb, yb, alfa, s)
                         diem(jd).X = xi
@@ -429,7 +429,7 @@ Partial Friend Class frmCDNgang
                         If it = jp And ig = jt And ip = jg Then
                             ' The two measured angles of the triangle give the third one. For
                             ' example, pi - 1.0 - 0.8 = 1.3416.
-                            gocphai = 3.14159265358979 - goc(j).rad - goc(i).rad
+                            gocphai = Pi - goc(j).rad - goc(i).rad
                             ght(xa, ya, xb, yb, goctrai, gocphai)
                             diem(jt).X = xi
                             diem(jt).Y = yi
@@ -450,7 +450,7 @@ Partial Friend Class frmCDNgang
                             tgp(.dt, .dg, .dp)
                         End With
                         If it = jg And ig = jp And ip = jt Then
-                            goctrai = 3.14159265358979 - goc(j).rad - goc(i).rad
+                            goctrai = Pi - goc(j).rad - goc(i).rad
                             ght(xa, ya, xb, yb, goctrai, gocphai)
                             diem(jp).X = xi
                             diem(jp).Y = yi

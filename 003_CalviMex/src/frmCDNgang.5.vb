@@ -42,7 +42,7 @@ Partial Friend Class frmCDNgang
                             If it = jp And ig = jt And ip = jg Then
                                 ' The angle at the unknown vertex is not looked up; it follows
                                 ' from the triangle sum, pi minus the other two.
-                                gocphai = 3.14159265358979 - goc(jj).rad - goc(ii).rad
+                                gocphai = Pi - goc(jj).rad - goc(ii).rad
                                 Call ght(xa, ya, xb, yb, goctrai, gocphai)
                                 diem(jt).X = xi : diem(jt).Y = yi : diem(jt).ma = 1
                                 jj = ngoc
@@ -56,7 +56,7 @@ Partial Friend Class frmCDNgang
                         For jj = 0 To ngoc - 1
                             Call tgp(goc(jj).dt, goc(jj).dg, goc(jj).dp)
                             If it = jg And ig = jp And ip = jt Then
-                                goctrai = 3.14159265358979 - goc(jj).rad - goc(ii).rad
+                                goctrai = Pi - goc(jj).rad - goc(ii).rad
                                 Call ght(xa, ya, xb, yb, goctrai, gocphai)
                                 diem(jp).X = xi : diem(jp).Y = yi : diem(jp).ma = 1
                                 jj = ngoc
@@ -189,11 +189,11 @@ Partial Friend Class frmCDNgang
                     For j = 0 To ngoc - 1
                         Call tgp(goc(j).dt, goc(j).dg, goc(j).dp)
                         If it = Tuyen(i - 1) And ig = Tuyen(i) And ip = Tuyen(i + 1) Then
-                            al = al + goc(j).rad + 3.14159265358979
+                            al = al + goc(j).rad + Pi
                             If al >= 6.28318530717958 Then al = al - 6.28318530717958
                             Exit For
                         ElseIf it = Tuyen(i + 1) And ig = Tuyen(i) And ip = Tuyen(i - 1) Then
-                            al = al - goc(j).rad + 3.14159265358979
+                            al = al - goc(j).rad + Pi
                             If al >= 6.28318530717958 Then al = al - 6.28318530717958
                             Exit For
                         End If
@@ -265,12 +265,12 @@ Partial Friend Class frmCDNgang
                     For j = 0 To ngoc - 1
                         Call tgp(goc(j).dt, goc(j).dg, goc(j).dp)
                         If it = Tuyen(i - 1) And ig = Tuyen(i) And ip = Tuyen(i + 1) Then
-                            al = al + goc(j).rad - 3.14159265358979
+                            al = al + goc(j).rad - Pi
                             If al >= 6.28318530717958 Then al = al - 6.28318530717958
                             If al < 0 Then al = 6.28318530717958 + al
                             Exit For
                         ElseIf it = Tuyen(i + 1) And ig = Tuyen(i) And ip = Tuyen(i - 1) Then
-                            al = al - goc(j).rad + 3.14159265358979
+                            al = al - goc(j).rad + Pi
                             If al >= 6.28318530717958 Then al = al - 6.28318530717958
                             If al < 0 Then al = 6.28318530717958 + al
                             Exit For
@@ -321,12 +321,12 @@ Partial Friend Class frmCDNgang
                 For j = 0 To ngoc - 1
                     Call tgp(goc(j).dt, goc(j).dg, goc(j).dp)
                     If it = Tuyen(i - 1) And ig = Tuyen(i) And ip = Tuyen(i + 1) Then
-                        al = al + goc(j).rad - 3.14159265358979
+                        al = al + goc(j).rad - Pi
                         If al >= 6.28318530717958 Then al = al - 6.28318530717958
                         If al < 0 Then al = 6.28318530717958 + al
                         Exit For
                     ElseIf it = Tuyen(i + 1) And ig = Tuyen(i) And ip = Tuyen(i - 1) Then
-                        al = al - goc(j).rad + 3.14159265358979
+                        al = al - goc(j).rad + Pi
                         If al >= 6.28318530717958 Then al = al - 6.28318530717958
                         If al < 0 Then al = 6.28318530717958 + al
                         Exit For
@@ -368,12 +368,12 @@ Partial Friend Class frmCDNgang
                 For j = 0 To ngoc - 1
                     Call tgp(goc(j).dt, goc(j).dg, goc(j).dp)
                     If it = Tuyen(i - 1) And ig = Tuyen(i) And ip = Tuyen(i + 1) Then
-                        al = al + goc(j).rad - 3.14159265358979
+                        al = al + goc(j).rad - Pi
                         If al >= 6.28318530717958 Then al = al - 6.28318530717958
                         If al < 0 Then al = 6.28318530717958 + al
                         Exit For
                     ElseIf it = Tuyen(i + 1) And ig = Tuyen(i) And ip = Tuyen(i - 1) Then
-                        al = al - goc(j).rad + 3.14159265358979
+                        al = al - goc(j).rad + Pi
                         If al >= 6.28318530717958 Then al = al - 6.28318530717958
                         If al < 0 Then al = 6.28318530717958 + al
                         Exit For
@@ -405,8 +405,8 @@ Partial Friend Class frmCDNgang
             ' Fa is the angular closure in radians, carried azimuth minus known azimuth, reduced to
             ' the range from minus pi to pi.
             Fa = al - al2
-            If Fa > 3.14159265358979 Then Fa = Fa - 6.28318530717958
-            If Fa < -3.14159265358979 Then Fa = Fa + 6.28318530717958
+            If Fa > Pi Then Fa = Fa - 6.28318530717958
+            If Fa < -Pi Then Fa = Fa + 6.28318530717958
         End If
     End Sub
 #End Region
@@ -434,7 +434,7 @@ Partial Friend Class frmCDNgang
         ' -330° + 360° = 30°.
         If m1 < 0 Then m1 = 6.28318530717958 + m1
         ' 648000 / pi converts radians to arc-seconds; 1e-5 rad is about 2.06".
-        a(2 * nd) = (m1 - goc(i).rad) * 648000 / 3.14159265358979
+        a(2 * nd) = (m1 - goc(i).rad) * 648000 / Pi
         st = dxt * dxt + dyt * dyt
         sp = dxp * dxp + dyp * dyp
         ' 206264.8 (seconds per radian) makes the coefficients arc-seconds per coordinate unit.

@@ -29,13 +29,13 @@ Partial Friend Class frmCDNgang
         DX = Xc - Xd
         DY = Yc - Yd
         al = alfa(DX, DY)
-        al = 180 * al / 3.14159265358979
+        al = 180 * al / Pi
         s = DX * DX + DY * DY
         ' s is the squared distance here. 206264.806 is arcseconds per radian, so l1 and l2 are
         ' the azimuth derivatives in arcseconds per coordinate unit.
         l1 = 206264.806247097 * DY / s
         l2 = -206264.806247097 * DX / s
-        a(2 * nd) = al - pvi(i).rad * 180 / 3.14159265358979
+        a(2 * nd) = al - pvi(i).rad * 180 / Pi
         If Math.Abs(a(2 * nd)) > 180 Then a(2 * nd) = a(2 * nd) - 360 * Math.Sign(a(2 * nd))
 
         ' Degrees to arcseconds, to match the units of l1 and l2.
@@ -96,7 +96,7 @@ Partial Friend Class frmCDNgang
         Next
 
         al = alfa(DX, DY) 'goc huong tho
-        al = 180 * al / 3.14159265358979
+        al = 180 * al / Pi
         ' Splits degrees into D M S, e.g. 45.5125 gives 45, 30, 45.0.
         de = Fix(al)
         mi = Fix((al - de) * 60)
@@ -503,7 +503,7 @@ Partial Friend Class frmCDNgang
                 ' Wraps the computed angle into [0, 2π).
                 If gocDo < 0 Then gocDo = 6.28318530717958 + gocDo
                 ' 648000/π is arcseconds per radian.
-                V(i) = (gocDo - goc(i).rad) * 648000 / 3.14159265358979
+                V(i) = (gocDo - goc(i).rad) * 648000 / Pi
                 ' Stores π/2 minus the direction, wrapped to [0, 2π).
                 goc(i).alfaT = 1.570796326794895 - alfaT
                 If goc(i).alfaT < 0 Then goc(i).alfaT = goc(i).alfaT + 6.28318530717958
@@ -539,8 +539,8 @@ Partial Friend Class frmCDNgang
                 DX = Xc - Xd
                 DY = Yc - Yd
                 al = alfa(DX, DY)
-                al = 180 * al / 3.14159265358979
-                V(i + ngc) = al - pvi(i).rad * 180 / 3.14159265358979
+                al = 180 * al / Pi
+                V(i + ngc) = al - pvi(i).rad * 180 / Pi
                 If Math.Abs(V(i + ngc)) > 180 Then V(i + ngc) = V(i + ngc) - 360 * Math.Sign(V(i + ngc))
                 V(i + ngc) = V(i + ngc) * 3600
             Next

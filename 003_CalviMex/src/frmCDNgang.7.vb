@@ -229,7 +229,7 @@ Bao:
             PrintLine(2, "             - Sai sè khÐp t­¬ng ®èi giíi h¹n fs/[S](gh)= 1/" & VB6.Format(fp, "00"))
             ' False converts to 0, so the azimuth lines appear only for a nonzero closure. 648000
             ' / π converts radians to arcseconds: 0.0001 rad gives about 20.6".
-            If Fa <> False Then PrintLine(2, "             - Sai sè khÐp ph­¬ng vÞ Wh = " & VB6.Format(Fa * 648000 / 3.14159265358979, "0.0") & Chr(34))
+            If Fa <> False Then PrintLine(2, "             - Sai sè khÐp ph­¬ng vÞ Wh = " & VB6.Format(Fa * 648000 / Pi, "0.0") & Chr(34))
             ' The limit grows with the square root of the station count. For fw = 5 and N = 9 it
             ' is 15".
             If Fa <> False Then PrintLine(2, "             - Sai sè khÐp ph­¬ng vÞ giíi h¹n Wh(gh) = " & VB6.Format(fw * Sqrt(ntuyen), "0.0") & Chr(34) & " ")

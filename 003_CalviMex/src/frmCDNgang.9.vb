@@ -115,7 +115,7 @@ Partial Friend Class frmCDNgang
                 ' Splits the azimuth from radians into degrees, minutes and seconds by
                 ' truncation. For example, 1.0 rad = 57.2957795 deg gives 57, 17 and 44.81".
                 ' Fix truncates toward zero, so a negative angle yields negative parts.
-                deg = pvi(i).rad * 180 / 3.14159265358979
+                deg = pvi(i).rad * 180 / Pi
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60
@@ -237,7 +237,7 @@ Partial Friend Class frmCDNgang
                 ' The first ngoc entries of V are angle corrections in arc seconds, hence
                 ' /3600 before adding them to degrees. For example, 45.5 deg with V = -3.6
                 ' gives 45.499 deg, printed as 45 29 56.4.
-                deg = goc(i).rad * 180 / 3.14159265358979
+                deg = goc(i).rad * 180 / Pi
                 de = Fix(deg)
                 mi = Fix((deg - de) * 60)
                 se = ((deg - de) * 60 - mi) * 60

@@ -62,7 +62,7 @@ Friend Class frmCDTDBV
         ' and 30 give 105.5 degrees, which is 1.84132 rad. Option Strict Off lets the text boxes
         ' convert implicitly.
         KVD = txtDocu.Text + txtPhutcu.Text / 60
-        KVD = KVD * 3.14159265358979 / 180
+        KVD = KVD * Pi / 180
         For i = 0 To Table1.RowCount - 1
             ' A row is converted only when both column 1 (X) and column 2 (Y) hold values.
             ' Other rows are left as they are.
@@ -121,7 +121,7 @@ Friend Class frmCDTDBV
                             M0moi = 0.9996
                         End If
                         KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
-                        KVDmoi = KVDmoi * 3.14159265358979 / 180
+                        KVDmoi = KVDmoi * Pi / 180
                         MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
                         X = Val(MangXau(0))
                         Y = Val(MangXau(1))
@@ -153,7 +153,7 @@ Friend Class frmCDTDBV
                             M0moi = 0.9996
                         End If
                         KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
-                        KVDmoi = KVDmoi * 3.14159265358979 / 180
+                        KVDmoi = KVDmoi * Pi / 180
 
                         MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
                         X = Val(MangXau(0))
@@ -189,7 +189,7 @@ Friend Class frmCDTDBV
                             M0moi = 0.9996
                         End If
                         KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
-                        KVDmoi = KVDmoi * 3.14159265358979 / 180
+                        KVDmoi = KVDmoi * Pi / 180
 
                         MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
                         X = Val(MangXau(0))
@@ -203,7 +203,7 @@ Friend Class frmCDTDBV
                             M0moi = 0.9996
                         End If
                         KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
-                        KVDmoi = KVDmoi * 3.14159265358979 / 180
+                        KVDmoi = KVDmoi * Pi / 180
 
                         MangXau = Split(BLtoXY(aa, bb, M0moi, B, L, KVDmoi), " ")
                         X = Val(MangXau(0))

@@ -56,7 +56,7 @@ Partial Friend Class frmCDWGS84VN2000
 			MsgBox("Kinh tuyến trục của hệ mới không hợp lệ.", MsgBoxStyle.Exclamation, "Thông báo")
 			Exit Sub
 		End If
-		L0 = L0 * 3.14159265358979 / 180
+		L0 = L0 * Pi / 180
 		On Error GoTo LoiChuyenDoi
 		
 		'+ TÍNH KINH TUYẾN MỚI +
@@ -95,7 +95,7 @@ Partial Friend Class frmCDWGS84VN2000
 								' txtPhutmoi. The boxes do not change during the loop, so every
 								' row gets the same value.
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								' B and L found in the source zone are projected in the target
 								' zone, so WGS84 XY to WGS84 XY with different meridians is a
@@ -115,7 +115,7 @@ Partial Friend Class frmCDWGS84VN2000
 								' 21.5125 degrees gives de 21, mi 30 and se 45, so deg = 210000 +
 								' 3000 + 45 = 213045. Fix truncates toward zero, so a negative
 								' angle gives all-negative parts and a negative packed value.
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -123,7 +123,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -155,7 +155,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								' Only after the datum step is the point projected, using the
 								' target zone's meridian and scale.
@@ -182,7 +182,7 @@ Partial Friend Class frmCDWGS84VN2000
 								B = Val(MangXau(0))
 								L = Val(MangXau(1))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -190,7 +190,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -204,7 +204,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "WGS84 (XYH)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -217,7 +217,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(5).Value = Format(0, cboFomatCoor.Text)
 								
 							Case "WGS84 (BLH)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -225,7 +225,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -252,7 +252,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -282,7 +282,7 @@ Partial Friend Class frmCDWGS84VN2000
 								L = Val(MangXau(1))
 								H = Val(MangXau(2))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -290,7 +290,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -315,12 +315,12 @@ Partial Friend Class frmCDWGS84VN2000
 						' Example: 21, 30 and 45 give 21 + 0.5 + 0.0125 = 21.5125 degrees, which
 						' the next step turns into radians.
 						B = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-						B = B * 3.14159265358979 / 180
+						B = B * Pi / 180
 						
 						dong = Table1.Rows(i).Cells(2).Value.ToString
 						TachXau(dong)
 						L = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-						L = L * 3.14159265358979 / 180
+						L = L * Pi / 180
 						
 						' The target cases below follow the same pattern as for the plane source:
 						' reproject or reformat within WGS84, or shift through Cartesian space for
@@ -329,7 +329,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "WGS84 (XY)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -339,7 +339,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(4).Value = Format(Y, cboFomatCoor.Text)
 								
 							Case "WGS84 (BL)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -347,7 +347,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -374,7 +374,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -398,7 +398,7 @@ Partial Friend Class frmCDWGS84VN2000
 								B = Val(MangXau(0))
 								L = Val(MangXau(1))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -406,7 +406,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -418,7 +418,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "WGS84 (XYH)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -429,7 +429,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(5).Value = Format(0, cboFomatCoor.Text)
 								
 							Case "WGS84 (BLH)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -437,7 +437,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -464,7 +464,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -490,7 +490,7 @@ Partial Friend Class frmCDWGS84VN2000
 								L = Val(MangXau(1))
 								H = Val(MangXau(2))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -498,7 +498,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -545,7 +545,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -569,7 +569,7 @@ Partial Friend Class frmCDWGS84VN2000
 								B = Val(MangXau(0))
 								L = Val(MangXau(1))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -577,7 +577,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -590,7 +590,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "VN2000 (XY)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -600,7 +600,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(4).Value = Format(Y, cboFomatCoor.Text)
 								
 							Case "VN2000 (BL)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -608,7 +608,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -635,7 +635,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -661,7 +661,7 @@ Partial Friend Class frmCDWGS84VN2000
 								L = Val(MangXau(1))
 								H = Val(MangXau(2))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -669,7 +669,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -681,7 +681,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "VN2000 (XYH)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -694,7 +694,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(5).Value = Format(0, cboFomatCoor.Text)
 								
 							Case "VN2000 (BLH)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -702,7 +702,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -724,12 +724,12 @@ Partial Friend Class frmCDWGS84VN2000
 						dong = Table1.Rows(i).Cells(1).Value.ToString
 						TachXau(dong)
 						B = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-						B = B * 3.14159265358979 / 180
+						B = B * Pi / 180
 						
 						dong = Table1.Rows(i).Cells(2).Value.ToString
 						TachXau(dong)
 						L = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-						L = L * 3.14159265358979 / 180
+						L = L * Pi / 180
 						
 						Select Case cboHemoi.Text
 							Case "WGS84 (XY)"
@@ -750,7 +750,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -774,7 +774,7 @@ Partial Friend Class frmCDWGS84VN2000
 								B = Val(MangXau(0))
 								L = Val(MangXau(1))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -782,7 +782,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -793,7 +793,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "VN2000 (XY)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -803,7 +803,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(4).Value = Format(Y, cboFomatCoor.Text)
 								
 							Case "VN2000 (BL)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -811,7 +811,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -838,7 +838,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -864,7 +864,7 @@ Partial Friend Class frmCDWGS84VN2000
 								L = Val(MangXau(1))
 								H = Val(MangXau(2))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -872,7 +872,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -884,7 +884,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "VN2000 (XYH)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -895,7 +895,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(5).Value = Format(0, cboFomatCoor.Text)
 								
 							Case "VN2000 (BLH)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -903,7 +903,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(3).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -936,7 +936,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "WGS84 (XY)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -948,7 +948,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(5).Value = Format(Y, cboFomatCoor.Text)
 								
 							Case "WGS84 (BL)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -956,7 +956,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -984,7 +984,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1008,7 +1008,7 @@ Partial Friend Class frmCDWGS84VN2000
 								B = Val(MangXau(0))
 								L = Val(MangXau(1))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1016,7 +1016,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1027,7 +1027,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "WGS84 (XYH)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1039,7 +1039,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(6).Value = Format(H, cboFomatCoor.Text)
 								
 							Case "WGS84 (BLH)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1047,7 +1047,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1074,7 +1074,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1100,7 +1100,7 @@ Partial Friend Class frmCDWGS84VN2000
 								L = Val(MangXau(1))
 								H = Val(MangXau(2))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1108,7 +1108,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1135,12 +1135,12 @@ Partial Friend Class frmCDWGS84VN2000
 						dong = Table1.Rows(i).Cells(1).Value.ToString
 						TachXau(dong)
 						B = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-						B = B * 3.14159265358979 / 180
+						B = B * Pi / 180
 						
 						dong = Table1.Rows(i).Cells(2).Value.ToString
 						TachXau(dong)
 						L = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-						L = L * 3.14159265358979 / 180
+						L = L * Pi / 180
 						
 						' Val gives 0 for an empty or non-numeric height cell.
 						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
@@ -1149,7 +1149,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "WGS84 (XY)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1159,7 +1159,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(5).Value = Format(Y, cboFomatCoor.Text)
 								
 							Case "WGS84 (BL)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1167,7 +1167,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1194,7 +1194,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1218,7 +1218,7 @@ Partial Friend Class frmCDWGS84VN2000
 								B = Val(MangXau(0))
 								L = Val(MangXau(1))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1226,7 +1226,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1238,7 +1238,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "WGS84 (XYH)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1249,7 +1249,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(6).Value = Format(H, cboFomatCoor.Text)
 								
 							Case "WGS84 (BLH)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1257,7 +1257,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1284,7 +1284,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1310,7 +1310,7 @@ Partial Friend Class frmCDWGS84VN2000
 								L = Val(MangXau(1))
 								H = Val(MangXau(2))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1318,7 +1318,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1366,7 +1366,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1390,7 +1390,7 @@ Partial Friend Class frmCDWGS84VN2000
 								B = Val(MangXau(0))
 								L = Val(MangXau(1))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1398,7 +1398,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1412,7 +1412,7 @@ Partial Friend Class frmCDWGS84VN2000
 								' zone.
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1422,7 +1422,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(5).Value = Format(Y, cboFomatCoor.Text)
 								
 							Case "VN2000 (BL)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1430,7 +1430,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1456,7 +1456,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1482,7 +1482,7 @@ Partial Friend Class frmCDWGS84VN2000
 								L = Val(MangXau(1))
 								H = Val(MangXau(2))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1490,7 +1490,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1502,7 +1502,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "VN2000 (XYH)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1513,7 +1513,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(6).Value = Format(H, cboFomatCoor.Text)
 								
 							Case "VN2000 (BLH)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1521,7 +1521,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1544,12 +1544,12 @@ Partial Friend Class frmCDWGS84VN2000
 						dong = Table1.Rows(i).Cells(1).Value.ToString
 						TachXau(dong)
 						B = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-						B = B * 3.14159265358979 / 180
+						B = B * Pi / 180
 						
 						dong = Table1.Rows(i).Cells(2).Value.ToString
 						TachXau(dong)
 						L = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-						L = L * 3.14159265358979 / 180
+						L = L * Pi / 180
 						
 						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
 						
@@ -1572,7 +1572,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1596,7 +1596,7 @@ Partial Friend Class frmCDWGS84VN2000
 								B = Val(MangXau(0))
 								L = Val(MangXau(1))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1604,7 +1604,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1615,7 +1615,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "VN2000 (XY)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1625,7 +1625,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(5).Value = Format(Y, cboFomatCoor.Text)
 								
 							Case "VN2000 (BL)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1633,7 +1633,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1660,7 +1660,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1686,7 +1686,7 @@ Partial Friend Class frmCDWGS84VN2000
 								L = Val(MangXau(1))
 								H = Val(MangXau(2))
 								
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1694,7 +1694,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1706,7 +1706,7 @@ Partial Friend Class frmCDWGS84VN2000
 							Case "VN2000 (XYH)"
 								If CboMuichieumoi.Text = "3*" Then scaleMoi = 0.9999 Else scaleMoi = 0.9996
 								LoMoi = txtDomoi.Text + txtPhutmoi.Text / 60
-								LoMoi = LoMoi * 3.14159265358979 / 180
+								LoMoi = LoMoi * Pi / 180
 								
 								MangXau = Split(BLtoXY(aa, bb, scaleMoi, B, L, LoMoi), " ")
 								X = Val(MangXau(0))
@@ -1717,7 +1717,7 @@ Partial Friend Class frmCDWGS84VN2000
 								Table1.Rows(i).Cells(6).Value = Format(H, cboFomatCoor.Text)
 								
 							Case "VN2000 (BLH)"
-								deg = B * 180 / 3.14159265358979
+								deg = B * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60
@@ -1725,7 +1725,7 @@ Partial Friend Class frmCDWGS84VN2000
 								
 								Table1.Rows(i).Cells(4).Value = Format(deg, cboFomatAngle.Text)
 								
-								deg = L * 180 / 3.14159265358979
+								deg = L * 180 / Pi
 								de = Fix(deg)
 								mi = Fix((deg - de) * 60)
 								se = ((deg - de) * 60 - mi) * 60

@@ -128,7 +128,7 @@ Friend Class frmCDXY
         PrintLine(2, "                      2.Sè  ®iÓm  tÝnh  chuyÓn             : " & nxd)
         PrintLine(2, "                      3.§é lÖch dXo cña hÖ 2 so víi hÖ 1   : " & VB6.Format(X(0) - x0, "0.0000") & "(m)")
         PrintLine(2, "                      4.§é lÖch dYo cña hÖ 2 so víi hÖ 1   : " & VB6.Format(X(1) - y0, "0.0000") & "(m)")
-        PrintLine(2, "                      5.Gãc xoay trôc cña hÖ 2 so víi hÖ 1 : " & VB6.Format(Math.Atan(X(3) / X(2)) * 180 / 3.14159265358979, "0.0000000") & "(®é)")
+        PrintLine(2, "                      5.Gãc xoay trôc cña hÖ 2 so víi hÖ 1 : " & VB6.Format(Math.Atan(X(3) / X(2)) * 180 / Pi, "0.0000000") & "(®é)")
         PrintLine(2, "                      6.TØ lÖ dµi cña hÖ 2 so víi hÖ 1     : " & VB6.Format(Math.Sqrt(X(2) * X(2) + X(3) * X(3)), "0.000000"))
 
         '----------------------------------
@@ -218,7 +218,7 @@ Friend Class frmCDXY
         PrintLine(5, UnicodeToRTF("\par }{\f0\fs28   + Độ lệch dYo của hệ 2 so với hệ 1   : " & VB6.Format(X(1) - y0, "0.0000") & "(m)"))
         ' Atan rather than Atan2 keeps the reported angle between -90 and 90 degrees. The scale on
         ' the next line is the length of the vector (X(2), X(3)).
-        PrintLine(5, UnicodeToRTF("\par }{\f0\fs28   + Góc xoay trục củaa hệ 2 so với hệ 1 : " & VB6.Format(Math.Atan(X(3) / X(2)) * 180 / 3.14159265358979, "0.0000000") & "{\f113\insrsid3436506 }{\f113\super\insrsid3436506 o}"))
+        PrintLine(5, UnicodeToRTF("\par }{\f0\fs28   + Góc xoay trục củaa hệ 2 so với hệ 1 : " & VB6.Format(Math.Atan(X(3) / X(2)) * 180 / Pi, "0.0000000") & "{\f113\insrsid3436506 }{\f113\super\insrsid3436506 o}"))
         PrintLine(5, UnicodeToRTF("\par }{\f0\fs28   + Tỉ lệ dài của hệ 2 so với hệ 1     : " & VB6.Format(Math.Sqrt(X(2) * X(2) + X(3) * X(3)), "0.000000")))
         PrintLine(5, "\par")
         '-----------------------------------------------------------------------------------------------------------------------------

@@ -186,7 +186,7 @@ Partial Friend Class frmDrawing
                 If ang < 0 Then
                     ang += 6.28318530717958
                 End If
-                ang = ang * 180 / 3.14159265358979
+                ang = ang * 180 / Pi
 
                 ' Decimal degrees are split into degrees, minutes and seconds. For 123.5125°, c =
                 ' 123, ts = 30 and d = 45, shown as "123 30 45". Seconds are rounded to whole

@@ -28,8 +28,8 @@ Partial Public Class frmGoogleMaps
         a = 6378137
         bAxis = 6356752.31424783
         ' Degrees to radians, because every conversion helper below works in radians.
-        B = (B * 3.14159265358979) / 180
-        L = (L * 3.14159265358979) / 180
+        B = (B * Pi) / 180
+        L = (L * Pi) / 180
         Select Case tcboHetoado.Text
             Case "WGS84 (XY)"
                 ' Scale factor is 0.9999 when the zone box reads "3*" and 0.9996 for anything
@@ -44,14 +44,14 @@ Partial Public Class frmGoogleMaps
                 ' which is then turned into radians.
                 MangXau = Split(txtDoPhut.Text, " ")
                 dphut = (Val(MangXau(0)) + If(UBound(MangXau) >= 1, Val(MangXau(1)), 0) / 60)
-                dphut = (dphut * 3.14159265358979) / 180
+                dphut = (dphut * Pi) / 180
                 MangXau = Split(BLtoXY(a, bAxis, m, B, L, dphut), " ")
                 X = Val(MangXau(0))
                 Y = Val(MangXau(1))
                 s = "WGS84(X;Y) " & Format(X, "0.000") & "; " & Format(Y, "0.000")
             Case "WGS84 (BL)"
 
-                dphut = (B * 180) / 3.14159265358979
+                dphut = (B * 180) / Pi
                 ' Fix truncates toward zero, so 21.5 gives 21, then 30 minutes and 00.00000
                 ' seconds. A negative angle gives negative minutes and seconds as well.
                 numD = Fix(dphut)
@@ -59,7 +59,7 @@ Partial Public Class frmGoogleMaps
                 numGiay = ((dphut - numD) * 60 - numP) * 60
                 s = "WGS84(B;L) " & numD & " " & Format(numP, "00") & " " & Format(numGiay, "00.00000")
 
-                dphut = (L * 180) / 3.14159265358979
+                dphut = (L * 180) / Pi
                 numD = Fix(dphut)
                 numP = Fix((dphut - numD) * 60)
                 numGiay = ((dphut - numD) * 60 - numP) * 60
@@ -86,7 +86,7 @@ Partial Public Class frmGoogleMaps
                 End If
                 MangXau = Split(txtDoPhut.Text, " ")
                 dphut = (Val(MangXau(0)) + If(UBound(MangXau) >= 1, Val(MangXau(1)), 0) / 60)
-                dphut = (dphut * 3.14159265358979) / 180
+                dphut = (dphut * Pi) / 180
                 MangXau = Split(BLtoXY(a, bAxis, m, B, L, dphut), " ")
                 X = Val(MangXau(0))
                 Y = Val(MangXau(1))
@@ -104,13 +104,13 @@ Partial Public Class frmGoogleMaps
                 B = Val(MangXau(0))
                 L = Val(MangXau(1))
 
-                dphut = (B * 180) / 3.14159265358979
+                dphut = (B * 180) / Pi
                 numD = Fix(dphut)
                 numP = Fix((dphut - numD) * 60)
                 numGiay = ((dphut - numD) * 60 - numP) * 60
                 s = "VN2000(B;L) " & numD & " " & Format(numP, "00") & " " & Format(numGiay, "00.00000")
 
-                dphut = (L * 180) / 3.14159265358979
+                dphut = (L * 180) / Pi
                 numD = Fix(dphut)
                 numP = Fix((dphut - numD) * 60)
                 numGiay = ((dphut - numD) * 60 - numP) * 60

@@ -20,7 +20,7 @@ Partial Public Class frmGoogleMaps
       ' degrees.
       MangXau = Split(txtDoPhut.Text, " ")
       l0 = Val(MangXau(0)) + (If(UBound(MangXau) >= 1, Val(MangXau(1)), 0) / 60)
-      l0 = l0 * 3.14159265358979 / 180
+      l0 = l0 * Pi / 180
       Select Case tcboHetoado.Text
         Case "WGS84 (XY)"
 
@@ -32,8 +32,8 @@ Partial Public Class frmGoogleMaps
           MangXau = Split(XYtoBL(a, bb, k0, X, Y, l0), " ")
           ' XYtoBL returns "B L" in radians. WGS84 plane coordinates need no datum shift, only
           ' this conversion to degrees.
-          B = Val(MangXau(0)) * 180 / 3.14159265358979
-          L = Val(MangXau(1)) * 180 / 3.14159265358979
+          B = Val(MangXau(0)) * 180 / Pi
+          L = Val(MangXau(1)) * 180 / Pi
 
         Case "WGS84 (BL)"
           'dong WGS84 (BL)
@@ -71,8 +71,8 @@ Partial Public Class frmGoogleMaps
           Y = Val(MangXau(1))
           Z = Val(MangXau(2))
           MangXau = Split(XYZtoBLH(a, bb, X, Y, Z), " ")
-          B = Val(MangXau(0)) * 180 / 3.14159265358979
-          L = Val(MangXau(1)) * 180 / 3.14159265358979
+          B = Val(MangXau(0)) * 180 / Pi
+          L = Val(MangXau(1)) * 180 / Pi
 
         Case "VN2000 (BL)"
           'dong VN2000 (BL)
@@ -82,11 +82,11 @@ Partial Public Class frmGoogleMaps
           B = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
           ' Converts degrees to radians before BLHtoXYZ, which takes radians just as in the XY
           ' path.
-          B = B * 3.14159265358979 / 180
+          B = B * Pi / 180
           dong = Table1.Rows(e.RowIndex).Cells(2).Value.ToString
           TachXau(dong)
           L = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
-          L = L * 3.14159265358979 / 180
+          L = L * Pi / 180
           MangXau = Split(BLHtoXYZ(a, bb, B, L, 0), " ")
           X = Val(MangXau(0))
           Y = Val(MangXau(1))
@@ -96,8 +96,8 @@ Partial Public Class frmGoogleMaps
           Y = Val(MangXau(1))
           Z = Val(MangXau(2))
           MangXau = Split(XYZtoBLH(a, bb, X, Y, Z), " ")
-          B = Val(MangXau(0)) * 180 / 3.14159265358979
-          L = Val(MangXau(1)) * 180 / 3.14159265358979
+          B = Val(MangXau(0)) * 180 / Pi
+          L = Val(MangXau(1)) * 180 / Pi
       End Select
       ' The point's WGS84 B, L (degrees): the map centres on it and the status bar shows it.
       GMapControl1.Position = New GMap.NET.PointLatLng(B, L)

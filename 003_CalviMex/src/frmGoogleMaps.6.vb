@@ -18,7 +18,7 @@ Partial Public Class frmGoogleMaps
     Private Sub DocDiem()
         Dim rad = Function(s As String) As Double
                       TachXau(s)
-                      Return (Val(MangXau(0)) + If(UBound(MangXau) > 0, Val(MangXau(1)), 0) / 60 + If(UBound(MangXau) > 1, Val(MangXau(2)), 0) / 3600) * 3.14159265358979 / 180
+                      Return (Val(MangXau(0)) + If(UBound(MangXau) > 0, Val(MangXau(1)), 0) / 60 + If(UBound(MangXau) > 1, Val(MangXau(2)), 0) / 3600) * Pi / 180
                   End Function
         nd = 0
         ReDim diem(Table1.RowCount)

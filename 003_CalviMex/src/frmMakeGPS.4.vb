@@ -675,7 +675,7 @@ Partial Friend Class frmMakeGPS
                 ' This converts the azimuth from radians to decimal degrees. Fix then splits it
                 ' into degrees, minutes and seconds. For example, 123.5125 gives 123, 30 and
                 ' 45.00.
-                afa = afa * 180 / 3.14159265358979
+                afa = afa * 180 / Pi
                 dd = Fix(afa)
                 dc = Fix((afa - dd) * 60)
                 dbie3 = ((afa - dd) * 60 - dc) * 60

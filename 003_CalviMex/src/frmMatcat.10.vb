@@ -181,7 +181,7 @@ Tieptuc:
                             nCoc = nCoc + 1
                             Coc(nCoc).hEnt = nCC(j)
                             Coc(nCoc).Scdon = Ld
-                            Coc(nCoc).Rad = 3.14159265358979
+                            Coc(nCoc).Rad = Pi
                             Coc(nCoc).Name = "Km0+00"
                             nCC(j) = -10000
                         End If
@@ -198,7 +198,7 @@ Tieptuc:
                                 ' straight continuation gives alfa1 − (alfa1 + π) = −π, wrapped to
                                 ' π, the same value stored for ordinary stakes.
                                 If i < nVer - 2 Then
-                                    deltaAlfa = alfa1 + 3.14159265358979
+                                    deltaAlfa = alfa1 + Pi
                                     If deltaAlfa > 6.28318530717958 Then deltaAlfa = deltaAlfa - 6.28318530717958
                                     y4 = frmDrawing.Draw.PlineGetY(EntPolyline, i + 2)
                                     x4 = frmDrawing.Draw.PlineGetX(EntPolyline, i + 2)
@@ -223,7 +223,7 @@ Tieptuc:
                                     nCoc = nCoc + 1
                                     Coc(nCoc).hEnt = nCC(j)
                                     Coc(nCoc).Scdon = Ld + Sc
-                                    Coc(nCoc).Rad = 3.14159265358979
+                                    Coc(nCoc).Rad = Pi
                                     ' Station name is whole kilometres plus the remaining metres
                                     ' formatted with txtDCX_TD. For example, 1234.5 gives "Km1+"
                                     ' followed by 234.5 in that format.
@@ -235,7 +235,7 @@ Tieptuc:
                                 nCoc = nCoc + 1
                                 Coc(nCoc).hEnt = nCC(j)
                                 Coc(nCoc).Scdon = Ld + Sc
-                                Coc(nCoc).Rad = 3.14159265358979
+                                Coc(nCoc).Rad = Pi
                                 Coc(nCoc).Name = "Km" & CStr(CLng(Fix(Coc(nCoc).Scdon)) \ 1000) & "+" & Format(((Coc(nCoc).Scdon / 1000) - Fix((Coc(nCoc).Scdon / 1000))) * 1000, txtDCX_TD.Text)
                                 nCC(j) = -10000
                             End If
@@ -300,7 +300,7 @@ Tieptuc:
             ' opposite direction. Offsets use Sin for X and Cos for Y, so angles are measured from
             ' +Y. The leader runs from Sc to Sc + 2·hText out from the midpoint.
             alfa1 = alfa(y4, x4)
-            alfa2 = alfa1 + 3.14159265358979
+            alfa2 = alfa1 + Pi
             If alfa2 > 6.28318530717958 Then alfa2 = alfa2 - 6.28318530717958
             If OptSole.Checked = True Then
                 ' Alternating mode puts odd stakes on the alfa2 side and even stakes on the alfa1

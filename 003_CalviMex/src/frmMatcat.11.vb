@@ -397,7 +397,7 @@ Partial Friend Class frmMatcat
 
                     ' Field 6 is an angle in radians, shown as degrees, minutes and seconds. E.g.
                     ' 0.5 rad = 28.6479°, giving 28°, 38', 52.4", displayed as "28 38 52".
-                    SectionCD = Val(MangXau(6)) * 180 / 3.14159265358979
+                    SectionCD = Val(MangXau(6)) * 180 / Pi
                     ' Fix truncates toward zero, so a negative angle gives negative minutes and
                     ' seconds as well.
                     SectionDo = Fix(SectionCD)

@@ -42,10 +42,10 @@ Partial Friend Class frmMatcat
                         tgiay = Val(mdString.MangXau(2))
                         ' Degrees, minutes and seconds to radians, e.g. 90 30 0 gives 90.5 * pi /
                         ' 180 = 1.5795.
-                        radian = (dophut + dogoc / 60 + tgiay / 3600) * 3.14159265358979 / 180
+                        radian = (dophut + dogoc / 60 + tgiay / 3600) * Pi / 180
                         ' An angle within 0.00001 rad of 180 degrees is written with code 1 only;
                         ' every other angle adds its three parts after four spaces.
-                        If Math.Abs(3.14159265358979 - radian) < 0.00001 Then
+                        If Math.Abs(Pi - radian) < 0.00001 Then
                             ' Space() raises on a negative count, so a field longer than 15
                             ' characters makes this line fail, and with error skipping the row is
                             ' then left out of the file.
@@ -71,7 +71,7 @@ Partial Friend Class frmMatcat
                         dophut = Val(mdString.MangXau(0))
                         dogoc = Val(mdString.MangXau(1))
                         tgiay = Val(mdString.MangXau(2))
-                        radian = (dophut + dogoc / 60 + tgiay / 3600) * 3.14159265358979 / 180
+                        radian = (dophut + dogoc / 60 + tgiay / 3600) * Pi / 180
                         PrintLine(10, "POLE" & Chr(9) & Trim(BangTD.Rows(i - 1).Cells(0).Value) + Chr(9) & Trim(BangTD.Rows(i - 1).Cells(1).Value) + Chr(9) & Trim(BangTD.Rows(i - 1).Cells(2).Value) + Chr(9) & "900000" + Chr(9) & Trim(BangTD.Rows(i - 1).Cells(BangTD.ColumnCount - 1).Value) + Chr(9) & radian)    ' Ghi đoạn văn bản vào tệp
                         ' The side grids are read at the same row index as BangTD, so each must
                         ' have at least BangTD.RowCount rows.

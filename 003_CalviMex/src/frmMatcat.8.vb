@@ -115,9 +115,9 @@ Partial Friend Class frmMatcat
                     ' direction b, made non-negative. Turning b by π - a/2 puts the stake on the
                     ' bisector line of the corner. On a straight run a is π, giving b + π/2,
                     ' perpendicular like the end stakes.
-                    b = b + 3.14159265358979 - a / 2
+                    b = b + Pi - a / 2
                     If b > 6.28318530717958 Then b = b - 6.28318530717958
-                    d = b + 3.14159265358979
+                    d = b + Pi
                     If d > 6.28318530717958 Then d = d - 6.28318530717958
                     x4 = x2 + Cos(d)
                     y4 = y2 + Sin(d)

@@ -77,7 +77,7 @@ Partial Friend Class frmUtmbtd
 				' The angles are converted from degrees to radians in place, so goc(i).goc stays
 				' in radians after this procedure. min starts at 360, which is above any converted
 				' value.
-				goc(i).goc = goc(i).goc * 3.14159265358979 / 180
+				goc(i).goc = goc(i).goc * Pi / 180
 				If max < goc(i).goc Then
 					max = goc(i).goc
 					j = i
@@ -175,14 +175,14 @@ Partial Friend Class frmUtmbtd
 			' = π/2 prints 45.0.
 			MajorAngle(i) = Math.Atan2(2 * R(2 * i + ir(2 * i + 1)), R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1)))
 
-			If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * 3.14159265358979
+			If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * Pi
 
 			If diem(i).X >= 0 Then vita = Space(9 - Len(Str(Fix(diem(i).X))))
 			If diem(i).X < 0 Then vita = Space(8 - Len(Str(Fix(diem(i).X))))
 			If diem(i).Y >= 0 Then vite = Space(10 - Len(Str(Fix(diem(i).Y))))
 			If diem(i).Y < 0 Then vite = Space(9 - Len(Str(Fix(diem(i).Y))))
 			' The variances are in m². Taking the root and multiplying by 100 gives cm.
-			PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & vita & VB6.Format(diem(i).X, "0.000") & "|" & vite & VB6.Format(diem(i).Y, "0.000") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + ir(2 * i))), "0.00") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Major(i), "0.00") & "| " & VB6.Format(100 * Minor(i), "0.00") & "|" & VB6.Format((90 / 3.14159265358979) * MajorAngle(i), "00.0") & "|")
+			PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & vita & VB6.Format(diem(i).X, "0.000") & "|" & vite & VB6.Format(diem(i).Y, "0.000") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + ir(2 * i))), "0.00") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Major(i), "0.00") & "| " & VB6.Format(100 * Minor(i), "0.00") & "|" & VB6.Format((90 / Pi) * MajorAngle(i), "00.0") & "|")
 		Next i
 		PrintLine(2, " *===========================================================================*" & vbCrLf)
 

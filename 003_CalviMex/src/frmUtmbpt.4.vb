@@ -86,7 +86,7 @@ Partial Friend Class frmUtmbpt
 			For i = 0 To ngoc - 1
 				' The angle is converted to radians in place, so goc holds radians after this
 				' loop. Starting min at 360 still exceeds any value found.
-				goc(i).goc = goc(i).goc * 3.14159265358979 / 180
+				goc(i).goc = goc(i).goc * Pi / 180
 				If max < goc(i).Goc Then
 					max = goc(i).Goc
 					j = i
@@ -177,7 +177,7 @@ Partial Friend Class frmUtmbpt
 			' qyy and qxy is not 0, Atan2 returns ±π/2.
 			MajorAngle(i) = Math.Atan2(2 * r(2 * i + ir(2 * i + 1)), r(2 * i + ir(2 * i)) - r(2 * i + 1 + ir(2 * i + 1)))
 			If MajorAngle(i) < 0 Then
-				MajorAngle(i) = MajorAngle(i) + 2 * 3.14159265358979
+				MajorAngle(i) = MajorAngle(i) + 2 * Pi
 			End If
 			If diem(i).X >= 0 Then
 				Khoang = Space(9 - Len(Str(Fix(diem(i).X))))
@@ -192,7 +192,7 @@ Partial Friend Class frmUtmbpt
 				Hoa = Space(9 - Len(Str(Fix(diem(i).Y))))
 			End If
 			' 90/π halves the doubled angle while converting it to degrees, so F lies in [0, 180).
-			PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & Khoang & VB6.Format(diem(i).X, "0.000") & "|" & Hoa & VB6.Format(diem(i).Y, "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + ir(2 * i))), "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + ir(2 * i)) + r(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Major(i), "0.000") & "|" & VB6.Format(Minor(i), "0.000") & "|" & VB6.Format(90 / 3.14159265358979 * MajorAngle(i), "00.0") & "|")
+			PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & Khoang & VB6.Format(diem(i).X, "0.000") & "|" & Hoa & VB6.Format(diem(i).Y, "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + ir(2 * i))), "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + ir(2 * i)) + r(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Major(i), "0.000") & "|" & VB6.Format(Minor(i), "0.000") & "|" & VB6.Format(90 / Pi * MajorAngle(i), "00.0") & "|")
 		Next i
 		PrintLine(2, " *===========================================================================*" & vbCrLf)
 		ProgressBar1.Value = 83

@@ -27,7 +27,7 @@ Partial Friend Class frmUtmbtd
         If goc(i).alfaT < 0 Then goc(i).alfaT = goc(i).alfaT + 6.28318530717958
         goc(i).alfaP = 1.570796326794895 - alfaP
         If goc(i).alfaP < 0 Then goc(i).alfaP = goc(i).alfaP + 6.28318530717958
-        goc(i).goc = goc(i).goc * 180 / 3.14159265358979
+        goc(i).goc = goc(i).goc * 180 / Pi
         ' The split truncates, and the angle is never negative here, so this is the floor; e.g.
         ' 45.5125° gives 45° 30' 45".
         goc(i).doo = Fix(goc(i).goc)
@@ -86,7 +86,7 @@ Partial Friend Class frmUtmbtd
         Yd = diem(Id).Y : Yc = diem(ic).Y
         DX = Xc - Xd : DY = Yc - Yd
         al = alfa(DX, DY)
-        al = 180 * al / 3.14159265358979 ' doi sang do
+        al = 180 * al / Pi ' doi sang do
         s = DX * DX + DY * DY
         ' This is the same azimuth derivative as in hcg, in arc-seconds. al in degrees is only
         ' left in the module field.
@@ -297,7 +297,7 @@ Partial Friend Class frmUtmbtd
         Next j
         For j = 0 To nxd - 1 : a(j) = 0 : Next j
         al = alfa(DX, DY)
-        al = 180 * al / 3.14159265358979  ' doi sang do
+        al = 180 * al / Pi  ' doi sang do
         de = Fix(al)
         mi = Fix((al - de) * 60)
         se = ((al - de) * 60 - mi) * 60

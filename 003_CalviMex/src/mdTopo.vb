@@ -56,24 +56,24 @@ Module mdTopo
             If DY > 0 Then
                 alfa = dalf
             ElseIf DY < 0 Then
-                alfa = 2 * 3.14159265358979 - dalf
+                alfa = 2 * Pi - dalf
             ElseIf DY = 0 Then
                 alfa = 0
             End If
         ElseIf DX < 0 Then
             dalf = Math.Atan(Math.Abs(DY / DX))
             If DY > 0 Then
-                alfa = 3.14159265358979 - dalf
+                alfa = Pi - dalf
             ElseIf DY < 0 Then
-                alfa = 3.14159265358979 + dalf
+                alfa = Pi + dalf
             ElseIf DY = 0 Then
-                alfa = 3.14159265358979
+                alfa = Pi
             End If
         ElseIf DX = 0 Then
             If DY > 0 Then
-                alfa = 3.14159265358979 / 2
+                alfa = Pi / 2
             ElseIf DY < 0 Then
-                alfa = 1.5 * 3.14159265358979
+                alfa = 1.5 * Pi
             End If
         End If
     End Function

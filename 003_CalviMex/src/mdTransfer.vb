@@ -186,7 +186,7 @@ Module mdTransfer
 
         ' Atan gives -π/2 to π/2, and adding π to negative values leaves L in 0 to π.
         L = Math.Atan(Y / X)
-        If L < 0 Then L += 3.14159265358979
+        If L < 0 Then L += Pi
 
         XYZtoBLH = B & " " & L & " " & H
     End Function
