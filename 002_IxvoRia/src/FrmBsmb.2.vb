@@ -53,7 +53,7 @@ Partial Friend Class frmBsmb
                                 al = alfa(dx, dy)
                                 ' Example: bearing 5.0 rad, angle 2.0 rad gives 5.0 + 2.0 +
                                 ' 3.14159 = 10.14159, and one full turn off leaves 3.85841 rad.
-                                al = al + goc(j).rad + 3.14159265358979
+                                al = al + goc(j).rad + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 Call tdt(xb, yb, al, s)
                                 diem(ic).X = xi
@@ -80,7 +80,7 @@ Partial Friend Class frmBsmb
                                 dy = yb - ya
                                 s = canh(i).s
                                 al = alfa(dx, dy)
-                                al = al - goc(j).rad + 3.14159265358979
+                                al = al - goc(j).rad + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 Call tdt(xb, yb, al, s)
                                 diem(ic).X = xi
@@ -107,7 +107,7 @@ Partial Friend Class frmBsmb
                                 dy = yb - ya
                                 s = canh(i).s
                                 al = alfa(dx, dy)
-                                al = al + goc(j).rad + 3.14159265358979
+                                al = al + goc(j).rad + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 Call tdt(xb, yb, al, s)
                                 diem(id).X = xi
@@ -130,7 +130,7 @@ Partial Friend Class frmBsmb
                                 dy = yb - ya
                                 s = canh(i).s
                                 al = alfa(dx, dy)
-                                al = al - goc(j).rad + 3.14159265358979
+                                al = al - goc(j).rad + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 Call tdt(xb, yb, al, s)
                                 diem(id).X = xi
@@ -194,7 +194,7 @@ Partial Friend Class frmBsmb
                                 al = pvi(i).rad
                                 ' Only the end is known, so the reverse bearing, bearing plus pi,
                                 ' is used from jc. Example: 0.5 rad becomes 3.64159 rad.
-                                al = al + 3.14159265358979
+                                al = al + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 Call tdt(xb, yb, al, s)
                                 diem(jd).X = xi
@@ -212,7 +212,7 @@ Partial Friend Class frmBsmb
                                 yb = diem(jc).Y
                                 s = canh(j).s
                                 al = pvi(i).rad
-                                al = al + 3.14159265358979
+                                al = al + Pi
                                 If al > 6.28318530717958 Then al = al - 6.28318530717958
                                 Call tdt(xb, yb, al, s)
                                 diem(jd).X = xi
@@ -293,7 +293,7 @@ Partial Friend Class frmBsmb
                             yb = diem(jc).Y
                             s = 1
                             al = pvi(i).rad
-                            al = al + 3.14159265358979
+                            al = al + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             Call tdt(xb, yb, al, s)
                             diem(jd).X = xi
@@ -314,7 +314,7 @@ Partial Friend Class frmBsmb
                             xb = diem(jc).X
                             yb = diem(jc).Y
                             al = pvi(i).rad
-                            al = al + 3.14159265358979
+                            al = al + Pi
                             If al > 6.28318530717958 Then al = al - 6.28318530717958
                             Call tdt(xb, yb, al, s)
                             diem(jd).X = xi
@@ -414,7 +414,7 @@ Partial Friend Class frmBsmb
                                 ' The measured angle here is at the unknown point jt, so the angle
                                 ' at jp is taken from the triangle sum. Example: 1.0 and 0.8 rad
                                 ' leave 3.14159 - 1.8 = 1.34159 rad.
-                                gocphai = 3.14159265358979 - goc(j).rad - goc(i).rad
+                                gocphai = Pi - goc(j).rad - goc(i).rad
                                 Call ght(xa, ya, xb, yb, goctrai, gocphai)
                                 diem(jt).X = xi
                                 diem(jt).Y = yi
@@ -437,7 +437,7 @@ Partial Friend Class frmBsmb
                             If it = jg And ig = jp And ip = jt Then
                                 ' Same triangle-sum rule: the angle at jt is pi minus the measured
                                 ' angles at jg and jp.
-                                goctrai = 3.14159265358979 - goc(j).rad - goc(i).rad
+                                goctrai = Pi - goc(j).rad - goc(i).rad
                                 Call ght(xa, ya, xb, yb, goctrai, gocphai)
                                 diem(jp).X = xi
                                 diem(jp).Y = yi

@@ -150,7 +150,7 @@ Partial Friend Class frmBsmb
                     TriangleInfo(tk).Dinh3 = goc(i).ip
                     ' This is the angle sum minus pi, converted to arcseconds (648000 / pi ≈
                     ' 206264.8). An excess of 1e-5 rad gives about 2.06".
-                    TriangleInfo(tk).W = (goc(i).rad + w1 + goc(kk).rad - 3.14159265358979) * 648000 / 3.14159265358979
+                    TriangleInfo(tk).W = (goc(i).rad + w1 + goc(kk).rad - Pi) * 648000 / Pi
                 End If
             End If
 tt:
@@ -177,7 +177,7 @@ tt:
                     TriangleInfo(tk).Dinh1 = goc(i).it
                     TriangleInfo(tk).Dinh2 = goc(i).ig
                     TriangleInfo(tk).Dinh3 = goc(i).ip
-                    TriangleInfo(tk).W = (goc(i).rad + w2 + goc(jj).rad - 3.14159265358979) * 648000 / 3.14159265358979
+                    TriangleInfo(tk).W = (goc(i).rad + w2 + goc(jj).rad - Pi) * 648000 / Pi
                 End If
             End If
 tt1:
@@ -191,7 +191,7 @@ tt1:
                 TriangleInfo(tk).Dinh1 = goc(i).it
                 TriangleInfo(tk).Dinh2 = goc(i).ig
                 TriangleInfo(tk).Dinh3 = goc(i).ip
-                TriangleInfo(tk).W = (goc(i).rad + goc(jj).rad + goc(kk).rad - 3.14159265358979) * 648000 / 3.14159265358979
+                TriangleInfo(tk).W = (goc(i).rad + goc(jj).rad + goc(kk).rad - Pi) * 648000 / Pi
             End If
 scan1:
         Next

@@ -132,7 +132,7 @@ Partial Friend Class frmBsmb
                 ' Wraps the angle into [0, 2π) so that it compares with the measured angle.
                 If goctrai < 0 Then goctrai = goctrai + 6.28318530717958
                 ' 648000/π is the number of arc seconds per radian, so 1e-5 rad gives about 2.06".
-                V(i) = (goctrai - goc(i).rad) * 648000.0# / 3.14159265358979
+                V(i) = (goctrai - goc(i).rad) * 648000.0# / Pi
             Next
         End If
         If ncanh <> 0 Then
@@ -163,8 +163,8 @@ Partial Friend Class frmBsmb
                 dx = Xc - Xd
                 dy = Yc - Yd
                 al = alfa(dx, dy)
-                al = 180.0# * al / 3.14159265358979
-                V(i + ngc) = al - pvi(i).rad * 180.0# / 3.14159265358979
+                al = 180.0# * al / Pi
+                V(i + ngc) = al - pvi(i).rad * 180.0# / Pi
                 If Math.Abs(V(i + ngc)) > 180.0# Then
                     V(i + ngc) = V(i + ngc) - 360.0# * Math.Sign(V(i + ngc))
                 End If

@@ -88,13 +88,13 @@ Partial Friend Class frmBsmb
             MajorAngle(i) = Atan2(2 * R(2 * i + ir(2 * i + 1)), R(2 * i + ir(2 * i)) - R(2 * i + 1 + ir(2 * i + 1)))
             ' Shifting negatives by 2π keeps the printed value positive after halving. For
             ' example, −π/4 becomes 7π/4 and prints as 157.5°.
-            If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * 3.14159265358979
+            If MajorAngle(i) < 0 Then MajorAngle(i) = MajorAngle(i) + 2 * Pi
             If diem(i).X >= 0 Then xau1 = Space(9 - Len(Str(Fix(diem(i).X))))
             If diem(i).X < 0 Then xau1 = Space(8 - Len(Str(Fix(diem(i).X))))
             If diem(i).Y >= 0 Then xau2 = Space(10 - Len(Str(Fix(diem(i).Y))))
             If diem(i).Y < 0 Then xau2 = Space(9 - Len(Str(Fix(diem(i).Y))))
             ' 180 / π / 2 converts the doubled angle to degrees and halves it in one step.
-            PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & xau1 & Format(diem(i).X, "0.000") & "|" & xau2 & Format(diem(i).Y, "0.000") & "|" & Format(mo * Sqrt(R(2 * i + ir(2 * i))), "0.000") & "|" & Format(mo * Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & Format(mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & Format(Major(i), "0.000") & "|" & Format(Minor(i), "0.000") & "|" & Format(180 / 3.14159265358979 / 2 * MajorAngle(i), "00.0") & "|")
+            PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & xau1 & Format(diem(i).X, "0.000") & "|" & xau2 & Format(diem(i).Y, "0.000") & "|" & Format(mo * Sqrt(R(2 * i + ir(2 * i))), "0.000") & "|" & Format(mo * Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & Format(mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & Format(Major(i), "0.000") & "|" & Format(Minor(i), "0.000") & "|" & Format(180 / Pi / 2 * MajorAngle(i), "00.0") & "|")
         Next i
         PrintLine(2, " *===========================================================================*" & vbCrLf)
         ProgressBar1.Value = 57
@@ -109,7 +109,7 @@ Partial Friend Class frmBsmb
                 ' Angles are in radians. Degrees, minutes and seconds are split by truncation, so
                 ' 45.5125° gives 45° 30' 45.00". The first ngoc entries of V are angle corrections
                 ' in seconds, and distance corrections follow at V(i + ngoc).
-                deg = goc(i).rad * 180 / 3.14159265358979 : de = Fix(deg) : mi = Fix((deg - de) * 60) : se = ((deg - de) * 60 - mi) * 60
+                deg = goc(i).rad * 180 / Pi : de = Fix(deg) : mi = Fix((deg - de) * 60) : se = ((deg - de) * 60 - mi) * 60
                 deg = deg + V(i) / 3600 : de1 = Fix(deg) : mi1 = Fix((deg - de1) * 60) : se1 = ((deg - de1) * 60 - mi1) * 60
                 ' Str of a one-digit value has length 2, so degrees are padded to three
                 ' characters: " 05", " 45", "145".
