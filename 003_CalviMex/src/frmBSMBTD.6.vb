@@ -30,8 +30,8 @@ Partial Friend Class frmBsmbtd
         s = DX * DX + DY * DY
         ' 206264.806247097 is arcseconds per radian, and s here is the squared length. Example: DX
         ' = 0, DY = 100 gives s = 10000 and b = 2062.648 arcseconds per unit of X.
-        b = 206264.806247097 * DY / s
-        e = -206264.806247097 * DX / s
+        b = ro * DY / s
+        e = -ro * DX / s
         a(2 * nd) = al - pvi(i).rad * 180 / Pi
         If Math.Abs(a(2 * nd)) > 180 Then
             a(2 * nd) = a(2 * nd) - 360 * Math.Sign(a(2 * nd))
@@ -99,8 +99,8 @@ Partial Friend Class frmBsmbtd
 		mi = Fix((al - de) * 60)
 		se = ((al - de) * 60 - mi) * 60
 		s = DX * DX + DY * DY
-		b = 206264.806247097 * DY / s
-		e = -206264.806247097 * DX / s
+		b = ro * DY / s
+		e = -ro * DX / s
 		For j = 0 To nxd - 1
 			a(j) = 0
 		Next 

@@ -437,7 +437,7 @@ Partial Friend Class frmBsmbpt
                 ' prints as 1/25400. The last column adds the transverse term Fa*s/rho^2, where
                 ' 206264.806247097 is the number of arc seconds per radian. For example, 2" over
                 ' 1000 m gives 2*1000/206264.8 = 0.0097 m.
-                PrintLine(FileNum, " \cell \qr\intbl 1/" & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00 \cell \qr\intbl " & VB6.Format(mo * Math.Sqrt(Fa), fse) & "\cell " & VB6.Format(mo * Math.Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), fmtS) + " \cell}")
+                PrintLine(FileNum, " \cell \qr\intbl 1/" & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00 \cell \qr\intbl " & VB6.Format(mo * Math.Sqrt(Fa), fse) & "\cell " & VB6.Format(mo * Math.Sqrt(fs + Fa * s / ro / ro), fmtS) + " \cell}")
                 ' The variable min keeps the smallest S/mS, which is the weakest relative
                 ' precision. The variables max1 and max2 keep the largest azimuth error and the
                 ' largest mutual error. Each stores its point pair for the summary.
@@ -451,8 +451,8 @@ Partial Friend Class frmBsmbpt
                     d2 = dohinh(i).id
                     c2 = dohinh(i).ic
                 End If
-                If max2 < mo * Math.Sqrt(fs + Fa * s / (206264.806247097 * 206264.806247097)) Then
-                    max2 = mo * Math.Sqrt(fs + Fa * s / (206264.806247097 * 206264.806247097))
+                If max2 < mo * Math.Sqrt(fs + Fa * s / (ro * ro)) Then
+                    max2 = mo * Math.Sqrt(fs + Fa * s / (ro * ro))
                     d3 = dohinh(i).id
                     c3 = dohinh(i).ic
                 End If

@@ -236,8 +236,8 @@ line2:
         a(io) = (gd - goc(i).rad) * 648000.0# / Pi
         ia(io) = 2 * sdm
         st = dxt * dxt + dyt * dyt : sp = dxp * dxp + dyp * dyp
-        tgt = (206264.806247097 * dyt) / st : tgp = (206264.806247097 * dyp) / sp
-        ha = (-206264.806247097 * dxt) / st : hb = (-206264.806247097 * dxp) / sp
+        tgt = (ro * dyt) / st : tgp = (ro * dyp) / sp
+        ha = (-ro * dxt) / st : hb = (-ro * dxp) / sp
         If it < sdm Then
             io -= 2
             a(io) = tgt : a(io + 1) = ha
@@ -297,7 +297,7 @@ line2:
         If ma > 0 Then Po = 1.0# / (ma * ma)
         P(i + ngc) = Po
         dx = diem(ic).X - diem(id).X : dy = diem(ic).Y - diem(id).Y : al = alfa(dx, dy) : al = 180 * al / Pi : s = dx * dx + dy * dy
-        t1 = (206264.806247097 * dy) / s : t2 = -(206264.806247097 * dx) / s
+        t1 = (ro * dy) / s : t2 = -(ro * dx) / s
         io = 6
         ' Free term in degrees here, converted to seconds below.
         a(io) = al - pvi(i).rad * 180 / Pi
@@ -383,7 +383,7 @@ line2:
         Next 'Tinh gio goc va do dai 168 de
         ' Example: al = 123.5125 degrees gives de = 123, mi = 30, se = 45. After s *= s, ca and sa
         ' become azimuth coefficients in seconds per unit.
-        al = alfa(dx, dy) : al = 180 * al / Pi : de = Fix(al) : mi = Fix((al - de) * 60) : se = ((al - de) * 60 - mi) * 60 : s *= s : ca = (206264.806247097 * dy) / s : sa = -(206264.806247097 * dx) / s 'de mi se
+        al = alfa(dx, dy) : al = 180 * al / Pi : de = Fix(al) : mi = Fix((al - de) * 60) : se = ((al - de) * 60 - mi) * 60 : s *= s : ca = (ro * dy) / s : sa = -(ro * dx) / s 'de mi se
         'tuong ho h, k theo gio goc 166 de
         For j = 0 To io : n(j) = 0.0# : Next
         If id < ic Then

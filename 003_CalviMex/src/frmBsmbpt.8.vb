@@ -256,7 +256,7 @@ Private Sub GhiKetQuaRaTepText()
 			' The 206264.806 factor converts seconds to radians, so the azimuth error becomes a
 			' transverse error at distance S. For ma = 2" and S = 1000 m this is about 0.0097 m,
 			' which is combined with mS into M(th).
-			PrintLine(2, "  |" & diem(dohinh(i).id).Ten & Space(8 - Len(diem(dohinh(i).id).Ten)) & "|" & diem(dohinh(i).ic).Ten & Space(8 - Len(diem(dohinh(i).ic).Ten)) & "|" & Space(7 - xau) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(mo * Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Math.Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), "0.000") & "|")
+			PrintLine(2, "  |" & diem(dohinh(i).id).Ten & Space(8 - Len(diem(dohinh(i).id).Ten)) & "|" & diem(dohinh(i).ic).Ten & Space(8 - Len(diem(dohinh(i).ic).Ten)) & "|" & Space(7 - xau) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(mo * Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Math.Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
 
 			If min > (Math.Sqrt(s) / (mo * Math.Sqrt(fs))) Then
 				min = (Math.Sqrt(s) / (mo * Math.Sqrt(fs)))
@@ -268,8 +268,8 @@ Private Sub GhiKetQuaRaTepText()
 				d2 = dohinh(i).id
 				c2 = dohinh(i).ic
 			End If
-			If max2 < (mo * Math.Sqrt(fs + (Fa * s) / (206264.806247097 * 206264.806247097))) Then
-				max2 = (mo * Math.Sqrt(fs + (Fa * s) / (206264.806247097 * 206264.806247097)))
+			If max2 < (mo * Math.Sqrt(fs + (Fa * s) / (ro * ro))) Then
+				max2 = (mo * Math.Sqrt(fs + (Fa * s) / (ro * ro)))
 				d3 = dohinh(i).id
 				c3 = dohinh(i).ic
 			End If

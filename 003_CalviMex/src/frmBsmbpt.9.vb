@@ -404,7 +404,7 @@ Partial Friend Class frmBsmbpt
                 ' 1/12250 prints as 1/12200. In the mutual error, Fa is in square arc seconds and
                 ' is divided by rho squared (rho = 206264.806... arc seconds per radian) so that
                 ' Fa*s is in square metres before it is added to fs.
-                PrintLine(5, " \cell \qr\intbl 1/" & CStr(Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0)) & "00 \cell \qr\intbl " & VB6.Format(mo * Math.Sqrt(Fa), mang1) & "\cell " & VB6.Format(mo * Math.Sqrt(fs + (Fa * s / 206264.806247097 / 206264.806247097)), sss) & " \cell}")
+                PrintLine(5, " \cell \qr\intbl 1/" & CStr(Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0)) & "00 \cell \qr\intbl " & VB6.Format(mo * Math.Sqrt(Fa), mang1) & "\cell " & VB6.Format(mo * Math.Sqrt(fs + (Fa * s / ro / ro)), sss) & " \cell}")
                 ' The weakest side is the one with the smallest S/mS. The strict comparisons keep
                 ' the first pair on ties, and the same rule applies to the two maxima below.
                 If min > Math.Sqrt(s) / (mo * Math.Sqrt(fs)) Then

@@ -411,8 +411,8 @@ thoat_for3:
         Dim gct, gcp, gvt, gvp As Double
         ' The coefficients use the same seconds-per-radian factor, so they match the free term's
         ' units.
-        gct = 206264.806247097 * dyt / st : gcp = 206264.806247097 * dyp / sp
-        gvt = -206264.806247097 * dxt / st : gvp = -206264.806247097 * dxp / sp
+        gct = ro * dyt / st : gcp = ro * dyp / sp
+        gvt = -ro * dxt / st : gvp = -ro * dxp / sp
         ' Only points below nd have unknowns, two per point at 2k and 2k+1; the station gets the
         ' difference of both sides.
         If it < nd Then a(2 * it) = gct : a(2 * it + 1) = gvt

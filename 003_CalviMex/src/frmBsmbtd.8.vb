@@ -407,7 +407,7 @@ Partial Friend Class frmBsmbtd
             ' 1/133300. 206264.806247097 is seconds per radian. Dividing Fa·s by its square puts
             ' the azimuth term in the same squared length unit as fs. With mo = 1, fs = 0.0001, Fa
             ' = 4 and s = 1000², the last column is √(0.0001 + 0.000094) ≈ 0.0139.
-            PrintLine(5, " \cell \qr\intbl 1/" & CStr(Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0)) & "00 \cell \qr\intbl " & VB6.Format(mo * Math.Sqrt(Fa), txtse.Text) & "\cell " & VB6.Format(mo * Math.Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), txtS.Text) & " \cell}")
+            PrintLine(5, " \cell \qr\intbl 1/" & CStr(Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0)) & "00 \cell \qr\intbl " & VB6.Format(mo * Math.Sqrt(Fa), txtse.Text) & "\cell " & VB6.Format(mo * Math.Sqrt(fs + Fa * s / ro / ro), txtS.Text) & " \cell}")
             If min > Math.Sqrt(s) / (mo * Math.Sqrt(fs)) Then
                 min = Math.Sqrt(s) / (mo * Math.Sqrt(fs))
                 d1 = dohinh(i).dd
@@ -418,8 +418,8 @@ Partial Friend Class frmBsmbtd
                 d2 = dohinh(i).dd
                 c2 = dohinh(i).dc
             End If
-            If max2 < mo * Math.Sqrt(fs + Fa * s / (206264.806247097 * 206264.806247097)) Then
-                max2 = mo * Math.Sqrt(fs + Fa * s / (206264.806247097 * 206264.806247097))
+            If max2 < mo * Math.Sqrt(fs + Fa * s / (ro * ro)) Then
+                max2 = mo * Math.Sqrt(fs + Fa * s / (ro * ro))
                 d3 = dohinh(i).dd
                 c3 = dohinh(i).dc
             End If

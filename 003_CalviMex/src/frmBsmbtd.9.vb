@@ -277,7 +277,7 @@ Partial Friend Class frmBsmbtd
             ' The last column is mo * Sqrt(fs + Fa * s / rho^2), with rho = 206264.806247097
             ' seconds per radian. Fa is in square seconds and s is the squared length, so the
             ' azimuth term becomes square metres.
-            PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dd).Ten))) & "|" & diem(dohinh(i).dc).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dc).Ten))) & "|" & Space(7 - Xau) & VB6.Format(Sqrt(s), "0.000") & " | " & VB6.Format(mo * Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Sqrt(s) / (mo * Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), "0.000") & "|")
+            PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dd).Ten))) & "|" & diem(dohinh(i).dc).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dc).Ten))) & "|" & Space(7 - Xau) & VB6.Format(Sqrt(s), "0.000") & " | " & VB6.Format(mo * Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Sqrt(s) / (mo * Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
             'TÌM SONG TUYEN NGAN NHAT DE XAC DINH DOAN CANH YEU NHAT .
             If min > Sqrt(s) / (mo * Sqrt(fs)) Then min = Sqrt(s) / (mo * Sqrt(fs)) : d1 = dohinh(i).dd : c1 = dohinh(i).dc
             'Tim moA lon nhat .

@@ -239,7 +239,7 @@ Partial Friend Class frmCDNgang
             ' 206264.806247097 is the number of arc-seconds in a radian. M(th) adds the transverse
             ' error to the length variance, so an azimuth error of 2" over 1000 m adds about
             ' 2*1000/206265 = 0.0097 m.
-            PrintLine(2, "  |" & diem(CInt(dohinh(CInt(i)).dd)).Ten & Space(8 - Len(diem(CInt(dohinh(CInt(i)).dd)).Ten)) & "|" & diem(CInt(dohinh(CInt(i)).dc)).Ten & Space(8 - Len(diem(CInt(dohinh(CInt(i)).dc)).Ten)) & "|" & Space(7 - Xau) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(mo * Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00|" & xau2 & Fix(de) & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Math.Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), "0.000") & "|")
+            PrintLine(2, "  |" & diem(CInt(dohinh(CInt(i)).dd)).Ten & Space(8 - Len(diem(CInt(dohinh(CInt(i)).dd)).Ten)) & "|" & diem(CInt(dohinh(CInt(i)).dc)).Ten & Space(8 - Len(diem(CInt(dohinh(CInt(i)).dc)).Ten)) & "|" & Space(7 - Xau) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(mo * Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00|" & xau2 & Fix(de) & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Math.Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
             If min > Math.Sqrt(s) / (mo * Math.Sqrt(fs)) Then
                 min = Math.Sqrt(s) / (mo * Math.Sqrt(fs))
                 d1 = dohinh(CInt(i)).dd
@@ -250,8 +250,8 @@ Partial Friend Class frmCDNgang
                 d2 = dohinh(CInt(i)).dd
                 c2 = dohinh(CInt(i)).dc
             End If
-            If max2 < mo * Math.Sqrt(fs + Fa * s / (206264.806247097 * 206264.806247097)) Then
-                max2 = mo * Math.Sqrt(fs + Fa * s / (206264.806247097 * 206264.806247097))
+            If max2 < mo * Math.Sqrt(fs + Fa * s / (ro * ro)) Then
+                max2 = mo * Math.Sqrt(fs + Fa * s / (ro * ro))
                 d3 = dohinh(CInt(i)).dd
                 c3 = dohinh(CInt(i)).dc
             End If

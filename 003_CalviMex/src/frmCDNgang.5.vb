@@ -440,10 +440,10 @@ Partial Friend Class frmCDNgang
         ' 206264.8 (seconds per radian) makes the coefficients arc-seconds per coordinate unit.
         ' The station's x coefficients are minus the sum of the two outer ones, so the three
         ' always sum to zero.
-        k = 206264.806247097 * dyt / st
-        m2 = 206264.806247097 * dyp / sp
-        l = -206264.806247097 * dxt / st
-        m1 = -206264.806247097 * dxp / sp
+        k = ro * dyt / st
+        m2 = ro * dyp / sp
+        l = -ro * dxt / st
+        m1 = -ro * dxp / sp
         If it < nd Then a(2 * it) = k : a(2 * it + 1) = l
         If ig < nd Then a(2 * ig) = m2 - k : a(2 * ig + 1) = m1 - l
         If ip < nd Then a(2 * ip) = -m2 : a(2 * ip + 1) = -m1

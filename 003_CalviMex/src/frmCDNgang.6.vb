@@ -33,8 +33,8 @@ Partial Friend Class frmCDNgang
         s = DX * DX + DY * DY
         ' s is the squared distance here. 206264.806 is arcseconds per radian, so l1 and l2 are
         ' the azimuth derivatives in arcseconds per coordinate unit.
-        l1 = 206264.806247097 * DY / s
-        l2 = -206264.806247097 * DX / s
+        l1 = ro * DY / s
+        l2 = -ro * DX / s
         a(2 * nd) = al - pvi(i).rad * 180 / Pi
         If Math.Abs(a(2 * nd)) > 180 Then a(2 * nd) = a(2 * nd) - 360 * Math.Sign(a(2 * nd))
 
@@ -102,8 +102,8 @@ Partial Friend Class frmCDNgang
         mi = Fix((al - de) * 60)
         se = ((al - de) * 60 - mi) * 60
         s = DX * DX + DY * DY
-        l1 = 206264.806247097 * DY / s 'Dao ham bang goc Alpha theo To doan
-        l2 = -206264.806247097 * DX / s 'Dao ham bang goc Alpha theo Xu doan
+        l1 = ro * DY / s 'Dao ham bang goc Alpha theo To doan
+        l2 = -ro * DX / s 'Dao ham bang goc Alpha theo Xu doan
         For j = 0 To nxd - 1
             a(j) = 0
         Next

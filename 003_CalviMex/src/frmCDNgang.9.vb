@@ -425,7 +425,7 @@ Partial Friend Class frmCDNgang
             ' Math.Round sends a .5 to the even neighbour. The last column adds the azimuth
             ' error turned into a transverse error, Fa*S²/rho² with rho = 206264.806247097
             ' seconds per radian. For example, 2" over 1000 m is about 0.0097 m.
-            PrintLine(5, " \cell \qr\intbl 1/" & CStr(System.Math.Round(System.Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0)) & "00 \cell \qr\intbl " & VB6.Format(mo * System.Math.Sqrt(Fa), txtse.Text) & "\cell " & VB6.Format(mo * System.Math.Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), txtS.Text) & " \cell}")
+            PrintLine(5, " \cell \qr\intbl 1/" & CStr(System.Math.Round(System.Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0)) & "00 \cell \qr\intbl " & VB6.Format(mo * System.Math.Sqrt(Fa), txtse.Text) & "\cell " & VB6.Format(mo * System.Math.Sqrt(fs + Fa * s / ro / ro), txtS.Text) & " \cell}")
             ' min keeps the smallest S/mS, the weakest relative accuracy. max1 and max2 keep
             ' the largest azimuth and mutual errors, each with its point pair.
             If min > Math.Sqrt(s) / (mo * Math.Sqrt(fs)) Then
@@ -438,8 +438,8 @@ Partial Friend Class frmCDNgang
                 d2 = dohinh(i).dd
                 c2 = dohinh(i).dc
             End If
-            If max2 < mo * System.Math.Sqrt(fs + Fa * s / 206264.806247097 ^ 2) Then
-                max2 = mo * System.Math.Sqrt(fs + Fa * s / 206264.806247097 ^ 2)
+            If max2 < mo * System.Math.Sqrt(fs + Fa * s / ro ^ 2) Then
+                max2 = mo * System.Math.Sqrt(fs + Fa * s / ro ^ 2)
                 d3 = dohinh(i).dd
                 c3 = dohinh(i).dc
             End If

@@ -44,10 +44,10 @@ Partial Friend Class frmUtmbpt
         Dim m5, m4, m2, m3 As Double
         ' 206264.806… = 180·3600/π, seconds per radian, so angle coefficients are in seconds per
         ' coordinate unit.
-        m5 = 206264.806247097 * dyt / st
-        m4 = 206264.806247097 * dyp / sp
-        m2 = -206264.806247097 * dxt / st
-        m3 = -206264.806247097 * dxp / sp
+        m5 = ro * dyt / st
+        m4 = ro * dyp / sp
+        m2 = -ro * dxt / st
+        m3 = -ro * dxp / sp
 
         ' Points with index >= sdm have no unknowns, so their coefficients are left out.
         If it <sdm Then a(2 * it)=m5
@@ -104,8 +104,8 @@ Partial Friend Class frmUtmbpt
         s = dx * dx + dy * dy
 
         Dim m4, m5 As Double
-        m4 = 206264.806247097 * dy / s
-        m5 = -206264.806247097 * dx / s
+        m4 = ro * dy / s
+        m5 = -ro * dx / s
         If Id < sdm Then a(2 * Id) = m4
         If Id < sdm Then a(2 * Id + 1) = m5
         If ic < sdm Then a(2 * ic) = -m4
@@ -151,8 +151,8 @@ Partial Friend Class frmUtmbpt
         se = ((al - de) * 60 - mi) * 60
         s = dx * dx + dy * dy
         Dim m4, m5 As Double
-        m4 = 206264.806247097 * dy / s
-        m5 = -206264.806247097 * dx / s
+        m4 = ro * dy / s
+        m5 = -ro * dx / s
         For j = 0 To nxd - 1 : a(j) = 0 : Next j
         If Id < sdm Then a(2 * Id) = m4
         If Id < sdm Then a(2 * Id + 1) = m5

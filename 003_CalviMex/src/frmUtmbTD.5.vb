@@ -222,7 +222,7 @@ Partial Friend Class frmUtmbtd
 				If Len(Str(de)) = 4 Then vite = ""
 				' M(th) = sqrt(mS² + (ma″·S/ρ″)²), with ρ″ = 206264.8 and s the squared length.
 				' Example: mS=0.01 m, ma=2″, S=1000 m gives about 0.0139 m.
-				PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(8 - Len(diem(dohinh(i).dd).Ten)) & "|" & diem(dohinh(i).dc).Ten & Space(8 - Len(diem(dohinh(i).dc).Ten)) & "|" & Space(7 - kho) & VB6.Format(Math.Sqrt(s), "0.0000") & "| " & VB6.Format(Math.Sqrt(fs), "0.0000") & "|1/" & Space(6 - vita) & Math.Round((Math.Sqrt(s) / Math.Sqrt(fs)) / 100, 0) & "00|" & vite & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(Math.Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), "0.0000") & "|")
+				PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(8 - Len(diem(dohinh(i).dd).Ten)) & "|" & diem(dohinh(i).dc).Ten & Space(8 - Len(diem(dohinh(i).dc).Ten)) & "|" & Space(7 - kho) & VB6.Format(Math.Sqrt(s), "0.0000") & "| " & VB6.Format(Math.Sqrt(fs), "0.0000") & "|1/" & Space(6 - vita) & Math.Round((Math.Sqrt(s) / Math.Sqrt(fs)) / 100, 0) & "00|" & vite & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(Math.Sqrt(fs + Fa * s / ro / ro), "0.0000") & "|")
 				If min > Math.Sqrt(s) / Math.Sqrt(fs) Then
 					min = Math.Sqrt(s) / Math.Sqrt(fs)
 					d1 = dohinh(i).dd
@@ -233,8 +233,8 @@ Partial Friend Class frmUtmbtd
 					d2 = dohinh(i).dd
 					c2 = dohinh(i).dc
 				End If
-				If max2 < Math.Sqrt(fs + Fa * s / (206264.806247097 * 206264.806247097)) Then
-					max2 = Math.Sqrt(fs + Fa * s / (206264.806247097 * 206264.806247097))
+				If max2 < Math.Sqrt(fs + Fa * s / (ro * ro)) Then
+					max2 = Math.Sqrt(fs + Fa * s / (ro * ro))
 					d3 = dohinh(i).dd
 					c3 = dohinh(i).dc
 				End If

@@ -234,7 +234,7 @@ Partial Friend Class frmUtmbpt
 				' s is used as a squared length. 206264.806… is the number of arc seconds per
 				' radian, so M(th) = √(mS² + (ma/ρ)²·S²). For S = 1000 m, mS² = 1e-4 and ma = 2″,
 				' M(th) = 0.0139 m.
-				PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(8 - Len(diem(dohinh(i).dd).Ten)) & "|" & diem(dohinh(i).dc).Ten & Space(8 - Len(diem(dohinh(i).dc).Ten)) & "|" & Space(7 - Bu) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - Khoang) & Math.Round(Math.Sqrt(s) / Math.Sqrt(fs) / 100, 0) & "00|" & Hoa & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(Math.Sqrt(fs + Fa * s / 206264.806247097# / 206264.806247097#), "0.000") & "|")
+				PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(8 - Len(diem(dohinh(i).dd).Ten)) & "|" & diem(dohinh(i).dc).Ten & Space(8 - Len(diem(dohinh(i).dc).Ten)) & "|" & Space(7 - Bu) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - Khoang) & Math.Round(Math.Sqrt(s) / Math.Sqrt(fs) / 100, 0) & "00|" & Hoa & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(Math.Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
 				' This tracks the smallest S/mS, which is the weakest relative side accuracy.
 				If min > Math.Sqrt(s) / Math.Sqrt(fs) Then
 					min = Math.Sqrt(s) / Math.Sqrt(fs)
@@ -246,8 +246,8 @@ Partial Friend Class frmUtmbpt
 					d2 = dohinh(i).dd
 					c2 = dohinh(i).dc
 				End If
-				If max2 < Math.Sqrt(fs + Fa * s / (206264.806247097# * 206264.806247097#)) Then
-					max2 = Math.Sqrt(fs + Fa * s / (206264.806247097# * 206264.806247097#))
+				If max2 < Math.Sqrt(fs + Fa * s / (ro * ro)) Then
+					max2 = Math.Sqrt(fs + Fa * s / (ro * ro))
 					d3 = dohinh(i).dd
 					c3 = dohinh(i).dc
 				End If

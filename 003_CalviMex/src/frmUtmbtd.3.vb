@@ -37,10 +37,10 @@ Partial Friend Class frmUtmbtd
         sp = dxp * dxp + dyp * dyp
         ' Coefficients are in arc-seconds (206264.8" per radian) per unit of coordinate; this is
         ' the derivative of the azimuth to the back point.
-        dgt = 206264.806247097 * dyt / st
-        dpt = 206264.806247097 * dyp / sp
-        dg = -206264.806247097 * dxt / st
-        dp = -206264.806247097 * dxp / sp
+        dgt = ro * dyt / st
+        dpt = ro * dyp / sp
+        dg = -ro * dxt / st
+        dp = -ro * dxp / sp
         If it < nd Then a((2 * it)) = dgt : a((2 * it) + 1) = dg
         ' The station gets the difference of its two direction terms. The back point gets its own
         ' term with a plus sign and the forward point with a minus sign.
@@ -90,7 +90,7 @@ Partial Friend Class frmUtmbtd
         s = DX * DX + DY * DY
         ' This is the same azimuth derivative as in hcg, in arc-seconds. al in degrees is only
         ' left in the module field.
-        dax = 206264.806247097 * DY / s : day = -206264.806247097 * DX / s
+        dax = ro * DY / s : day = -ro * DX / s
         If Id < nd Then a((2 * Id)) = dax : a((2 * Id) + 1) = day
         If ic < nd Then a((2 * ic)) = -dax : a((2 * ic) + 1) = -day
     End Sub
@@ -304,8 +304,8 @@ Partial Friend Class frmUtmbtd
         ' From here s is the squared length, so after return s no longer holds the distance. stb
         ' has already taken the length.
         s = DX * DX + DY * DY
-        csx = 206264.806247097 * DY / s   'Hs phuong trinh ht
-        csy = -206264.806247097 * DX / s  ' Hs phuong trinh hw
+        csx = ro * DY / s   'Hs phuong trinh ht
+        csy = -ro * DX / s  ' Hs phuong trinh hw
         For j = 0 To nxd - 1 : a(j) = 0 : Next j
         If Id < nd Then a((2 * Id)) = csx : a((2 * Id) + 1) = csy
         If ic < nd Then a((2 * ic)) = -csx : a((2 * ic) + 1) = -csy
