@@ -310,10 +310,10 @@ taolaitoado:    'Tính lại toạ độ
         ' 206264.806247097 is 648000/PI, seconds per radian. st and sp are squared lengths.
         st = dxt * dxt + dyt * dyt
         sp = dxp * dxp + dyp * dyp
-        st1 = 206264.806247097 * dyt / st
-        st2 = 206264.806247097 * dyp / sp
-        a1 = -206264.806247097 * dxt / st
-        a2 = -206264.806247097 * dxp / sp
+        st1 = ro * dyt / st
+        st2 = ro * dyp / sp
+        a1 = -ro * dxt / st
+        a2 = -ro * dxp / sp
         If it < sdm Then
             io -= 2
             a(io) = st1
@@ -388,8 +388,8 @@ taolaitoado:    'Tính lại toạ độ
         al = 180 * al / PI
         s = dx * dx + dy * dy
         ' Despite their names, cos1 and sin1 hold rho·dy/s² and −rho·dx/s², with s squared.
-        cos1 = +206264.806247097 * dy / s
-        sin1 = -206264.806247097 * dx / s
+        cos1 = +ro * dy / s
+        sin1 = -ro * dx / s
         io = 6
         ' Formed in degrees, then ×3600 so the misclosure is in seconds like the coefficients.
         a(io) = al - pvi(i).rad * 180 / PI
@@ -496,8 +496,8 @@ taolaitoado:    'Tính lại toạ độ
         de = Fix(al) : mi = Fix((al - de) * 60) : se = ((al - de) * 60 - mi) * 60
         ' From here s is the squared length. The true length was already added to stb.
         s = s * s
-        a1 = 206264.806247097 * dy / s
-        b1 = -206264.806247097 * dx / s
+        a1 = ro * dy / s
+        b1 = -ro * dx / s
         For j = 0 To io
             g(j) = 0
         Next j

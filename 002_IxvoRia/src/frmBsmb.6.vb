@@ -213,13 +213,13 @@ Partial Friend Class frmBsmb
                 ' ρ = 206264.806… seconds per radian turns the azimuth error into a transverse
                 ' shift: M(th) = mo·√(fs + Fa·S²/ρ²), where s is already S². With mS = 0.010 m, ma
                 ' = 2" and S = 1000 m, M(th) = 0.014 m.
-                PrintLine(2, "  |" & diem(dohinh(i).id).Ten & Space(8 - Len(diem(dohinh(i).id).Ten)) & "|" & diem(dohinh(i).ic).Ten & Space(8 - Len(diem(dohinh(i).ic).Ten)) & "|" & Space(7 - xau) & Format(Sqrt(s), "0.000") & " | " & Format(mo * Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Round(Sqrt(s) / (mo * Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & Format(mi, "00") & " " & Format(se, "00.00") & "|" & Format(mo * Sqrt(Fa), "00.00") & "|" & Format(mo * Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), "0.000") & "|")
+                PrintLine(2, "  |" & diem(dohinh(i).id).Ten & Space(8 - Len(diem(dohinh(i).id).Ten)) & "|" & diem(dohinh(i).ic).Ten & Space(8 - Len(diem(dohinh(i).ic).Ten)) & "|" & Space(7 - xau) & Format(Sqrt(s), "0.000") & " | " & Format(mo * Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Round(Sqrt(s) / (mo * Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & Format(mi, "00") & " " & Format(se, "00.00") & "|" & Format(mo * Sqrt(Fa), "00.00") & "|" & Format(mo * Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
                 ' min keeps the smallest S/mS, the weakest relative length. max1 and max2 keep the
                 ' largest azimuth error and M(th), and the d/c pairs hold the point indices for
                 ' the summary.
                 If min > Sqrt(s) / (mo * Sqrt(fs)) Then min = Sqrt(s) / (mo * Sqrt(fs)) : d1 = dohinh(i).id : c1 = dohinh(i).ic
                 If max1 < mo * Sqrt(Fa) Then max1 = mo * Sqrt(Fa) : d2 = dohinh(i).id : c2 = dohinh(i).ic
-                If max2 < mo * Sqrt(fs + (Fa * s / (206264.806247097 ^ 2))) Then max2 = mo * Sqrt(fs + (Fa * s / (206264.806247097 ^ 2))) : d3 = dohinh(i).id : c3 = dohinh(i).ic
+                If max2 < mo * Sqrt(fs + (Fa * s / (ro ^ 2))) Then max2 = mo * Sqrt(fs + (Fa * s / (ro ^ 2))) : d3 = dohinh(i).id : c3 = dohinh(i).ic
             End If
         Next
         stb = stb / dem

@@ -373,7 +373,7 @@ Partial Friend Class frmBsmb
                 ' hundreds and printed with "00" appended: a ratio of 123456 becomes 1234.56,
                 ' rounds to 1235, and prints as 1/123500. Math.Round rounds a .5 to the even
                 ' neighbour.
-                PrintLine(5, " \cell \qr\intbl 1/" & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00 \cell \qr\intbl " & Format(mo * Math.Sqrt(Fa), sfe) & "\cell " & Format(mo * Math.Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097), sfs) & " \cell}")
+                PrintLine(5, " \cell \qr\intbl 1/" & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00 \cell \qr\intbl " & Format(mo * Math.Sqrt(Fa), sfe) & "\cell " & Format(mo * Math.Sqrt(fs + Fa * s / ro / ro), sfs) & " \cell}")
                 If min > Math.Sqrt(s) / (mo * Math.Sqrt(fs)) Then
                     min = Math.Sqrt(s) / (mo * Math.Sqrt(fs))
                     d1 = dohinh(i).id
@@ -386,8 +386,8 @@ Partial Friend Class frmBsmb
                 End If
                 ' 206264.806247097 ^ 2 gives the same value as dividing twice at 309, so the
                 ' maximum matches the printed column.
-                If max2 < mo * Math.Sqrt(fs + Fa * s / 206264.806247097 ^ 2) Then
-                    max2 = mo * Math.Sqrt(fs + Fa * s / 206264.806247097 ^ 2)
+                If max2 < mo * Math.Sqrt(fs + Fa * s / ro ^ 2) Then
+                    max2 = mo * Math.Sqrt(fs + Fa * s / ro ^ 2)
                     d3 = dohinh(i).id
                     c3 = dohinh(i).ic
                 End If

@@ -398,7 +398,7 @@ Partial Friend Class frmBsmb
                 ' rounds a half to even, so 1234.5 gives 1234. The mutual error adds Fa*s/rho^2 to
                 ' fs, where rho is arc-seconds per radian. With mo=1, fs=0.0001, Fa=4 and s=1e6
                 ' (S=1000 m) it gives sqrt(0.0001+0.000094), about 0.0139 m.
-                PrintLine(5, " \cell \qr\intbl 1/" & Math.Round(System.Math.Sqrt(s) / (mo * System.Math.Sqrt(fs)) / 100, 0) & "00 \cell \qr\intbl " & Format(mo * Sqrt(Fa), s1) & "\cell " & Format((mo * Sqrt(fs + Fa * s / 206264.806247097 / 206264.806247097)), s3) & " \cell}")
+                PrintLine(5, " \cell \qr\intbl 1/" & Math.Round(System.Math.Sqrt(s) / (mo * System.Math.Sqrt(fs)) / 100, 0) & "00 \cell \qr\intbl " & Format(mo * Sqrt(Fa), s1) & "\cell " & Format((mo * Sqrt(fs + Fa * s / ro / ro)), s3) & " \cell}")
 
                 If min > (System.Math.Sqrt(s) / (mo * System.Math.Sqrt(fs))) Then
                     min = (System.Math.Sqrt(s) / (mo * System.Math.Sqrt(fs)))
