@@ -193,7 +193,7 @@ Partial Friend Class frmCDNgang
                     Me.BangNhapdiemgoc.Rows(i - 1).Cells(1).Value = MangXau(1)
                     Me.BangNhapdiemgoc.Rows(i - 1).Cells(2).Value = MangXau(2)
                 Else
-                    MsgBox("Dòng nhập điểm gốc " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", 16, "Thông báo")
+                    MsgBox("Dòng nhập điểm gốc " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", MsgBoxStyle.Critical, "Thông báo")
                     FileClose(1)
                     Exit Sub
                 End If
@@ -209,7 +209,7 @@ Partial Friend Class frmCDNgang
                         Me.BangNhapgocdo.Rows(i - 1).Cells(2).Value = MangXau(2)
                         Me.BangNhapgocdo.Rows(i - 1).Cells(3).Value = MangXau(3) & "  " & MangXau(4) & " " & MangXau(5)
                     Else
-                        MsgBox("Dòng nhập góc đo " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", 16, "Thông báo")
+                        MsgBox("Dòng nhập góc đo " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", MsgBoxStyle.Critical, "Thông báo")
                         FileClose(1)
                         Exit Sub
                     End If
@@ -225,7 +225,7 @@ Partial Friend Class frmCDNgang
                         Me.BangNhapcanhdo.Rows(i - 1).Cells(1).Value = MangXau(1)
                         Me.BangNhapcanhdo.Rows(i - 1).Cells(2).Value = MangXau(2)
                     Else
-                        MsgBox("Dòng nhập cạnh đo " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", 16, "Thông báo")
+                        MsgBox("Dòng nhập cạnh đo " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", MsgBoxStyle.Critical, "Thông báo")
                         FileClose(1)
                         Exit Sub
                     End If
@@ -241,7 +241,7 @@ Partial Friend Class frmCDNgang
                         Me.BangNhappvigoc.Rows(i - 1).Cells(1).Value = MangXau(1)
                         Me.BangNhappvigoc.Rows(i - 1).Cells(2).Value = MangXau(2) & "  " & MangXau(3) & "  " & MangXau(4)
                     Else
-                        MsgBox("Dòng nhập phương vị " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", 16, "Thông báo")
+                        MsgBox("Dòng nhập phương vị " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", MsgBoxStyle.Critical, "Thông báo")
                         FileClose(1)
                         Exit Sub
                     End If
@@ -277,7 +277,7 @@ Partial Friend Class frmCDNgang
         Exit Sub
 L0:
         FileClose(1)
-        MsgBox("Tệp số liệu nhập chưa đúng định dạng", 16, "Thông báo lỗi")
+        MsgBox("Tệp số liệu nhập chưa đúng định dạng", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
     Public Sub mnutaoluoimoi_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnutaoluoimoi.Click
         ' Errors are ignored, so a failure clearing one control does not stop the rest from being

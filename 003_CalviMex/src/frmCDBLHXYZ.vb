@@ -514,7 +514,7 @@ Friend Class frmCDBLHXYZ
         Next
         FileClose(1)
         If Err.Number <> 0 And DlgCommonDialogSave.FileName <> "" Then
-            MsgBox("Không lưu được tệp số liệu.", 16, "Thông báo lỗi")
+            MsgBox("Không lưu được tệp số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
         End If
     End Sub
 

@@ -641,7 +641,7 @@ Friend Class frmCDBLXY
 ' Channel 1 is closed here whether or not the error came after it was opened.
 Loi:
         FileClose(1)
-        MsgBox("Tệp số liệu nhập không đúng định dạng.", 16, "Thông báo lỗi")
+        MsgBox("Tệp số liệu nhập không đúng định dạng.", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
 
     Public Sub mnughisolieuratep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnughisolieuratep.Click
@@ -670,7 +670,7 @@ Loi:
         Next i
         FileClose(1)
         If Err.Number <> 0 And DlgCommonDialogSave.FileName <> "" Then
-            MsgBox("Không lưu được tệp số liệu.", 16, "Thông báo lỗi")
+            MsgBox("Không lưu được tệp số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
         End If
     End Sub
 

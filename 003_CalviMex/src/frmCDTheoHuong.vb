@@ -24,7 +24,7 @@ Friend Class frmCDTheoHuong
             dong = LineInput(1)
             TachXau(dong)
             If UBound(MangXau) <> 2 Then
-                MsgBox("Dòng nhập điểm gốc " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", 16, "Thông báo")
+                MsgBox("Dòng nhập điểm gốc " + Chr(34) + dong + Chr(34) & " nhập sai định dạng", MsgBoxStyle.Critical, "Thông báo")
                 FileClose(1)
                 Return -1
             End If

@@ -147,7 +147,7 @@ L1:
         Next i
         Exit Sub
 L2:     Coloi = True
-        MsgBox("Có lỗi tìm điểm mới đề nghị kiểm tra lại số liệu.", 16, "Thông báo lỗi")
+        MsgBox("Có lỗi tìm điểm mới đề nghị kiểm tra lại số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
     ''' <summary>
     ''' Puts the diem indices of the back point and forepoint into i1 and i2. DocTriDo has already
@@ -289,7 +289,7 @@ L2:     Coloi = True
         ProgressBar1.Value = 80
         Exit Sub
 L0:     Coloi = True
-        MsgBox("Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu.", 16, "Thông báo lỗi")
+        MsgBox("Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
     Private Sub VietKetQuaRaTep()
         On Error Resume Next
@@ -480,7 +480,7 @@ L0:     Coloi = True
         Exit Sub
 L0:     Coloi = True
         FileClose(3)
-        MsgBox("Có lỗi ghi tệp kết quả.", 16, "Thông báo lỗi")
+        MsgBox("Có lỗi ghi tệp kết quả.", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
     ''' <summary>
     ''' The order matters here. DocTriDo sets the counts that size the arrays, TinhToanMaTran needs
@@ -594,7 +594,7 @@ L0:     Coloi = True
         End If
         Exit Sub
 L0:     FileClose(1)
-        MsgBox("Tệp số liệu nhập chưa đúng định dạng.", 16, "Thông báo lỗi")
+        MsgBox("Tệp số liệu nhập chưa đúng định dạng.", MsgBoxStyle.Critical, "Thông báo lỗi")
     End Sub
     Public Sub mnughisolieuratep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnughisolieuratep.Click
         On Error Resume Next
