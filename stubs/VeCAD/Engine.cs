@@ -132,7 +132,7 @@ namespace VECAD_OCXLib
             foreach (var e in all.Where(x => !x.Erased))
                 o.Add(string.Join("\t", new object[] { "E", e.Type, e.Layer, e.Color, e.Block, e.Ref, e.Align, e.Closed ? 1 : 0, e.Filled ? 1 : 0,
                     N(e.R), N(e.R2), N(e.A0), N(e.Sweep), N(e.Rot), N(e.H), N(e.Scale), e.Text.Replace('\t', ' ') }
-                    .Concat(e.V.SelectMany(v => v).Select(v => (object)N(v)))));
+                    .Concat(e.V.SelectMany(v => v).Select(v => N(v)))));
             File.WriteAllLines(path, o);
             FileName = path;
             LoadSave?.Invoke(1, 1, 100); LoadSave?.Invoke(1, 2, 100);
