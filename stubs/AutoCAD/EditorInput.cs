@@ -98,10 +98,10 @@ namespace Autodesk.AutoCAD.EditorInput
         static bool Like(string s, object pattern) => pattern.ToString().Split(',').Any(p =>
             Regex.IsMatch(s ?? "", "^" + Regex.Escape(p.Trim()).Replace(@"\*", ".*").Replace(@"\?", ".") + "$", RegexOptions.IgnoreCase));
         internal bool Accepts(Entity e) => values.All(v =>
-            v.TypeCode == 0 ? Like(e.DxfName, v.Value) :
-            v.TypeCode == 2 ? e is BlockReference b && Like(b.Name, v.Value) :
-            v.TypeCode == 8 ? Like(e.Layer, v.Value) :
-            v.TypeCode == 66 ? (e.Items.Count > 0) == (Convert.ToInt32(v.Value) == 1) : true);
+            v.TypeCode == (short)DxfCode.Start ? Like(e.DxfName, v.Value) :
+            v.TypeCode == (short)DxfCode.BlockName ? e is BlockReference b && Like(b.Name, v.Value) :
+            v.TypeCode == (short)DxfCode.LayerName ? Like(e.Layer, v.Value) :
+            v.TypeCode == (short)DxfCode.HasSubentities ? (e.Items.Count > 0) == (Convert.ToInt32(v.Value) == 1) : true);
     }
 
     public class Editor
