@@ -38,7 +38,7 @@ Public Class frmVeDmuc
             If frmDrawing.Draw.LayerGetName(tt) = "DMCAI" Then
                 ent = frmDrawing.Draw.LayerGetFirstEntity(tt)
                 Do While ent <> 0
-                    If frmDrawing.Draw.EntityGetType(ent) = 2 Then
+                    If frmDrawing.Draw.EntityGetType(ent) = dpType.plLine Then
                         z = frmDrawing.Draw.LineGetZ1(ent)
                         If z >= zLow And z <= zHigh Then frmDrawing.Draw.EntityErase(ent, 1)
                     End If
