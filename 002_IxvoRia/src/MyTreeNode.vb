@@ -12,10 +12,10 @@ Public Class MyTreeNode
     End Sub
 
     Public Shared Function CreateRootOfDataTree(ByVal text As String, ByVal imageIdx As Integer, ByVal selImageIdx As Integer, ByVal pContextMenu As ContextMenuStrip, ByVal name As String) As TreeNode
-        Dim tmp As New MyTreeNode(text, name, pContextMenu)
-        tmp.ImageIndex = imageIdx
-        tmp.SelectedImageIndex = selImageIdx
-        Return tmp
+        Dim root As New MyTreeNode(text, name, pContextMenu)
+        root.ImageIndex = imageIdx
+        root.SelectedImageIndex = selImageIdx
+        Return root
     End Function
 
     ' A terrain model (object) node: its name is both key and text.
