@@ -19,24 +19,24 @@ Public Class frmZplus
         If psr.Status = PromptStatus.OK Then
             Using doclck As DocumentLock = doc.LockDocument
                 Using tr As Transaction = doc.Database.TransactionManager.StartTransaction()
-                    Dim up As Matrix3d = Matrix3d.Displacement(New Vector3d(0, 0, dz))
+                    Dim shift As Matrix3d = Matrix3d.Displacement(New Vector3d(0, 0, dz))
                     For Each id As ObjectId In psr.Value.GetObjectIds()
                         Dim ent As Entity = tr.GetObject(id, OpenMode.ForWrite)
                         If TypeOf ent Is BlockReference Then
                             ' The attributes move with the block; Elev gets the new height.
                             Dim br As BlockReference = ent
-                            br.TransformBy(up)
+                            br.TransformBy(shift)
                             For Each atId As ObjectId In br.AttributeCollection
                                 Dim att As AttributeReference = tr.GetObject(atId, OpenMode.ForWrite)
                                 If att.Tag = "Elev" Then att.TextString = NewHeight(att.TextString, dz)
                             Next
                             n = n + 1
                         ElseIf TypeOf ent Is DBPoint Then
-                            ent.TransformBy(up)
+                            ent.TransformBy(shift)
                             n = n + 1
                         ElseIf TypeOf ent Is DBText AndAlso ent.Layer.ToUpper.EndsWith("DOCAO") Then
                             Dim txt As DBText = ent
-                            txt.TransformBy(up)
+                            txt.TransformBy(shift)
                             txt.TextString = NewHeight(txt.TextString, dz)
                         End If
                     Next
