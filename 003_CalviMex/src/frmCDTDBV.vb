@@ -82,7 +82,7 @@ Friend Class frmCDTDBV
             While nLayer <> 0
                 nEntity = frmDrawing.Draw.LayerGetFirstEntity(nLayer)
                 While nEntity <> 0
-                    If frmDrawing.Draw.EntityGetType(nEntity) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(nEntity) = dpType.plPolyLine Then
                         For k = 0 To frmDrawing.Draw.PlineGetNumVers(nEntity) - 1
                             X = frmDrawing.Draw.PlineGetY(nEntity, k)
                             Y = frmDrawing.Draw.PlineGetX(nEntity, k)

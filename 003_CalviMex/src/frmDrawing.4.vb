@@ -104,7 +104,7 @@ Partial Friend Class frmDrawing
         ' Y in X, and the match is exact, as for deleting an edge.
         Dim h As Integer = Draw.LayerGetFirstEntity(lop)
         Do Until lop = 0 Or h = 0
-            If Draw.EntityGetType(h) = 2 Then
+            If Draw.EntityGetType(h) = dpType.plLine Then
                 If Draw.LineGetX1(h) = dinh(p).Y And Draw.LineGetY1(h) = dinh(p).X And Draw.LineGetX2(h) = dinh(q).Y And Draw.LineGetY2(h) = dinh(q).X Then Return True
                 If Draw.LineGetX1(h) = dinh(q).Y And Draw.LineGetY1(h) = dinh(q).X And Draw.LineGetX2(h) = dinh(p).Y And Draw.LineGetY2(h) = dinh(p).X Then Return True
             End If
@@ -125,7 +125,7 @@ Partial Friend Class frmDrawing
         If LENH = 49 Then frmMatcat.VeTracDoc(Draw.PointGetX(e.hEnt), Draw.PointGetY(e.hEnt)) : Draw.EntityErase(e.hEnt, 1)
         If LENH = 50 Then Draw.EntityErase(e.hEnt, 1)
         If LENH = 30 Then Draw.EntityErase(e.hEnt, 1) : Draw.Update()
-        If LENH = 1 And Draw.EntityGetType(e.hEnt) = 2 Then
+        If LENH = 1 And Draw.EntityGetType(e.hEnt) = dpType.plLine Then
             ' Adding an edge, the reverse of deleting one: the line's ends go to their nearest model
             ' vertices and it joins the edges on layer TIN.
             Dim dau(1), ben(1), k, lopTIN As Integer, d, dmin(1) As Double

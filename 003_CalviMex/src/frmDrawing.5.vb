@@ -21,7 +21,7 @@ Partial Friend Class frmDrawing
             ' Only vertices closer than 10000 to (xx, yy) can be chosen. If none is, k stays -1.
             Dd = 10000
             k = -1
-            If (Draw.EntityGetType(e.hEnt) = 3) Then
+            If (Draw.EntityGetType(e.hEnt) = dpType.plPolyLine) Then
                 Draw.ClearVertices()
                 For i = 0 To Draw.PlineGetNumVers(e.hEnt) - 1 Step 1
                     Xp = Draw.PlineGetX(e.hEnt, i) - xx
@@ -85,7 +85,7 @@ Partial Friend Class frmDrawing
             End If
         End If
         If LENH = 40 And e.bSelect = 1 Then
-            If (Draw.EntityGetType(e.hEnt) = 3) Then
+            If (Draw.EntityGetType(e.hEnt) = dpType.plPolyLine) Then
                 ' Clearing the vertex buffer makes the new polyline hold only the picked one's
                 ' vertices.
                 Draw.ClearVertices()
@@ -154,18 +154,18 @@ Partial Friend Class frmDrawing
         End If
 
         If LENH = 10 And e.bSelect = 1 Then
-            If (Draw.EntityGetType(e.hEnt) = 3) Then EntPolyline = e.hEnt
+            If (Draw.EntityGetType(e.hEnt) = dpType.plPolyLine) Then EntPolyline = e.hEnt
         End If
 
         If LENH = 31 And e.bSelect = 1 Then
-            If Draw.EntityGetType(e.hEnt) = 3 Then
+            If Draw.EntityGetType(e.hEnt) = dpType.plPolyLine Then
                 frmKhoiluong.hEntDB = e.hEnt
                 frmKhoiluong.cmdXoaDB.Enabled = True
             End If
         End If
 
         If LENH = 32 And e.bSelect = 1 Then
-            If (Draw.EntityGetType(e.hEnt) = 3) Then
+            If (Draw.EntityGetType(e.hEnt) = dpType.plPolyLine) Then
                 Dim check As Boolean
                 check = False
                 If (check = False) Then
@@ -180,7 +180,7 @@ Partial Friend Class frmDrawing
         End If
 
         If LENH = 33 And e.bSelect = 1 Then
-            If (Draw.EntityGetType(e.hEnt) = 3) Then
+            If (Draw.EntityGetType(e.hEnt) = dpType.plPolyLine) Then
                 Dim dem As Integer
                 dem = UBound(frmKhoiluong.hEntLT)
                 i = 0
@@ -196,7 +196,7 @@ Partial Friend Class frmDrawing
             End If
         End If
         If LENH = 2 Then
-            If Draw.EntityGetType(e.hEnt) = 2 Then
+            If Draw.EntityGetType(e.hEnt) = dpType.plLine Then
                 ' Triangle vertices keep drawing Y in X and drawing X in Y, so the line's
                 ' coordinates are read crosswise. The match below is exact, so it only finds
                 ' vertices whose coordinates hold the same values.
@@ -315,7 +315,7 @@ Partial Friend Class frmDrawing
         End If
 
         If LENH = 3 And e.bSelect = 1 Then
-            If Draw.EntityGetType(e.hEnt) = 2 Then
+            If Draw.EntityGetType(e.hEnt) = dpType.plLine Then
                 Xdau1 = Draw.LineGetX1(e.hEnt)
                 Ydau1 = Draw.LineGetY1(e.hEnt)
                 Zdau1 = Draw.LineGetZ1(e.hEnt)
@@ -533,7 +533,7 @@ Partial Friend Class frmDrawing
                             ' Every branch must advance dEnt or this loop never ends. All edges at
                             ' the point are updated, not just the first.
                             Do Until dEnt = 0
-                                If Draw.EntityGetType(dEnt) = 2 Then
+                                If Draw.EntityGetType(dEnt) = dpType.plLine Then
                                     If Math.Abs(Draw.LineGetX1(dEnt) - Ypdd) < Du1 And Math.Abs(Draw.LineGetY1(dEnt) - Xpdd) < Du1 Then
                                         Draw.LinePutZ1(dEnt, zc)
                                         If (Zdau1 > Draw.LineGetZ2(dEnt)) Then Zdau1 = Draw.LineGetZ2(dEnt)
@@ -597,7 +597,7 @@ Partial Friend Class frmDrawing
                 dClayer = GetIdLayer("TIN")
                 dEnt = Draw.LayerGetFirstEntity(dClayer)
                 Do Until dClayer = 0 Or dEnt = 0
-                    If Draw.EntityGetType(dEnt) = 2 Then
+                    If Draw.EntityGetType(dEnt) = dpType.plLine Then
                         If (Math.Abs(Draw.LineGetX1(dEnt) - Ypdd) < Du1 And Math.Abs(Draw.LineGetY1(dEnt) - Xpdd) < Du1) Or (Math.Abs(Draw.LineGetX2(dEnt) - Ypdd) < Du1 And Math.Abs(Draw.LineGetY2(dEnt) - Xpdd) < Du1) Then Draw.EntityErase(dEnt, 1)
                     End If
                     dEnt = Draw.LayerGetNextEntity(dClayer, dEnt)
@@ -613,7 +613,7 @@ Partial Friend Class frmDrawing
         End If
 
         If LENH = 12 Then
-            If Draw.EntityGetType(e.hEnt) = 3 Then
+            If Draw.EntityGetType(e.hEnt) = dpType.plPolyLine Then
                 i = -1
                 Do
                     i = i + 1

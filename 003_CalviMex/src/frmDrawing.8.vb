@@ -636,7 +636,7 @@ Partial Friend Class frmDrawing
                                 End If
                                 lid2 = Draw.LayerGetNextEntity(lid, lid2)
                             Else
-                                If Draw.EntityGetType(lid2) = 2 Then
+                                If Draw.EntityGetType(lid2) = dpType.plLine Then
                                     If Draw.LineGetZ1(lid2) <> 0 Then
                                         Draw.LinePutZ1(lid2, 0)
                                     End If
@@ -645,7 +645,7 @@ Partial Friend Class frmDrawing
                                     End If
                                     lid2 = Draw.LayerGetNextEntity(lid, lid2)
                                 Else
-                                    If Draw.EntityGetType(lid2) = 3 Then
+                                    If Draw.EntityGetType(lid2) = dpType.plPolyLine Then
                                         num = Draw.PlineGetNumVers(lid2)
                                         For i = 0 To num
                                             If Draw.PlineGetZ(lid2, i) <> 0 Then

@@ -162,7 +162,7 @@ Public Class frmKhoiluong
                 While mEnt <> 0
                     ' Only polylines of entity type 3 with exactly three vertices count as
                     ' triangles. Any other entity on the layer is skipped.
-                    If frmDrawing.Draw.EntityGetType(mEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(mEnt) = dpType.plPolyLine Then
                         If frmDrawing.Draw.PlineGetNumVers(mEnt) = 3 Then
                             ReDim Preserve TINtemp(UBound(TINtemp) + 1)
                             nTIN = nTIN + 1

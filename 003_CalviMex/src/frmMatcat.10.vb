@@ -28,7 +28,7 @@ Partial Friend Class frmMatcat
                     ' Takes the first type-3 entity on the route layer as the route. Exit Do
                     ' leaves only the entity loop, so a later layer with the same name would
                     ' replace EntPolyline.
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         flag = True
                         EntPolyline = hEnt
                         nVer = frmDrawing.Draw.PlineGetNumVers(EntPolyline)
@@ -79,7 +79,7 @@ Partial Friend Class frmMatcat
             If frmDrawing.Draw.LayerGetName(hLayer) = (cboTuyen.Text & "_COC") Then
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                 Do While hEnt <> 0
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 2 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plLine Then
                         x1 = frmDrawing.Draw.LineGetX1(hEnt)
                         y1 = frmDrawing.Draw.LineGetY1(hEnt)
                         x2 = frmDrawing.Draw.LineGetX2(hEnt)
@@ -140,7 +140,7 @@ Tieptuc:
         hEnt = frmDrawing.Draw.LayerGetFirstEntity(delayer)
         jj = 0
         Do While hEnt <> 0
-            If frmDrawing.Draw.EntityGetType(hEnt) = 2 Then
+            If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plLine Then
                 jj = jj + 1
                 nCC(jj) = hEnt
             End If

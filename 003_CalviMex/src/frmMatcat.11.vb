@@ -98,7 +98,7 @@ Partial Friend Class frmMatcat
                     While hEnt <> 0
                         ' The first type 3 entity on the chosen layer is taken as the route.
                         ' EntPolyline and nVer set here are used by the stake scan below.
-                        If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                        If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                             foundtuyen = True
                             EntPolyline = hEnt 'Khẳng định đối tượng tuyến
                             nVer = frmDrawing.Draw.PlineGetNumVers(EntPolyline)
@@ -165,7 +165,7 @@ Partial Friend Class frmMatcat
                 If frmDrawing.Draw.LayerGetName(hLayer) = cboPlineName.Text + "_COC" Then
                     hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                     While hEnt <> 0
-                        If frmDrawing.Draw.EntityGetType(hEnt) = 2 Then
+                        If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plLine Then
                             ' The line end points are only needed for the midpoint. X1..Y2 are
                             ' then reused for the segment vertices.
                             X2 = frmDrawing.Draw.LineGetX1(hEnt)

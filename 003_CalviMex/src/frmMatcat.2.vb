@@ -51,7 +51,7 @@ Partial Class frmMatcat
             If frmDrawing.Draw.LayerGetName(nLayers) = "Tuyen" & nLayerTuyen Then
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(nLayers)
                 While hEnt <> 0
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         ' The counter goes up once per layer that holds a type 3 entity.
                         nLayerTuyen = nLayerTuyen + 1
                         Me.cboPlineName.Items.Add(frmDrawing.Draw.LayerGetName(nLayers))

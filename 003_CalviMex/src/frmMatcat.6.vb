@@ -196,7 +196,7 @@ Partial Class frmMatcat
             If frmDrawing.Draw.LayerGetName(hLayer) = cboPlineName.Text Then
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                 While hEnt <> 0
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         bPline = True
                         mdTopo.EntPolyline = hEnt
                         ' The length is formatted with the centreline format string, the same one
@@ -218,7 +218,7 @@ Partial Class frmMatcat
                 Dim dem As Integer = 0
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                 While hEnt <> 0
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         dem = dem + 1
                         hEnt = frmDrawing.Draw.LayerGetNextEntity(hLayer, hEnt)
                     Else
@@ -248,7 +248,7 @@ Partial Class frmMatcat
                 Dim dem As Integer = 0
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                 While hEnt <> 0
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         dem = dem + 1
                         hEnt = frmDrawing.Draw.LayerGetNextEntity(hLayer, hEnt)
                     Else

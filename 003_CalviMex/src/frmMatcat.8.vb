@@ -24,7 +24,7 @@ Partial Friend Class frmMatcat
             If frmDrawing.Draw.LayerGetName(hLayer) = cboPlineName.Text Then
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                 Do While hEnt
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         Found = True
                         EntPolyline = hEnt
                         ' txtSmax is overwritten with the full route length every time a route is
@@ -139,7 +139,7 @@ Partial Friend Class frmMatcat
                 If frmDrawing.Draw.LayerGetName(hLayer) = cboPlineName.Text & "_COC" Then
                     hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                     Do While hEnt
-                        If frmDrawing.Draw.EntityGetType(hEnt) = 2 Then
+                        If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plLine Then
                             y1 = frmDrawing.Draw.LineGetX1(hEnt)
                             x1 = frmDrawing.Draw.LineGetY1(hEnt)
                             y2 = frmDrawing.Draw.LineGetX2(hEnt)
@@ -177,7 +177,7 @@ Partial Friend Class frmMatcat
             If frmDrawing.Draw.LayerGetName(hLayer) = cboPlineName.Text Then
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                 Do While hEnt
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         Found = True
                         Exit Do
                     Else
@@ -222,7 +222,7 @@ Partial Friend Class frmMatcat
             If frmDrawing.Draw.LayerGetName(hLayer) = cboPlineName.Text Then
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                 Do While hEnt
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         Found = True
                         EntPolyline = hEnt
                         nVer = frmDrawing.Draw.PlineGetNumVers(EntPolyline)
@@ -339,7 +339,7 @@ endif_limit:
                     hEnt = frmDrawing.Draw.GetEntityByPtr(hPtr)
                     ' A block is listed as a terrain model when it holds a 3-vertex polyline; Exit
                     ' Do adds each block name at most once.
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         'Kiểm tra xem có phải là Tin không, dựa vào số đỉnh có bằng 3 hay không
                         If frmDrawing.Draw.PlineGetNumVers(hEnt) = 3 Then
                             cboLayerBlockTD.Items.Add(frmDrawing.Draw.BlockGetName(hBlock))
@@ -397,7 +397,7 @@ endif_limit:
                 hPtr = frmDrawing.Draw.BlockGetFirstPtr(hBlock)
                 Do While hPtr
                     hEnt = frmDrawing.Draw.GetEntityByPtr(hPtr)
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         'Kiểm tra xem có phải là Tin không, dựa vào số đỉnh có bằng 3 hay không
                         If frmDrawing.Draw.PlineGetNumVers(hEnt) = 3 Then
                             cboLayerBlockTN.Items.Add(frmDrawing.Draw.BlockGetName(hBlock))

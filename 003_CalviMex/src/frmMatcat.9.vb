@@ -35,7 +35,7 @@ Partial Friend Class frmMatcat
                 Do While hEnt <> 0
                     ' Type 3 is the polyline kind, as the Pline calls on it show. Only the first
                     ' polyline on a matching layer is taken.
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                         Tuyen = True
                         EntPolyline = hEnt
                         nVer = frmDrawing.Draw.PlineGetNumVers(EntPolyline)
@@ -95,7 +95,7 @@ Partial Friend Class frmMatcat
             If frmDrawing.Draw.LayerGetName(hLayer) = cboPlineName.Text & "_COC" Then
                 hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                 Do While hEnt <> 0
-                    If frmDrawing.Draw.EntityGetType(hEnt) = 2 Then
+                    If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plLine Then
                         HTIM = frmDrawing.Draw.LineGetX1(hEnt)
                         KTIM = frmDrawing.Draw.LineGetY1(hEnt)
                         Tn1 = frmDrawing.Draw.LineGetX2(hEnt)
@@ -176,7 +176,7 @@ Partial Friend Class frmMatcat
         hEnt = frmDrawing.Draw.LayerGetFirstEntity(hEnt1)
         Nstake = 0
         Do While hEnt <> 0
-            If frmDrawing.Draw.EntityGetType(hEnt) = 2 Then
+            If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plLine Then
                 Nstake = Nstake + 1
                 HTen(Nstake) = hEnt
             End If
@@ -585,7 +585,7 @@ tt1:            If i = nCoc Then Coc(i).H = frmDrawing.Draw.PlineGetZ(EntPolylin
                                 Case "Đường thẳng 3D"
                                     hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                                     Do While hEnt <> 0
-                                        If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                                        If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                                             ProgressBar1.Value = ProgressBar1.Value + 1
                                             ii = -1
                                             Do
@@ -701,7 +701,7 @@ tt1:            If i = nCoc Then Coc(i).H = frmDrawing.Draw.PlineGetZ(EntPolylin
                             hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                             Do While hEnt <> 0
                                 Select Case frmDrawing.Draw.EntityGetType(hEnt)
-                                    Case 2
+                                    Case dpType.plLine
                                         ' The line buffer grows by 1000 slots each time nLine
                                         ' reaches a multiple of 1000, before the next store.
                                         If nLine Mod 1000 = 0 Then
@@ -726,7 +726,7 @@ tt1:            If i = nCoc Then Coc(i).H = frmDrawing.Draw.PlineGetZ(EntPolylin
 
                                     ' Each polyline segment, from vertex j to vertex j + 1, is
                                     ' stored as a separate 3D line.
-                                    Case 3
+                                    Case dpType.plPolyLine
                                         For j = 0 To frmDrawing.Draw.PlineGetNumVers(hEnt) - 2
                                             If nLine Mod 1000 = 0 Then
                                                 ReDim Preserve lstLine3D(UBound(lstLine3D) + 1000)
@@ -971,7 +971,7 @@ tt3:            Next
                                     Case "Đường thẳng 3D"
                                         hEnt = frmDrawing.Draw.LayerGetFirstEntity(hLayer)
                                         Do While hEnt <> 0
-                                            If frmDrawing.Draw.EntityGetType(hEnt) = 3 Then
+                                            If frmDrawing.Draw.EntityGetType(hEnt) = dpType.plPolyLine Then
                                                 ProgressBar1.Value = ProgressBar1.Value + 1
                                                 ii = -1
                                                 Do

@@ -212,7 +212,7 @@ Public Class frmTIN
                         ita = frmDrawing.Draw.LayerGetFirstEntity(Layer)
                         Do While ita <> 0
                             ''======================================
-                            If frmDrawing.Draw.EntityGetType(ita) = 3 Then
+                            If frmDrawing.Draw.EntityGetType(ita) = dpType.plPolyLine Then
 
                                 ProgressBar1.Value = ProgressBar1.Value + 1
 
@@ -493,7 +493,7 @@ Public Class frmTIN
             If frmDrawing.Draw.LayerGetName(tt) = "CanhTG" Then
                 ita = frmDrawing.Draw.LayerGetFirstEntity(tt)
                 Do While ita <> 0
-                    If frmDrawing.Draw.EntityGetType(ita) = 2 Then
+                    If frmDrawing.Draw.EntityGetType(ita) = dpType.plLine Then
                         frmDrawing.Draw.EntityErase(ita, 1)
                         ita = frmDrawing.Draw.LayerGetNextEntity(tt, ita)
                     Else
