@@ -1,4 +1,4 @@
-' Issue "IxvoRia jobs: the drawing commands of ClsCommandMethod, run in the host": each command run in the
+' IxvoRia's drawing commands of ClsCommandMethod, run in the host: each command run in the
 ' example host with its prompts answered on standard input, grouped by what the commands touch.
 Imports System.Text.RegularExpressions
 

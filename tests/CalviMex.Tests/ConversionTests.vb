@@ -1,4 +1,4 @@
-' Issue 6: coordinate conversions, GPS reports, field books, field data and point utilities,
+' Coordinate conversions, GPS reports, field books, field data and point utilities,
 ' each run through its form as frmDocument's menus open it.
 Imports System.Globalization
 Imports System.Reflection

@@ -1,4 +1,4 @@
-' Issue 6 item 4: the detail survey form (frmChitiet) reads known points and observations in each
+' The detail survey form (frmChitiet) reads known points and observations in each
 ' instrument format its menus offer, computes X, Y, H ("Tính XYH") and writes its tables out.
 Imports CalviMex
 

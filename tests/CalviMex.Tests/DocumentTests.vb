@@ -1,4 +1,4 @@
-' Issue "CalviMex main window jobs": documents, editing, find and replace, printing, start-up files,
+' The CalviMex main window's jobs: documents, editing, find and replace, printing, start-up files,
 ' splash and licence form, through frmDocument's own menus and forms.
 Imports System.Drawing
 Imports CalviMex

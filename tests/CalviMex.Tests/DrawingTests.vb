@@ -1,4 +1,4 @@
-' Issue 7: frmDrawing on the VeCAD stand-in and the forms that draw into it. Each test runs a job
+' frmDrawing on the VeCAD stand-in and the forms that draw into it. Each test runs a job
 ' through its form and reads the entities back through frmDrawing.Draw.
 Imports CalviMex
 

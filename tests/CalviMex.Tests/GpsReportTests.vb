@@ -1,6 +1,6 @@
-' Issue 6 item 2: frmBientapGPS, the 7-table GPS report built from the reports of third-party GPS
+' frmBientapGPS, the 7-table GPS report built from the reports of third-party GPS
 ' processing programs (one tab each), loaded into frmDocument's editor; and the network diagram it
-' draws into frmDrawing (issue 7 item 8).
+' draws into frmDrawing.
 Imports CalviMex
 
 Public Class GpsReportTests

@@ -1,4 +1,4 @@
-' Issue 9: IxvoRia's jobs, run from their commands as the plug-in joins them: the command method opens
+' IxvoRia's jobs, run from their commands as the plug-in joins them: the command method opens
 ' the form, the form is worked (its own reading routines, its buttons) and what it writes or adds to
 ' the drawing is read back. The plug-in's forms are Friend, so they are reached by reflection.
 Imports System.Reflection

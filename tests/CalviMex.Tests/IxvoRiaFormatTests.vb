@@ -1,4 +1,4 @@
-' Issue 9 items 2 and 3: the file formats that sld (frmChitiet) reads observations from and rd
+' The file formats that sld (frmChitiet) reads observations from and rd
 ' (frmRaidiem) reads coordinates from, each loaded through the form's own reading routine or menu.
 Imports System.Reflection
 Imports IxvoRia

@@ -1,4 +1,4 @@
-' Issue 5, items 1-3 and the levelling part of 9: pre-analysis and adjustment of levelling networks,
+' Pre-analysis and adjustment of levelling networks,
 ' route misclosure checks, and the trial limit, run through the forms as frmDocument's menus open them.
 Imports CalviMex
 

@@ -1,4 +1,4 @@
-' Issue 8: frmGoogleMaps shows a coordinate file's points on the map (GMap.NET stand-in) and picks points on it.
+' frmGoogleMaps shows a coordinate file's points on the map (GMap.NET stand-in) and picks points on it.
 Imports System.Reflection
 Imports CalviMex
 

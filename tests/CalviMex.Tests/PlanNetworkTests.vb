@@ -1,4 +1,4 @@
-' Issue 5 (plan networks and monitoring): pre-analysis and adjustment of plan networks, closure checks,
+' Plan networks and monitoring: pre-analysis and adjustment of plan networks, closure checks,
 ' stability of settlement and horizontal-displacement marks, displacement along a direction.
 Imports System.Reflection
 Imports System.Text.RegularExpressions

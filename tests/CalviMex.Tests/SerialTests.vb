@@ -1,4 +1,4 @@
-' Issue 6 item 5: frmTrutsl, open and save of the downloaded text (its port-name message and "Kết nối rải điểm"
+' frmTrutsl, open and save of the downloaded text (its port-name message and "Kết nối rải điểm"
 ' are tested in ConversionTests). Download and upload over a port can't run here: Debian's Mono 6.8 cannot
 ' open a pseudo-terminal as a serial port and its SerialPort never raises DataReceived.
 Imports CalviMex

@@ -1,4 +1,4 @@
-' Issue "CalviMex builds and starts": the program starts, frmDocument's menus open their forms, help starts its viewer.
+' The program starts, frmDocument's menus open their forms, help starts its viewer.
 Imports System.Diagnostics
 Imports CalviMex
 
