@@ -59,7 +59,7 @@ Public Class GpsReportTests
         Dim f = Gps()
         TypeIn(p, Sub() Press(f.btReadGPSPro))
         Assert.Equal(p, f.txtPathReadGPSPro.Text)
-        Dim msgs = CloseDialogs(Sub() Press(f.CmdBientapGPSPro))
+        CloseDialogs(Sub() Press(f.CmdBientapGPSPro))
         Dim t = Doc().rtfText.Text
         Dim drawn = Lines()
         Done(f)

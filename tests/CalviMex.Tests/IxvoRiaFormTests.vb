@@ -446,7 +446,7 @@ Public Class IxvoRiaFormTests
         Assert.Equal(4, pts.Count)
         Assert.All(pts, Sub(p) Assert.Equal("DPS-DIEM", p.Layer))
         Dim lines As List(Of Entity) = Nothing
-        Dim seen = Nhap(Sub() lines = ThemE(Sub() Call New ClsTIN().SubDTriangulate()), CacHandle(pts))
+        Nhap(Sub() lines = ThemE(Sub() Call New ClsTIN().SubDTriangulate()), CacHandle(pts))
         Assert.Equal(6, lines.OfType(Of Line)().Count())
         Dim f = PlugIn(Sub() Call New ClsCommandMethod().VeDongMuc(), "frmVeDmuc")
         Ctl(f, "txtHz").Text = "1"
@@ -561,7 +561,7 @@ Public Class IxvoRiaFormTests
             closing.Invoke(ph, {docs, New Autodesk.AutoCAD.ApplicationServices.DocumentCollectionEventArgs(doc)})
             Assert.True(File.Exists(saved))
             ' DLDH again on this drawing rebuilds the tree from what was kept in it.
-            Dim seen = CloseDialogs(Sub() ph.DoIt())
+            CloseDialogs(Sub() ph.DoIt())
             Dim tree2 As TreeView = Ctl(Tim(Of Palette1)(PaletteSet("DỮ LIỆU ĐỊA HÌNH")), "TreeView1")
             Assert.NotSame(tree, tree2)
             Dim back = tree2.Nodes(PaletteConstants.Be_mat_dia_hinh_M).Nodes("M1").Nodes(PaletteConstants.Diem_do).Nodes
