@@ -87,8 +87,8 @@ Public Class GpsReportTests
     Public Sub TbcReportGivesTheSevenTables()
         ' The network adjustment page (zone, grid and geodetic coordinates, adjusted observations) and one
         ' baseline page A001-B001 beside it; the same two points as above.
-        Dim sub1 = Path.Combine(Folder, "tbc")
-        Dim adj = TempFile(sub1, "adj.html",
+        Dim reportFolder = Path.Combine(Folder, "tbc")
+        Dim adj = TempFile(reportFolder, "adj.html",
             "<html><body><h1>Network Adjustment Report</h1>",
             "<table><tr><td>Zone:</td><td>VN2000 105 45</td></tr></table>",
             "<h2>Adjusted Grid Coordinates</h2><table>",
@@ -103,19 +103,19 @@ Public Class GpsReportTests
             "<tr><td></td><td>Ht. 1.000m</td><td>0.010m</td><td>0.001m</td></tr>",
             "<tr><td></td><td>Dist. 500.000m</td><td>0.005m</td><td>0.002m</td></tr>",
             "</table><h2>Covariance Terms</h2><table><tr><td><a>A001</a></td></tr></table></body></html>")
-        TempFile(sub1, "bl1.html",
+        TempFile(reportFolder, "bl1.html",
             "<html>", "<body>", "<h1>Baseline Observation</h1>",
             "<p>From: A001 Grid 1000.000</p>", "<p>To: B001 Grid 1300.000</p>",
             "<p>Horizontal precision: 0.005 m RMS: 0.010 m Ratio: 5.200 x</p>",
             "<p>DX 100.000 m DY 200.000 m DZ 300.000 m</p></body></html>")
         Dim f = Gps()
         TypeIn(adj, Sub() Press(f.btAdjustmentTBC))
-        Assert.Equal(sub1, f.txtPathReportTBC.Text)
+        Assert.Equal(reportFolder, f.txtPathReportTBC.Text)
         CloseDialogs(Sub() Press(f.CmdBientapTBC))
         Dim t = Doc().rtfText.Text
         Dim drawn = Lines()
         Done(f)
-        Assert.True(File.Exists(Path.Combine(sub1, "KQBSGPS.doc")))
+        Assert.True(File.Exists(Path.Combine(reportFolder, "KQBSGPS.doc")))
         Assert.Contains("A001 B001 100.000 200.000 300.000 0.010 5.200", t)   ' table 1: the baseline page
         Assert.Contains("500.002", t)                 ' table 3.2: 500.000 + 0.002
         Assert.Contains("1/35355", t)                 ' table 7, as above
@@ -126,8 +126,8 @@ Public Class GpsReportTests
     Public Sub CompassReportGivesTheSevenTables()
         ' The adjustment page (title, central meridian, baselines with their corrections, 2D coordinates,
         ' heights) and the baseline solution file A001-B001 in the project's Res folder; the same two points.
-        Dim sub1 = Path.Combine(Folder, "compass", "Report")
-        Dim adj = TempFile(sub1, "adj.html",
+        Dim reportFolder = Path.Combine(Folder, "compass", "Report")
+        Dim adj = TempFile(reportFolder, "adj.html",
             "<HTML><HEAD><TITLE>PROJ2 Adjustment Report</TITLE></HEAD>", "<BODY><P>Error Ellipse</P><TABLE>",
             Row("L0", "=", "105:45", "Central meridian"), "</TABLE><P>RMS/Relative error</P><TABLE>",
             Row("A001->B001", "100.003", "200.004", "300.005", "374.173", "0.002", "1/200000"),
@@ -139,12 +139,12 @@ Public Class GpsReportTests
         TempFile(Path.Combine(Folder, "compass", "Res"), "a001b001.isb", "Station: A001 B001", "Ratio = 5.2 *", "RMS : 0.010", "")
         Dim f = Gps()
         TypeIn(adj, Sub() Press(f.btAdjustmentCompass))
-        Assert.Equal(sub1, f.txtPathReportCompass.Text)
+        Assert.Equal(reportFolder, f.txtPathReportCompass.Text)
         CloseDialogs(Sub() Press(f.CmdBientapCompass))
         Dim t = Doc().rtfText.Text
         Dim drawn = Lines()
         Done(f)
-        Assert.True(File.Exists(Path.Combine(sub1, "KQBSGPS.doc")))
+        Assert.True(File.Exists(Path.Combine(reportFolder, "KQBSGPS.doc")))
         Assert.Contains("A001 B001 100.000 200.000 300.000 0.010 5.200", t)   ' table 1: adjusted minus correction
         Assert.Contains("1/35355", t)                 ' table 7, as above
         Assert.Contains("2000,1000-2400,1300", drawn)
@@ -154,8 +154,8 @@ Public Class GpsReportTests
     Public Sub CompassReportKeepsTrianglesWhoseNamesRunTogether()
         ' Triangles 1-2-12 and 1-2-21: "21" occurs inside "1" & "2" & "12" joined, yet it is a triangle of its own.
         ' 1-2-12 closes exactly; 1-2-21 misses by 0.010 m over 341.428 m, and it is the worst.
-        Dim sub1 = Path.Combine(Folder, "compass2", "Report")
-        Dim adj = TempFile(sub1, "adj.html",
+        Dim reportFolder = Path.Combine(Folder, "compass2", "Report")
+        Dim adj = TempFile(reportFolder, "adj.html",
             "<HTML><HEAD><TITLE>PROJ3 Adjustment Report</TITLE></HEAD>", "<BODY><P>Error Ellipse</P><TABLE>",
             Row("L0", "=", "105:45", "Central meridian"), "</TABLE><P>RMS/Relative error</P><TABLE>",
             Row("1->2", "100.000", "0.000", "0.000", "100.000", "0.002", "1/50000"), Row("0", "0", "0", "0"),
@@ -182,13 +182,13 @@ Public Class GpsReportTests
     Public Sub TtcReportGivesTheSevenTables()
         ' The baseline processing page and the 3D network adjustment page in one folder (the same two
         ' points and baseline as above); picking the first finds the second.
-        Dim sub1 = Path.Combine(Folder, "ttc")
-        Dim vec = TempFile(sub1, "vector.htm", "<html>", "<body><p>Postprocessing Report <br></p>", "<table>",
+        Dim reportFolder = Path.Combine(Folder, "ttc")
+        Dim vec = TempFile(reportFolder, "vector.htm", "<html>", "<body><p>Postprocessing Report <br></p>", "<table>",
             "<tr><td></td><td><a>A001</a></td><td><a>B001</a></td></tr>",
             "<tr><td>Baseline Vector</td><td>100.000 m / 200.000 m / 300.000 m</td></tr>",
             "<tr><td>Ratio 5.2&nbsp;RMS: 10&nbsp;</td></tr>", "</table></body></html>")
         Dim tr = Function(c As String) "<tr><td>" & c.Replace("|", "</td><td>") & "</td></tr>"
-        TempFile(sub1, "adjust.htm", "<html>", "<body><p>3D Network Adjustment<br></p>", "<table>",
+        TempFile(reportFolder, "adjust.htm", "<html>", "<body><p>3D Network Adjustment<br></p>", "<table>",
             "<tr><td><b>Zone</b></td>  <td>VN2000 105 45</td></tr>",
             "<tr><td>Number of GPS Baselines</td>" & vbTab & "<td>1</td></tr>",
             "<tr><td>Number of Control Points in National System</td>" & vbTab & "<td>1</td></tr>",
@@ -208,12 +208,12 @@ Public Class GpsReportTests
             tr("<a>B001</a>|1300.000 m|10 mm|2400.000 m|10 mm|11.000 m|20 mm"), "</table></body></html>")
         Dim f = Gps()
         TypeIn(vec, Sub() Press(f.btVectorProcessTTC))
-        Assert.Equal(Path.Combine(sub1, "adjust.htm"), f.txtPath3DAdjustmentTTC.Text.Replace("\", "/"))
+        Assert.Equal(Path.Combine(reportFolder, "adjust.htm"), f.txtPath3DAdjustmentTTC.Text.Replace("\", "/"))
         CloseDialogs(Sub() Press(f.CmdBientapTTC))
         Dim t = Doc().rtfText.Text
         Dim drawn = Lines()
         Done(f)
-        Assert.True(File.Exists(Path.Combine(sub1, "KQBSGPS.doc")))
+        Assert.True(File.Exists(Path.Combine(reportFolder, "KQBSGPS.doc")))
         Assert.Contains("A001 B001 100.000 200.000 300.000 0.010 5.200", t)   ' table 1: the vector page
         Assert.Contains("1/35355", t)                 ' table 7, as above
         Assert.Contains("2000,1000-2400,1300", drawn)
