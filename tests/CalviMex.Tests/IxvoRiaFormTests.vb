@@ -40,13 +40,13 @@ Public Class IxvoRiaFormTests
     ' Plane network: known A, B; new P (1400, 1300), Q (1350, 1700); six angles and four sides, exact.
     Private Shared ReadOnly Goc() As String = {"A B P 63 26 5.8", "B P A 63 26 5.8", "P A B 53 7 48.4", "P B Q 56 18 35.8", "B Q P 67 22 48.5", "Q P B 56 18 35.8"}
     Private Shared ReadOnly Canh() As String = {"A P 500.000", "B P 447.214", "P Q 403.113", "B Q 403.113"}
-    Private Shared ReadOnly Goc2() As String = {"A 1000.000 1000.000", "B 1000.000 1500.000"}
+    Private Shared ReadOnly DiemGoc() As String = {"A 1000.000 1000.000", "B 1000.000 1500.000"}
 
     ' Traverse A-P-Q-B: angles at P and Q, three sides.
     Private Shared ReadOnly Traverse() As String = {"A P Q 240 15 18.4", "P Q B 292 37 11.5", "A P 500.000", "P Q 403.113", "Q B 403.113"}
 
     Private Shared Function Luoi(ByVal name As String, ByVal dau As String, ByVal ParamArray dong() As String) As String
-        Return TempFile(Tmp, name, {"LUOI I9", dau, "5 2 3 0.01"}.Concat(Goc2).Concat(dong).ToArray())
+        Return TempFile(Tmp, name, {"LUOI I9", dau, "5 2 3 0.01"}.Concat(DiemGoc).Concat(dong).ToArray())
     End Function
 
     Private Shared Function MoBsmb(ByVal tep As String) As Form
@@ -127,7 +127,7 @@ Public Class IxvoRiaFormTests
     <InlineData("2 6 4 0", "5 2 3 0.01", "PX", "Điểm PX nhập sai tên")>
     <InlineData("2 6 4 0", "0 2 3 0.01", "P", "Bạn chưa nhập sai số đo góc")>
     Public Sub BsmbChecksItsDataBeforeAdjusting(ByVal dau As String, ByVal sai As String, ByVal ten As String, ByVal message As String)
-        Dim lines = {"LUOI I9", dau, sai}.Concat(Goc2).Concat(Goc).Concat(Canh.Select(Function(s) s.Replace("A P", "A " & ten))).ToArray()
+        Dim lines = {"LUOI I9", dau, sai}.Concat(DiemGoc).Concat(Goc).Concat(Canh.Select(Function(s) s.Replace("A P", "A " & ten))).ToArray()
         Dim f = MoBsmb(TempFile(Tmp, "loi.MB", lines))
         Dim seen = BinhSai(f)
         Assert.Contains(seen, Function(s) s.Contains(message))
