@@ -7,7 +7,7 @@ Imports CalviMex
 
 Public Class ConversionTests
 
-    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i6-conv")
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "conversion-tests")
     Private Shared ReadOnly Reports As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex")
 
     ''' <summary>The numbers on the report line that holds this text.</summary>

@@ -4,7 +4,7 @@ Imports CalviMex
 
 Public Class DetailSurveyTests
 
-    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i6-detail")
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "detail-survey-tests")
 
     ''' <summary>Opens frmChitiet by its menu item on frmDocument.</summary>
     Private Shared Function Open() As frmChitiet

@@ -5,7 +5,7 @@ Imports CalviMex
 
 Public Class DocumentTests
 
-    Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "i4-documents")
+    Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "document-tests")
 
     ''' <summary>Reads a file into the editor as the program does on every open.</summary>
     Private Shared Function Opened(ByVal name As String) As List(Of String)

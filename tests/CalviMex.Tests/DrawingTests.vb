@@ -4,7 +4,7 @@ Imports CalviMex
 
 Public Class DrawingTests
 
-    Private Const Dir = "i7-drawing"
+    Private Const Dir = "drawing-tests"
 
     ''' <summary>frmDrawing opened from frmDocument's menu, with an empty drawing.</summary>
     Private Function Drw() As frmDrawing

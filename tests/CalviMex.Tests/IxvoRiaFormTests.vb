@@ -8,7 +8,7 @@ Imports Autodesk.AutoCAD.EditorInput
 
 Public Class IxvoRiaFormTests
 
-    Private Shared ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "i9-tests")
+    Private Shared ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "ixvoria-form-tests")
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Shared ReadOnly MyDocs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex")
 

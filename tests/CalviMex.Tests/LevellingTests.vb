@@ -15,7 +15,7 @@ Public Class LevellingTests
     End Function
 
     Private Shared Function Write(ByVal text As String, ByVal ext As String) As String
-        Return TempFile("i5a", "net" & ext, text.TrimEnd("|"c).Split("|"c))
+        Return TempFile("levelling-tests", "net" & ext, text.TrimEnd("|"c).Split("|"c))
     End Function
 
     ''' <summary>Clicks a button of a form that the last run may have minimized, the editor emptied first so that only

@@ -17,7 +17,7 @@ Public Class MapTests
 
     ''' <summary>Thao tác tệp → Mở tệp tọa độ on a file with these lines, typed into the open dialog; the messages shown.</summary>
     Private Function OpenFile(ByVal f As frmGoogleMaps, ByVal ParamArray lines() As String) As List(Of String)
-        Return TypeIn(TempFile("", "i8-map.txt", lines), Sub() f.mnuOpen.PerformClick()).Where(Function(m) m.Contains(": ")).ToList()
+        Return TypeIn(TempFile("", "map-tests.txt", lines), Sub() f.mnuOpen.PerformClick()).Where(Function(m) m.Contains(": ")).ToList()
     End Function
 
     Private Function Markers(ByVal f As frmGoogleMaps) As List(Of GMap.NET.WindowsForms.GMapMarker)
@@ -112,7 +112,7 @@ Public Class MapTests
     Public Sub SaveWritesTheLayoutOpenReads()
         Dim f = Map()
         OpenFile(f, "VN2000 (XY)", "A 2326000.000 589000.000 nha", "B 2326100.000 589100.000")
-        Dim p = Path.Combine(Path.GetTempPath(), "i8-saved.txt")
+        Dim p = Path.Combine(Path.GetTempPath(), "map-tests-saved.txt")
         File.Delete(p)
         TypeIn(p, Sub() f.mnuSave.PerformClick())
         Assert.Equal({"VN2000 (XY)", "A 2326000.000 589000.000 nha", "B 2326100.000 589100.000"}, File.ReadAllLines(p))

@@ -6,7 +6,7 @@ Imports CalviMex
 
 Public Class PlanNetworkTests
 
-    Private Shared ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "i5b-tests")
+    Private Shared ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "plan-network-tests")
 
     ' X north, Y east; an angle "L S R" is clockwise at S from L to R. A(1000,1000), B(1000,1100), P(1100,1100):
     ' at B 90°, at P 45°, BP = 100, AP = 141.421.

@@ -5,7 +5,7 @@ Imports CalviMex
 
 Public Class SerialTests
 
-    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i6t-serial")
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "serial-tests")
 
     ''' <summary>frmTrutsl as the menu "Trút số liệu đo từ máy toàn đạc" opens it.</summary>
     Private Shared Function Trutsl() As frmTrutsl
