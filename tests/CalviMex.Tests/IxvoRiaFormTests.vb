@@ -46,7 +46,7 @@ Public Class IxvoRiaFormTests
     Private Shared ReadOnly Traverse() As String = {"A P Q 240 15 18.4", "P Q B 292 37 11.5", "A P 500.000", "P Q 403.113", "Q B 403.113"}
 
     Private Shared Function Luoi(ByVal name As String, ByVal dau As String, ByVal ParamArray dong() As String) As String
-        Return TempFile(Tmp, name, {"LUOI I9", dau, "5 2 3 0.01"}.Concat(DiemGoc).Concat(dong).ToArray())
+        Return TempFile(Tmp, name, {"LUOI MB", dau, "5 2 3 0.01"}.Concat(DiemGoc).Concat(dong).ToArray())
     End Function
 
     Private Shared Function MoBsmb(ByVal tep As String) As Form
@@ -67,7 +67,7 @@ Public Class IxvoRiaFormTests
     <InlineData("optEn", "CONSTRAINED NETWORK ADJUSTMENT REPORT")>
     Public Sub BsmbOpensANetworkAndAdjustsIt(ByVal lang As String, ByVal heading As String)
         Dim f = MoBsmb(Luoi("luoi.MB", "2 6 4 0", Goc.Concat(Canh).Concat({"A B P Q"}).ToArray()))
-        Assert.Equal("LUOI I9", Ctl(f, "txttenluoi").Text)
+        Assert.Equal("LUOI MB", Ctl(f, "txttenluoi").Text)
         Dim b3 As DataGridView = Ctl(f, "Bang3")
         Assert.Equal("Tuyến 1", b3.Columns(0).HeaderText)
         Assert.Equal("A", b3.Rows(0).Cells(0).Value)
@@ -127,7 +127,7 @@ Public Class IxvoRiaFormTests
     <InlineData("2 6 4 0", "5 2 3 0.01", "PX", "Điểm PX nhập sai tên")>
     <InlineData("2 6 4 0", "0 2 3 0.01", "P", "Bạn chưa nhập sai số đo góc")>
     Public Sub BsmbChecksItsDataBeforeAdjusting(ByVal dau As String, ByVal sai As String, ByVal ten As String, ByVal message As String)
-        Dim lines = {"LUOI I9", dau, sai}.Concat(DiemGoc).Concat(Goc).Concat(Canh.Select(Function(s) s.Replace("A P", "A " & ten))).ToArray()
+        Dim lines = {"LUOI MB", dau, sai}.Concat(DiemGoc).Concat(Goc).Concat(Canh.Select(Function(s) s.Replace("A P", "A " & ten))).ToArray()
         Dim f = MoBsmb(TempFile(Tmp, "loi.MB", lines))
         Dim seen = BinhSai(f)
         Assert.Contains(seen, Function(s) s.Contains(message))
@@ -142,7 +142,7 @@ Public Class IxvoRiaFormTests
         If File.Exists(out) Then File.Delete(out)
         Bam(f, "tbSaveFile", out)
         Dim saved = File.ReadAllText(out)
-        Assert.Contains("LUOI I9", saved)
+        Assert.Contains("LUOI MB", saved)
         Assert.Matches("B\s+Q\s+56\s+18\s+35", saved)
         ' Heights of the points, used to reduce the sides: per point, from a file.
         Ctl(f, "Check1").Checked = True
@@ -185,7 +185,7 @@ Public Class IxvoRiaFormTests
         Ctl(f, "CboCapluoi").Text = "Cấp 1"
         Bam(f, "cmdKiemtraTuyen")
         Dim r = DocRtf(rtf)
-        Assert.Contains("LUOI I9", r)
+        Assert.Contains("LUOI MB", r)
         Assert.Contains("Tuyến 1: , A, P, Q, B", r)
         Assert.Matches("fx = 0\.000", r)
         Done(f)

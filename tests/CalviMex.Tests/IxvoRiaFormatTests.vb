@@ -5,7 +5,7 @@ Imports IxvoRia
 
 Public Class IxvoRiaFormatTests
 
-    Private Shared ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "w3ix-tests")
+    Private Shared ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "ixvoria-format-tests")
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
     ''' <summary>Clicks a menu item; a file dialog it opens gets this file typed in, a message box is closed.</summary>
