@@ -140,22 +140,22 @@ Partial Public Class Grid
                         ' An empty string or 0 also compares equal to Nothing here, so such cells
                         ' count as empty and get the name too.
                         If Me.Item(1, Me.CurrentCell.RowIndex).Value = Nothing Then
-                            Me.Rows(Me.CurrentCell.RowIndex).Cells(1).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Rows(Me.CurrentCell.RowIndex).Cells(1).Value = mnuTentudong.Text
                         End If
                     End If
 
                     If Me.AutoTextStyle = 3 Then
                         If Me.CurrentCell.ColumnIndex = 1 And Me.Rows(Me.CurrentCell.RowIndex).Cells(1).Value = Nothing Then
-                            Me.Rows(Me.CurrentCell.RowIndex).Cells(1).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Rows(Me.CurrentCell.RowIndex).Cells(1).Value = mnuTentudong.Text
                         End If
                         If Me.CurrentCell.ColumnIndex = 2 And Me.Rows(Me.CurrentCell.RowIndex).Cells(2).Value = Nothing Then
-                            Me.Rows(Me.CurrentCell.RowIndex).Cells(2).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Rows(Me.CurrentCell.RowIndex).Cells(2).Value = mnuTentudong.Text
                         End If
                     End If
 
                     If Me.AutoTextStyle = 4 Then
                         If Me.CurrentCell.ColumnIndex = 1 And Me.Rows(Me.CurrentCell.RowIndex).Cells(1).Value = Nothing Then
-                            Me.Item(1, Me.CurrentCell.RowIndex).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Item(1, Me.CurrentCell.RowIndex).Value = mnuTentudong.Text
                         End If
                     End If
                     Me.Rows(Me.CurrentCell.RowIndex).HeaderCell.Value = CStr(Me.CurrentCell.RowIndex + 1)
@@ -174,21 +174,21 @@ Partial Public Class Grid
                         'Tu dong nhap Ma Diem = Chu A -> Z (Phai lam truoc)
                         'Tu dong nhap tu copy de Win den Win va Auto Line (Phai lam truoc)
                         If Me.AutoTextStyle = 1 And Me.Item(0, Me.CurrentCell.RowIndex).Value = Nothing Then
-                            Me.Rows(Me.CurrentCell.RowIndex).Cells(0).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Rows(Me.CurrentCell.RowIndex).Cells(0).Value = mnuTentudong.Text
                         End If
                         If Me.AutoTextStyle = 2 And Me.Item(0, Me.CurrentCell.RowIndex).Value = Nothing Then
-                            Me.Item(0, Me.CurrentCell.RowIndex).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Item(0, Me.CurrentCell.RowIndex).Value = mnuTentudong.Text
                         End If
 
                         If Me.AutoTextStyle = 3 And Me.Item(0, Me.CurrentCell.RowIndex).Value = Nothing Then
-                            Me.Item(0, Me.CurrentCell.RowIndex).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Item(0, Me.CurrentCell.RowIndex).Value = mnuTentudong.Text
                         End If
 
                         If Me.AutoTextStyle = 4 And Me.Item(0, Me.CurrentCell.RowIndex).Value = Nothing Then
                             ' The previous row's column 1 value becomes this row's column 0, and
                             ' the typed name goes into column 1.
                             Me.Item(0, Me.CurrentCell.RowIndex).Value = Me.Item(1, Me.CurrentCell.RowIndex - 1).Value
-                            Me.Item(1, Me.CurrentCell.RowIndex).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Item(1, Me.CurrentCell.RowIndex).Value = mnuTentudong.Text
                             ' Moves into column 1 so typing carries on after the filled-in names.
                             Me.CurrentCell = Me.Item(1, Me.CurrentCell.RowIndex)
                         End If
@@ -203,19 +203,19 @@ Partial Public Class Grid
                         'Tu dong nhap Ma Diem = Chu A -> Z (Phai lam truoc)
                         'Tu dong nhap tu copy de Win den Win va Auto Line (Phai lam truoc)
                         If Me.AutoTextStyle = 1 And Me.Item(0, Me.CurrentCell.RowIndex).Value = Nothing Then
-                            Me.Rows(Me.CurrentCell.RowIndex).Cells(0).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Rows(Me.CurrentCell.RowIndex).Cells(0).Value = mnuTentudong.Text
                         End If
                         If Me.AutoTextStyle = 2 And Me.Item(0, Me.CurrentCell.RowIndex).Value = Nothing Then
-                            Me.Item(0, Me.CurrentCell.RowIndex).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Item(0, Me.CurrentCell.RowIndex).Value = mnuTentudong.Text
                         End If
 
                         If Me.AutoTextStyle = 3 And Me.Item(0, Me.CurrentCell.RowIndex).Value = Nothing Then
-                            Me.Item(0, Me.CurrentCell.RowIndex).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Item(0, Me.CurrentCell.RowIndex).Value = mnuTentudong.Text
                         End If
 
                         If Me.AutoTextStyle = 4 And Me.Item(0, Me.CurrentCell.RowIndex).Value = Nothing Then
                             Me.Item(0, Me.CurrentCell.RowIndex).Value = Me.Item(1, Me.CurrentCell.RowIndex - 1).Value
-                            Me.Item(1, Me.CurrentCell.RowIndex).Value = CType(mnuTentudong, ToolStripTextBox).Text
+                            Me.Item(1, Me.CurrentCell.RowIndex).Value = mnuTentudong.Text
                             Me.CurrentCell = Me.Item(1, Me.CurrentCell.RowIndex)
                         End If
                         Me.Rows(Me.CurrentCell.RowIndex).HeaderCell.Value = CStr(Me.CurrentCell.RowIndex + 1)
@@ -243,7 +243,7 @@ Partial Public Class Grid
         ' unchecking any item turns auto-naming off.
         If Me.mnuCot1.Checked = True Then
             Me.AutoTextStyle = 1
-            mdString.Tentudong = CType(Me.mnuTentudong, ToolStripTextBox).Text
+            mdString.Tentudong = Me.mnuTentudong.Text
         Else
             Me.AutoTextStyle = 0
         End If
@@ -255,7 +255,7 @@ Partial Public Class Grid
         Me.mnuCot12.Checked = Not Me.mnuCot12.Checked
         If Me.mnuCot12.Checked = True Then
             Me.AutoTextStyle = 2
-            mdString.Tentudong = CType(Me.mnuTentudong, ToolStripTextBox).Text
+            mdString.Tentudong = Me.mnuTentudong.Text
         Else
             Me.AutoTextStyle = 0
         End If
@@ -266,7 +266,7 @@ Partial Public Class Grid
         Me.mnuCot123.Checked = Not Me.mnuCot123.Checked
         If Me.mnuCot123.Checked = True Then
             Me.AutoTextStyle = 3
-            mdString.Tentudong = CType(Me.mnuTentudong, ToolStripTextBox).Text
+            mdString.Tentudong = Me.mnuTentudong.Text
         Else
             Me.AutoTextStyle = 0
         End If
