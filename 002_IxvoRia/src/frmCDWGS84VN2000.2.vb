@@ -41,7 +41,7 @@ Partial Friend Class frmCDWGS84VN2000
         ' \lndscpsxn. Margins are 1418 = 25 mm, 1021 ≈ 18 mm and 1134 = 20 mm. The footer shows a
         ' centred PAGE field.
         PrintLine(5, UnicodeToRTF("{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} " + "\paperw16840\paperh11907\margl1418\margr1021\margt1134\margb1134 \lndscpsxn {\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -"))
-        PrintLine(5, UnicodeToRTF("\par }{\b\f0\fs28      KẾT QUẢ CHUYỂN ĐỔI TỌA ĐỘ " + CStr(cboHecu.Text) + " SANG " + CStr(cboHemoi.Text)))
+        PrintLine(5, UnicodeToRTF("\par }{\b\f0\fs28      KẾT QUẢ CHUYỂN ĐỔI TỌA ĐỘ " + cboHecu.Text + " SANG " + cboHemoi.Text))
         PrintLine(5, "\par }{")
         PrintLine(5, UnicodeToRTF("\par }{\b\f0\fs28 Các chỉ tiêu kỹ thuật"))
         ' Lines holding Vietnamese text go through UnicodeToRTF. Pure-ASCII control lines are
@@ -58,12 +58,12 @@ Partial Friend Class frmCDWGS84VN2000
         PrintLine(5, "\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx2800")
         PrintLine(5, "\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx4600")
         PrintLine(5, "\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx6800")
-        PrintLine(5, UnicodeToRTF("\pard \ql\intbl {\f0\fs28 Hệ tọa độ \cell \qc\intbl " + CStr(Me.cboHecu.Text) + " \cell \qc\intbl " + CStr(Me.cboHemoi.Text) + " \cell }"))
+        PrintLine(5, UnicodeToRTF("\pard \ql\intbl {\f0\fs28 Hệ tọa độ \cell \qc\intbl " + Me.cboHecu.Text + " \cell \qc\intbl " + Me.cboHemoi.Text + " \cell }"))
         ' The Enabled state of each central-meridian box decides whether its column shows meridian
         ' and zone, or dashes.
         If cboKTtruccu.Enabled = True Then
             If cboKTtrucmoi.Enabled = True Then
-                PrintLine(5, UnicodeToRTF("\pard \intbl \row \ql\intbl {\f0\fs28 Kinh tuyến trục \cell \qc\intbl " + CStr(txtDocu.Text) + "{\f113\super\insrsid3436506 o} " + CStr(txtPhutcu.Text) + "' \cell \qc\intbl " + CStr(txtDomoi.Text) + "{\f113\super\insrsid3436506 o} " + CStr(txtPhutmoi.Text) + "' \cell }"))
+                PrintLine(5, UnicodeToRTF("\pard \intbl \row \ql\intbl {\f0\fs28 Kinh tuyến trục \cell \qc\intbl " + txtDocu.Text + "{\f113\super\insrsid3436506 o} " + txtPhutcu.Text + "' \cell \qc\intbl " + txtDomoi.Text + "{\f113\super\insrsid3436506 o} " + txtPhutmoi.Text + "' \cell }"))
                 PrintLine(5, UnicodeToRTF("\pard \intbl \row \ql\intbl {\f0\fs28 Phép chiếu \cell \qc\intbl "))
                 ' Print adds no line break, so the zone text stays in the open cell. Zone text
                 ' other than "3*" or "6*" prints nothing.
@@ -73,7 +73,7 @@ Partial Friend Class frmCDWGS84VN2000
                 If CboMuichieumoi.Text = "6*" Then Print(5, " \cell \qc\intbl " & " UTM 6{\f113\super\insrsid3436506 o} \cell }")
                 Print(5, "\intbl \row \pard {} ")
             Else
-                PrintLine(5, UnicodeToRTF("\pard \intbl \row \ql\intbl {\f0\fs28 Kinh tuyến trục \cell \qc\intbl " + CStr(txtDocu.Text) + "{\f113\super\insrsid3436506 o} " + CStr(txtPhutcu.Text) + "' \cell \qc\intbl ---------- \cell }"))
+                PrintLine(5, UnicodeToRTF("\pard \intbl \row \ql\intbl {\f0\fs28 Kinh tuyến trục \cell \qc\intbl " + txtDocu.Text + "{\f113\super\insrsid3436506 o} " + txtPhutcu.Text + "' \cell \qc\intbl ---------- \cell }"))
                 PrintLine(5, UnicodeToRTF("\pard \intbl \row \ql\intbl {\f0\fs28 Phép chiếu \cell \qc\intbl "))
                 If CboMuichieucu.Text = "3*" Then Print(5, " UTM 3{\f113\super\insrsid3436506 o}")
                 If CboMuichieucu.Text = "6*" Then Print(5, " UTM 6{\f113\super\insrsid3436506 o}")
@@ -82,7 +82,7 @@ Partial Friend Class frmCDWGS84VN2000
             End If
         Else
             If cboKTtrucmoi.Enabled = True Then
-                PrintLine(5, UnicodeToRTF("\pard \intbl \row \ql\intbl {\f0\fs28 Kinh tuyến trục \cell \qc\intbl ---------- \cell \qc\intbl " + CStr(txtDomoi.Text) + "{\f113\super\insrsid3436506 o} " + CStr(txtPhutmoi.Text) + "' \cell }"))
+                PrintLine(5, UnicodeToRTF("\pard \intbl \row \ql\intbl {\f0\fs28 Kinh tuyến trục \cell \qc\intbl ---------- \cell \qc\intbl " + txtDomoi.Text + "{\f113\super\insrsid3436506 o} " + txtPhutmoi.Text + "' \cell }"))
                 PrintLine(5, UnicodeToRTF("\pard \intbl \row \ql\intbl {\f0\fs28 Phép chiếu \cell \qc\intbl "))
                 Print(5, "----------")
                 If CboMuichieumoi.Text = "3*" Then Print(5, " \cell \qc\intbl " & " UTM 3{\f113\super\insrsid3436506 o} \cell }")
@@ -263,7 +263,7 @@ Partial Friend Class frmCDWGS84VN2000
         If Len(Str$(Microsoft.VisualBasic.Month(Today))) = 3 Then thang = ""
         PrintLine(5, UnicodeToRTF("\par                                            Ngày " & ngay & Microsoft.VisualBasic.Day(Today) & " tháng " & thang & Microsoft.VisualBasic.Month(Today) & " năm " & Microsoft.VisualBasic.Year(Today)))
         ' Only Major.Minor of the assembly version is printed, e.g. 2.1.
-        PrintLine(5, UnicodeToRTF("\par            Kết quả được tính toán bằng" & CStr(" ") & "phần mềm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "."))
+        PrintLine(5, UnicodeToRTF("\par            Kết quả được tính toán bằng" & " " & "phần mềm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "."))
         PrintLine(5, "\par          ----------------------ooo0ooo -------------------------")
         ' The closing braces end the remaining open groups, including the outer {\rtf group.
         PrintLine(5, "\par}}")

@@ -334,7 +334,7 @@ Partial Friend Class frmChitiet
         End With
         If Me.dlgCommonDialogOpen.FileName <> "" Then
 
-            OpenFileTOP(CStr(dlgCommonDialogOpen.FileName))
+            OpenFileTOP(dlgCommonDialogOpen.FileName)
         End If
     End Sub
     Public Sub OpenFileSDR(ByVal FileName As String)
