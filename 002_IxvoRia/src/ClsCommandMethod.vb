@@ -1623,7 +1623,7 @@ Public Class ClsCommandMethod
                     Dim BlkPos As Point3d = blkRef.Position
                     ' Rotation is stored in radians. Multiplying by 180/π gives degrees, so a
                     ' rotation of π/2 is written as 90.
-                    Dim str As String = strBlkref & Convert.ToString(" - ") & blkRot * 180 / Math.PI & " - " & "Điểm chèn: " & BlkPos.X & "-" & BlkPos.Y
+                    Dim str As String = strBlkref & " - " & blkRot * 180 / Math.PI & " - " & "Điểm chèn: " & BlkPos.X & "-" & BlkPos.Y
                     outputStream.WriteLine(str)
 
 
@@ -1881,7 +1881,7 @@ Public Class ClsCommandMethod
             Const afterStr As String = ">%).Area \f ""%lu2"">%"
 
             ' Create the complete field expression
-            Dim Expression As String = Convert.ToString(beforeStr + fieldToStr) + afterStr
+            Dim Expression As String = beforeStr + fieldToStr + afterStr
 
             ' Create a new MText object
             Dim acMtext As New MText
