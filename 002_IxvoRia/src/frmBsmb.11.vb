@@ -68,7 +68,7 @@ Partial Friend Class frmBsmb
         PrintLine(3, "{\rtf {\fonttbl {\f0\fswiss .VntimeH;}{\f1\fswiss .Vntime;}} \paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 {\header \pard\qc {\field{\fldinst PAGE}}")
         PrintLine(3, "\par }{\f0\fs24 KÕt qu¶ tÝnh kh¸i l­îc l­íi tr­íc b×nh sai")
         Print(3, "\par")
-        If Check1.CheckState = 1 Then
+        If Check1.CheckState = CheckState.Checked Then
             PrintLine(3, "\par }\pard {\f1\fs24\ul KÕt qu¶ tÝnh kh¸i l­îc c¹nh tr­íc b×nh sai")
             PrintLine(3, "\par ")
             PrintLine(3, "\par }\trowd\trgaph108\trleft")
