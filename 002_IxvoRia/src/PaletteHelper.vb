@@ -69,25 +69,25 @@ Public Class PaletteHelper
 
 
     Public Shared Sub RemoveTreeNodeData(pTreeDiemDo As TreeNode, pCurNode As MyTreeNode)
-        Dim treeView = CType(pTreeDiemDo, MyTreeNode)
+        Dim parentNode = CType(pTreeDiemDo, MyTreeNode)
         Dim selectedNode = pCurNode
-        If (Not treeView Is Nothing) And (Not selectedNode Is Nothing) Then
-            treeView.RemoveByKey(pCurNode.Name)
+        If (Not parentNode Is Nothing) And (Not selectedNode Is Nothing) Then
+            parentNode.RemoveByKey(pCurNode.Name)
         End If
     End Sub
 
     Public Shared Sub RemoveAllTreeNodeData(pTreeDiemDo As TreeNode)
-        Dim treeView = CType(pTreeDiemDo, MyTreeNode)
-        If (Not treeView Is Nothing) Then
+        Dim parentNode = CType(pTreeDiemDo, MyTreeNode)
+        If (Not parentNode Is Nothing) Then
             Dim list As List(Of String)
             list = New List(Of String)
             ' The names are collected first because removing nodes while looping over Nodes would
             ' break the loop.
-            For Each tmp As TreeNode In treeView.Nodes
+            For Each tmp As TreeNode In parentNode.Nodes
                 list.Add(tmp.Name)
             Next
             For Each key As String In list
-                treeView.RemoveByKey(key)
+                parentNode.RemoveByKey(key)
             Next
         End If
     End Sub
@@ -262,12 +262,12 @@ Public Class PaletteHelper
                 ' kept.
                 names.SetAt(PaletteConstants.NAMES, dbNames)
                 tr.AddNewlyCreatedDBObject(dbNames, True)
-                Dim dicCount As New Xrecord()
+                Dim namesRecord As New Xrecord()
 
-                dicCount.Data = New ResultBuffer(New TypedValue() {New TypedValue(CInt(DxfCode.Text), data.ToString())})
+                namesRecord.Data = New ResultBuffer(New TypedValue() {New TypedValue(CInt(DxfCode.Text), data.ToString())})
 
-                dbNames.SetAt(PaletteConstants.NAMES, dicCount)
-                tr.AddNewlyCreatedDBObject(dicCount, True)
+                dbNames.SetAt(PaletteConstants.NAMES, namesRecord)
+                tr.AddNewlyCreatedDBObject(namesRecord, True)
 
                 tr.Commit()
             End Using
@@ -303,13 +303,13 @@ Public Class PaletteHelper
     ''' under COUNT holding the chunk count, then text Xrecords "0".."n-1" with the Base64 of the
     ''' protobuf-serialized list. PReadFromNODNTD relies on exactly this layout.
     ''' </summary>
-    Private Shared Sub PWriteToNODNTD(employees As List(Of PointSurvey), key As String, doc As Document)
+    Private Shared Sub PWriteToNODNTD(points As List(Of PointSurvey), key As String, doc As Document)
         Dim db As Database = doc.Database
         Dim ed As Editor = doc.Editor
         Dim names As New DBDictionary()
         Dim stream As New MemoryStream()
         Try
-            Serializer.Serialize(Of List(Of PointSurvey))(stream, employees)
+            Serializer.Serialize(Of List(Of PointSurvey))(stream, points)
             Dim serializedList As String = Convert.ToBase64String(stream.ToArray())
             Using tr As Transaction = db.TransactionManager.StartTransaction()
 
@@ -377,7 +377,7 @@ Public Class PaletteHelper
     Public Shared Function GetObjectNamesFromDwg(path As String, doc As Document) As List(Of String)
         Dim dicNames As DBDictionary
         Dim names As DBDictionary
-        Dim dicCount As Xrecord
+        Dim namesRecord As Xrecord
         Dim db As Database
         Dim ed As Editor
         Dim result As New List(Of String)
@@ -392,8 +392,8 @@ Public Class PaletteHelper
             Using tr As Transaction = db.TransactionManager.StartTransaction()
                 dicNames = CType(tr.GetObject(db.NamedObjectsDictionaryId, OpenMode.ForRead, False), DBDictionary)
                 names = CType(tr.GetObject(dicNames.GetAt(key), OpenMode.ForRead), DBDictionary)
-                dicCount = CType(tr.GetObject(names.GetAt(PaletteConstants.NAMES), OpenMode.ForRead), Xrecord)
-                Dim text As String = CStr(dicCount.Data.AsArray()(0).Value)
+                namesRecord = CType(tr.GetObject(names.GetAt(PaletteConstants.NAMES), OpenMode.ForRead), Xrecord)
+                Dim text As String = CStr(namesRecord.Data.AsArray()(0).Value)
                 ' CChar takes only the first character of SEPARATOR, so splitting works only while
                 ' SEPARATOR is one character long.
                 Dim obNames As String() = text.Split(CChar(PaletteConstants.SEPARATOR))
@@ -415,9 +415,9 @@ Public Class PaletteHelper
     ''' </summary>
     Public Shared Function ValidateObjectName(b As String) As Boolean
         Dim isValidate As Boolean = False
-        Dim name As String = "^[a-zA-Z0-9]+$"
-        Dim objectName As Regex = New Regex(name, RegexOptions.IgnoreCase)
-        isValidate = objectName.Match(b).Success
+        Dim pattern As String = "^[a-zA-Z0-9]+$"
+        Dim nameRegex As Regex = New Regex(pattern, RegexOptions.IgnoreCase)
+        isValidate = nameRegex.Match(b).Success
         Return isValidate
     End Function
 
