@@ -1161,10 +1161,10 @@ Public Class ClsCommandMethod
         Dim db As Database = doc.Database
 
         ' Request objects to be selected in the drawing area
-        Dim objId As PromptEntityOptions = New PromptEntityOptions(vbLf & "Chọn đối tượng trên bản vẽ: ")
+        Dim eOpts As PromptEntityOptions = New PromptEntityOptions(vbLf & "Chọn đối tượng trên bản vẽ: ")
         ' With AllowNone, pressing Enter returns None status, which leads to the else message.
-        objId.AllowNone = True
-        Dim res As PromptEntityResult = doc.Editor.GetEntity(objId)
+        eOpts.AllowNone = True
+        Dim res As PromptEntityResult = doc.Editor.GetEntity(eOpts)
 
         ' If the prompt status is OK, objects were selected
         If res.Status = PromptStatus.OK Then
@@ -1668,13 +1668,13 @@ Public Class ClsCommandMethod
             acTrans.AddNewlyCreatedDBObject(acPoly, True)
 
             ' Create a 3D polyline with three vertices
-            Dim acPoly2dEle As Polyline3d = New Polyline3d()
-            acPoly2dEle.SetDatabaseDefaults()
-            acPoly2dEle.ColorIndex = 5
+            Dim acPoly3d As Polyline3d = New Polyline3d()
+            acPoly3d.SetDatabaseDefaults()
+            acPoly3d.ColorIndex = 5
             ' The 3D polyline is appended to model space before its vertices are added, the same
             ' order used for the mesh.
-            acBlkTblRec.AppendEntity(acPoly2dEle)
-            acTrans.AddNewlyCreatedDBObject(acPoly2dEle, True)
+            acBlkTblRec.AppendEntity(acPoly3d)
+            acTrans.AddNewlyCreatedDBObject(acPoly3d, True)
 
             ' Create an array of 3D points
             Dim acPoints As Point3dCollection = New Point3dCollection()
@@ -1686,7 +1686,7 @@ Public Class ClsCommandMethod
             Dim acPolVer3d As PolylineVertex3d
             For Each acPoint3d As Point3d In acPoints
                 acPolVer3d = New PolylineVertex3d(acPoint3d)
-                acPoly2dEle.AppendVertex(acPolVer3d)
+                acPoly3d.AppendVertex(acPolVer3d)
                 acTrans.AddNewlyCreatedDBObject(acPolVer3d, True)
             Next
 
@@ -1701,7 +1701,7 @@ Public Class ClsCommandMethod
             Dim vertex3d As Point3dCollection = New Point3dCollection()
             Dim vertexId As ObjectId
             Dim pVertex3d As PolylineVertex3d
-            For Each vertexId In acPoly2dEle
+            For Each vertexId In acPoly3d
                 pVertex3d = acTrans.GetObject(vertexId, OpenMode.ForRead)
                 vertex3d.Add(pVertex3d.Position)
             Next
