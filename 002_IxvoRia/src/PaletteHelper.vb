@@ -48,11 +48,9 @@ Public Class PaletteHelper
 
     Public Shared Function CreateDataPoint() As PointSurvey
         Dim promptWin As PromptWindow
-        Dim tmp As PointSurvey
         promptWin = New PromptWindow
         If (promptWin.ShowDialog() = DialogResult.OK) Then
-            tmp = promptWin.res
-            Return tmp
+            Return promptWin.res
         Else
             ' Cancelling the dialog gives Nothing, so callers must check the result.
             Return Nothing
@@ -209,8 +207,7 @@ Public Class PaletteHelper
         ' Fields are separated by tabs, and field 0 is the POLE tag. A line with fewer than six
         ' fields throws when it is indexed.
         Dim words() As String = Split(input, vbTab)
-        Dim ptSurvey As PointSurvey = New PointSurvey(words(1), words(2), words(3), words(4), words(5))
-        Return ptSurvey
+        Return New PointSurvey(words(1), words(2), words(3), words(4), words(5))
     End Function
 
     Public Shared Sub ExportToDwg(names As List(Of String), selectedNode As TreeNode, path As String)
