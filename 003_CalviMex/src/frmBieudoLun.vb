@@ -119,7 +119,7 @@ Partial Friend Class frmBieudoLun
             TachXau(strSolieu)
 
             nChuky = CShort(UBound(MangXau) + 1)
-            CType(tbtxtnchuky, ToolStripTextBox).Text = nChuky
+            tbtxtnchuky.Text = nChuky
             For j = 0 To nChuky - 1
                 BangTgian.Rows(j).Cells(0).Value = (MangXau(j))
             Next j
@@ -142,13 +142,13 @@ Partial Friend Class frmBieudoLun
                 ' text is set first so Bangdiem has that mode's columns before the cells are
                 ' filled; a line with any other count keeps only its row number.
                 If UBound(MangXau) = nChuky - 1 Then
-                    CType(tbCboTypeInput, ToolStripComboBox).Text = "Độ lún (S)"
+                    tbCboTypeInput.Text = "Độ lún (S)"
                     For j = 0 To nChuky - 1
                         Bangdiem.Rows(ndiem - 1).Cells(j).Value = MangXau(j)
                     Next j
                 Else
                     If UBound(MangXau) = nChuky Then
-                        CType(tbCboTypeInput, ToolStripComboBox).Text = "Độ cao (H)"
+                        tbCboTypeInput.Text = "Độ cao (H)"
                         For j = 0 To nChuky
                             Bangdiem.Rows(ndiem - 1).Cells(j).Value = MangXau(j)
                         Next j
@@ -198,17 +198,17 @@ Partial Friend Class frmBieudoLun
         txtMota.Text = ""
         BangTgian.Clear()
         'tao bảng thời gian
-        BangTgian.RowCount = CInt(Val(CType(tbtxtnchuky, ToolStripTextBox).Text)) + 1
+        BangTgian.RowCount = CInt(Val(tbtxtnchuky.Text)) + 1
         BangTgian.Columns.Item(0).HeaderCell.Value = "Thời gian"
         BangTgian.Rows(1).HeaderCell.Value() = 2
 
         'xoa bang
         Bangdiem.Clear()
-        Bangdiem.ColumnCount = CInt(Val(CType(tbtxtnchuky, ToolStripTextBox).Text)) + 1
+        Bangdiem.ColumnCount = CInt(Val(tbtxtnchuky.Text)) + 1
         Bangdiem.Columns.Item(0).HeaderCell.Value = "   Tên điểm"
         Bangdiem.Columns.Item(1).HeaderCell.Value = "H(C.kỳ 1)"
         Bangdiem.Columns.Item(2).HeaderCell.Value = "H(C.kỳ 2)"
-        CType(tbCboTypeInput, ToolStripComboBox).Text = "Độ cao (H)"
+        tbCboTypeInput.Text = "Độ cao (H)"
     End Sub
 
     Private Sub mnuthoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuthoat.Click

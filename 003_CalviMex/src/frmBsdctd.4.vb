@@ -183,7 +183,7 @@ PrintLine(3, "{\rtf {\fonttbl {\f0\fswiss .VntimeH;}{\f1\fswiss .Vntime;}} \pape
 		PrintLine(3, "\par      - SSTP chªnh  cao  yÕu nhÊt : m(" & RTrim(trido(imaxhij).ds) & " -  " & RTrim(trido(imaxhij).dt) & ") = " & VB6.Format(mo * System.Math.Sqrt(maxhij), "0.00") & " (mm).")
 		PrintLine(3, "\par       -----------------------------------------------------")
 		' Day and month are zero-padded to two digits.
-		PrintLine(3, "\par                               Ngµy " & CStr(Format(Today.Day, "00")) & " Th¸ng " & CStr(Format(Today.Month, "00")) & " N¨m " & CStr(Today.Year))
+		PrintLine(3, "\par                               Ngµy " & Format(Today.Day, "00") & " Th¸ng " & Format(Today.Month, "00") & " N¨m " & CStr(Today.Year))
 		PrintLine(3, "\par        Ng­êi  thùc  hiÖn   ®o :........................")
 		PrintLine(3, "\par        Ng­êi tÝnh to¸n ghi sæ :........................")
 		PrintLine(3, "\par        KÕt qu¶ ®­îc tÝnh to¸n b»ng phÇn mÒm CalviMex " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & ".")

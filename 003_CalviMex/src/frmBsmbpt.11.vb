@@ -126,7 +126,7 @@ Partial Friend Class frmBsmbpt
             For i = 0 To Bang3.RowCount - 1
                 If Bang3.Rows(i).Cells(Bang3.CurrentCell.ColumnIndex).Value = vbNullString Then
                     Bang3.Rows(i).Cells(Bang3.CurrentCell.ColumnIndex).Value = lstTendiem.SelectedItem.ToString
-                    Bang3.CurrentCell = CType(Bang3.Rows(i).Cells(Bang3.CurrentCell.ColumnIndex), System.Windows.Forms.DataGridViewCell)
+                    Bang3.CurrentCell = Bang3.Rows(i).Cells(Bang3.CurrentCell.ColumnIndex)
                     Exit For
                 End If
             Next i
@@ -141,7 +141,7 @@ Partial Friend Class frmBsmbpt
         For i = 0 To Bang3.RowCount - 1
             If Bang3.Rows(i).Cells(Bang3.CurrentCell.ColumnIndex).Value = vbNullString Then
                 Bang3.Rows(i).Cells(Bang3.CurrentCell.ColumnIndex).Value = lstTendiem.SelectedItem.ToString
-                Bang3.CurrentCell = CType(Bang3.Rows(i).Cells(Bang3.CurrentCell.ColumnIndex), System.Windows.Forms.DataGridViewCell)
+                Bang3.CurrentCell = Bang3.Rows(i).Cells(Bang3.CurrentCell.ColumnIndex)
                 Exit For
             End If
         Next i
