@@ -698,16 +698,16 @@ Partial Public Class Bang
         ' no carriage return is left at the end of a row's last value.
         Dim pasteRows() As String = clipboardText.Replace(ControlChars.CrLf, ControlChars.Lf).Split(ControlChars.Lf)
         Dim arrValues As String()
-        Dim i As String
+        Dim pasteRow As String
         Dim currentRow As Integer = Grid.CurrentCell.RowIndex
         Dim currentColumn As Integer = Grid.CurrentCell.ColumnIndex
         Dim c As Integer
-        For Each i In pasteRows
+        For Each pasteRow In pasteRows
             ' The paste ends at the first empty line, including the empty piece after a trailing
             ' line feed. It also ends once the grid's last row is passed, because no rows are
             ' added.
-            If currentRow < Grid.RowCount AndAlso i.Length > 0 Then
-                arrValues = i.Split(ControlChars.Tab)
+            If currentRow < Grid.RowCount AndAlso pasteRow.Length > 0 Then
+                arrValues = pasteRow.Split(ControlChars.Tab)
                 For c = 0 To arrValues.GetLength(0) - 1
                     ' Values that fall beyond the last column are dropped, and the paste continues
                     ' with the next line.

@@ -558,15 +558,15 @@ Public Class Grid : Inherits DataGridView
         Dim rowIndexFont As Font
         rowIndexFont = New Font("Tahoma", 8, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
 
-        Dim X As Object
-        X = New StringFormat()
-        X.Alignment = StringAlignment.Far
-        X.LineAlignment = StringAlignment.Near
+        Dim rowNumberFormat As Object
+        rowNumberFormat = New StringFormat()
+        rowNumberFormat.Alignment = StringAlignment.Far
+        rowNumberFormat.LineAlignment = StringAlignment.Near
         Dim rect1 As Rectangle
         rect1 = New Rectangle(e.RowBounds.Left, e.RowBounds.Top, grid1.RowHeadersWidth, _
             e.RowBounds.Height)
 
-        e.Graphics.DrawString(rowNumberString, rowIndexFont, SystemBrushes.ControlText, rect1, X)
+        e.Graphics.DrawString(rowNumberString, rowIndexFont, SystemBrushes.ControlText, rect1, rowNumberFormat)
 
     End Sub
 #Region "cut copy paste"

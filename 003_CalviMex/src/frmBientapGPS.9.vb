@@ -19,7 +19,7 @@ Partial Public Class frmBientapGPS
         Dim ds, so, m1, m2, ip, sai As Double
         Dim icmax1, icmin1, icmax2, icmin2, itgmax, itgmin As Integer
         Dim ptmax1, ptmin1, pvmax1, pvmin1, idmax1, idmin1 As Integer
-        Dim ratiomax1, ratiomin1, rmsmax, rmsmin, Sum4, tgmax As Double
+        Dim ratiomax1, ratiomin1, rmsmax, rmsmin, tgmin, tgmax As Double
         Dim maxr1, minr1, maxs1, mins1, maxr2, minr2 As Double
         Dim minRatio, maxRatio, maxMa, minMa, maxMh, minMh, minS, maxS, nrow As Double
         Dim minRatioD, minRatioC, maxRatioD, maxRatioC, maxMaD, maxMaC, minMaD, minMaC As Integer
@@ -166,19 +166,19 @@ Partial Public Class frmBientapGPS
         PrintLine(5, "\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx8700")
         PrintLine(5, "\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx10050")
         If tgiac(0).fS > 0 Then
-            Sum4 = tgiac(0).SumS3D / tgiac(0).fS
+            tgmin = tgiac(0).SumS3D / tgiac(0).fS
         End If
-        tgmax = Sum4
-        If tgiac(0).fS <= 0 Then Sum4 = 1000000000
+        tgmax = tgmin
+        If tgiac(0).fS <= 0 Then tgmin = 1000000000
         For i = 0 To ntgiac - 1
             ' Triangles with fS <= 0 are skipped when picking the extremes, so no ratio with a
-            ' zero divisor enters Sum4 or tgmax.
+            ' zero divisor enters tgmin or tgmax.
             If tgiac(i).fS > 0 Then
-                ' Sum4 tracks the smallest SumS3D/fS and tgmax the largest. A smaller denominator
+                ' tgmin tracks the smallest SumS3D/fS and tgmax the largest. A smaller denominator
                 ' means a larger relative misclosure, so itgmin is reported as the largest and
                 ' itgmax as the smallest. Example: fS = 0.02 m on [S] = 3000 m gives 1/150000.
                 If tgiac(i).SumS3D / tgiac(i).fS > tgmax Then tgmax = tgiac(i).SumS3D / tgiac(i).fS : itgmax = i
-                If tgiac(i).SumS3D / tgiac(i).fS < Sum4 Then Sum4 = tgiac(i).SumS3D / tgiac(i).fS : itgmin = i
+                If tgiac(i).SumS3D / tgiac(i).fS < tgmin Then tgmin = tgiac(i).SumS3D / tgiac(i).fS : itgmin = i
             End If
             If i = 0 Then Print(5, "\qc\intbl {\f0\fs24 ") Else Print(5, "\intbl \row \qc\intbl {\f0\fs24 ")
             Print(5, Format(i + 1, "###") & " \cell \qc\intbl ")
@@ -191,7 +191,7 @@ Partial Public Class frmBientapGPS
 
         PrintLine(5, "\intbl\row \pard {\f0\fs24")
         PrintLine(5, UnicodeToRTF("\par }{\f0\fs24 Tổng số tam giác: " & ntgiac))
-        PrintLine(5, UnicodeToRTF("\par }{\f0\fs24 - Sai số khép tương đối tam giác lớn nhất: (" & tgiac(itgmin).D1 & "--" & tgiac(itgmin).D2 & "--" & tgiac(itgmin).D3 & ") = 1/" & Format(Sum4, "0")))
+        PrintLine(5, UnicodeToRTF("\par }{\f0\fs24 - Sai số khép tương đối tam giác lớn nhất: (" & tgiac(itgmin).D1 & "--" & tgiac(itgmin).D2 & "--" & tgiac(itgmin).D3 & ") = 1/" & Format(tgmin, "0")))
         PrintLine(5, UnicodeToRTF("\par }{\f0\fs24 - Sai số khép tương đối tam giác nhỏ nhất: (" & tgiac(itgmax).D1 & "--" & tgiac(itgmax).D2 & "--" & tgiac(itgmax).D3 & ") = 1/" & Format(tgmax, "0")))
         PrintLine(5, "\par")
         ProgressBar1.Value = 80

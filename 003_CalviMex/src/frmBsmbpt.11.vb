@@ -15,14 +15,14 @@ Partial Friend Class frmBsmbpt
             .FileNew()
 
             .AddLayer("Tendiem", 7, 1, 1)
-            ' This is the bounding box. u and x1 are the largest and smallest X, and v1 and y1 are
-            ' the largest and smallest Y.
-            Dim u = diem(0).X, v1 = diem(0).Y, x1 = diem(0).X, y1 = diem(0).Y
+            ' This is the bounding box. Xmax and Xmin are the largest and smallest X, and Ymax and
+            ' Ymin are the largest and smallest Y.
+            Dim Xmax = diem(0).X, Ymax = diem(0).Y, Xmin = diem(0).X, Ymin = diem(0).Y
             For i = 0 To nd - 1
-                If u < diem(i).X Then u = diem(i).X
-                If v1 < diem(i).Y Then v1 = diem(i).Y
-                If x1 > diem(i).X Then x1 = diem(i).X
-                If y1 > diem(i).Y Then y1 = diem(i).Y
+                If Xmax < diem(i).X Then Xmax = diem(i).X
+                If Ymax < diem(i).Y Then Ymax = diem(i).Y
+                If Xmin > diem(i).X Then Xmin = diem(i).X
+                If Ymin > diem(i).Y Then Ymin = diem(i).Y
 
                 ' Y is passed before X, so survey X lies along the drawing's vertical axis. The
                 ' text height is stb/25 rounded, for example 20 when stb is 500.
@@ -33,8 +33,8 @@ Partial Friend Class frmBsmbpt
 
             ' Both frames are centred on the bounding box and widened by 0.25*stb and 0.3*stb in
             ' total. With stb = 1000 the inner frame has a margin of 125 on each side.
-            ObjID = .AddRect((v1 + y1) / 2, (u + x1) / 2, 0, 0.25 * stb + v1 - y1, 0.25 * stb + u - x1, 0)
-            ObjID = .AddRect((v1 + y1) / 2, (u + x1) / 2, 0, 0.3 * stb + v1 - y1, 0.3 * stb + u - x1, 0)
+            ObjID = .AddRect((Ymax + Ymin) / 2, (Xmax + Xmin) / 2, 0, 0.25 * stb + Ymax - Ymin, 0.25 * stb + Xmax - Xmin, 0)
+            ObjID = .AddRect((Ymax + Ymin) / 2, (Xmax + Xmin) / 2, 0, 0.3 * stb + Ymax - Ymin, 0.3 * stb + Xmax - Xmin, 0)
 
             .AddLayer("Dohinh", 7, 1, 1)
             ' dohinh is read from 1 to ndohinh, while diem and goc are read from 0.
