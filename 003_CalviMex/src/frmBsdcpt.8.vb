@@ -266,9 +266,7 @@ Partial Friend Class frmBsdcpt
                 cboDCX.Items.Add("0.000")
                 cboDCX.Items.Add("0.0000")
                 cboDCX.Items.Add("0.00000")
-                Dim strTemp As String
-                strTemp = Me.cboDCX.Text
-                Select Case strTemp
+                Select Case Me.cboDCX.Text
                     Case "0"
                         cboDCX.Text = "0.000"
                     Case "0.0"
@@ -282,9 +280,7 @@ Partial Friend Class frmBsdcpt
                 cboDCX.Items.Add("0")
                 cboDCX.Items.Add("0.0")
                 cboDCX.Items.Add("0.00")
-                Dim strTemp As String
-                strTemp = Me.cboDCX.Text
-                Select Case strTemp
+                Select Case Me.cboDCX.Text
                     Case "0.000"
                         cboDCX.Text = "0"
                     Case "0.0000"
