@@ -881,10 +881,10 @@ Err_Renamed:
     End Sub
 
     Private Sub tbHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbHelp.Click
-        Dim dirr As String
-        dirr = My.Application.Info.DirectoryPath & "\help.chm"
+        Dim helpFile As String
+        helpFile = My.Application.Info.DirectoryPath & "\help.chm"
         ' Opens help.chm from the program folder with the Windows HTML Help viewer.
-        Process.Start("hh.exe", dirr)
+        Process.Start("hh.exe", helpFile)
     End Sub
 
 End Class

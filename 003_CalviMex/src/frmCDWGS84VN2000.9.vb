@@ -129,10 +129,10 @@ Partial Friend Class frmCDWGS84VN2000
     End Sub
 
     Private Sub mnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
-        Dim myProcessStartInfo As String
-        myProcessStartInfo = My.Application.Info.DirectoryPath & "\help.chm"
+        Dim helpFile As String
+        helpFile = My.Application.Info.DirectoryPath & "\help.chm"
         ' Opens the help file from the program folder in the Windows help viewer.
-        Process.Start("hh.exe", myProcessStartInfo)
+        Process.Start("hh.exe", helpFile)
     End Sub
 
     Private Sub mnuSaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveFile.Click

@@ -29,7 +29,7 @@ Partial Friend Class frmChitiet
         ' A failing statement is skipped and reading continues, so a line with too few fields
         ' leaves the missing cells empty.
         On Error Resume Next
-        Dim Rem1, dong1 As String
+        Dim pointName, dong1 As String
         With dlgCommonDialogOpen
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Sokkia (08TP)|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
@@ -46,7 +46,7 @@ Partial Friend Class frmChitiet
                 ' Only lines starting with "08TP" or "02TP" are loaded. The name is characters 5
                 ' to 20, and the fields start at character 21.
                 If gLeft(dong, 4) = "08TP" Or gLeft(dong, 4) = "02TP" Then
-                    Rem1 = Trim(Mid(dong, 5, 16))
+                    pointName = Trim(Mid(dong, 5, 16))
                     dong1 = Mid(dong, 21, Len(dong))
                     TachXau(dong1)
                     i = i + 1
@@ -55,7 +55,7 @@ Partial Friend Class frmChitiet
                     ' Yields to the message loop every 2000 rows so the window stays responsive
                     ' during long loads.
                     If i Mod (2000) = 0 Then Application.DoEvents()
-                    BangDiemgoc.Rows(i - 1).Cells(0).Value = Rem1
+                    BangDiemgoc.Rows(i - 1).Cells(0).Value = pointName
                     BangDiemgoc.Rows(i - 1).Cells(1).Value = MangXau(0)
                     BangDiemgoc.Rows(i - 1).Cells(2).Value = MangXau(1)
                     BangDiemgoc.Rows(i - 1).Cells(3).Value = MangXau(2)

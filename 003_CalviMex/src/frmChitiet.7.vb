@@ -98,8 +98,8 @@ Partial Friend Class frmChitiet
 
     Private Sub mnuTroGiup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTroGiup.Click
         ' The help file is expected in the same folder as the executable and is opened by hh.exe.
-        Dim app As String = My.Application.Info.DirectoryPath & "\help.chm"
-        System.Diagnostics.Process.Start("hh.exe", app)
+        Dim helpFile As String = My.Application.Info.DirectoryPath & "\help.chm"
+        System.Diagnostics.Process.Start("hh.exe", helpFile)
     End Sub
 
     Private Sub mnuThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoat.Click

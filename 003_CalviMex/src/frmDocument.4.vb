@@ -209,17 +209,17 @@ Partial Friend Class frmDocument
     End Sub
 
     Private Sub mnuHuongdansudung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHuongdansudung.Click
-        Dim sHelpDir As String = My.Application.Info.DirectoryPath + "\help.chm"
+        Dim helpFile As String = My.Application.Info.DirectoryPath + "\help.chm"
         ' hh.exe is the Windows HTML Help viewer. help.chm is expected in the program folder.
-        Shell("hh.exe """ & sHelpDir & """", AppWinStyle.NormalFocus)
+        Shell("hh.exe """ & helpFile & """", AppWinStyle.NormalFocus)
     End Sub
 
     Private Sub mnuHelpOnline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpOnline.Click
-        Dim sFilename As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
+        Dim systemFolder As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         Try
             ' Viewer.exe is looked up in the Windows system folder. If starting it fails for any
             ' reason, the user sees the not-found message.
-            System.Diagnostics.Process.Start(sFilename + "\Viewer.exe")
+            System.Diagnostics.Process.Start(systemFolder + "\Viewer.exe")
         Catch ex As Exception
             MsgBox("Không tìm thấy file trong máy", MsgBoxStyle.Critical, "CalviMex thông báo")
         End Try
