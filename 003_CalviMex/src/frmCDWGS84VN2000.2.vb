@@ -8,9 +8,9 @@ Partial Friend Class frmCDWGS84VN2000
     Private Sub GhiKetQuaRaTepWord()
         ' A failing statement stops the report, tells the user the reason and closes file 5.
         On Error GoTo LoiGhiTep
-        Dim Vtu, d, m, Muf As String
+        Dim Vtu, d, m As String
         Dim A() As String
-        Vtu = "" : d = "" : m = "" : Muf = ""
+        Vtu = "" : d = "" : m = ""
         ' Indexes run 0..ColumnCount, but only 1..ColumnCount-1 are filled, because column 0 has
         ' no unit label. The header rows below read A(1) up to A(6), so Table1 needs at least as
         ' many columns as the chosen layout shows.

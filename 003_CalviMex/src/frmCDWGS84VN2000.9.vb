@@ -138,9 +138,6 @@ Partial Friend Class frmCDWGS84VN2000
     Private Sub mnuSaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveFile.Click
         'Luu
         On Error Resume Next
-        Dim Toa, Toa1, tents, Toado, s As String
-        Toa = ""
-        Toa1 = ""
         With DlgCommonDialogSave
             .Title = "Hộp thoại lưu tệp tin "
             .Filter = "Tệp số liệu (*.BL,*.BLH,*.XY,*.XYH)|*.BL;*.BLH;*.XY;*.XYH|(*.BL)|*.BL|(*.BLH)|*.BLH|(*.XY)|*.XY|(*.XYH)|*.XYH|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"

@@ -267,7 +267,6 @@ Partial Friend Class frmChitiet
         End If
     End Sub
     Private Sub mnuSouthTOP_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSouthTOP.Click
-        Dim chuoi As String
         With dlgCommonDialogOpen
             .Title = "Mở tệp số liệu đo máy toàn đạc Topcon *.top"
             .Filter = "Tệp số liệu (*.top)|*.top|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
