@@ -433,7 +433,7 @@ Friend Class frmCDBLHXYZ
                 EPS2 = 1 - bb * bb / (aa * aa)
                 ' This is the starting latitude for the iteration, taken as the geocentric
                 ' latitude stretched by a²/b². p is the distance from the polar axis, so the
-                ' division here and the one at 943 need p to be non-zero.
+                ' division here and the one in the loop below need p to be non-zero.
                 Lat0 = Atan(diem(i).Z * aa * aa / (p * bb * bb))
                 Do
                     NN = aa * aa / Sqrt(aa * aa * Cos(Lat0) * Cos(Lat0) + bb * bb * Sin(Lat0) * Sin(Lat0))
