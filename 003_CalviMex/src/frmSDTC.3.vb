@@ -112,11 +112,11 @@ Partial Class frmSDTC
                 ' dK 3 gives −2 and −5.
                 If Fix(tramdo(i).chenhcao) - tramdo(i).chenhcao = 0 Then
                     Do
-                        tramdo(i).dK = CInt(rand.Next(-Val(txtdhDen_Do.Text) * heso, Val(txtdhDen_Do.Text) * heso))
+                        tramdo(i).dK = rand.Next(-Val(txtdhDen_Do.Text) * heso, Val(txtdhDen_Do.Text) * heso)
                     Loop While tramdo(i).dK Mod 2 <> 0
                 ElseIf Math.Abs(Fix(tramdo(i).chenhcao) - tramdo(i).chenhcao) = 0.5 Then
                     Do
-                        tramdo(i).dK = CInt(rand.Next(-Val(txtdhDen_Do.Text) * heso, Val(txtdhDen_Do.Text) * heso))
+                        tramdo(i).dK = rand.Next(-Val(txtdhDen_Do.Text) * heso, Val(txtdhDen_Do.Text) * heso)
                     Loop While tramdo(i).dK Mod 2 = 0
                 End If
                 ' The two differences sum to 2·chenhcao + j1 and differ by dK − j1. For example,
@@ -127,7 +127,7 @@ Partial Class frmSDTC
                 ' strictly within ±K·heso.
                 If Not CoKHopLe(i, CInt(-Val(txtK.Text) * heso), CInt(Val(txtK.Text) * heso), Val(txtK.Text) * heso) Then Exit Sub
                 Do
-                    tramdo(i).KSau = CInt(rand.Next(-Val(txtK.Text) * heso, Val(txtK.Text) * heso))
+                    tramdo(i).KSau = rand.Next(-Val(txtK.Text) * heso, Val(txtK.Text) * heso)
                     tramdo(i).KTruoc = tramdo(i).KSau - tramdo(i).dK
                 Loop Until Math.Abs(tramdo(i).KTruoc) < Val(txtK.Text) * heso
 
@@ -159,7 +159,7 @@ Partial Class frmSDTC
                         ' The rear middle reading is drawn in [Hmin·heso, (daimia−500)·heso). The
                         ' fore reading follows from the black difference and must fall strictly
                         ' inside the same range.
-                        tramdo(i).chigiua_S_den = CInt(rand.Next(Val(txtHmin.Text) * heso, (daimia - 500) * heso))
+                        tramdo(i).chigiua_S_den = rand.Next(Val(txtHmin.Text) * heso, (daimia - 500) * heso)
 
                         tramdo(i).chigiua_T_den = tramdo(i).chigiua_S_den - tramdo(i).chenhcao_den
                         If test = 1000 Then

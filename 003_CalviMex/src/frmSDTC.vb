@@ -282,7 +282,7 @@ LoiDocTep:
                 SaiSoToanBo_Chinh_D = ((KC_sau_truoc_dm - SaiSo) / nD)
                 SaiSo = 0
                 For j = 0 To nD - 1
-                    MangD(j) = (MangD(j)) + CInt(SaiSoToanBo_Chinh_D)
+                    MangD(j) = (MangD(j)) + SaiSoToanBo_Chinh_D
                     SaiSo += (MangD(j))
                 Next
 
@@ -302,7 +302,7 @@ LoiDocTep:
                     Grid1.Rows(ndo - 1).Cells(0).Value = CStr(j + 1)
                     Grid1.Rows(ndo - 1).Cells(1).Value = MangDouble(j)
                     Grid1.Rows(ndo - 1).Cells(2).Value = MangD(j)
-                    Grid1.Rows(ndo - 1).Cells(3).Value = CStr(Diem_sau & " ==> " & Diem_truoc)
+                    Grid1.Rows(ndo - 1).Cells(3).Value = Diem_sau & " ==> " & Diem_truoc
                 Next j
             End If
         Next i
@@ -417,7 +417,7 @@ LoiDocTep:
                 SaiSoToanBo_Chinh_D = ((KC_sau_truoc_dm - SaiSo) / nD)
                 SaiSo = 0
                 For j = 0 To nD - 1
-                    MangD(j) = (MangD(j)) + CInt(SaiSoToanBo_Chinh_D)
+                    MangD(j) = (MangD(j)) + SaiSoToanBo_Chinh_D
                     SaiSo += (MangD(j))
                 Next
 
@@ -432,7 +432,7 @@ LoiDocTep:
                     Grid1.Rows(ndo - 1).Cells(0).Value = CStr(j + 1)
                     Grid1.Rows(ndo - 1).Cells(1).Value = MangDouble(j)
                     Grid1.Rows(ndo - 1).Cells(2).Value = MangD(j)
-                    Grid1.Rows(ndo - 1).Cells(3).Value = CStr(Diem_sau & " ==> " & Diem_truoc)
+                    Grid1.Rows(ndo - 1).Cells(3).Value = Diem_sau & " ==> " & Diem_truoc
                 Next j
             End If
         Next i
