@@ -831,9 +831,8 @@ Friend Class frmRaidiem
                         macstr = macstr + Grid.Rows(i).Cells(id(4).id).Value.ToString.Trim
                     Else : macstr = "0000000000000000"
                     End If
-                    Dim temp As Integer = i + 1
                     ' The row number is padded to four digits, so row 7 becomes "0007".
-                    Dim istt As String = Space(4 - Len(Trim(CType(temp, String))))
+                    Dim istt As String = Space(4 - Len(Trim(CType(i + 1, String))))
                     istt = istt.Replace(" ", "0")
                     istt = istt + CType(i + 1, String)
                     ' Coordinates are rounded to 4 decimals and written as an integer count of 0.1
