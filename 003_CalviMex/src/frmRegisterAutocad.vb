@@ -37,27 +37,27 @@ Public Class frmRegisterAutocad
     ''' than returned.
     ''' </summary>
     Public Shared Function Create(ByVal assembly As String, ByVal version As AutoCADVersion) As Boolean
-        Dim names As String = System.IO.Path.GetFileNameWithoutExtension(assembly)
+        Dim subkeyName As String = System.IO.Path.GetFileNameWithoutExtension(assembly)
         Dim keyCode As Microsoft.Win32.RegistryKey = Nothing
         Select Case version
             Case AutoCADVersion.AutoCAD2007
-                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R17.0\ACAD-5001:409\Applications\" & names)
+                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R17.0\ACAD-5001:409\Applications\" & subkeyName)
             Case AutoCADVersion.AutoCAD2008
-                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R17.1\ACAD-6001:409\Applications\" & names)
+                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R17.1\ACAD-6001:409\Applications\" & subkeyName)
             Case AutoCADVersion.AutoCAD2009
-                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R17.2\ACAD-7001:409\Applications\" & names)
+                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R17.2\ACAD-7001:409\Applications\" & subkeyName)
             Case AutoCADVersion.AutoCAD2010
-                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R18.0\ACAD-8001:409\Applications\" & names)
+                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R18.0\ACAD-8001:409\Applications\" & subkeyName)
             Case AutoCADVersion.AutoCAD2011
-                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R18.1\ACAD-9001:409\Applications\" & names)
+                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R18.1\ACAD-9001:409\Applications\" & subkeyName)
             Case AutoCADVersion.AutoCAD2012
-                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R18.2\ACAD-A001:409\Applications\" & names)
+                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R18.2\ACAD-A001:409\Applications\" & subkeyName)
             Case AutoCADVersion.AutoCAD2013
-                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R19.0\ACAD-B001:409\Applications\" & names)
+                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R19.0\ACAD-B001:409\Applications\" & subkeyName)
             Case AutoCADVersion.AutoCAD2014
-                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R19.1\ACAD-D001:409\Applications\" & names)
+                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R19.1\ACAD-D001:409\Applications\" & subkeyName)
             Case AutoCADVersion.AutoCAD2015
-                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R20.0\ACAD-E001:409\Applications\" & names)
+                keyCode = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Autodesk\AutoCAD\R20.0\ACAD-E001:409\Applications\" & subkeyName)
         End Select
         keyCode.SetValue("DESCRIPTION", "CalviMex for AutoCAD by SAMPLE AUTHOR")
         ' LOADCTRLS 2 makes AutoCAD load the add-in at startup, MANAGED 1 marks it as a .NET

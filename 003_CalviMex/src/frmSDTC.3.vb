@@ -148,21 +148,21 @@ Partial Class frmSDTC
 
 
                 tramdo(i).tongchenh_kcach = fCha
-                ' test is not reset by the outer loop, so the limit of 1000 counts every
+                ' draws is not reset by the outer loop, so the limit of 1000 counts every
                 ' middle-reading draw for this station. On reaching it the routine stops, selects
                 ' the input row and keeps the rows already generated.
-                Dim test As Integer
-                test = 0
+                Dim draws As Integer
+                draws = 0
                 Do
                     Do
-                        test = test + 1
+                        draws = draws + 1
                         ' The rear middle reading is drawn in [Hmin·heso, (daimia−500)·heso). The
                         ' fore reading follows from the black difference and must fall strictly
                         ' inside the same range.
                         tramdo(i).chigiua_S_den = rand.Next(Val(txtHmin.Text) * heso, (daimia - 500) * heso)
 
                         tramdo(i).chigiua_T_den = tramdo(i).chigiua_S_den - tramdo(i).chenhcao_den
-                        If test = 1000 Then
+                        If draws = 1000 Then
                             MsgBox("Trị đo thứ  " & i + 1 & " chênh cao lớn hoặc khoảng cách dài quá." & vbCrLf & " Hãy cho khoảng cách nhỏ lại", MsgBoxStyle.Exclamation, "Thông báo")
                             Grid1.CurrentCell = Grid1.Item(1, i)
                             Exit Sub

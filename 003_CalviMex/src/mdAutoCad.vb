@@ -6,7 +6,7 @@ Module mdAutoCad
         LinkNewSession = 3
     End Enum
     Public Function ACADLink(ByRef acad_app As Object, Optional ByVal op As acAcadLink = acAcadLink.Link, Optional ByVal Visible As Boolean = True) As Boolean
-        Dim strAcadState As Object
+        Dim acadState As Object
         Select Case op
             'lien ket toi phan mem dang chay
             Case acAcadLink.Link
@@ -52,14 +52,14 @@ Module mdAutoCad
         Try
             ' Returns False with no message when the state cannot be read, yet acad_app keeps the
             ' instance already attached or started.
-            strAcadState = acad_app.GetAcadState
+            acadState = acad_app.GetAcadState
         Catch
             Return False
         End Try
         Try
             ' If reading IsQuiescent itself fails, the error is ignored and the link still counts
             ' as ready; only a confirmed busy state returns False.
-            If Not strAcadState.IsQuiescent Then
+            If Not acadState.IsQuiescent Then
                 MsgBox("AutoCAD chưa sẵn sàng. Hãy đóng hộp thoại đang mở hoặc thoát khỏi lệnh đang thực hiện", MsgBoxStyle.Critical, "Chú ý")
                 Return False
             End If
@@ -80,13 +80,13 @@ Module mdAutoCad
     ''' <returns>Mảng chứa tên các thuộc tính của Bảng</returns>
     Public Function GetCollections(ByVal colls As Object) As String()
         Try
-            ' A Count of zero gives Ok(-1), an empty array; any failure while reading names
+            ' A Count of zero gives itemNames(-1), an empty array; any failure while reading names
             ' returns Nothing, never a partial array.
-            Dim Ok(colls.Count - 1) As String
+            Dim itemNames(colls.Count - 1) As String
             For i As Integer = 0 To colls.Count - 1
-                Ok(i) = colls.Item(i).Name
+                itemNames(i) = colls.Item(i).Name
             Next
-            Return Ok
+            Return itemNames
         Catch
             Return Nothing
         End Try
