@@ -100,27 +100,9 @@ Public Class frmGridFind
         Dim row, col As Integer
 
         If sTerm <> "" Then
-            If mdString.GridName.CurrentCell IsNot Nothing Then
-                RowStart = mdString.GridName.CurrentCell.RowIndex
-                ColStart = mdString.GridName.CurrentCell.ColumnIndex
-            End If
-
             ' Start one cell after the selection, wrapping to the next row. For example, with 5
             ' columns, a selection at row 2, column 4 starts the search at row 3, column 0.
-            If mdString.GridName.CurrentCell Is Nothing Then
-                RowStart = 0
-                ColStart = 0
-            ElseIf mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
-                ColStart = mdString.GridName.CurrentCell.ColumnIndex + 1
-            Else
-                ColStart = 0
-
-                If RowStart < mdString.GridName.RowCount - 1 Then
-                    RowStart = mdString.GridName.CurrentCell.RowIndex + 1
-                Else
-                    RowStart = mdString.GridName.RowCount
-                End If
-            End If
+            mdString.GridName.CellAfterCurrent(RowStart, ColStart)
 
             For row = RowStart To mdString.GridName.RowCount - 1
                 If row = RowStart Then

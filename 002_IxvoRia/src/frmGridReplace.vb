@@ -23,29 +23,7 @@ Public Class frmGridReplace
         If sSearchFor <> "" Then
             Dim sRowNo As Integer
             Dim sColIndex As Integer
-            ' The start position is taken from the current cell; without one the search starts
-            ' at the top-left cell.
-            If mdString.GridName.CurrentCell IsNot Nothing Then
-                sRowNo = mdString.GridName.CurrentCell.RowIndex
-                sColIndex = mdString.GridName.CurrentCell.ColumnIndex
-            End If
-            'If the column index is NOT at end of the row, then search from the next column index to end of the same row
-            If mdString.GridName.CurrentCell Is Nothing Then
-                sRowNo = 0
-                sColIndex = 0
-            ElseIf mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
-                sColIndex = mdString.GridName.CurrentCell.ColumnIndex + 1
-            Else
-                ' When the current cell is the last cell of the last row, there are no cells left
-                ' to search.
-                sColIndex = 0
-                'If the row index is not the last index, then search from the next row index upto the last index
-                If sRowNo < (mdString.GridName.RowCount - 1) Then
-                    sRowNo = mdString.GridName.CurrentCell.RowIndex + 1
-                Else
-                    sRowNo = mdString.GridName.RowCount
-                End If
-            End If
+            mdString.GridName.CellAfterCurrent(sRowNo, sColIndex)
 
             'Row-wise search
             For roWcnTbl As Integer = sRowNo To mdString.GridName.RowCount - 1
@@ -116,25 +94,7 @@ Public Class frmGridReplace
         If sSearchFor <> "" Then
             Dim sRowNo As Integer
             Dim sColIndex As Integer
-            If mdString.GridName.CurrentCell IsNot Nothing Then
-                sRowNo = mdString.GridName.CurrentCell.RowIndex
-                sColIndex = mdString.GridName.CurrentCell.ColumnIndex
-            End If
-            'If the column index is NOT at end of the row, then search from the next column index to end of the same row
-            If mdString.GridName.CurrentCell Is Nothing Then
-                sRowNo = 0
-                sColIndex = 0
-            ElseIf mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
-                sColIndex = mdString.GridName.CurrentCell.ColumnIndex + 1
-            Else
-                sColIndex = 0
-                'If the row index is not the last index, then search from the next row index upto the last index
-                If sRowNo < (mdString.GridName.RowCount - 1) Then
-                    sRowNo = mdString.GridName.CurrentCell.RowIndex + 1
-                Else
-                    sRowNo = mdString.GridName.RowCount
-                End If
-            End If
+            mdString.GridName.CellAfterCurrent(sRowNo, sColIndex)
 
             'Row-wise search
             For roWcnTbl As Integer = sRowNo To mdString.GridName.RowCount - 1
@@ -210,25 +170,7 @@ Public Class frmGridReplace
         If sSearchFor <> "" Then
             Dim sRowNo As Integer
             Dim sColIndex As Integer
-            If mdString.GridName.CurrentCell IsNot Nothing Then
-                sRowNo = mdString.GridName.CurrentCell.RowIndex
-                sColIndex = mdString.GridName.CurrentCell.ColumnIndex
-            End If
-            'If the column index is NOT at end of the row, then search from the next column index to end of the same row
-            If mdString.GridName.CurrentCell Is Nothing Then
-                sRowNo = 0
-                sColIndex = 0
-            ElseIf mdString.GridName.CurrentCell.ColumnIndex < mdString.GridName.ColumnCount - 1 Then
-                sColIndex = mdString.GridName.CurrentCell.ColumnIndex + 1
-            Else
-                sColIndex = 0
-                'If the row index is not the last index, then search from the next row index upto the last index
-                If sRowNo < (mdString.GridName.RowCount - 1) Then
-                    sRowNo = mdString.GridName.CurrentCell.RowIndex + 1
-                Else
-                    sRowNo = mdString.GridName.RowCount
-                End If
-            End If
+            mdString.GridName.CellAfterCurrent(sRowNo, sColIndex)
 
             'Row-wise search
             For roWcnTbl As Integer = sRowNo To mdString.GridName.RowCount - 1

@@ -204,6 +204,26 @@ Public Class Grid : Inherits DataGridView
             End If
         End If
     End Sub
+    ''' <summary>
+    ''' The cell one after the current cell, wrapping to the next row, where Find Next and the
+    ''' replace buttons start. Without a current cell it is the top-left cell; after the last cell
+    ''' of the last row the row is RowCount, so nothing is left to search.
+    ''' </summary>
+    Public Sub CellAfterCurrent(ByRef row As Integer, ByRef col As Integer)
+        If CurrentCell Is Nothing Then
+            row = 0
+            col = 0
+        ElseIf CurrentCell.ColumnIndex < ColumnCount - 1 Then
+            row = CurrentCell.RowIndex
+            col = CurrentCell.ColumnIndex + 1
+        ElseIf CurrentCell.RowIndex < RowCount - 1 Then
+            row = CurrentCell.RowIndex + 1
+            col = 0
+        Else
+            row = RowCount
+            col = 0
+        End If
+    End Sub
     Public Overridable Sub Clear()
         ' Drops every row, then leaves two empty rows with the first cell current. Without a new-row
         ' line, RowCount = 1 alone would keep row 0 and its values.
