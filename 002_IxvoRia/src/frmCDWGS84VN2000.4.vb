@@ -77,12 +77,11 @@ Partial Friend Class frmCDWGS84VN2000
                     ' their output cells already held. "And" does not short-circuit, so both
                     ' cells are read every time.
                     If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
-                        ' Val reads only "." as the decimal point and stops at the first
-                        ' character it cannot use, so any comma is turned into "." first:
-                        ' "1234.5" and "1234,5" both give 1234.5, and text that starts with a
-                        ' letter gives 0 without raising an error.
-                        X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
-                        Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
+                        ' DocSo reads a comma as the decimal point, like ".": "1234.5" and
+                        ' "1234,5" both give 1234.5, and text that starts with a letter gives 0
+                        ' without raising an error.
+                        X = DocSo(Table1.Rows(i).Cells(1).Value)
+                        Y = DocSo(Table1.Rows(i).Cells(2).Value)
                         XYtoBL(aa, bb, k, X, Y, a)
                         ' MangXau is one scratch array reused by every Split and after every
                         ' TachXau call. Each field must be read out with Val right after its
@@ -462,8 +461,8 @@ Partial Friend Class frmCDWGS84VN2000
                 For i = 0 To Table1.RowCount - 1
                     ProgressBar1.Value = i
                     If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
-                        X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
-                        Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
+                        X = DocSo(Table1.Rows(i).Cells(1).Value)
+                        Y = DocSo(Table1.Rows(i).Cells(2).Value)
                         XYtoBL(aa, bb, k, X, Y, a)
                         MangXau = Split(XYtoBL(aa, bb, k, X, Y, a), " ")
                         B = Val(MangXau(0))
@@ -785,8 +784,8 @@ Partial Friend Class frmCDWGS84VN2000
                 For i = 0 To Table1.RowCount - 1
                     ProgressBar1.Value = i
                     If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
-                        X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
-                        Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
+                        X = DocSo(Table1.Rows(i).Cells(1).Value)
+                        Y = DocSo(Table1.Rows(i).Cells(2).Value)
                         XYtoBL(aa, bb, k, X, Y, a)
                         MangXau = Split(XYtoBL(aa, bb, k, X, Y, a), " ")
                         B = Val(MangXau(0))
@@ -795,7 +794,7 @@ Partial Friend Class frmCDWGS84VN2000
                         ' this branch the datum shift starts from the real height instead of
                         ' 0. The row check looks only at columns 1 and 2, so a row with an
                         ' empty height cell still runs.
-                        H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
+                        H = DocSo(Table1.Rows(i).Cells(3).Value)
                         Select Case cboHemoi.Text
                             Case "WGS84 (XY)"
                                 If CboMuichieumoi.Text = "3*" Then ll = 0.9999 Else ll = 0.9996
@@ -971,7 +970,7 @@ Partial Friend Class frmCDWGS84VN2000
                         L = L * Math.PI / 180
                         ' Column 3 is the height here, so it must not be used as an output
                         ' column in this branch.
-                        H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
+                        H = DocSo(Table1.Rows(i).Cells(3).Value)
                         Select Case cboHemoi.Text
                             Case "WGS84 (XY)"
                                 If CboMuichieumoi.Text = "3*" Then ll = 0.9999 Else ll = 0.9996
@@ -1122,13 +1121,13 @@ Partial Friend Class frmCDWGS84VN2000
                 For i = 0 To Table1.RowCount - 1
                     ProgressBar1.Value = i
                     If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
-                        X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
-                        Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
+                        X = DocSo(Table1.Rows(i).Cells(1).Value)
+                        Y = DocSo(Table1.Rows(i).Cells(2).Value)
                         XYtoBL(aa, bb, k, X, Y, a)
                         MangXau = Split(XYtoBL(aa, bb, k, X, Y, a), " ")
                         B = Val(MangXau(0))
                         L = Val(MangXau(1))
-                        H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
+                        H = DocSo(Table1.Rows(i).Cells(3).Value)
                         Select Case cboHemoi.Text
                             Case "WGS84 (XY)"
                                 MangXau = Split(BLHtoXYZ(aa, bb, B, L, H), " ")
@@ -1289,7 +1288,7 @@ Partial Friend Class frmCDWGS84VN2000
                         TachXau(dong)
                         L = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
                         L = L * Math.PI / 180
-                        H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
+                        H = DocSo(Table1.Rows(i).Cells(3).Value)
                         Select Case cboHemoi.Text
                             Case "WGS84 (XY)"
                                 MangXau = Split(BLHtoXYZ(aa, bb, B, L, H), " ")

@@ -71,11 +71,10 @@ Partial Friend Class frmCDWGS84VN2000
 					' Nothing.
 					If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
 						
-						' Val reads the leading number and uses '.' as the decimal separator
-						' whatever the culture, so a comma is turned into '.' first. Text that
-						' does not start with a number gives 0, not an error.
-						X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
-						Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
+						' DocSo reads a comma as the decimal point, like '.'. Text that does not
+						' start with a number gives 0, not an error.
+						X = DocSo(Table1.Rows(i).Cells(1).Value)
+						Y = DocSo(Table1.Rows(i).Cells(2).Value)
 						Call XYtoBL(aa, bb, scale0, X, Y, L0)
 						' The result is one space-separated string. MangXau is shared and
 						' overwritten by every Split, so each field is copied into B, L, X, Y, Z
@@ -517,8 +516,8 @@ Partial Friend Class frmCDWGS84VN2000
 					ProgressBar1.Value = i
 					If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
 						
-						X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
-						Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
+						X = DocSo(Table1.Rows(i).Cells(1).Value)
+						Y = DocSo(Table1.Rows(i).Cells(2).Value)
 						Call XYtoBL(aa, bb, scale0, X, Y, L0)
 						MangXau = Split(XYtoBL(aa, bb, scale0, X, Y, L0), " ")
 						B = Val(MangXau(0))
@@ -922,15 +921,15 @@ Partial Friend Class frmCDWGS84VN2000
 					ProgressBar1.Value = i
 					If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
 						
-						X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
-						Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
+						X = DocSo(Table1.Rows(i).Cells(1).Value)
+						Y = DocSo(Table1.Rows(i).Cells(2).Value)
 						Call XYtoBL(aa, bb, scale0, X, Y, L0)
 						MangXau = Split(XYtoBL(aa, bb, scale0, X, Y, L0), " ")
 						B = Val(MangXau(0))
 						L = Val(MangXau(1))
 						' Val turns an empty height cell into 0. This height enters the datum step
 						' below, unlike the two-dimensional sources, which use 0.
-						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
+						H = DocSo(Table1.Rows(i).Cells(3).Value)
 						
 						Select Case cboHemoi.Text
 							Case "WGS84 (XY)"
@@ -1143,7 +1142,7 @@ Partial Friend Class frmCDWGS84VN2000
 						L = L * Pi / 180
 						
 						' Val gives 0 for an empty or non-numeric height cell.
-						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
+						H = DocSo(Table1.Rows(i).Cells(3).Value)
 						
 						Select Case cboHemoi.Text
 							Case "WGS84 (XY)"
@@ -1337,13 +1336,13 @@ Partial Friend Class frmCDWGS84VN2000
 				For i = 0 To Table1.RowCount - 1
 					ProgressBar1.Value = i
 					If Table1.Rows(i).Cells(1).Value <> Nothing And Table1.Rows(i).Cells(2).Value <> Nothing Then
-						X = Val(Replace(CStr(Table1.Rows(i).Cells(1).Value), ",", "."))
-						Y = Val(Replace(CStr(Table1.Rows(i).Cells(2).Value), ",", "."))
+						X = DocSo(Table1.Rows(i).Cells(1).Value)
+						Y = DocSo(Table1.Rows(i).Cells(2).Value)
 						Call XYtoBL(aa, bb, scale0, X, Y, L0)
 						MangXau = Split(XYtoBL(aa, bb, scale0, X, Y, L0), " ")
 						B = Val(MangXau(0))
 						L = Val(MangXau(1))
-						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
+						H = DocSo(Table1.Rows(i).Cells(3).Value)
 						
 						Select Case cboHemoi.Text
 							Case "WGS84 (XY)"
@@ -1551,7 +1550,7 @@ Partial Friend Class frmCDWGS84VN2000
 						L = Val(MangXau(0)) + Val(MangXau(1)) / 60 + Val(MangXau(2)) / 3600
 						L = L * Pi / 180
 						
-						H = Val(Replace(CStr(Table1.Rows(i).Cells(3).Value), ",", "."))
+						H = DocSo(Table1.Rows(i).Cells(3).Value)
 						
 						Select Case cboHemoi.Text
 							Case "WGS84 (XY)"

@@ -158,4 +158,11 @@ Module mdString
         Return Not IsDBNull(v) AndAlso v <> Nothing
     End Function
 
+    ''' <summary>The number in a grid cell typed with "." or "," as the decimal point: Val reads only "."
+    ''' whatever the culture, so a comma is turned into "." first. "1234.5" and "1234,5" both give
+    ''' 1234.5; text that does not start with a number gives 0, not an error.</summary>
+    Friend Function DocSo(ByVal v As Object) As Double
+        Return Val(Replace(CStr(v), ",", "."))
+    End Function
+
 End Module
