@@ -756,8 +756,8 @@ Partial Public Class Grid
                             Catch
                             End Try
                         Next
-                        If r1 >= startRow Then r1 = 0
                         r1 = r1 + 1
+                        If r1 >= startRow Then r1 = 0
                     Next
                 ElseIf m_AutoFillRowEndIndex < m_AutoFillRowStartIndex Then
                     Dim r1, r2, c As Integer
@@ -772,8 +772,8 @@ Partial Public Class Grid
                             Catch
                             End Try
                         Next
-                        If r1 >= startRow Then r1 = 0
                         r1 = r1 + 1
+                        If r1 >= startRow Then r1 = 0
                     Next
                 ElseIf m_AutoFillColumnEndIndex > m_AutoFillColumnStartIndex2 Then
                     Dim c1, c2, r As Integer
@@ -790,8 +790,8 @@ Partial Public Class Grid
                             Catch
                             End Try
                         Next
-                        If c1 >= startColumn Then c1 = 0
                         c1 = c1 + 1
+                        If c1 >= startColumn Then c1 = 0
                     Next
                 ElseIf m_AutoFillColumnEndIndex < m_AutoFillColumnStartIndex Then
                     Dim c1, c2, r As Integer
@@ -807,8 +807,8 @@ Partial Public Class Grid
                             End Try
 
                         Next
-                        If c1 >= startColumn Then c1 = 0
                         c1 = c1 + 1
+                        If c1 >= startColumn Then c1 = 0
                     Next
                 End If
             End If

@@ -747,10 +747,10 @@ Public Class Grid : Inherits DataGridView
                             Catch
                             End Try
                         Next
+                        dem = dem + 1
                         If dem >= count_dudoannhan Then
                             dem = 0
                         End If
-                        dem = dem + 1
                     Next
                 ElseIf (m_AutoFillRowEndIndex < m_AutoFillRowStartIndex) Then
                     Dim dem As Integer
@@ -768,10 +768,10 @@ Public Class Grid : Inherits DataGridView
                             Catch
                             End Try
                         Next
+                        dem = dem + 1
                         If dem >= count_dudoannhan Then
                             dem = 0
                         End If
-                        dem = dem + 1
                     Next
                 ElseIf (m_AutoFillColumnEndIndex > m_AutoFillColumnStartIndex2) Then
                     Dim dem As Integer
@@ -789,10 +789,10 @@ Public Class Grid : Inherits DataGridView
                             Catch
                             End Try
                         Next
+                        dem = dem + 1
                         If dem >= count_dudoannhan Then
                             dem = 0
                         End If
-                        dem = dem + 1
                     Next
                 ElseIf (m_AutoFillColumnEndIndex < m_AutoFillColumnStartIndex) Then
                     Dim dem As Integer
@@ -808,10 +808,10 @@ Public Class Grid : Inherits DataGridView
                             Catch
                             End Try
                         Next
+                        dem = dem + 1
                         If dem >= count_dudoannhan Then
                             dem = 0
                         End If
-                        dem = dem + 1
                     Next
 
 

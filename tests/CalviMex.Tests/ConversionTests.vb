@@ -404,6 +404,32 @@ Public Class ConversionTests
     End Sub
 
     <Fact>
+    Public Sub GridBlockFillRepeatsTheBlockPastACellThatKeepsItsValue()
+        ' Middle-drag of the block A,B over four more cells, down and then right. The first of them is
+        ' read-only and keeps "x"; the block still repeats after it (A,B,x,B,A,B), and x is not copied on.
+        Dim g As New Grid With {.ColumnCount = 6, .RowCount = 8}
+        g.Rows(2).ReadOnly = True
+        g(0, 0).Value = "A" : g(0, 1).Value = "B" : g(0, 2).Value = "x"
+        Drop(g, 0, 0, 0, 1, 0, 5)
+        Assert.Equal({"A", "B", "x", "B", "A", "B"}, Enumerable.Range(0, 6).Select(Function(r) g(0, r).Value).ToArray())
+        g.Rows(2).ReadOnly = False : g.Columns(2).ReadOnly = True
+        g(1, 6).Value = "B" : g(0, 6).Value = "A" : g(2, 6).Value = "x"
+        Drop(g, 0, 6, 1, 6, 5, 6)
+        Assert.Equal({"A", "B", "x", "B", "A", "B"}, Enumerable.Range(0, 6).Select(Function(c) g(c, 6).Value).ToArray())
+    End Sub
+
+    ''' <summary>A middle-button drag of the block (c1, r1)-(c2, r2) dropped at (endCol, endRow), the state
+    ''' that Grid's mouse-down and drag-over handlers leave.</summary>
+    Private Shared Sub Drop(ByVal g As Grid, ByVal c1 As Integer, ByVal r1 As Integer, ByVal c2 As Integer, ByVal r2 As Integer, ByVal endCol As Integer, ByVal endRow As Integer)
+        Dim values As New Dictionary(Of String, Object) From {{"MultipleCells", True}, {"ColumnStartIndex", c1}, {"RowStartIndex", r1},
+            {"ColumnStartIndex2", c2}, {"RowStartIndex2", r2}, {"ColumnEndIndex", endCol}, {"RowEndIndex", endRow}}
+        For Each v In values
+            GetType(Grid).GetField("m_AutoFill" & v.Key, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(g, v.Value)
+        Next
+        GetType(Grid).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+    End Sub
+
+    <Fact>
     Public Sub AutoCadLoaderKeysAreWrittenAndRemoved()
         Dim f = CType(ByMenu(Doc().mnuCalviMexforCAD, "frmRegisterAutocad"), frmRegisterAutocad)
         f.cboAutoCADversion.Text = "AutoCAD2010"
