@@ -285,7 +285,8 @@ Partial Friend Class frmDocument
             .Title = "Hộp thoại mở tệp tin văn bản"
             .Filter = "Tệp dữ liệu (*.SL,*.KQ)|*.SL;*.KQ|Tệp văn bản (*.TXT)|*.TXT|Tệp định dạng (*.DOC,*.RTF)|*.doc;*.rtf|Tất cả các tệp (*.*)|*.*"
             .FilterIndex = 5
-            .ShowDialog()
+            ' Cancel keeps the name of the file opened last, so the dialog's answer ends it.
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
             ' An empty FileName skips loading entirely.
             If Trim(.FileName) <> "" Then
                 sFile = .FileName

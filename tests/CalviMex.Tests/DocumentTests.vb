@@ -81,6 +81,11 @@ Public Class DocumentTests
         Dim title = f.Text
         Assert.Equal({"Hộp thoại lưu tệp tin "}, Answer(Sub() Menu("mnuSaveAs").PerformClick(), Function(d) ClickButton(d, "Cancel")))
         Assert.Equal(title, f.Text)
+        ' Cancelling Open after an earlier open loads nothing again: the edited text stays.
+        Opened(existing)
+        f.rtfText.Text = "edited"
+        Assert.Equal({"Hộp thoại mở tệp tin văn bản"}, Answer(Sub() Menu("mnuFileOpen").PerformClick(), Function(d) ClickButton(d, "Cancel")))
+        Assert.Equal("edited", f.rtfText.Text)
     End Sub
 
     <Fact>
