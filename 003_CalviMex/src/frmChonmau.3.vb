@@ -353,7 +353,7 @@ Partial Public Class frmChonmau
 
     Private Sub M224_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M224.Click
         txtmauchon.Text = 224
-        lbmauchon.BackColor = M24.BackColor
+        lbmauchon.BackColor = M224.BackColor
     End Sub
 
     Private Sub M225_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M225.Click
@@ -363,7 +363,7 @@ Partial Public Class frmChonmau
 
     Private Sub M226_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M226.Click
         txtmauchon.Text = 226
-        lbmauchon.BackColor = M26.BackColor
+        lbmauchon.BackColor = M226.BackColor
     End Sub
 
     Private Sub M227_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M227.Click

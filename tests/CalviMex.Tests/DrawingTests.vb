@@ -72,6 +72,19 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
+    Public Sub ColourPickerSwatchGivesItsOwnNumberAndColour()
+        ' Swatches whose numbers share digits: each click sets its own number and shows its own colour.
+        Using f As New frmChonmau
+            For Each n In {19, 119, 99, 199, 24, 224, 26, 226, 251}
+                Dim m As Label = Ctl(f, "M" & n)
+                GetType(Label).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {EventArgs.Empty})
+                Assert.Equal(CStr(n), f.txtmauchon.Text)
+                Assert.Equal(m.BackColor, f.lbmauchon.BackColor)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WindowOpensMenusReachDrawAndFlattenSetsZ0()
         Dim f = Drw()
         Assert.True(f.Visible)
