@@ -97,7 +97,7 @@ Partial Friend Class frmFFFL
         Next
     End Sub
     ''' <summary>
-    ''' Pairs each column's Index with its DisplayIndex in id() and swaps entries by DisplayIndex.
+    ''' Pairs each column's Index with its DisplayIndex in id() and sorts them by DisplayIndex.
     ''' Dragging a header (AllowUserToOrderColumns) therefore changes which grid column feeds each
     ''' field.
     ''' </summary>
@@ -115,7 +115,6 @@ Partial Friend Class frmFFFL
                     Index = id(i)
                     id(i) = id(j)
                     id(j) = Index
-                    Exit For
                 End If
             Next j
         Next i
@@ -762,7 +761,7 @@ Partial Friend Class frmFFFL
                     Set_Range_Value(oSheet, "B", i + 1, Grid.Rows(i - 1).Cells(id(1).id).Value)
                     Set_Range_Value(oSheet, "C", i + 1, Grid.Rows(i - 1).Cells(id(2).id).Value)
                     Set_Range_Value(oSheet, "D", i + 1, Grid.Rows(i - 1).Cells(id(3).id).Value)
-                    If Grid.Rows(i - 1).Cells(4).Value <> Nothing Then
+                    If Grid.Rows(i - 1).Cells(id(4).id).Value <> Nothing Then
                         Set_Range_Value(oSheet, "E", i + 1, Grid.Rows(i - 1).Cells(id(4).id).Value)
                     End If
                 Next i

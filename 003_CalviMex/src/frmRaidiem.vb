@@ -89,7 +89,7 @@ Friend Class frmRaidiem
         Next i
     End Sub
     ''' <summary>
-    ''' Fills id from the grid columns and swaps entries toward ascending DisplayIndex. It must run
+    ''' Fills id from the grid columns and sorts them by ascending DisplayIndex. It must run
     ''' before any id(k) lookup, and again whenever the user may have reordered columns.
     ''' </summary>
     Private Sub SortIndex()
@@ -108,7 +108,6 @@ Friend Class frmRaidiem
                     tam = id(i)
                     id(i) = id(j)
                     id(j) = tam
-                    Exit For
                 End If
             Next j
         Next i

@@ -453,21 +453,30 @@ Public Class ConversionTests
         Assert.Equal(GetType(IxvoRia.ClsCommandMethod).Assembly.FullName, AssemblyName.GetAssemblyName(plugIn).FullName)
     End Sub
 
+    ' Dragging the name and X headers to the end (reversed) moves each field to the column shown in its place.
     <Theory>
-    <InlineData("mnuPhundiem", "frmRaidiem")>
-    <InlineData("mnuFFFL", "frmFFFL")>
-    Public Sub PointTableGoesToExcel(ByVal item As String, ByVal form As String)
+    <InlineData("mnuPhundiem", "frmRaidiem", False)>
+    <InlineData("mnuFFFL", "frmFFFL", False)>
+    <InlineData("mnuPhundiem", "frmRaidiem", True)>
+    <InlineData("mnuFFFL", "frmFFFL", True)>
+    Public Sub PointTableGoesToExcel(ByVal item As String, ByVal form As String, ByVal reversed As Boolean)
         Dim f = ByMenu(Menu(item), form)
         Dim p = TempFile(Folder, "pts.txt", "1 2326000.000 589000.000 12.345 nha", "2 2326010.000 589005.000 12.500", "3 2326020.000 589010.000 12.800 cot")
         TypeIn(p, Sub() Ctl(f, "mnuCoordStandard").PerformClick())
+        Dim g = CType(Ctl(f, "Grid"), DataGridView)
+        If reversed Then g.Columns(0).DisplayIndex = 4 : g.Columns(1).DisplayIndex = 3
+        Dim shown = g.Columns.Cast(Of DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Index).ToArray()
+        Assert.Equal(reversed, shown(0) <> 0)
         Dim cells = Path.Combine(Reports, "Excel.xls.cells.txt")
         File.Delete(cells)
         CloseDialogs(Sub() Ctl(f, "ExportExcel").PerformClick())
         Done(f)
         Dim lines = File.ReadAllLines(cells)
         ' Row 1 is the template's heading; point n goes to row n + 1 as name, X, Y, H, code.
-        For Each c In {"A2" & vbTab & "1", "B2" & vbTab & "2326000.000", "C2" & vbTab & "589000.000", "D2" & vbTab & "12.345", "E2" & vbTab & "nha", "A4" & vbTab & "3", "E4" & vbTab & "cot"}
-            Assert.Contains(c, lines)
+        Dim p1 = {"1", "2326000.000", "589000.000", "12.345", "nha"}, p3 = {"3", "2326020.000", "589010.000", "12.800", "cot"}
+        For k = 0 To 4
+            Assert.Contains("ABCDE"(k) & "2" & vbTab & p1(shown(k)), lines)
+            Assert.Contains("ABCDE"(k) & "4" & vbTab & p3(shown(k)), lines)
         Next
     End Sub
 
