@@ -244,8 +244,8 @@ Public Class frmKhoiluong
         a = a * Math.PI / 180
         ' Only one full turn is removed. Example: 400° becomes 40°.
         If a > 2 * Math.PI Then a = a - 2 * Math.PI     '0<=a<360
-        a = (Math.PI / 2) - a                  '90-alfa
-        ' Example: an angle of 120° gives 90 − 120 = −30°, which becomes 330°.
+        ' The angle is used as it is, as CmdTinhKL and Button1 use it, so the preview is the grid
+        ' they compute. Example: −30° becomes 330°.
         If a < 0 Then a = a + 2 * Math.PI
         b = a + (Math.PI / 2)
         If b > 2 * Math.PI Then b = b - 2 * Math.PI     '0<=a<360

@@ -259,6 +259,14 @@ Public Class DrawingTests
         k.txtXmin.Text = "0" : k.txtYmin.Text = "0"
         CloseDialogs(Sub() Press(k.CmdTinhKL))
         Assert.Equal(" 10.00", f.Draw.TextGetText(Ents("OV_CaodoTN", 5).Single(Function(t) f.Draw.TextGetX(t) = 0 And f.Draw.TextGetY(t) = 0)))
+        ' The preview drawn on leaving a field (Veluoi) shows the 3 + 3 lines of the grid the volumes use, at 30° too.
+        k.txtalfa.Text = "30 00 00"
+        CloseDialogs(Sub() Press(k.CmdTinhKL))
+        k.Veluoi()
+        Dim seg = Function(l As Integer) String.Join(" ", {Math.Round(f.Draw.LineGetX1(l), 3) & "," & Math.Round(f.Draw.LineGetY1(l), 3), Math.Round(f.Draw.LineGetX2(l), 3) & "," & Math.Round(f.Draw.LineGetY2(l), 3)}.OrderBy(Function(v) v))
+        Dim used = Ents("OV_Luoi", 2).Select(seg).ToList(), preview = Ents("GRID1OV", 2).Select(seg).Distinct().ToList()
+        Assert.Equal(6, preview.Count)
+        Assert.All(preview, Sub(l) Assert.Contains(l, used))
         Done(k)
         CloseDrw(f)
     End Sub
