@@ -158,12 +158,15 @@ Public Class LevellingTests
         Done(f)
     End Sub
 
-    <Fact>
-    Public Sub AFreeNetWithoutRedundantObservationsIsRefused()
+    ' A group of points (Q1, Q2) with no chain of measurements to the benchmark gets no height: a message, not an endless search.
+    <Theory>
+    <InlineData("Thieu|1 2|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|", "Thông báo: Lưới không đủ trị đo thừa để kiểm tra lại lưới")>
+    <InlineData("Roi|1 4|A1 10.000|A1 P1 0.512 4|P1 A1 -0.513 4|Q1 Q2 0.7 3|Q2 Q1 -0.7 3|", "Thông báo lỗi: Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu.")>
+    Public Sub AFreeNetWithoutRedundantObservationsIsRefused(ByVal data As String, ByVal message As String)
         Dim f = Open(Of frmBsdctd)("mnuBsdctd")
-        TypeIn(Write("Thieu|1 2|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|", ".DC"), Sub() f.mnudocsolieututep.PerformClick())
+        TypeIn(Write(data, ".DC"), Sub() f.mnudocsolieututep.PerformClick())
         Dim seen = Click(f, f.Command1, "Yes", "Không", "No")
-        Assert.Equal({"Thông báo: Lưới không đủ trị đo thừa để kiểm tra lại lưới"}, seen)
+        Assert.Equal({message}, seen)
         Done(f)
     End Sub
 
