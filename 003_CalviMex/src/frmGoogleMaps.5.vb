@@ -136,7 +136,7 @@ Partial Public Class frmGoogleMaps
             .Title = "Mở tệp tọa độ"
             .Filter = "Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If (dlgCommonDialogOpen.FileName <> "") Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)

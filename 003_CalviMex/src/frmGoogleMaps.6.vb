@@ -79,7 +79,7 @@ Partial Public Class frmGoogleMaps
     ''' </summary>
     Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
         DlgCommonDialogSave.Filter = "Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
-        DlgCommonDialogSave.ShowDialog()
+        If DlgCommonDialogSave.ShowDialog() <> DialogResult.OK Then Exit Sub
         If DlgCommonDialogSave.FileName = "" Then Exit Sub
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
         PrintLine(1, tcboHetoado.Text)

@@ -116,6 +116,12 @@ Public Class MapTests
         File.Delete(p)
         TypeIn(p, Sub() f.mnuSave.PerformClick())
         Assert.Equal({"VN2000 (XY)", "A 2326000.000 589000.000 nha", "B 2326100.000 589100.000"}, File.ReadAllLines(p))
+        ' Cancel, after an earlier open and save, neither reloads the file over an edit nor saves over the file.
+        f.Table1.Rows(0).Cells(0).Value = "A2"
+        Answer(Sub() f.mnuOpen.PerformClick(), Function(d) ClickButton(d, "Cancel"))
+        Assert.Equal("A2", Cell(f, 0, 0))
+        Answer(Sub() f.mnuSave.PerformClick(), Function(d) ClickButton(d, "Cancel"))
+        Assert.Equal("A 2326000.000 589000.000 nha", File.ReadAllLines(p)(1))
         Done(f)
     End Sub
 
