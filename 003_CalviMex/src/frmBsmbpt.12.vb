@@ -9,7 +9,7 @@ Partial Class frmBsmbpt
             .Title = "Mở tệp số liệu độ cao điểm"
             .Filter = "Tệp số liệu (*.H)|*.H|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
@@ -197,7 +197,7 @@ L0:     FileClose(1)
 
             .Filter = "Tệp số liệu mặt bằng (*.MB)|*.MB|Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If dlgCommonDialogOpen.FileName = "" Then Exit Sub
         OpenFileMB(dlgCommonDialogOpen.FileName)
