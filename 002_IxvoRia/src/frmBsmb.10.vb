@@ -134,7 +134,7 @@ Loi:
             .Title = "Mở tệp số liệu bình sai mặt bằng "
             .Filter = "Tệp số liệu mặt bằng (*.MB)|*.MB|Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|" & "Tất cả tệp ( *.* )|*.*" 'cac loai tep
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         If Not dlgCommonDialogOpen.FileName = "" Then
             Call OpenFileMB(dlgCommonDialogOpen.FileName)
