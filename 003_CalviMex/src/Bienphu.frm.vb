@@ -150,7 +150,7 @@ Partial Friend Class frmCDNgang
             .Title = "Mở tệp số liệu bình sai mặt bằng "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If Me.dlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, Me.dlgCommonDialogOpen.FileName, OpenMode.Input)
