@@ -244,7 +244,7 @@ Partial Friend Class frmCDDung
             .Title = "Mở tệp số liệu bình sai độ cao "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input)

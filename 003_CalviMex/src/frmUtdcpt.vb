@@ -561,7 +561,7 @@ L0:     Coloi = True
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
             'UPGRADE_WARNING: Couldn't resolve default property of object .ShowOpen. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             ' The file holds the network name, then ng and ndo, then ng benchmark names one per

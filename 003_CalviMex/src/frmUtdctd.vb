@@ -604,7 +604,7 @@ L2:
             .Title = "Mở tệp số liệu ước tính lưới độ cao "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input)
