@@ -109,7 +109,7 @@ Partial Friend Class frmBieudoLun
             .Title = "Mở tệp số liệu bình sai độ cao "
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input, OpenAccess.Default, OpenShare.Default)
