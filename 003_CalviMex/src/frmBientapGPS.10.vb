@@ -156,9 +156,8 @@ Partial Public Class frmBientapGPS
             .Filter = "Tệp kết quả bình sai (*.htm)|*.htm|Tệp kết quả bình sai (*.html)|*.html|Tất cả tệp ( *.* )|*.*"
             ' FilterIndex is 1-based, so *.html is preselected.
             .FilterIndex = 2
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
-        ' On cancel FileName keeps any earlier pick.
         If DlgCommonDialogOpen.FileName <> "" Then
             txtPathAdjustmentTBC.Text = DlgCommonDialogOpen.FileName
             ' Scans only *.html files in the chosen file's folder. The first whose text contains

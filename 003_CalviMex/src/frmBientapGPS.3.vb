@@ -15,7 +15,7 @@ Partial Public Class frmBientapGPS
             .Title = "Mở tệp kết quả giải cạnh phần mềm TTC"
             .Filter = "Tệp kết quả giải cạnh (*.htm)|*.htm|Tệp kết quả giải cạnh (*.html)|*.html|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
 
         If DlgCommonDialogOpen.FileName = "" Then Exit Sub
@@ -45,7 +45,7 @@ Partial Public Class frmBientapGPS
             .Title = "Mở tệp kết quả bình sai phần mềm TTC"
             .Filter = "Tệp kết quả bình sai (*.htm)|*.htm|Tệp kết quả bình sai (*.html)|*.html|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
 
         If DlgCommonDialogOpen.FileName = "" Then Exit Sub

@@ -37,7 +37,7 @@ Partial Public Class frmBientapGPS
             .Title = "Mở tệp kết quả bình sai phần mềm GPSPro"
             .Filter = "Tệp kết quả bình sai (*.txt)|*.txt|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
 
         If DlgCommonDialogOpen.FileName <> "" Then
@@ -398,7 +398,7 @@ Partial Public Class frmBientapGPS
             .Title = "Mở tệp kết quả bình sai phần mềm Compass"
             .Filter = "Tệp kết quả bình sai (*.htm)|*.htm|Tệp kết quả bình sai (*.html)|*.html|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 2
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
 
         'Lấy tệp báo cáo "*Error Ellipse*.html"
