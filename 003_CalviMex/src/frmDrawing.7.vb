@@ -325,7 +325,7 @@ Partial Friend Class frmDrawing
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tệp số liệu (*.xyh)|*.xyh|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
             ' File number 1 is fixed and is closed again before this method ends.
