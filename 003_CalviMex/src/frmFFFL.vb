@@ -558,7 +558,7 @@ Partial Friend Class frmFFFL
         With dlgCommonDialogSave
             .Title = "Lưu tệp tin *dxf "
             .Filter = "Tệp (*.dxf)|*.dxf"
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
         PrintLine(1, "0")
@@ -798,7 +798,7 @@ Partial Friend Class frmFFFL
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Topcon (x+00.._ y+00.. _z+00..)|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
             ' Each line is trimmed and loses its first character and its last five (Mid from 2 for
@@ -850,7 +850,7 @@ Partial Friend Class frmFFFL
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Topcon XYZ Mean|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         If dlgCommonDialogOpen.FileName <> "" Then
@@ -934,7 +934,7 @@ Partial Friend Class frmFFFL
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Leica (idx)|*.idx|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         If dlgCommonDialogOpen.FileName <> "" Then
@@ -978,7 +978,7 @@ Partial Friend Class frmFFFL
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tọa độ Sokkia (08TP)|*.txt|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         If dlgCommonDialogOpen.FileName <> "" Then
@@ -1018,7 +1018,7 @@ Partial Friend Class frmFFFL
             .Title = "Mở tệp toạ độ điểm "
             .Filter = "Tệp tọa độ PXYZC (xyz)|*.xyz|Tệ văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 2
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         If dlgCommonDialogOpen.FileName <> "" Then
@@ -1172,7 +1172,7 @@ Partial Friend Class frmFFFL
             .Title = "Mở tệp số liệu đo máy toàn đạc Topcon XYZ Mean SSS"
             .Filter = "Tệp số liệu (*.SSS)|*.SSS|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 2
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
             ' OpenFileTOP also adds the file to the recent list.

@@ -687,7 +687,7 @@ Friend Class frmRaidiem
         With dlgCommonDialogSave
             .Title = "Lưu tệp tin *dxf "
             .Filter = "Tệp (*.dxf)|*.dxf"
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
         PrintLine(1, "0")
