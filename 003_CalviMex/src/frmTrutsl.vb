@@ -311,7 +311,7 @@ Friend Class frmTrutsl
         With dlgCommonDialogOpen
             .Title = "Hộp thoại mở tệp tin văn bản"
             .Filter = "Tệp văn bản (*.TXT)|*.TXT|Tất cả các tệp (*.*)|*.*"
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
             If .FileName <> "" Then
                 Dim allLines As String() = File.ReadAllLines(.FileName)
                 Dim noidung As String = ""
@@ -338,7 +338,7 @@ Friend Class frmTrutsl
         Try
             With dlgCommonDialogSave
                 .Filter = "TextFile : (*.txt)|*.txt| AllFile : (*.*)|*.*"
-                .ShowDialog()
+                If .ShowDialog() <> DialogResult.OK Then Exit Sub
                 If .FileName <> "" Then
                     FileOpen(1, .FileName, OpenMode.Output)
                     ' PrintLine writes the whole text and then one more line ending.
