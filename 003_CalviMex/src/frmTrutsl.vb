@@ -117,20 +117,23 @@ Friend Class frmTrutsl
     End Sub
 
     Private Sub serialport1_datareceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
-        ' DataReceived runs on a thread-pool thread, not the UI thread. This flag turns off the
-        ' cross-thread check, so the handler below writes to the controls directly.
-        CheckForIllegalCrossThreadCalls = False
-        txtTextBox.Text = txtTextBox.Text + SerialPort1.ReadExisting
-        ' Putting the caret at the end and scrolling keeps the newest received data in view.
-        txtTextBox.Select(Len(txtTextBox.Text), 1)
-        txtTextBox.ScrollToCaret()
-        ' kt1 counts DataReceived events. Timer1 compares it with kt2 each tick to decide whether
-        ' data arrived during the last second.
-        kt1 = kt1 + 1
-        ' The index is zero-based, so 1 is added. For example, "a" CRLF "b" gives index 1 and
-        ' shows 2.
-        lbProssec.Text = "Đang nhận " & CStr(txtTextBox.GetLineFromCharIndex(Len(txtTextBox.Text)) + 1)
-        lbProssec.Update()
+        ' DataReceived runs on a thread-pool thread, not the UI thread. The port is read here; the
+        ' text box, the label and kt1 are changed on the UI thread, through BeginInvoke, so they do
+        ' not race with the UI thread and Timer1.
+        Dim received As String = SerialPort1.ReadExisting
+        BeginInvoke(New MethodInvoker(Sub()
+            txtTextBox.Text = txtTextBox.Text + received
+            ' Putting the caret at the end and scrolling keeps the newest received data in view.
+            txtTextBox.Select(Len(txtTextBox.Text), 1)
+            txtTextBox.ScrollToCaret()
+            ' kt1 counts DataReceived events. Timer1 compares it with kt2 each tick to decide whether
+            ' data arrived during the last second.
+            kt1 = kt1 + 1
+            ' The index is zero-based, so 1 is added. For example, "a" CRLF "b" gives index 1 and
+            ' shows 2.
+            lbProssec.Text = "Đang nhận " & CStr(txtTextBox.GetLineFromCharIndex(Len(txtTextBox.Text)) + 1)
+            lbProssec.Update()
+        End Sub))
     End Sub
 
     Private Sub SettingSerialPort()
