@@ -252,6 +252,7 @@ Partial Friend Class frmUtmbpt
             For i = 0 To ngoc - 1
                 Call tgp(goc(i).dt, goc(i).dg, goc(i).dp)
                 Call hcg(it, ig, ip)
+                If Coloi = True Then Exit Sub
                 Call ptc()
 
             Next i
@@ -269,6 +270,7 @@ Partial Friend Class frmUtmbpt
             For i = 0 To npvi - 1
                 Call dc(pvi(i).dd, pvi(i).dc)
                 Call hcpv(Id, ic)
+                If Coloi = True Then Exit Sub
                 Call ptc()
             Next i
 

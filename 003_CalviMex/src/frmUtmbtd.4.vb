@@ -11,6 +11,7 @@ Partial Friend Class frmUtmbtd
                 'Xác lập góc
                 tgp(goc(i).dt, goc(i).dg, goc(i).dp)
                 hcg(it, ig, ip)
+                If Coloi = True Then Exit Sub
                 ptc()
             Next
         End If
@@ -27,6 +28,7 @@ Partial Friend Class frmUtmbtd
                 'Xác lập phương vị
                 dc(pvi(i).dd, pvi(i).dc)
                 hcpv(Id, ic)
+                If Coloi = True Then Exit Sub
                 ptc()
             Next
         End If

@@ -301,7 +301,7 @@ Public Class PlanNetworkTests
         Assert.Matches("1\s+M1\s+3\.0\s+4\.0\s+5\.0\s+53° 07' 48\.4""\s+" & Regex.Escape(theoHuong), BaoCao())
     End Sub
 
-    ' Mistakes the code checks for give their message and stop the job: nothing "done" (xong), no diagram offered.
+    ' Mistakes the code checks for give their message once and stop the job: nothing "done" (xong), no diagram offered.
     ' Settlement marks (lun): M2 +3 mm and M3 +10 mm against M1 (mt 1 mm), M3 drops out, then M1 and M2 differ by 3 mm.
     ' Horizontal marks (cdn): of the square A B C D, C moved 2 cm north and D 3 cm west; both drop out, leaving two.
     <Theory>
@@ -354,7 +354,7 @@ Public Class PlanNetworkTests
                 seen = Tra(Sub() f.btTinh.PerformClick())
                 Dong(f)
         End Select
-        Assert.Contains(seen, Function(s) s.EndsWith(thongBao))
+        Assert.Single(seen, Function(s) s.EndsWith(thongBao))
         Assert.DoesNotContain(seen, Function(s) s.Contains("xong") OrElse s.Contains("đồ hình"))
     End Sub
 
