@@ -4,12 +4,14 @@ Partial Friend Class frmCDNgang
     Inherits System.Windows.Forms.Form
 #Region "Ghi ket qua ra file text"
     Private Sub GhiKetQuaRaTepText()
-        ' Any runtime error skips only the failing statement. Writing continues, and FileClose
-        ' still runs at the end.
+        ' A report file that cannot be opened shows the error text and sets Coloi. After that, any
+        ' runtime error skips only the failing statement. Writing continues, and FileClose still
+        ' runs at the end.
         On Error Resume Next
         ' Output mode creates or overwrites the report file in Documents\CalviMex, where the "Text"
         ' choice of Command1_Click loads it. File number 2 must not be open anywhere else.
         FileOpen(2, System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDNgang.kq", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Coloi = True : Exit Sub
         PrintLine(2, "                KÕt Qu¶ §¸nh Gi¸ §é æn §Þnh Mèc C¬ Së MÆt B»ng ")
         ' This centres the network name on column 38. A 10-character name gets 33 spaces.
         PrintLine(2, Space(38 - Fix(Len(Tenluoi) / 2)) & Tenluoi)

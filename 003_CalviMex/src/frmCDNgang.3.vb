@@ -136,7 +136,7 @@ L7:     Coloi = True
             dong = ""
             k = 0
             For i = 0 To BangNhapdiemgoc.RowCount - 1
-                If Trim(BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString) = diem(ii).Ten Then
+                If Trim(BangNhapdiemgoc.Rows(i).Cells(0).Value) = diem(ii).Ten Then
                     ' Only the last match is kept, which is enough when k ends at 1. Just the
                     ' first such name is shown before leaving.
                     jj = i
@@ -147,7 +147,7 @@ L7:     Coloi = True
             Next
             For i = 0 To BangNhappvigoc.RowCount - 1
                 For j = 0 To 1
-                    If Trim(BangNhappvigoc.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten Then
+                    If Trim(BangNhappvigoc.Rows(i).Cells(j).Value) = diem(ii).Ten Then
                         jj = i
                         kk = j
                         dong = "bangpvigoc"
@@ -157,7 +157,7 @@ L7:     Coloi = True
             Next
             For i = 0 To BangNhapgocdo.RowCount - 1
                 For j = 0 To 2
-                    If Trim(BangNhapgocdo.Rows(i).Cells(j).Value.ToString) = diem(ii).Ten Then
+                    If Trim(BangNhapgocdo.Rows(i).Cells(j).Value) = diem(ii).Ten Then
                         jj = i
                         kk = j
                         dong = "banggocdo"
@@ -214,7 +214,7 @@ L7:     Coloi = True
             If OptTungdiem.Checked Then
                 For i = 0 To BangNhapdocao.RowCount - 1
                     For k = 0 To sdg + sdm - 1
-                        If diem(k).Ten = Trim(BangNhapdocao.Rows(i).Cells(0).Value.ToString) Then H(k) = Val(BangNhapdocao.Rows(i).Cells(1).Value)
+                        If diem(k).Ten = Trim(BangNhapdocao.Rows(i).Cells(0).Value) Then H(k) = Val(BangNhapdocao.Rows(i).Cells(1).Value)
                     Next
                 Next
             End If

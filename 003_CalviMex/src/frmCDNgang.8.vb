@@ -136,6 +136,11 @@ Partial Class frmCDNgang
 
         GhiKetQuaRaTepText()
         GhiKetQuaRaTepWord()
+        ' A report that could not be written has shown its error; the job is not called done.
+        If Coloi Then
+            ProgressBar1.Visible = False
+            Exit Sub
+        End If
         ProgressBar1.Value = 100
         ProgressBar1.Visible = False
         If MsgBox("Đã bình sai xong: Bạn có muốn xem kết quả không?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then

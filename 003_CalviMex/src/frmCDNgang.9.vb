@@ -13,9 +13,9 @@ Partial Friend Class frmCDNgang
     ''' document breaks.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWord()
-        ' From here on any runtime error stops the report, closes the file and shows the
-        ' error text. A failed open, a bad grid cell or a bad format pattern ends the report
-        ' at that point.
+        ' From here on any runtime error stops the report, closes the file, shows the error
+        ' text and sets Coloi. A failed open, a bad grid cell or a bad format pattern ends
+        ' the report at that point.
         On Error GoTo LoiGhiTep
         ' OpenMode.Output replaces any earlier report. The CalviMex folder under Documents
         ' must already exist for the open to succeed. File number 5 must not be open elsewhere
@@ -482,6 +482,7 @@ Partial Friend Class frmCDNgang
 LoiGhiTep:
         FileClose(5)
         MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        Coloi = True
     End Sub
 #End Region
 

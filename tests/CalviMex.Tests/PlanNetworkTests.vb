@@ -286,6 +286,40 @@ Public Class PlanNetworkTests
         Assert.Matches(mau, BaoCao())
     End Sub
 
+    ' Heights typed point by point (637 m, Ho = 0; the grid keeps its empty last row) take s/10000 off each side, so
+    ' sides measured 1 cm long per 100 m fit the marks. A report file that cannot be written (a folder at its path)
+    ' stops the job with its error, not "xong".
+    <Theory>
+    <InlineData("")>
+    <InlineData("KQCDNgang.kq")>
+    <InlineData("KQCDNgang.doc")>
+    Public Sub ChuyenDichNgangCaiChinhCanhVaGhiTep(ByVal tep As String)
+        Dim f = Mo(Of frmCDNgang)("mnuDanhgia_doondinh_mocCDngang")
+        Tra(Sub() f.mnunhaptutep.PerformClick(), TempFile(Tmp, "cdh.MB", "LuoiQT", "3 3 3 0", "5 2 3 0.01", "A 1000.000 500000.000",
+            "B 1000.000 500100.000", "C 1100.000 500100.000", "A B C 90 00 00", "B C A 45 00 00", "C A B 45 00 00", "A B 100.010", "B C 100.010", "A C 141.435"))
+        f.Check1.Checked = True : f.OptTungdiem.Checked = True : f.txtHo.Text = "0" : f.CboPhepchieu.Text = "GAUSS"
+        f.BangNhapdocao.RowCount = 4
+        For r = 0 To 2
+            f.BangNhapdocao.Rows(r).Cells(0).Value = "ABC".Substring(r, 1) : f.BangNhapdocao.Rows(r).Cells(1).Value = "637"
+        Next
+        Dim chan = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex", tep)
+        If tep <> "" Then File.Delete(chan) : Directory.CreateDirectory(chan)
+        Dim seen As List(Of String)
+        Try
+            seen = Tra(Sub() f.Command1.PerformClick(), dinhDang:="Text")
+        Finally
+            If tep <> "" Then Directory.Delete(chan)
+            Dong(f)
+        End Try
+        If tep = "" Then
+            Assert.Equal("Thông báo: Đã bình sai xong: Bạn có muốn xem kết quả không?", seen(0))
+            Assert.Matches("\|\s*3\s*\|\s*C\s*\|.*\|\s+æn ®Þnh", BaoCao())
+        Else
+            Assert.Contains(seen, Function(s) s.Contains(tep))
+            Assert.DoesNotContain(seen, Function(s) s.Contains("xong"))
+        End If
+    End Sub
+
     ' M1 moves dX = 3, dY = 4 mm: Q = 5 mm at 53°07'48.4"; along 90° that is dY, along 0° dX.
     <Theory>
     <InlineData("90 00 00", "4.0")>
@@ -312,6 +346,7 @@ Public Class PlanNetworkTests
     <InlineData("utd", "Bạn chưa nhập sai số đo góc")>
     <InlineData("lun", "Lưới có sở không đảm bảo kỹ thuật ")>
     <InlineData("cdn", "Lưới không đảm bảo kỹ thuật")>
+    <InlineData("cdnten", "Điểm Q nhập sai tên, đề nghị kiểm tra lại")>
     <InlineData("chuky", "Hai chu kỳ không có điểm chung")>
     Public Sub LoiSoLieu(ByVal loi As String, ByVal thongBao As String)
         Dim seen As List(Of String)
@@ -341,10 +376,10 @@ Public Class PlanNetworkTests
                 Tra(Sub() f.mnudocsolieututep.PerformClick(), TempFile(Tmp, "lun.SL", "MocLun", "3 3", "M1 10.000", "M2 11.000", "M3 12.000", "M1 M2 1.003 1", "M2 M3 1.007 1", "M1 M3 2.010 2"))
                 seen = Tra(Sub() f.Command1.PerformClick())
                 Dong(f)
-            Case "cdn"
+            Case "cdn", "cdnten"
                 Dim f = Mo(Of frmCDNgang)("mnuDanhgia_doondinh_mocCDngang")
                 Tra(Sub() f.mnunhaptutep.PerformClick(), TempFile(Tmp, "cdn2.MB", "LuoiQT", "4 0 6 0", "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000",
-                    "C 1100.000 1100.000", "D 1100.000 1000.000", "A B 100.000", "B C 100.020", "C D 100.030", "D A 100.000", "A C 141.435", "B D 141.443"))
+                    "C 1100.000 1100.000", "D 1100.000 1000.000", "A B 100.000", "B C 100.020", If(loi = "cdn", "C D 100.030", "C Q 100.030"), "D A 100.000", "A C 141.435", "B D 141.443"))
                 seen = Tra(Sub() f.Command1.PerformClick())
                 Dong(f)
             Case Else
