@@ -360,12 +360,14 @@ Friend Class frmCDXY
         Soluong()
         ' These arrays are sized by nxd although only 2*nst rows are filled. Table 2 must
         ' therefore have at least as many complete rows as table 1, because its first nst rows are
-        ' the common points.
+        ' the common points; otherwise filling the condition rows below fails, and so does
+        ' reading a cell that is not a number. Either error stops the job with a message.
         ReDim a(2 * nxd, 4)
         ReDim n(4, 4)
         ReDim V(2 * nxd)
         ReDim diem1(nst)
         ReDim diem2(nxd)
+        Err.Clear()
         For i = 0 To nst - 1 Step 1
             ' The loop runs only over the nst rows Soluong found with all three cells set, so
             ' ToString is reached only on filled cells.
@@ -412,6 +414,7 @@ Friend Class frmCDXY
             a(2 * i + 1, 3) = diem2(i).X
             a(2 * i + 1, 4) = -diem1(i).Y
         Next i
+        If Err.Number <> 0 Then MsgBox("Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi") : ProgressBar1.Visible = False : Exit Sub
         '----------------------------------------------------------------------*
         ProgressBar1.Value = 30
         ' Builds the normal equations: Aᵀ·A goes in columns 0 to 3 and Aᵀ·l in column 4. Only the

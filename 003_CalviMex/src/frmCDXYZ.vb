@@ -314,8 +314,8 @@ Friend Class frmCDXYZ
     End Sub
 
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-		' Every failing statement is skipped. A cell that cannot convert to Double leaves that
-		' coordinate at the 0 set by ReDim, and the report is still written.
+		' A cell that cannot convert to Double, or a common point missing from table 2, stops the
+		' job with a message once the condition rows are set; any other failing statement is skipped.
 		On Error Resume Next
 		ProgressBar1.Visible = True
 		ProgressBar1.Value = 0
@@ -323,12 +323,13 @@ Friend Class frmCDXYZ
 		Call Soluong()
 		' a is sized from nxd but filled from nst points, so table 2 must hold at least as many
 		' complete rows as table 1. Under On Error Resume Next an out-of-range index skips the
-		' statement instead of stopping.
+		' statement, and the check after the condition rows stops the job.
 		ReDim a(3 * nxd, 8)
 		ReDim n(8, 8)
 		ReDim V(3 * nxd)
 		ReDim diem1(nst)
 		ReDim diem2(nxd)
+		Err.Clear()
 		'C«ng viÖc lËp b¶ng to¹ ®é:
 		For i = 0 To nst - 1
 			diem1(i).Ten = MFCTable1.Rows(i).Cells(0).Value.ToString
@@ -376,6 +377,7 @@ Friend Class frmCDXYZ
             a(3 * i + 2, 6) = diem2(i).Z
             a(3 * i + 2, 7) = diem2(i).Z - diem1(i).Z
         Next
+        If Err.Number <> 0 Then MsgBox("Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu.", MsgBoxStyle.Critical, "Thông báo lỗi") : ProgressBar1.Visible = False : Exit Sub
 		ProgressBar1.Value = 30
 		'TÝnh ma trËn trung gian NA'*A
 		For i = 0 To 6

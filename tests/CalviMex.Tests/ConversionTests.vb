@@ -44,6 +44,21 @@ Public Class ConversionTests
         Assert.Equal({"Thông báo lỗi: Tệp số liệu nhập không đúng định dạng."}, msgs.Skip(1))
     End Sub
 
+    ' A coordinate that is not a number (the letter O typed for a zero), or fewer rows in table 2 than common points
+    ' in table 1, stops the conversion with a message and writes no report.
+    <Theory>
+    <InlineData("mnuChuyendoiXY", "3 4|A 1000 2000|B 1100 2000|C 1000 21OO|A 500 500|B 600 500|C 500 600|P 550 550")>
+    <InlineData("mnuChuyendoiXY", "3 2|A 1000 2000|B 1100 2000|C 1000 2100|A 500 500|B 600 500")>
+    <InlineData("mnuChuyendoiXYZ", "4 5|A 100 200 300|B 110 200 300|C 100 22O 300|D 100 200 340|A 0 0 0|B 10 0 0|C 0 20 0|D 0 0 40|P 15 25 35")>
+    <InlineData("mnuChuyendoiXYZ", "4 3|A 100 200 300|B 110 200 300|C 100 220 300|D 100 200 340|A 0 0 0|B 10 0 0|C 0 20 0")>
+    Public Sub SimilarityRefusesABadOrMissingCoordinate(ByVal item As String, ByVal data As String)
+        Dim f = ByMenu(Menu(item), If(item = "mnuChuyendoiXY", "frmCDXY", "frmCDXYZ"))
+        TypeIn(TempFile(Folder, "badxy.sl", {"CD"}.Concat(data.Split("|"c)).ToArray()), Sub() CType(Ctl(f, "mnudocsolieututep"), ToolStripMenuItem).PerformClick())
+        Dim msgs = CloseDialogs(Sub() CType(Ctl(f, "Command1"), Button).PerformClick())
+        Done(f)
+        Assert.Equal({"Thông báo lỗi: Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu."}, msgs)
+    End Sub
+
     <Fact>
     Public Sub SevenParametersTakeTableTwoIntoSystemOne()
         Dim d = Doc()
