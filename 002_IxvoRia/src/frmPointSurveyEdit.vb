@@ -62,13 +62,15 @@ Public Class frmPointSurveyEdit
                 Dim prmEntity1 As PromptEntityResult
                 prmEntity1 = acDoc.Editor.GetEntity(pPtOpts1)
 
-                ' Error or cancel on the second pick ends the handler; any other result goes on,
-                ' but values are still read from the first pick.
+                ' Error or cancel on the second pick shows the form again and ends the handler; any
+                ' other result goes on, but values are still read from the first pick.
                 If prmEntity1.Status = PromptStatus.Error Then
+                    Me.Visible = True
                     Return
 
                 Else
                     If prmEntity1.Status = PromptStatus.Cancel Then
+                        Me.Visible = True
                         Return
                     Else
 

@@ -411,6 +411,9 @@ Public Class IxvoRiaFormTests
     Public Sub SdShowsAndUpdatesThePickedPointsAttributes()
         Dim blk = Rai(False, "S1 2345678.123 567890.456 12.345 NHA").OfType(Of BlockReference)().Single()
         Dim f = PlugIn(Sub() Call New ClsCommandMethod().Suadiem(), "frmPointSurveyEdit")
+        ' The second pick cancelled: the form, hidden for the pick, comes back.
+        Nhap(Sub() Ctl(f, "btPointSelect").PerformClick(), blk.Handle.ToString())
+        Assert.True(f.Visible)
         Nhap(Sub() Ctl(f, "btPointSelect").PerformClick(), blk.Handle.ToString(), blk.Handle.ToString())
         Assert.True(f.Visible)
         Assert.Equal("S1", Ctl(f, "txtPointName").Text)
