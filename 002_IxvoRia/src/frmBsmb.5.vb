@@ -11,7 +11,7 @@ Partial Friend Class frmBsmb
     ''' </summary>
     Private Sub cmdKiemtraTuyen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKiemtraTuyen.Click
         ' Any runtime error is passed over and execution continues with the next statement, so the
-        ' report is still written even when a step fails.
+        ' report is still written even when a step of the computation fails.
         On Error Resume Next
         Dim Sgh, wgh, qgh As Double
         Dim iTuyen As Integer
@@ -27,8 +27,11 @@ Partial Friend Class frmBsmb
             CaiChinhTriDo()
         End If
         ' File number 2 is opened for output, so an earlier report at this path is replaced. The
-        ' CalviMex folder under the user's documents has to exist already.
+        ' CalviMex folder under the user's documents has to exist already. A report that cannot be
+        ' opened (still open in another program) stops the check with the error.
+        Err.Clear()
         FileOpen(2, System.Environment.GetFolderPath(SpecialFolder.Personal) + "\CalviMex\KQKTT.rtf", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
 
         ' Page size and margins are in twips: 11907 by 16840 is A4. The footer carries a centred
         ' page number field. The groups opened here are closed by the final closing braces.
@@ -113,8 +116,10 @@ Partial Friend Class frmBsmb
             fy = 0.0#       ' kiem tra f(y)=0
             fs = 0.0#       ' kiem tra chieu dai tuyen
             Fa = 0.0#           ' kiem tra so khep phuong vi'
+            ' A route with fewer than two recognised points fits none of the four cases below and
+            ' is reported as not checked; for no point, Tuyen(ntuyen - 1) would be Tuyen(-1).
             ' truong hop 1: chiem tuyen top cac diem cap cao
-            If Tuyen(1) >= sdm And Tuyen(2) < sdm And Tuyen(ntuyen - 1) < sdm And Tuyen(ntuyen) >= sdm Then
+            If ntuyen > 1 AndAlso (Tuyen(1) >= sdm And Tuyen(2) < sdm And Tuyen(ntuyen - 1) < sdm And Tuyen(ntuyen) >= sdm) Then
                 iDau = Tuyen(1)
                 iCuoi = Tuyen(ntuyen)
                 dx = diem(iCuoi).X - diem(iDau).X
@@ -286,7 +291,7 @@ Partial Friend Class frmBsmb
                 Next
             End If
             'truong hop 2 : Chi ke 1 tuyen: tu 1 diem cao den 1 dien cao
-            If Tuyen(1) >= sdm And Tuyen(2) >= sdm And Tuyen(ntuyen - 1) < sdm And Tuyen(ntuyen) >= sdm Then
+            If ntuyen > 1 AndAlso (Tuyen(1) >= sdm And Tuyen(2) >= sdm And Tuyen(ntuyen - 1) < sdm And Tuyen(ntuyen) >= sdm) Then
                 iDau = Tuyen(2)
                 iCuoi = Tuyen(ntuyen)
                 dx = diem(Tuyen(2)).X - diem(Tuyen(1)).X
@@ -400,7 +405,7 @@ Partial Friend Class frmBsmb
             'truong hop 3: Chi ke 1 tuyen: tu 1 diem cao den 1 dien cao (dao nguoc tuyen)
 
 
-            If Tuyen(1) >= sdm And Tuyen(2) < sdm And Tuyen(ntuyen - 1) >= sdm And Tuyen(ntuyen) >= sdm Then
+            If ntuyen > 1 AndAlso (Tuyen(1) >= sdm And Tuyen(2) < sdm And Tuyen(ntuyen - 1) >= sdm And Tuyen(ntuyen) >= sdm) Then
                 For i = 1 To ntuyen \ 2  'dao luoi
                     jj = Tuyen(i)
                     Tuyen(i) = Tuyen(ntuyen + 1 - i)
@@ -520,7 +525,7 @@ Partial Friend Class frmBsmb
 
             End If
             'truong hop 4: Kiem tra tuyen chi co 2 diem cao, phuong vi goc tuong duong phuong vi ket thuc
-            If Tuyen(1) >= sdm And Tuyen(2) >= sdm And Tuyen(ntuyen - 1) >= sdm And Tuyen(ntuyen) >= sdm Then
+            If ntuyen > 1 AndAlso (Tuyen(1) >= sdm And Tuyen(2) >= sdm And Tuyen(ntuyen - 1) >= sdm And Tuyen(ntuyen) >= sdm) Then
                 iDau = Tuyen(2)
                 iCuoi = Tuyen(ntuyen - 1)
                 dx = diem(Tuyen(2)).X - diem(Tuyen(1)).X

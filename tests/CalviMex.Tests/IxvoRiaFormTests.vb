@@ -194,6 +194,15 @@ Public Class IxvoRiaFormTests
         Bam(f, "cmdKiemtraTuyen")
         Assert.Contains("kiểm tra được tuyến 1", DocRtf(rtf))
         Done(f)
+        ' A route of unknown names between two others leaves the known points where they are.
+        f = MoBsmb(Luoi("tuyen3.MB", "2 3 3 0", Traverse.Take(2).Concat({"P A B 53 7 48.4"}).Concat(Traverse.Skip(2)).Concat({"B A P Q B", "X Y Z", "A P Q B"}).ToArray()))
+        Bam(f, "cmdKiemtraTuyen")
+        Assert.Matches("tuyến 2(.|\n)*Tuyến 3: , A, P, Q, B\s.*\s.*fx = 0\.000", DocRtf(rtf))
+        ' A report still open in another program: the check says so, not opening the old one.
+        Using open As New FileStream(rtf, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.Contains(Bam(f, "cmdKiemtraTuyen"), Function(m) m.Contains("KQKTT.rtf"))
+        End Using
+        Done(f)
     End Sub
 
     ' ---- sld (frmChitiet) ----
