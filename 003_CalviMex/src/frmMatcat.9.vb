@@ -312,7 +312,7 @@ Partial Friend Class frmMatcat
                                     ' shown as "1+250.50" with the format "0.00".
                                     Coc(nCoc).Name = cboLayerEnt.Text & Coc(nCoc).Scdon \ 1000 & "+" & Format((Coc(nCoc).Scdon / 1000 - Fix(Coc(nCoc).Scdon / 1000)) * 1000, txtDCX_TD.Text)
                                 Else
-                                    Coc(nCoc).Name = TimTenCoc(Vmax, Vmin, CDbl(Val(txtRmax.Text)))
+                                    Coc(nCoc).Name = TimTenCoc(SaiSo3D, Tn3, CDbl(Val(txtRmax.Text)))
                                 End If
                                 HTen(j) = -10000
                             End If

@@ -299,6 +299,31 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
+    Public Sub StakesTakeTheNamesDrawnBesideThem()
+        Dim f = Drw()
+        f.Draw.ClearVertices() : f.Draw.AddVertex(0, 0, 0) : f.Draw.AddVertex(40, 0, 0) : f.Draw.AddPolyline(0, 0)
+        f.mnuVematcat.PerformClick() : Pump()
+        Dim m = CalviMex.My.MyProject.Forms.frmMatcat
+        m.cboPlineName.Text = "T1"
+        Press(m.CmdChonPolyline) : ClickAt(20, 0)
+        CloseDialogs(Sub()
+                         Press(m.CmdGoctuyen) : ClickAt(0, 0)
+                     End Sub)
+        f.Draw.Execute(911)
+        m.WindowState = FormWindowState.Normal
+        CloseDialogs(Sub() Press(m.cmdPSCoctheoKC))
+        ' A stake on the route's last vertex too, and a name 1 m beside each stake and the start.
+        f.Draw.AddLayer("T1_COC", 3, 1, -1) : f.Draw.AddLine(40, -2, 0, 40, 2, 0)
+        f.Draw.AddLayer("TenCoc", 3, 1, -1)
+        For Each t In {"K0", "K1", "K2"} : f.Draw.AddText2(t, 20 * Val(t.Substring(1)), 1, 0, 0, 1, 1, 0, 1) : Next
+        m.radBanve.Checked = True : m.cboLayerEnt.Text = "TenCoc" : m.txtRmax.Text = "3"
+        CloseDialogs(Sub() Press(m.CmdCapnhat))
+        Assert.Equal({"K1", "K2"}, {0, 1}.Select(Function(r) CStr(m.BangTD.Rows(r).Cells(0).Value)))
+        m.WindowState = FormWindowState.Normal : CloseDialogs(Sub() m.Close()) : Pump()
+        CloseDrw(f)
+    End Sub
+
+    <Fact>
     Public Sub ParcelTopologyTracesEachParcelOnce()
         Dim f = Drw()
         ' Two 10 m squares side by side as lines, the middle one drawn twice, as Form1 collects them.
