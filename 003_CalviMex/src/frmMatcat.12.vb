@@ -36,6 +36,8 @@ Partial Friend Class frmMatcat
                         mdString.dong = Trim(BangTD.Rows(i - 1).Cells(3).Value)
                         'Tách xâu
                         mdString.TachXau(mdString.dong)
+                        ' Parts missing from the cell count as 0, not as the previous row's.
+                        ReDim Preserve mdString.MangXau(2)
                         'Lấy vì trị của xâu
                         dophut = Val(mdString.MangXau(0))
                         dogoc = Val(mdString.MangXau(1))
@@ -46,12 +48,11 @@ Partial Friend Class frmMatcat
                         ' An angle within 0.00001 rad of 180 degrees is written with code 1 only;
                         ' every other angle adds its three parts after four spaces.
                         If Math.Abs(Pi - radian) < 0.00001 Then
-                            ' Space() raises on a negative count, so a field longer than 15
-                            ' characters makes this line fail, and with error skipping the row is
-                            ' then left out of the file.
-                            PrintLine(10, Trim(BangTD.Rows(i - 1).Cells(0).Value) + Space(15 - Len(Trim(BangTD.Rows(i - 1).Cells(0).Value))) + Trim(BangTD.Rows(i - 1).Cells(1).Value) + Space(15 - Len(Trim(BangTD.Rows(i - 1).Cells(1).Value))) + Trim(BangTD.Rows(i - 1).Cells(2).Value) + Space(15 - Len(Trim(BangTD.Rows(i - 1).Cells(2).Value))) + "1")    ' Ghi đoạn văn bản vào tệp
+                            ' A field of 15 characters or more is followed by one space, so the
+                            ' fields stay apart.
+                            PrintLine(10, Trim(BangTD.Rows(i - 1).Cells(0).Value) + Space(Math.Max(1, 15 - Len(Trim(BangTD.Rows(i - 1).Cells(0).Value)))) + Trim(BangTD.Rows(i - 1).Cells(1).Value) + Space(Math.Max(1, 15 - Len(Trim(BangTD.Rows(i - 1).Cells(1).Value)))) + Trim(BangTD.Rows(i - 1).Cells(2).Value) + Space(Math.Max(1, 15 - Len(Trim(BangTD.Rows(i - 1).Cells(2).Value)))) + "1")    ' Ghi đoạn văn bản vào tệp
                         Else
-                            PrintLine(10, Trim(BangTD.Rows(i - 1).Cells(0).Value) + Space(15 - Len(Trim(BangTD.Rows(i - 1).Cells(0).Value))) + Trim(BangTD.Rows(i - 1).Cells(1).Value) + Space(15 - Len(Trim(BangTD.Rows(i - 1).Cells(1).Value))) + Trim(BangTD.Rows(i - 1).Cells(2).Value) + Space(15 - Len(Trim(BangTD.Rows(i - 1).Cells(2).Value))) + "1" + Space(4) & dophut & " " & dogoc & "  " & tgiay)    ' Ghi đoạn văn bản vào tệp
+                            PrintLine(10, Trim(BangTD.Rows(i - 1).Cells(0).Value) + Space(Math.Max(1, 15 - Len(Trim(BangTD.Rows(i - 1).Cells(0).Value)))) + Trim(BangTD.Rows(i - 1).Cells(1).Value) + Space(Math.Max(1, 15 - Len(Trim(BangTD.Rows(i - 1).Cells(1).Value)))) + Trim(BangTD.Rows(i - 1).Cells(2).Value) + Space(Math.Max(1, 15 - Len(Trim(BangTD.Rows(i - 1).Cells(2).Value)))) + "1" + Space(4) & dophut & " " & dogoc & "  " & tgiay)    ' Ghi đoạn văn bản vào tệp
                         End If
                     End If
                 Next i
@@ -67,6 +68,8 @@ Partial Friend Class frmMatcat
                         mdString.dong = Trim(BangTD.Rows(i - 1).Cells(3).Value)
                         'Tách xâu
                         mdString.TachXau(mdString.dong)
+                        ' Parts missing from the cell count as 0, not as the previous row's.
+                        ReDim Preserve mdString.MangXau(2)
                         'Lấy vì trị của xâu
                         dophut = Val(mdString.MangXau(0))
                         dogoc = Val(mdString.MangXau(1))

@@ -625,15 +625,16 @@ Public Class DrawingTests
                                             "TARGETL 5 10.80 NOBLOCK*0*", "TARGETR 6 10.20 K1*0*", "POLE C2 20 10.70 900000 0 0.5")))
         ' "Lưu tệp": the file name typed and the file type (1 .dat, 3 .ntd) chosen in its dialog.
         Dim saved = Function(kind As Integer) Path.Combine(Path.GetTempPath(), Dir, "luu-ra." & If(kind = 3, "ntd", "dat"))
-        For Each kind In {3, 1}
-            If File.Exists(saved(kind)) Then File.Delete(saved(kind))
-            Answer(Sub() m.tbSaveFile.PerformButtonClick(), Function(d)
-                                                                 For Each c In AllControls(d).OfType(Of ComboBox)()
-                                                                     If c.Items.Count = 4 AndAlso c.Items(0).ToString.Contains("*.dat") Then c.SelectedIndex = kind - 1
-                                                                 Next
-                                                                 Return TypeFile(d, saved(kind))
-                                                             End Function)
-        Next
+        Dim luu = Sub(kind As Integer)
+                      If File.Exists(saved(kind)) Then File.Delete(saved(kind))
+                      Answer(Sub() m.tbSaveFile.PerformButtonClick(), Function(d)
+                                                                           For Each c In AllControls(d).OfType(Of ComboBox)()
+                                                                               If c.Items.Count = 4 AndAlso c.Items(0).ToString.Contains("*.dat") Then c.SelectedIndex = kind - 1
+                                                                           Next
+                                                                           Return TypeFile(d, saved(kind))
+                                                                       End Function)
+                  End Sub
+        luu(3) : luu(1)
         ' .dat: name, distance, height each padded to 15, then 1; an angle other than 180° follows as
         ' "d m  s" (C2: 0.5 rad = 28°38'52").
         Assert.Equal({"C1" & Space(13) & "0.00" & Space(11) & "10.50" & Space(10) & "1",
@@ -651,6 +652,13 @@ Public Class DrawingTests
         CloseDialogs(Sub() m.OpenNTD(TempFile(Dir, "ngan.ntd", "TDN", "TYPEINPUT 0 0 0 0 0", "POLE C9 0 9.00 900000 0 3.14159265358979")))
         Assert.Equal({"C9", ""}, {0, 1}.Select(Function(r) CStr(m.BangTD.Rows(r).Cells(0).Value) & ""))
         Assert.Equal({"", "", ""}, {m.DataSTrai, m.DataSPhai, m.DataMaPhai}.Select(Function(g) CStr(g.Rows(0).Cells(0).Value) & ""))
+        ' A name longer than 15 characters, and C2's angle typed as 180 alone under a row of 28 38 52.
+        CloseDialogs(Sub() m.OpenNTD(saved(3)))
+        m.BangTD.Rows(0).Cells(0).Value = "C1-CAU-SONG-HONG" : m.BangTD.Rows(0).Cells(3).Value = "28 38 52"
+        m.BangTD.Rows(1).Cells(3).Value = "180"
+        luu(1)
+        Assert.Equal({"C1-CAU-SONG-HONG 0.00" & Space(11) & "10.50" & Space(10) & "1" & Space(4) & "28 38  52",
+                      "C2" & Space(13) & "20.00" & Space(10) & "10.70" & Space(10) & "1"}, File.ReadAllLines(saved(1)))
         m.WindowState = FormWindowState.Normal : CloseDialogs(Sub() m.Close()) : Pump()
         CloseDrw(f)
     End Sub
