@@ -2,8 +2,9 @@ Partial Public Class frmBientapGPS
     Inherits System.Windows.Forms.Form
 
     Private Sub CmdBientapTBC_Click(sender As System.Object, e As System.EventArgs) Handles CmdBientapTBC.Click
-        ' Any statement that fails, such as a missing file, a missing heading or a short row, is
-        ' skipped, and the fields involved keep their earlier values.
+        ' Any statement that fails, such as a short row, is skipped, and the fields involved keep
+        ' their earlier values. A file that cannot be opened or has no geodetic table stops the run
+        ' with a message.
         On Error Resume Next
         '---------------------------------------Gia tri mac dinh cua luoi toa do--------------------
         Dim a As Double, f As Double, b As Double
@@ -35,7 +36,9 @@ Partial Public Class frmBientapGPS
         ReDim diem(0 To 0)
         Dim Bien_tam As Double
         Dim Bien_diem As Point, Kq As Boolean
+        Err.Clear()
         FileOpen(1, txtPathAdjustmentTBC.Text, OpenMode.Input)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
         XauBuilder.Length = 0
         ' Lines are joined with no separator, so the text holds no line breaks until each </tr> is
         ' turned into one below. Rows are then split on those breaks.
@@ -97,9 +100,9 @@ Partial Public Class frmBientapGPS
         ndiem = 0
         ReDim diem(0 To ndiem)
         i = 0 : j = InStr(i + 1, XauString, "AdjustedGeodeticCoordinates", CompareMethod.Text)
+        If j = 0 Then MsgBox("Tệp kết quả bình sai không có bảng Adjusted Geodetic Coordinates", MsgBoxStyle.Critical, "Thông báo") : ProgressBar1.Visible = False : Exit Sub
         ' Each table row begins with "<a>", and j marks the next heading. A row found past j is
-        ' read and then dropped at the check below. If the end heading is missing, j is 0 and no
-        ' rows are taken.
+        ' read and then dropped at the check below.
         Do Until i > j
             i = InStr(i + 1, XauString, "<a>", CompareMethod.Text)
             IX1 = InStr(i + 1, XauString, vbNewLine, CompareMethod.Text)

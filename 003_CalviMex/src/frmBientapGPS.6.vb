@@ -6,7 +6,8 @@ Partial Public Class frmBientapGPS
 
     Private Sub CmdBientapCompass_Click(sender As Object, e As EventArgs) Handles CmdBientapCompass.Click
         ' With On Error Resume Next, any statement that raises is skipped and the routine carries
-        ' on, so a missing marker or a short row leaves values unset instead of stopping the run.
+        ' on, so a short row leaves values unset instead of stopping the run. A file that cannot be
+        ' opened, or one without the L0 line or the 2D table, stops the run with a message.
         On Error Resume Next
         Dim ad, bd As Double
         ' These are the WGS-84 semi-major and semi-minor axes in metres.
@@ -25,7 +26,9 @@ Partial Public Class frmBientapGPS
         Dim trung As Boolean
         Dim sgn As String
         Dim sDo As String = " .....°" : Dim sPhut As String = " ....'"
+        Err.Clear()
         FileOpen(1, txtPathAdjustmentCompass.Text, OpenMode.Input)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
         XauBuilder.Length = 0
         Do Until EOF(1)
             ' LineInput strips line endings, so the lines are joined with no separator before the
@@ -54,6 +57,7 @@ Partial Public Class frmBientapGPS
         ' The 7 skips "<TITLE>". The name runs up to "Adjustment Report".
         TenCT = Mid(XauString, i + 7, j - i - 7)
         i = InStr(1, XauString, "L0,=,", CompareMethod.Text)
+        If i = 0 Then MsgBox("Tệp kết quả bình sai không có kinh tuyến trục L0", MsgBoxStyle.Critical, "Thông báo") : Exit Sub
         j = InStr(i + 1, XauString, ",Central", CompareMethod.Text)
         ' The 5 skips "L0,=,". What remains is degrees and minutes separated by ":".
         dong = Mid(XauString, i + 5, j - i - 5)
@@ -274,6 +278,7 @@ Partial Public Class frmBientapGPS
         '*********************************************************************************************************************'
         ndiem = 0 : ReDim diem(ndiem)
         i = InStr(1, XauString, "2D Coordinate", CompareMethod.Text)
+        If i = 0 Then MsgBox("Tệp kết quả bình sai không có bảng Table of 2D Coordinate", MsgBoxStyle.Critical, "Thông báo") : Exit Sub
         j = InStr(i + 1, XauString, "Go to top", CompareMethod.Text)
         Do While i <= j
             i = InStr(i + 1, XauString, "<TD><FONT>", CompareMethod.Text)

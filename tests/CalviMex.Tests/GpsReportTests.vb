@@ -178,6 +178,30 @@ Public Class GpsReportTests
         Assert.Contains("tam giác lớn nhất: (1--2--21) = 1/34143", t)
     End Sub
 
+    ' No page picked yet (the box holds its hint), or a page without the table the job reads: a message, and no
+    ' report is written or offered.
+    <Theory>
+    <InlineData("TBC", "", "Could not find file")>
+    <InlineData("TBC", "Adjusted Geodetic Coordinates", "không có bảng Adjusted Geodetic Coordinates")>
+    <InlineData("Compass", "", "Could not find file")>
+    <InlineData("Compass", "L0", "không có kinh tuyến trục L0")>
+    <InlineData("Compass", "Table of 2D Coordinate", "không có bảng Table of 2D Coordinate")>
+    Public Sub AMissingPageOrTableStopsWithAMessage(ByVal program As String, ByVal missing As String, ByVal message As String)
+        Dim reportFolder = Path.Combine(Folder, "missing", "Report")
+        Dim adj = TempFile(reportFolder, "adj.html", "<html><body><h1>Network Adjustment Report</h1><p>Error Ellipse</p>", "<table>" & Row("L0", "=", "105:45", "Central meridian") & "</table>",
+            "<h2>Adjusted Grid Coordinates</h2><p>Table of 2D Coordinate</p><table><tr><td><a>A001</a></td><td>2000.000</td><td>0.010</td><td>1000.000</td></tr></table>",
+            "<h2>Adjusted Geodetic Coordinates</h2><h2>Adjusted ECEF Coordinates</h2></body></html>")
+        File.WriteAllText(adj, File.ReadAllText(adj).Replace(If(missing = "", "-", missing), "-"))
+        File.Delete(Path.Combine(reportFolder, "KQBSGPS.doc"))
+        Dim f = Gps()
+        If missing <> "" Then TypeIn(adj, Sub() Press(If(program = "TBC", f.btAdjustmentTBC, f.btAdjustmentCompass)))
+        Dim seen = CloseDialogs(Sub() Press(If(program = "TBC", f.CmdBientapTBC, f.CmdBientapCompass)))
+        Done(f)
+        Assert.Single(seen)
+        Assert.Contains(message, seen(0))
+        Assert.False(File.Exists(Path.Combine(reportFolder, "KQBSGPS.doc")))
+    End Sub
+
     <Fact>
     Public Sub TtcReportGivesTheSevenTables()
         ' The baseline processing page and the 3D network adjustment page in one folder (the same two
