@@ -9,7 +9,8 @@ Partial Friend Class frmBsTHQTL
 	Private Sub VietKetQuaRaTepWordEN()
 		Dim ngay, ThangSo As String
 		Dim ThangChu As String
-		' Any failing statement is skipped and writing goes on, so the caller gets no error.
+		' Any failing statement is skipped and writing goes on. Only a report file that cannot be
+		' opened, such as one held open in Word, is shown and sets Coloi for the caller.
 		On Error Resume Next
 		ngay = ""
 		ThangSo = ""
@@ -17,7 +18,9 @@ Partial Friend Class frmBsTHQTL
 		
 		' OpenMode.Output replaces any earlier report of the same name. RTF text in a .doc file
 		' opens in Word.
+		Err.Clear()
 		FileOpen(3, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\" & "KQBSDCPT.doc", OpenMode.Output)
+		If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Coloi = True : Exit Sub
 		' Paper size and margins are in twips: 11907 x 16840 is A4, and 1418 is 2.5 cm. The footer
 		' group is left open here and closed by the brace that begins the next line.
 		PrintLine(3, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} " & "\paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 {\footer \pard\qc {\field{\fldinst PAGE}}")

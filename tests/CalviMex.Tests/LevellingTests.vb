@@ -76,6 +76,23 @@ Public Class LevellingTests
         Done(f)
     End Sub
 
+    ' frmBsTHQTL, the copy of the same form, in English while KQBSDCPT.doc is held open elsewhere (as Word holds the
+    ' report it was offered last time): the error is shown and no report is loaded or offered.
+    <Fact>
+    Public Sub ALockedEnglishReportStopsTheAdjustment()
+        Dim f As New frmBsTHQTL()
+        f.Show() : Pump()
+        TypeIn(Write(DC, ".DC"), Sub() f.tbOpenFile.PerformButtonClick())
+        f.optVi.Checked = False : f.optEn.Checked = True
+        Dim seen As List(Of String)
+        Using held As New FileStream(Path.Combine(Reports, "KQBSDCPT.doc"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.None)
+            seen = Click(f, f.Command1, "Có", "No")
+        End Using
+        Done(f)
+        Assert.Single(seen)
+        Assert.Equal("", Report())
+    End Sub
+
     ' Quan trắc → "Bình sai lưới quan trắc lún": the same form in mm. M1 = 10 m, M2 = 11 m; the loop
     ' M1-P1-M2 measures 1000.4 mm against 1000 mm, so each equal-weight line takes -0.2 mm and
     ' P1 = 10 + 0.5002 = 10.5002 m.
