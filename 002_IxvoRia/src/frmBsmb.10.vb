@@ -112,7 +112,7 @@ Partial Friend Class frmBsmb
             ' running down the rows. This code only ever grows the grid, to one column and one row
             ' more than the data needs.
             If Bang3.ColumnCount < i Then Bang3.ColumnCount = i + 1
-            If Bang3.RowCount < UBound(MangXau) + 1 Then Bang3.RowCount = UBound(MangXau) + 2
+            If Bang3.RowCount < UBound(MangXau) + 2 Then Bang3.RowCount = UBound(MangXau) + 2
             For j = 0 To UBound(MangXau) 'dat tieu de cot
                 Bang3.Columns(i - 1).HeaderText = "Tuyến " & CStr(i)
                 Bang3.Rows(j).Cells(i - 1).Value = MangXau(j)

@@ -175,7 +175,7 @@ Partial Class frmBsmbpt
             TachXau(dong)
             i = i + 1
             If Bang3.ColumnCount <= i Then Bang3.ColumnCount = i + 1
-            If Bang3.RowCount < UBound(MangXau) + 1 Then
+            If Bang3.RowCount < UBound(MangXau) + 2 Then
                 Bang3.RowCount = UBound(MangXau) + 2
             End If
             For j = 0 To UBound(MangXau)

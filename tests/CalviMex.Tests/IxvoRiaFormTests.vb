@@ -198,6 +198,11 @@ Public Class IxvoRiaFormTests
         f = MoBsmb(Luoi("tuyen3.MB", "2 3 3 0", Traverse.Take(2).Concat({"P A B 53 7 48.4"}).Concat(Traverse.Skip(2)).Concat({"B A P Q B", "X Y Z", "A P Q B"}).ToArray()))
         Bam(f, "cmdKiemtraTuyen")
         Assert.Matches("tuyến 2(.|\n)*Tuyến 3: , A, P, Q, B\s.*\s.*fx = 0\.000", DocRtf(rtf))
+        ' A route longer than the first one read keeps its last point.
+        Done(f)
+        f = MoBsmb(Luoi("tuyen4.MB", "2 3 3 0", Traverse.Take(2).Concat({"P A B 53 7 48.4"}).Concat(Traverse.Skip(2)).Concat({"X Y Z", "A P Q B"}).ToArray()))
+        Bam(f, "cmdKiemtraTuyen")
+        Assert.Matches("Tuyến 2: , A, P, Q, B\s.*\s.*fx = 0\.000", DocRtf(rtf))
         ' A report still open in another program: the check says so, not opening the old one.
         Using open As New FileStream(rtf, FileMode.Open, FileAccess.Read, FileShare.Read)
             Assert.Contains(Bam(f, "cmdKiemtraTuyen"), Function(m) m.Contains("KQKTT.rtf"))
