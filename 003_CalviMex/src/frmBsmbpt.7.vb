@@ -29,8 +29,11 @@ Partial Friend Class frmBsmbpt
         End If
         ' File number 2 is used by every PrintLine below, and OpenMode.Output replaces any earlier
         ' report at this path. The page is 11907 × 16840 twips = 210 × 297 mm (A4). Margins of
-        ' 1418 and 1021 twips are 25 and 18 mm, and 1134 twips is 20 mm.
+        ' 1418 and 1021 twips are 25 and 18 mm, and 1134 twips is 20 mm. A report that cannot be
+        ' opened (still open in another program) stops the check with the error.
+        Err.Clear()
         FileOpen(2, System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQKTT.rtf", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
         '
         'Header of File RTF
         PrintLine(2, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} " + _
@@ -132,7 +135,9 @@ Partial Friend Class frmBsmbpt
             ' The four cases are told apart only by whether the first two and last two station
             ' indices are at or above sdm. This case walks the line twice: first with a starting
             ' bearing of zero, then with the bearing turned to fit the known end points.
-            If Tuyen(1) >= sdm And Tuyen(2) < sdm And Tuyen(ntuyen - 1) < sdm And Tuyen(ntuyen) >= sdm Then
+            ' A line with fewer than two recognised points fits none of the four cases and is reported
+            ' as not checked; for no point, Tuyen(ntuyen - 1) would be Tuyen(-1).
+            If ntuyen > 1 AndAlso (Tuyen(1) >= sdm And Tuyen(2) < sdm And Tuyen(ntuyen - 1) < sdm And Tuyen(ntuyen) >= sdm) Then
                 dau = Tuyen(1)
                 cuoi = Tuyen(ntuyen)
                 dx = diem(cuoi).X - diem(dau).X
@@ -312,7 +317,7 @@ Partial Friend Class frmBsmbpt
                 Next
             End If
             '2. Trường hợp tuyến được khống chế từ trái sang phải
-            If Tuyen(1) >= sdm And Tuyen(2) >= sdm And Tuyen(ntuyen - 1) < sdm And Tuyen(ntuyen) >= sdm Then
+            If ntuyen > 1 AndAlso (Tuyen(1) >= sdm And Tuyen(2) >= sdm And Tuyen(ntuyen - 1) < sdm And Tuyen(ntuyen) >= sdm) Then
                 ' Here Tuyen(1) only fixes the starting bearing. The walk and the closure both
                 ' start at Tuyen(2).
                 dau = Tuyen(2)
@@ -432,7 +437,7 @@ Partial Friend Class frmBsmbpt
             End If
 
             '3.Tuyến được kống chế hai đầu từ phải sang
-            If Tuyen(1) >= sdm And Tuyen(2) < sdm And Tuyen(ntuyen - 1) >= sdm And Tuyen(ntuyen) >= sdm Then
+            If ntuyen > 1 AndAlso (Tuyen(1) >= sdm And Tuyen(2) < sdm And Tuyen(ntuyen - 1) >= sdm And Tuyen(ntuyen) >= sdm) Then
 
                 'Xac dinh al cho lenh sau
 
@@ -563,7 +568,7 @@ Partial Friend Class frmBsmbpt
             End If
 
             '4.Tuyến được kống chế hai đầu từ trái sang phải
-            If Tuyen(1) >= sdm And Tuyen(2) >= sdm And Tuyen(ntuyen - 1) >= sdm And Tuyen(ntuyen) >= sdm Then
+            If ntuyen > 1 AndAlso (Tuyen(1) >= sdm And Tuyen(2) >= sdm And Tuyen(ntuyen - 1) >= sdm And Tuyen(ntuyen) >= sdm) Then
                 ' Both ends have an orienting leg here. The walk closes at Tuyen(ntuyen-1), and
                 ' Alfade is the bearing of the final leg from the coordinates in diem, checked
                 ' against the walked bearing in Fa.

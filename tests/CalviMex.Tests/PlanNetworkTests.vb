@@ -253,6 +253,25 @@ Public Class PlanNetworkTests
         Assert.Matches("fx = -(1\.41 \(cm\)|0\.014 \(m\))", BaoCao())
     End Sub
 
+    ' With the side A B known too, a route of unknown names between two good ones is reported not checked and moves
+    ' no known point: the route after it closes as the first. A report still open elsewhere stops the check with the
+    ' error, not showing the old report.
+    <Fact>
+    Public Sub KiemTraTuyenSauTuyenKhongTen()
+        Dim lines = {TT(0), "4 3 3 0"}.Concat(TT.Skip(2).Take(10)).Concat({"A B 100.000", "A B P C D", "X0 X1 X2", "D C P B A"}).ToArray()
+        Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
+        Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "tt3.MB", lines))
+        f.SSTab1.SelectedIndex = 4
+        Tra(Sub() f.cmdKiemtraTuyen.PerformClick())
+        Assert.Matches("tuyến 2(.|\n)*Tuyến 3: , D, C, P, B, A\s.*\s.*fx = 0\.014 \(m\)", BaoCao())
+        Doc().rtfText.Text = ""
+        Using open As New FileStream(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex", "KQKTT.rtf"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.Contains(Tra(Sub() f.cmdKiemtraTuyen.PerformClick()), Function(m) m.Contains("KQKTT.rtf"))
+        End Using
+        Dong(f)
+        Assert.Equal("", BaoCao())
+    End Sub
+
     ' Settlement marks: loop misclosure 1.0003 + 0.9998 - 2.0002 = -0.1 mm, spread by length (1, 1, 2 km) gives
     ' v(M1-M3) = -0.05 mm; moving M2 by 5 mm marks it unstable (mt = 1 mm).
     <Theory>
