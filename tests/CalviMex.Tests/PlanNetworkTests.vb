@@ -270,6 +270,13 @@ Public Class PlanNetworkTests
         End Using
         Dong(f)
         Assert.Equal("", BaoCao())
+        ' A route one point longer than the longest read before it keeps its last point.
+        f = Mo(Of frmBsmbpt)("mnuBsmbpt")
+        Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "tt4.MB", lines.Take(lines.Length - 3).Concat({"X0 X1 X2", "A B P C"}).ToArray()))
+        f.SSTab1.SelectedIndex = 4
+        Tra(Sub() f.cmdKiemtraTuyen.PerformClick())
+        Dong(f)
+        Assert.Contains("Tuyến 2: , A, B, P, C", BaoCao())
     End Sub
 
     ' Settlement marks: loop misclosure 1.0003 + 0.9998 - 2.0002 = -0.1 mm, spread by length (1, 1, 2 km) gives
