@@ -21,6 +21,7 @@ Partial Public Class frmBientapGPS
         ' ncanh starts at the number of measured edges before the adjustment is read.
         ncanh = ncanhdo
         Read3DAdjustmentTTC()
+        If Not ProgressBar1.Visible Then Exit Sub
         Application.DoEvents()
 
         InKQBS(txtPathReportTTC.Text)
@@ -48,8 +49,8 @@ Partial Public Class frmBientapGPS
 
 
     Private Sub CmdBientapGPSPro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBientapGPSPro.Click
-        ' With On Error Resume Next, a missing file or a short line skips the failing statement
-        ' and leaves the fields as they were, with no message.
+        ' With On Error Resume Next, a short line skips the failing statement and leaves the fields
+        ' as they were, with no message. A file that cannot be opened stops the run with a message.
         On Error Resume Next
 
         ncanh = 0 : ReDim canh(0)
@@ -65,7 +66,9 @@ Partial Public Class frmBientapGPS
         Dim mm_i As String = " ....'"
 
 
+        Err.Clear()
         FileOpen(1, txtPathReadGPSPro.Text, OpenMode.Input)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
 
         dong = LineInput(1)
         TachXau(dong) : TenCT = MangXau(0)  'Line Input: đọc từng dòng

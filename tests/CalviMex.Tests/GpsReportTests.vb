@@ -178,9 +178,11 @@ Public Class GpsReportTests
         Assert.Contains("tam giác lớn nhất: (1--2--21) = 1/34143", t)
     End Sub
 
-    ' No page picked yet (the box holds its hint), or a page without the table the job reads: a message, and no
-    ' report is written or offered.
+    ' No page picked yet (the box holds its hint, or nothing), no TTC adjustment page beside the vector page, or a page
+    ' without the table the job reads: a message, and no report is written or offered.
     <Theory>
+    <InlineData("GPSPro", "", "Path/File access error")>
+    <InlineData("TTC", "3D Network Adjustment", "Path/File access error")>
     <InlineData("TBC", "", "Could not find file")>
     <InlineData("TBC", "Adjusted Geodetic Coordinates", "không có bảng Adjusted Geodetic Coordinates")>
     <InlineData("Compass", "", "Could not find file")>
@@ -194,8 +196,8 @@ Public Class GpsReportTests
         File.WriteAllText(adj, File.ReadAllText(adj).Replace(If(missing = "", "-", missing), "-"))
         File.Delete(Path.Combine(reportFolder, "KQBSGPS.doc"))
         Dim f = Gps()
-        If missing <> "" Then TypeIn(adj, Sub() Press(If(program = "TBC", f.btAdjustmentTBC, f.btAdjustmentCompass)))
-        Dim seen = CloseDialogs(Sub() Press(If(program = "TBC", f.CmdBientapTBC, f.CmdBientapCompass)))
+        If missing <> "" Then TypeIn(adj, Sub() Press(If(program = "TBC", f.btAdjustmentTBC, If(program = "TTC", f.btVectorProcessTTC, f.btAdjustmentCompass))))
+        Dim seen = CloseDialogs(Sub() Press(If(program = "TBC", f.CmdBientapTBC, If(program = "Compass", f.CmdBientapCompass, If(program = "TTC", f.CmdBientapTTC, f.CmdBientapGPSPro)))))
         Done(f)
         Assert.Single(seen)
         Assert.Contains(message, seen(0))
