@@ -271,11 +271,8 @@ Public Class DrawingTests
         CloseDrw(f)
     End Sub
 
-    <Fact>
-    Public Sub TinOptionFillsCrossSectionTablesFromTheModel()
-        Dim f = Drw()
-        ' Plane z = 10.8 + 0.01 y (drawing y) over the route (0,0)-(40,0); its stake is at x = 20.
-        BuildTin(f, "Mat", 0, {0, -18, 10.62, 40, -18, 10.62, 40, 16, 10.96, 0, 6, 10.86}) : SaveTin(f, "Mat")
+    ''' <summary>frmMatcat on route T1, a polyline (0,0)-(40,0) started at (0,0), staked every 20 m.</summary>
+    Private Function TuyenT1(ByVal f As frmDrawing) As frmMatcat
         f.Draw.ClearVertices() : f.Draw.AddVertex(0, 0, 0) : f.Draw.AddVertex(40, 0, 0) : f.Draw.AddPolyline(0, 0)
         f.mnuVematcat.PerformClick() : Pump()
         Dim m = CalviMex.My.MyProject.Forms.frmMatcat
@@ -287,6 +284,15 @@ Public Class DrawingTests
         f.Draw.Execute(911)
         m.WindowState = FormWindowState.Normal
         CloseDialogs(Sub() Press(m.cmdPSCoctheoKC))
+        Return m
+    End Function
+
+    <Fact>
+    Public Sub TinOptionFillsCrossSectionTablesFromTheModel()
+        Dim f = Drw()
+        ' Plane z = 10.8 + 0.01 y (drawing y) over the route (0,0)-(40,0); its stake is at x = 20.
+        BuildTin(f, "Mat", 0, {0, -18, 10.62, 40, -18, 10.62, 40, 16, 10.96, 0, 6, 10.86}) : SaveTin(f, "Mat")
+        Dim m = TuyenT1(f)
         m.optTNtoTIN.Checked = True : m.cboLayerBlockTN.Text = "TIN.Mat"
         CloseDialogs(Sub() Press(m.CmdCapnhat))
         ' Section x = 20, 20 each side, crossings past 5: edges y = -18 and (0,6)-(40,16) at y = 11,
@@ -301,17 +307,7 @@ Public Class DrawingTests
     <Fact>
     Public Sub StakesTakeTheNamesDrawnBesideThem()
         Dim f = Drw()
-        f.Draw.ClearVertices() : f.Draw.AddVertex(0, 0, 0) : f.Draw.AddVertex(40, 0, 0) : f.Draw.AddPolyline(0, 0)
-        f.mnuVematcat.PerformClick() : Pump()
-        Dim m = CalviMex.My.MyProject.Forms.frmMatcat
-        m.cboPlineName.Text = "T1"
-        Press(m.CmdChonPolyline) : ClickAt(20, 0)
-        CloseDialogs(Sub()
-                         Press(m.CmdGoctuyen) : ClickAt(0, 0)
-                     End Sub)
-        f.Draw.Execute(911)
-        m.WindowState = FormWindowState.Normal
-        CloseDialogs(Sub() Press(m.cmdPSCoctheoKC))
+        Dim m = TuyenT1(f)
         ' A stake on the route's last vertex too, and a name 1 m beside each stake and the start.
         f.Draw.AddLayer("T1_COC", 3, 1, -1) : f.Draw.AddLine(40, -2, 0, 40, 2, 0)
         f.Draw.AddLayer("TenCoc", 3, 1, -1)
