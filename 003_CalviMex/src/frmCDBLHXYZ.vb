@@ -40,6 +40,8 @@ Friend Class frmCDBLHXYZ
 	End Structure
 	
 	Dim diem() As Point
+	''' <summary>Set by a report writer that cannot open its file, e.g. one still open in Word.</summary>
+	Dim Coloi As Boolean
 #End Region
 
     ''' <summary>
@@ -112,7 +114,9 @@ Friend Class frmCDBLHXYZ
 
         ' The CalviMex folder is not created here; it must already exist under My Documents for
         ' FileOpen to succeed.
+        Err.Clear()
         FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDBLHXYZ.KQ", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         PrintLine(2, "                    KÕt Qu¶ ChuyÓn §æi HÖ To¹ §é")
         ' This centres the description on column 33. A 20-character text gets 23 leading spaces.
         PrintLine(2, Space(33 - Fix(Len(txtMota.Text) / 2)) & txtMota.Text)
@@ -212,7 +216,9 @@ Friend Class frmCDBLHXYZ
         Dim d As String = ""
         Dim z As String = ""
 
+        Err.Clear()
         FileOpen(5, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDBLHXYZ.doc", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         ' paperw16840 and paperh11907 twips are 297 × 210 mm, A4 landscape. margl1418 is 2.5 cm
         ' and margt/margb1134 are 2 cm each. The footer prints the page number.
         PrintLine(5, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} \paperw16840\paperh11907\margl1418\margr1021\margt1134\margb1134 \lndscpsxn {\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -")
@@ -367,8 +373,9 @@ Friend Class frmCDBLHXYZ
 
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
         ' Every error in this handler is skipped, so a failed step continues with whatever values
-        ' the fields already hold.
+        ' the fields already hold. Only a report file that cannot be opened stops the run.
         On Error Resume Next
+        Coloi = False
         Call Soluong()
         ' ReDim diem(nxd) gives indices 0..nxd. Only 0..nxd-1 are filled and read.
         ReDim diem(nxd)
@@ -465,6 +472,7 @@ Friend Class frmCDBLHXYZ
         ' Both reports are always written, whichever format the user then picks to view.
         Call GhiKetQuaRaTepText()
         Call GhiKetQuaRaTepWord()
+        If Coloi Then Exit Sub
         frmFormatFile.Label1.Text = "Chọn định dạng tệp tin cần mở."
         frmFormatFile.ShowDialog()
         ' FormatFile is read after frmFormatFile closes. Any value other than "Text" loads the RTF

@@ -35,6 +35,8 @@ Friend Class frmCDBLXY
     Dim L, Xo, Bo As Double 'Hieu kinh tuyen, Xo khi chieu chan tren kinh tuyen, Bo xap xi ban dau theo Xo
     'Khai bao bien cho Loi 3----------------------------
     Dim diem() As Point '--------------------
+    ''' <summary>Set by a report writer that cannot open its file, e.g. one still open in Word.</summary>
+    Dim Coloi As Boolean
     ''' <summary>
     ''' The form is released as soon as it closes.
     ''' </summary>
@@ -84,10 +86,11 @@ Friend Class frmCDBLXY
         Dim b, d As String
         Dim a, e, h As String
         a = "" : b = "" : d = "" : e = "" : h = ""
-        ' The Documents\CalviMex folder must already exist. Otherwise FileOpen fails, and under
-        ' Resume Next the later PrintLine calls write nothing. The file is overwritten on every
-        ' run.
+        ' The Documents\CalviMex folder must already exist. Otherwise FileOpen fails, the error
+        ' is shown and Coloi stops Command1_Click. The file is overwritten on every run.
+        Err.Clear()
         FileOpen(2, GetFolderPath(SpecialFolder.Personal) & "\CalviMex\KQCDBLXY.kq", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         PrintLine(2, "                    KÕt Qu¶ ChuyÓn §æi HÖ To¹ §é")
         ' Centres the description around column 33, so a 20-character text gets 23 leading spaces.
         ' A text of 68 characters or more makes Space fail, and the line is skipped.
@@ -186,7 +189,9 @@ Friend Class frmCDBLXY
         Dim b, d As String
         Dim a, e, h As String
         a = "" : b = "" : d = "" : e = "" : h = ""
+        Err.Clear()
         FileOpen(5, GetFolderPath(SpecialFolder.Personal) & "\CalviMex\KQCDBLXY.doc", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         ' Page size and margins are in twips, and 11907 x 16840 is A4. The footer holds a centred
         ' PAGE field.
         PrintLine(5, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} \paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 {\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -")
@@ -324,9 +329,11 @@ Friend Class frmCDBLXY
         FileClose(5)
     End Sub
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-        ' Errors are not reported. A failing statement is skipped, and the run goes on to write
-        ' and show the reports with whatever values were reached.
+        ' Errors are not reported, except a report file that cannot be opened, which stops the run.
+        ' Any other failing statement is skipped, and the run goes on to write and show the reports
+        ' with whatever values were reached.
         On Error Resume Next
+        Coloi = False
 
         Call Soluong()
         ' ReDim without Preserve clears all earlier results and makes nxd+1 elements. Only
@@ -522,6 +529,7 @@ Friend Class frmCDBLXY
         ' the previous results.
         Call GhiKetQuaRaTepText()
         Call GhiKetQuaRaTepWord()
+        If Coloi Then Exit Sub
         'Hiển thị lên form chọn định dạng tệp tin muốn mở
         frmFormatFile.Label1.Text = "Chọn định dạng tệp tin cần mở."
         frmFormatFile.ShowDialog()

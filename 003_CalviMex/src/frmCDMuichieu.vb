@@ -24,6 +24,8 @@ Friend Class frmCDMuichieu
     Dim NN, aa, bb, MM As Double
     Dim Lo, W, L, Xo, Bo As Double
     Dim diem() As Point
+    ''' <summary>Set by a report writer that cannot open its file, e.g. one still open in Word.</summary>
+    Dim Coloi As Boolean
    
 
     ''' <summary>
@@ -97,7 +99,9 @@ Friend Class frmCDMuichieu
         Dim Xm As String = ""
         Dim ym As String = ""
         Dim x1, y1 As Double
+        Err.Clear()
         FileOpen(2, Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDMuichieu.kq", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         PrintLine(2, "                    KÕt Qu¶ ChuyÓn §æi HÖ To¹ §é")
         ' Centres the description on column 33.
         PrintLine(2, Space(33 - Fix(Len(txtMota.Text) / 2)) + txtMota.Text)
@@ -176,7 +180,9 @@ Friend Class frmCDMuichieu
         Dim Xm As String = ""
         Dim ym As String = ""
         Dim x1, y1 As Double
+        Err.Clear()
         FileOpen(5, Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDMuichieu.doc", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         PrintLine(5, "{\rtf {\fonttbl {\f0\fswiss .VnTime;}{\f1\fswiss .VnTimeH;}} \paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 {\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -")
         PrintLine(5, "\par }{\b\f1\fs28                KÕt qu¶ chuyÓn ®æi mói chiÕu")
         PrintLine(5, "\par }{")
@@ -270,8 +276,10 @@ Friend Class frmCDMuichieu
         Dim Xm As String = ""
         Dim ym As String = ""
         Dim x1, y1 As Double
+        Err.Clear()
         FileOpen(5, _
         Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDMuichieu.doc", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         PrintLine(5, UnicodeToRTF("{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} \paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 {\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -"))
         PrintLine(5, UnicodeToRTF("\par }{\b\f0\fs28                KẾT QUẢ CHUYỂN ĐỔI MÚI CHIẾU"))
         PrintLine(5, "\par }{")
@@ -358,6 +366,7 @@ Friend Class frmCDMuichieu
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
         On Error Resume Next
         Dim a, b, D, E, H, m, N, O1, R, V, X, y, Z, za As Double
+        Coloi = False
         ' nxd must be set first, because the ReDim, both loops and the report writer all depend on
         ' it.
         Soluong()
@@ -507,6 +516,7 @@ Friend Class frmCDMuichieu
         ' The report re-reads the old coordinates from Table1 and takes the new ones from diem.
         ' The grid rows must therefore still line up with the rows read above.
         GhiKetQuaRaTepWordUni()
+        If Coloi Then Exit Sub
         sFile = Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDMuichieu.doc"
         ' The .doc file holds RTF text and is loaded here as RichText. Any change to the writer
         ' must keep it valid RTF.

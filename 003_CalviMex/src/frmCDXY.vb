@@ -18,6 +18,8 @@ Friend Class frmCDXY
 	Dim y0 As Double
 	Dim YY As Double
     Dim Tenluoi As String
+    ''' <summary>Set by a report writer that cannot open its file, e.g. one still open in Word.</summary>
+    Dim Coloi As Boolean
 
     Private Structure Point
         Dim ten As String
@@ -117,7 +119,9 @@ Friend Class frmCDXY
         Khoangcachj2 = ""
         Khoangcachi3 = ""
         Khoangcachj3 = ""
+        Err.Clear()
         FileOpen(2, System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDXY.KQ", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         PrintLine(2, "             KÕt Qu¶ ChuyÓn §æi HÖ To¹ §é Vu«ng Gãc ")
         ' Centres the title on a 66-character line; a 20-character title gets 23 leading spaces.
         PrintLine(2, Space(33 - Fix(Len(Tenluoi) / 2)) & Tenluoi)
@@ -202,7 +206,9 @@ Friend Class frmCDXY
         Khoangcachj3 = ""
         ' Written to the CalviMex folder under My Documents, which must already exist.
         ' OpenMode.Output overwrites the file on every run.
+        Err.Clear()
         FileOpen(5, System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQCDXY.doc", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         ' Page size and margins are in twips; 11907 by 16840 is A4. Each later line starts with
         ' "\par }" to close the group left open by the line before, and the final "\par}}" closes
         ' the outer brace opened here.
@@ -355,6 +361,7 @@ Friend Class frmCDXY
         '----------------------------------------------------*
         ProgressBar1.Visible = True
         ProgressBar1.Value = 0
+        Coloi = False
         Tenluoi = txtMota.Text
         ' Must run before the ReDims below, which are sized from nst and nxd.
         Soluong()
@@ -483,6 +490,7 @@ Friend Class frmCDXY
         '----------------------------------------------------------------------*
         ProgressBar1.Value = 90
         GhiKetQuaRaTepWord()
+        If Coloi Then ProgressBar1.Visible = False : Exit Sub
         '----------------------------------------------------------------------*
         ProgressBar1.Value = 100
         ProgressBar1.Visible = False

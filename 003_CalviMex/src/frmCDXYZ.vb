@@ -20,6 +20,8 @@ Friend Class frmCDXYZ
 	Dim XX As Double
 	Dim ZZ As Double
 	Dim Tenluoi As String
+	''' <summary>Set by the report writer when it cannot open its file, e.g. one still open in Word.</summary>
+	Dim Coloi As Boolean
 	
 	'Khai bao 2 mang diem:
 	Dim diem1() As Point
@@ -197,9 +199,11 @@ Friend Class frmCDXYZ
         dphuy = ""
 		dthang = ""
         ' The Documents\CalviMex folder must already exist, since FileOpen does not create it. If
-        ' the open fails, every later Print fails silently and any earlier report file stays as it
-        ' was. Command1_Click rebuilds the same path to load and open it.
+        ' the open fails, the error is shown and Coloi stops Command1_Click, which rebuilds the
+        ' same path to load and open it.
+        Err.Clear()
         FileOpen(5, System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\" & "KQCDXYZ.doc", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Coloi = True : Exit Sub
         ' 16840 x 11907 twips is A4 landscape. With margins of 1418 and 1021 the text width is
         ' 14401 twips, so tables ending at cellx14300 fit.
         PrintLine(5, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} \paperw16840\paperh11907\margl1418\margr1021\margt1134\margb1134\lndscpsxn {\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -")
@@ -319,6 +323,7 @@ Friend Class frmCDXYZ
 		On Error Resume Next
 		ProgressBar1.Visible = True
 		ProgressBar1.Value = 0
+		Coloi = False
 		Tenluoi = txtMota.Text
 		Call Soluong()
 		' a is sized from nxd but filled from nst points, so table 2 must hold at least as many
@@ -433,6 +438,7 @@ Friend Class frmCDXYZ
 		ProgressBar1.Value = 60
 
         GhiKetQuaRaTepWord()
+        If Coloi Then ProgressBar1.Visible = False : Exit Sub
         ProgressBar1.Value = 100
         ProgressBar1.Visible = False
         sFile = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\" & "KQCDXYZ.doc"

@@ -59,6 +59,36 @@ Public Class ConversionTests
         Assert.Equal({"Thông báo lỗi: Có lỗi trong tính toán, đề nghị kiểm tra lại số liệu."}, msgs)
     End Sub
 
+    ' Each conversion while its report is held open elsewhere (as Word holds the report it was offered last time):
+    ' the error is shown once, and the old report is neither loaded nor offered as this run's result.
+    <Theory>
+    <InlineData("mnuChuyendoiXY", "frmCDXY", "mnudocsolieututep", "KQCDXY.doc", "CDXY|3 4|A 1000 2000|B 1100 2000|C 1000 2100|A 500 500|B 600 500|C 500 600|P 550 550")>
+    <InlineData("mnuChuyendoiXYZ", "frmCDXYZ", "mnudocsolieututep", "KQCDXYZ.doc", "CDXYZ|4 5|A 100 200 300|B 110 200 300|C 100 220 300|D 100 200 340|A 0 0 0|B 10 0 0|C 0 20 0|D 0 0 40|P 15 25 35")>
+    <InlineData("mnuChuyendoiBLXY", "frmCDBLXY", "mnudocsolieututep", "KQCDBLXY.kq", "Test BL|P1 21 01 30.1234 105 48 12.3456")>
+    <InlineData("mnuChuyendoiBLXY", "frmCDBLXY", "mnudocsolieututep", "KQCDBLXY.doc", "Test BL|P1 21 01 30.1234 105 48 12.3456")>
+    <InlineData("mnuChuyendoiBLHXYZ", "frmCDBLHXYZ", "tbOpenFile", "KQCDBLHXYZ.KQ", "Mo ta|P1 21 01 30.1234 105 48 12.3456 25.123")>
+    <InlineData("mnuChuyendoiBLHXYZ", "frmCDBLHXYZ", "tbOpenFile", "KQCDBLHXYZ.doc", "Mo ta|P1 21 01 30.1234 105 48 12.3456 25.123")>
+    <InlineData("mnuChuyenXYgiuacacmuichieu", "frmCDMuichieu", "tbOpenFile", "KQCDMuichieu.doc", "Mo ta|P1 2326000.000 589000.000")>
+    Public Sub ALockedReportStopsTheConversion(ByVal item As String, ByVal form As String, ByVal open As String, ByVal report As String, ByVal data As String)
+        Dim d = Doc()
+        Dim f As Object = ByMenu(Menu(item), form)
+        Dim o = Ctl(f, open)
+        TypeIn(TempFile(Folder, "locked.sl", data.Split("|"c)), Sub() If TypeOf o Is ToolStripSplitButton Then o.PerformButtonClick() Else o.PerformClick())
+        mdString.FormatFile = If(report.EndsWith(".doc"), "RichTextFormat", "Text")
+        d.rtfText.Text = ""
+        Dim p = Path.Combine(Reports, report)
+        File.WriteAllText(p, "{\rtf1 old report\par}")
+        Dim msgs As List(Of String)
+        Using held As New FileStream(p, FileMode.Open, FileAccess.Read, FileShare.Read)
+            msgs = CloseDialogs(Sub()
+                                    CType(Ctl(f, "Command1"), Button).PerformClick()
+                                End Sub)
+        End Using
+        Done(f)
+        Assert.Contains(report, Assert.Single(msgs))
+        Assert.DoesNotContain("old report", d.rtfText.Text)
+    End Sub
+
     <Fact>
     Public Sub SevenParametersTakeTableTwoIntoSystemOne()
         Dim d = Doc()
