@@ -3,9 +3,13 @@ Imports System.IO                                  'Khai bao thu vien de doc fil
 Partial Friend Class frmCDWGS84VN2000
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>Set when the report cannot be written, e.g. its file is still open in Word.</summary>
+    Dim Coloi As Boolean
+
     ''' <summary>
     ''' Writes the conversion report as RTF into a .doc file that Word opens. Each run overwrites
-    ''' the file. A failing statement stops the report, closes file 5 and tells the user the reason.
+    ''' the file. A failing statement stops the report, closes file 5, tells the user the reason and
+    ''' sets Coloi, so Command1_Click offers no report.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWord()
         On Error GoTo LoiGhiTep
@@ -273,6 +277,7 @@ Partial Friend Class frmCDWGS84VN2000
 LoiGhiTep:
         FileClose(5)
         MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Thông báo")
+        Coloi = True
     End Sub
 
     ''' <summary>

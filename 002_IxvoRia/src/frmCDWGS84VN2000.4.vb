@@ -15,6 +15,7 @@ Partial Friend Class frmCDWGS84VN2000
         ' LoiChuyenDoi, so no row is written from an earlier row's values. The report step at
         ' the end again skips past errors.
         On Error Resume Next
+        Coloi = False
         ProgressBar1.Visible = True
         ProgressBar1.Minimum = 0
         ' Maximum is RowCount while Value only goes up to RowCount − 1, so every assignment
@@ -1445,6 +1446,7 @@ Partial Friend Class frmCDWGS84VN2000
         ' The report is written and offered only when nd is above 0 after Soluong() runs.
         If nd > 0 Then
             GhiKetQuaRaTepWord()
+            If Coloi Then Exit Sub
             ' The prompt asks whether to view the result in Word. Process.Start on a .doc path
             ' opens it with whatever program the system associates with .doc files. The path
             ' is the user's Documents folder plus "\CalviMex\KQCDWGS84VN2000.doc". If the file

@@ -5,8 +5,12 @@ Partial Friend Class frmCDWGS84VN2000
     Inherits Form
 #Region "Đưa kết quả vào Word"
 
+    ''' <summary>Set when the report cannot be written, e.g. its file is still open in Word.</summary>
+    Dim Coloi As Boolean
+
     Private Sub GhiKetQuaRaTepWord()
-        ' A failing statement stops the report, tells the user the reason and closes file 5.
+        ' A failing statement stops the report, tells the user the reason, closes file 5 and sets
+        ' Coloi, so Command1_Click shows no report.
         On Error GoTo LoiGhiTep
         Dim Vtu, d, m As String
         Dim A() As String
@@ -246,6 +250,7 @@ Partial Friend Class frmCDWGS84VN2000
 LoiGhiTep:
         FileClose(5)
         MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Thông báo")
+        Coloi = True
     End Sub
 
     ''' <summary>

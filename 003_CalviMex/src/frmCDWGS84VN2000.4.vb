@@ -18,6 +18,7 @@ Partial Friend Class frmCDWGS84VN2000
 		' row is written from an earlier row's values. The report step at the end again resumes
 		' past errors.
 		On Error Resume Next
+		Coloi = False
 		
 		' L0 and scale0 describe the source zone and are set once. LoMoi and scaleMoi describe the
 		' target zone and are set inside each branch that projects.
@@ -1747,6 +1748,7 @@ Partial Friend Class frmCDWGS84VN2000
 		Soluong()
 		If nd > 0 Then
 			GhiKetQuaRaTepWord()
+			If Coloi Then Exit Sub
 			' GhiKetQuaRaTepWord has to write to this same path under the user's Documents folder,
 			' because the next statements load it and offer to open it.
 			sFile = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQCDWGS84VN2000.doc"

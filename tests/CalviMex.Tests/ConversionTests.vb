@@ -69,6 +69,7 @@ Public Class ConversionTests
     <InlineData("mnuChuyendoiBLHXYZ", "frmCDBLHXYZ", "tbOpenFile", "KQCDBLHXYZ.KQ", "Mo ta|P1 21 01 30.1234 105 48 12.3456 25.123")>
     <InlineData("mnuChuyendoiBLHXYZ", "frmCDBLHXYZ", "tbOpenFile", "KQCDBLHXYZ.doc", "Mo ta|P1 21 01 30.1234 105 48 12.3456 25.123")>
     <InlineData("mnuChuyenXYgiuacacmuichieu", "frmCDMuichieu", "tbOpenFile", "KQCDMuichieu.doc", "Mo ta|P1 2326000.000 589000.000")>
+    <InlineData("mnuCDWGS84VN2000", "frmCDWGS84VN2000", "mnuOpenFile", "KQCDWGS84VN2000.doc", "WGS84 (BL)|P1 21 01 30.1234 105 48 12.3456")>
     Public Sub ALockedReportStopsTheConversion(ByVal item As String, ByVal form As String, ByVal open As String, ByVal report As String, ByVal data As String)
         Dim d = Doc()
         Dim f As Object = ByMenu(Menu(item), form)
@@ -81,6 +82,8 @@ Public Class ConversionTests
         Dim msgs As List(Of String)
         Using held As New FileStream(p, FileMode.Open, FileAccess.Read, FileShare.Read)
             msgs = CloseDialogs(Sub()
+                                    Dim w = TryCast(f, frmCDWGS84VN2000)
+                                    If w IsNot Nothing Then w.txtDomoi.Text = "105" : w.txtPhutmoi.Text = "45" : w.cboHemoi.Text = "VN2000 (XY)"
                                     CType(Ctl(f, "Command1"), Button).PerformClick()
                                 End Sub)
         End Using
