@@ -7,13 +7,16 @@ Partial Friend Class frmBsdcpt
 
     Private Sub VietKetQuaRaTep()
         ' Any runtime error skips only the failing statement, and the rest of the report carries
-        ' on writing, even when the file could not be opened.
+        ' on writing. A file that cannot be opened, such as one held open in another program, is
+        ' shown and sets Coloi for the caller.
         On Error Resume Next
         Dim t1 As String, t2 As String, t3 As String, t4 As String
         t1 = "" : t2 = "" : t3 = "" : t4 = ""
         ' File number 2 must match every PrintLine and the FileClose below. OpenMode.Output
         ' replaces any earlier report with this name.
+        Err.Clear()
         FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\" & "KQBSDCPT.KQ", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical) : Coloi = True : Exit Sub
         PrintLine(2, "                    KÕt Qña B×nh Sai Lø¬i §é Cao ")
         ' Centres the network name near column 33. For example, a 10-character name gets 28
         ' spaces.

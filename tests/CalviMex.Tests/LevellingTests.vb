@@ -93,6 +93,25 @@ Public Class LevellingTests
         Assert.Equal("", Report())
     End Sub
 
+    ' A report still held open elsewhere (as Word holds the one it was offered last time) stops the job with the
+    ' error, and the old report is neither loaded nor offered as this run's result.
+    <Theory>
+    <InlineData("frmBsdcpt", "mnuBsdcpt", DC, "Command1", "KQBSDCPT.KQ", "Không|No")>
+    Public Sub ALockedReportStopsTheJob(ByVal form As String, ByVal item As String, ByVal data As String, ByVal button As String, ByVal name As String, ByVal answers As String)
+        Dim f As Form = If(item = "", New frmBsTHQTL(), ByMenu(Menu(item), form))
+        f.Show() : Pump()
+        TypeIn(Write(data, ".DC"), Sub() If form = "frmCDDung" Then Ctl(f, "mnudocsolieututep").PerformClick() Else Ctl(f, "tbOpenFile").PerformButtonClick())
+        If button = "cmdKiemtra" Then CType(Ctl(f, "SSTab1"), TabControl).SelectedIndex = 2 : Pump()
+        Dim file = Path.Combine(Reports, name), seen As List(Of String)
+        IO.File.WriteAllText(file, "{\rtf1 OLD REPORT}")
+        Using held As New FileStream(file, FileMode.Open, FileAccess.Read, FileShare.Read)
+            seen = Click(f, CType(Ctl(f, button), Button), answers.Split("|"c))
+        End Using
+        Done(f)
+        Assert.Contains(seen, Function(s) s.Contains(name))
+        Assert.DoesNotContain("OLD REPORT", Report())
+    End Sub
+
     ' Quan trắc → "Bình sai lưới quan trắc lún": the same form in mm. M1 = 10 m, M2 = 11 m; the loop
     ' M1-P1-M2 measures 1000.4 mm against 1000 mm, so each equal-weight line takes -0.2 mm and
     ' P1 = 10 + 0.5002 = 10.5002 m.
