@@ -7,7 +7,8 @@ Partial Friend Class frmBsdcpt
 
     Private Sub cmdKiemtra_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKiemtra.Click
         ' With On Error Resume Next, any failing statement is skipped and the routine goes on with
-        ' the next one.
+        ' the next one. Only a report that cannot be opened (held open in another program) stops
+        ' the check with the error.
         On Error Resume Next
 
         Dim z2 As Double, HAB As Double
@@ -16,7 +17,9 @@ Partial Friend Class frmBsdcpt
         Dim Tv As String = ""
         Call DocTriDo()
 
+        Err.Clear()
         FileOpen(2, System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal) & "\CalviMex\KQKTT.KT", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, Me.Text) : Exit Sub
         ' The paper width and height are in twips, close to A4, and the margins are about 2.5 cm,
         ' 1.8 cm and 2 cm. The footer holds a centred page-number field.
         PrintLine(2, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} \paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 {\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -")

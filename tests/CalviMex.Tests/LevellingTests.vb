@@ -97,6 +97,7 @@ Public Class LevellingTests
     ' error, and the old report is neither loaded nor offered as this run's result.
     <Theory>
     <InlineData("frmBsdcpt", "mnuBsdcpt", DC, "Command1", "KQBSDCPT.KQ", "Không|No")>
+    <InlineData("frmBsdcpt", "mnuBsdcpt", DC, "cmdKiemtra", "KQKTT.KT", "Yes")>
     Public Sub ALockedReportStopsTheJob(ByVal form As String, ByVal item As String, ByVal data As String, ByVal button As String, ByVal name As String, ByVal answers As String)
         Dim f As Form = If(item = "", New frmBsTHQTL(), ByMenu(Menu(item), form))
         f.Show() : Pump()
