@@ -4,8 +4,8 @@ Partial Friend Class frmCDDung
 #Region "Viết kết quả Unicode ra tệp Word"
     ''' <summary>
     ''' Writes the levelling stability report as RTF to CalviMex\KQQTLun.doc in My Documents, in
-    ''' five sections. Each statement that fails is skipped, so the caller never gets an error back
-    ''' and the file may be partial.
+    ''' five sections. Each statement that fails is skipped and the file may be partial; only a file
+    ''' that cannot be opened (held open in another program) is shown and sets Coloi for the caller.
     ''' </summary>
     Private Sub VietKetQuaRaTepWordUNi()
         On Error Resume Next
@@ -14,7 +14,9 @@ Partial Friend Class frmCDDung
         Dim ktu As String = ""
         ' Output mode replaces any earlier report. The file holds RTF despite the .doc name, and
         ' Word reads it by content. File number 3 must not be open elsewhere while this runs.
+        Err.Clear()
         FileOpen(3, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQQTLun.doc", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Coloi = True : Exit Sub
         ' Page size 11907 x 16840 twips is A4 (11907 / 1440 in x 25.4 = 210 mm). Margins 1418 and
         ' 1134 twips are 2.5 cm and 2 cm. The footer group holding the centred PAGE field is left
         ' open here.
