@@ -2,7 +2,8 @@ Partial Friend Class frmBsTHQTL
     Inherits System.Windows.Forms.Form
 
     Private Sub cmdKiemtra_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdKiemtra.Click
-        ' A failing statement is skipped and the report continues.
+        ' A failing statement is skipped and the report continues. Only a report that cannot be
+        ' opened (held open in another program) stops the check with the error.
         On Error Resume Next
         Dim hld As Double, delta As Integer, td As Integer
         Dim tongtriso As Double
@@ -12,7 +13,9 @@ Partial Friend Class frmBsTHQTL
         s1 = "" : s2 = ""
         Call DocTriDo()
         ' The file is RTF despite its extension and is later loaded as RichText.
+        Err.Clear()
         FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQKTT.KT", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, Me.Text) : Exit Sub
         PrintLine(2, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} \paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 {\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -")
         PrintLine(2, UnicodeToRTF("\par }{\b\f0\fs28                KẾT QUẢ KIỂM TRA TUYẾN"))
         ' The padding centres the network name on a line of about 62 characters.

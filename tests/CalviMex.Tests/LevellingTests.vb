@@ -99,6 +99,7 @@ Public Class LevellingTests
     <InlineData("frmBsdcpt", "mnuBsdcpt", DC, "Command1", "KQBSDCPT.KQ", "Không|No")>
     <InlineData("frmCDDung", "mnuDanhgia_doondinh_moclun", "MocLun|3 3|M1 10.000|M2 11.000|M3 12.000|M1 M2 1.0003 1|M2 M3 0.9998 1|M1 M3 2.0002 2|", "Command1", "KQQTLun.doc", "Yes|Có|No")>
     <InlineData("frmBsdcpt", "mnuBsdcpt", DC, "cmdKiemtra", "KQKTT.KT", "Yes")>
+    <InlineData("frmBsTHQTL", "", DC, "cmdKiemtra", "KQKTT.KT", "Yes")>
     Public Sub ALockedReportStopsTheJob(ByVal form As String, ByVal item As String, ByVal data As String, ByVal button As String, ByVal name As String, ByVal answers As String)
         Dim f As Form = If(item = "", New frmBsTHQTL(), ByMenu(Menu(item), form))
         f.Show() : Pump()
