@@ -252,5 +252,6 @@ Partial Friend Class frmBsTHQTL
 LoiGhiTep:
         FileClose(3)
         MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        Coloi = True
     End Sub
 End Class
