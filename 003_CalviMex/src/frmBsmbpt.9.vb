@@ -4,7 +4,8 @@ Partial Friend Class frmBsmbpt
     Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Writes the adjustment report as RTF through file number 5. Because of On Error Resume Next,
-    ''' a failing step is skipped and the remaining output is still written.
+    ''' a failing step is skipped and the remaining output is still written. Only a report that
+    ''' cannot be opened (still open in Word) is shown and sets Coloi for the caller.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWordUNi()
         On Error Resume Next
@@ -20,7 +21,9 @@ Partial Friend Class frmBsmbpt
         ' The text is RTF even though the file name ends in .doc, so Word opens it as a formatted
         ' document. File number 5 must not be open elsewhere until the FileClose at the end. It is
         ' the file Command1_Click loads (Documents\CalviMex), as the English report writes it.
+        Err.Clear()
         FileOpen(5, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQBSMBPT.doc", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Coloi = True : Exit Sub
         ' The page size and margins are in twips (1440 per inch). 11907 x 16840 is 210 x 297 mm,
         ' 1418 is 25 mm, 1021 is 18 mm and 1134 is 20 mm. The footer centres a PAGE field.
         PrintLine(5, "{\rtf {\fonttbl {\f0\fswiss Times New Roman;}} " & "\paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 " & "{\footer \qc -  {\field{\*\fldinst PAGE}{\fldrslt 1}}  -")

@@ -189,6 +189,37 @@ Public Class PlanNetworkTests
         Assert.Matches("C\s+\|\s*1100\.00\d\|\s*1099\.99\d", BaoCao())
     End Sub
 
+    ' A report still open in another program (Word holds the one it was offered last time): the adjustment or
+    ' pre-analysis shows the error and neither loads nor offers the old report.
+    <Theory>
+    <InlineData("mnuBsmbpt", "KQBSMBPT.doc")>
+    Public Sub BaoCaoDangMoKhongHienBaoCaoCu(ByVal item As String, ByVal tep As String)
+        Dim ut = {"LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000 1000", "B 1000 1100", "P 1100 1100", "A B P", "B P A", "B P", "A P"}
+        Dim f As Object = Nothing, seen As List(Of String)
+        Select Case item
+            Case "mnuBsmbpt"
+                Dim g = Mo(Of frmBsmbpt)(item) : f = g
+                Tra(Sub() g.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "bs.MB", MB))
+            Case "mnuBsmbtd"
+                f = Mo(Of frmBsmbtd)(item)
+                Tra(Sub() f.mnunhaptutep.PerformClick(), TempFile(Tmp, "td.MB", TD))
+            Case "mnuUtmbpt"
+                f = Mo(Of frmUtmbpt)(item)
+                Tra(Sub() f.mnuDocSLtutep.PerformClick(), TempFile(Tmp, "ut.SL", ut))
+            Case Else
+                f = Mo(Of frmUtmbtd)(item)
+                Tra(Sub() f.mnunhaptutep.PerformClick(), TempFile(Tmp, "ut.SL", ut))
+        End Select
+        Dim p = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "CalviMex", tep)
+        File.WriteAllText(p, "{\rtf1 cu}")
+        Using open As New FileStream(p, FileMode.Open, FileAccess.Read, FileShare.Read)
+            seen = Tra(Sub() f.Command1.PerformClick())
+        End Using
+        Dong(f)
+        Assert.Contains(tep, Assert.Single(seen))
+        Assert.Equal("", BaoCao())
+    End Sub
+
     ' Triangle closure before adjustment: 90° + 45° + 45°00'06" - 180° = 6".
     <Theory>
     <InlineData("mnuBsmbpt")>
