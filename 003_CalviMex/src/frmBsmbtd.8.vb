@@ -8,8 +8,8 @@ Partial Friend Class frmBsmbtd
     ''' after those are filled.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWord()
-        ' A failing statement jumps to the handler at the end, which shows the error and closes
-        ' the file. The folder is created first when it does not exist.
+        ' A failing statement jumps to the handler at the end, which shows the error, closes
+        ' the file and sets Coloi for the caller. The folder is created first when it does not exist.
         On Error GoTo LoiGhiTep
 
         ' Output mode replaces any earlier report at this path, and the content is RTF despite the
@@ -460,6 +460,7 @@ Partial Friend Class frmBsmbtd
 LoiGhiTep:
         MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         FileClose(5)
+        Coloi = True
 
     End Sub
 
