@@ -409,6 +409,7 @@ Partial Friend Class frmUtmbpt
         If Coloi = True Then ProgressBar1.Visible = False : Exit Sub
         ProgressBar1.Value = 60
         Call GhiKetQuaRaTep()
+        If Coloi = True Then ProgressBar1.Visible = False : Exit Sub
         ProgressBar1.Value = 100
         ProgressBar1.Visible = False
         sFile = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQUTMBPT.KQ"

@@ -7,8 +7,9 @@ Partial Friend Class frmUtmbpt
 	Inherits System.Windows.Forms.Form
 	'===========================================================
 	Private Sub GhiKetQuaRaTep()
-		' Errors are skipped, not raised. If the CalviMex folder is missing, FileOpen fails and
-		' the routine shows the error and stops without writing.
+		' Errors are skipped, not raised. If the report cannot be opened (the CalviMex folder is
+		' missing, or the report is still open in Word), the routine shows the error, sets Coloi
+		' and stops without writing.
 		On Error Resume Next
 		Dim Bu As String = ""
 		Dim Khoang, Hoa As String
@@ -19,6 +20,7 @@ Partial Friend Class frmUtmbpt
 		FileOpen(2, System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\CalviMex\" + "KQUTMBPT.KQ", OpenMode.Output)
 		If Err.Number <> 0 Then
 			MsgBox(Err.Description, MsgBoxStyle.Critical)
+			Coloi = True
 			Exit Sub
 		End If
 		PrintLine(2, "                        KÕt Qu¶ ¦íc TÝnh L" & ChrW(173) & "íi MÆt B»ng ")
