@@ -5,7 +5,8 @@ Partial Friend Class frmUtmbtd
 	
 	Private Sub GhiKetQuaRaTep()
         ' Any failing statement is skipped and the next one runs; the last error is shown to the
-        ' user once the file is closed.
+        ' user once the file is closed. A report that cannot be opened (still open in Word) is
+        ' shown at once and sets Coloi.
         On Error Resume Next
 
         Dim kho, vita, vite As String
@@ -16,7 +17,9 @@ Partial Friend Class frmUtmbtd
 		
         ' Output mode replaces any earlier report. File number 2 stays open until FileClose at the
         ' end.
+        Err.Clear()
         FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\CalviMex\KQUTMBTD.kq", OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Coloi = True : Exit Sub
 		PrintLine(2, "                        KÕt Qu¶ ¦íc TÝnh L­íi MÆt B»ng Tù Do")
 		' This centres the network name on a 76-character line. Example: a 10-character name gets
 		' 33 leading spaces.

@@ -192,6 +192,7 @@ Partial Friend Class frmUtmbtd
         ProgressBar1.Value = 60
         'Ghi kết quả tính toán ra tệp
         Call GhiKetQuaRaTep()
+        If Coloi = True Then ProgressBar1.Visible = False : Exit Sub
         ProgressBar1.Value = 100
         ProgressBar1.Visible = False
         'Mở tệp kết quả để xem

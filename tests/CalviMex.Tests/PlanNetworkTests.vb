@@ -195,6 +195,7 @@ Public Class PlanNetworkTests
     <InlineData("mnuBsmbpt", "KQBSMBPT.doc")>
     <InlineData("mnuBsmbtd", "KQBSMBTD.doc")>
     <InlineData("mnuUtmbpt", "KQUTMBPT.KQ")>
+    <InlineData("mnuUtmbtd", "KQUTMBTD.kq")>
     Public Sub BaoCaoDangMoKhongHienBaoCaoCu(ByVal item As String, ByVal tep As String)
         Dim ut = {"LuoiUT", "2 1 2 2 0", "5 2 3 0.01", "A 1000 1000", "B 1000 1100", "P 1100 1100", "A B P", "B P A", "B P", "A P"}
         Dim f As Object = Nothing, seen As List(Of String)
