@@ -295,7 +295,9 @@ L0:     Coloi = True
         On Error Resume Next
         Dim TgQFF As String = "" : Dim ngay As String = "" : Dim thang As String = "" : Dim nam As String = ""
         Tenluoi = txttenluoi.Text
+        Err.Clear()
         FileOpen(2, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQUTDCPT.KQ", OpenMode.Output)
+        If Err.Number <> 0 Then Coloi = True : MsgBox("Có lỗi ghi tệp kết quả.", MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         PrintLine(2, "             KÕt Qña ¦íc TÝnh L­íi §é Cao Phô Thuéc ")
         ' Centres the name on a line about 66 characters wide, so Space needs a name of at most 66
         ' characters.
@@ -484,8 +486,8 @@ L0:     Coloi = True
     End Sub
     ''' <summary>
     ''' The order matters here. DocTriDo sets the counts that size the arrays, TinhToanMaTran needs
-    ''' ir filled, and mo needs maxH and maxhij before the reports are written. Coloi is set only by
-    ''' DocTriDo and TinhToanMaTran.
+    ''' ir filled, and mo needs maxH and maxhij before the reports are written. Coloi is set by
+    ''' DocTriDo, TinhToanMaTran and the two report writers.
     ''' </summary>
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
         On Error Resume Next

@@ -62,6 +62,23 @@ Public Class LevellingTests
         Done(f)
     End Sub
 
+    ' The same pre-analysis while its report is held open elsewhere (as Word holds the one it was offered last time):
+    ' the error is shown and the old report is neither offered nor loaded.
+    <Theory>
+    <InlineData("mnuUtdcpt", "KQUTDCPT.KQ", "Không", "Có lỗi ghi tệp kết quả.")>
+    Public Sub ALockedPreAnalysisReportStopsTheRun(ByVal item As String, ByVal name As String, ByVal format As String, ByVal message As String)
+        Dim f As Object = If(item = "mnuUtdcpt", CType(Open(Of frmUtdcpt)(item), Form), Open(Of frmUtdctd)(item))
+        TypeIn(Write("LuoiUT|2 4|A1|A2|A1 P1 4|P1 P2 3|P2 A2 5|P1 A2 4|", ".SL"), Sub() f.mnudocsolieututep.PerformClick())
+        File.WriteAllText(Path.Combine(Reports, name), "{\rtf1 old}")
+        Dim seen As List(Of String)
+        Using held As New FileStream(Path.Combine(Reports, name), FileMode.Open, FileAccess.Read, FileShare.Read)
+            seen = Click(f, f.Command1, "Yes", format, "No")
+        End Using
+        Done(f)
+        Assert.Contains(seen, Function(s) s.Contains(message))
+        Assert.Equal("", Report())
+    End Sub
+
     <Theory>
     <InlineData(True, "KẾT QUẢ BÌNH SAI LƯỚI ĐỘ CAO", "10.5113")>
     <InlineData(False, "ELEVATION NETWORK ADJUSTMENT REPORT", "10.5113")>
