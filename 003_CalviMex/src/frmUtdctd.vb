@@ -415,7 +415,10 @@ L2:
         dong = "" : ngay = "" : thang = ""
         On Error Resume Next
         ' The content is RTF text despite the .doc name. Command1_Click opens it as RichText.
+        ' A report that cannot be opened (still open in Word) is shown and sets Coloi.
+        Err.Clear()
         FileOpen(3, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\CalviMex\KQUTDCTD.doc", OpenMode.Output)
+        If Err.Number <> 0 Then Coloi = True : MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         PrintLine(3, "{\rtf {\fonttbl {\f0\fswiss .VntimeH;}{\f1\fswiss .Vntime;}} " & _
                      "\paperw11907\paperh16840\margl1418\margr1021\margt1134\margb1134 " & _
                      "{\footer \pard\qc {\field{\fldinst PAGE}}")

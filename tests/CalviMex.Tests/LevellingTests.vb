@@ -62,10 +62,11 @@ Public Class LevellingTests
         Done(f)
     End Sub
 
-    ' The same pre-analysis while its report is held open elsewhere (as Word holds the one it was offered last time):
+    ' The same pre-analyses while a report is held open elsewhere (as Word holds the one it was offered last time):
     ' the error is shown and the old report is neither offered nor loaded.
     <Theory>
     <InlineData("mnuUtdcpt", "KQUTDCPT.KQ", "Không", "Có lỗi ghi tệp kết quả.")>
+    <InlineData("mnuUtdctd", "KQUTDCTD.doc", "Có", "KQUTDCTD.doc")>
     Public Sub ALockedPreAnalysisReportStopsTheRun(ByVal item As String, ByVal name As String, ByVal format As String, ByVal message As String)
         Dim f As Object = If(item = "mnuUtdcpt", CType(Open(Of frmUtdcpt)(item), Form), Open(Of frmUtdctd)(item))
         TypeIn(Write("LuoiUT|2 4|A1|A2|A1 P1 4|P1 P2 3|P2 A2 5|P1 A2 4|", ".SL"), Sub() f.mnudocsolieututep.PerformClick())
