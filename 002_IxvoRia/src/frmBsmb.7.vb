@@ -9,8 +9,9 @@ Partial Friend Class frmBsmb
     ''' shared result arrays, which must already hold the adjustment results.
     ''' </summary>
     Private Sub GhiKetQuaRaTepWordUNi()
-        ' Any failing statement stops the writing, closes the file and shows the error message,
-        ' for example when the CalviMex folder is missing or an index is bad.
+        ' Any failing statement stops the writing, closes the file, shows the error message and
+        ' sets Coloi, for example when the CalviMex folder is missing, the report is still open
+        ' in Word or an index is bad.
         On Error GoTo Loi
         Dim sf, sfe, sfs As String
         sf = txtXY.Text
@@ -431,6 +432,7 @@ Partial Friend Class frmBsmb
 Loi:
         MsgBox(Err.Description)
         FileClose(5)
+        Coloi = True
 
 
     End Sub

@@ -6,8 +6,8 @@ Partial Friend Class frmBsmb
     Inherits System.Windows.Forms.Form
     '12-EN
     Private Sub GhiKetQuaRaTepWordEN()
-        ' A failing statement stops the writing, closes file number 5 and shows the error
-        ' message.
+        ' A failing statement stops the writing, closes file number 5, shows the error
+        ' message and sets Coloi.
         On Error GoTo LoiGhiTep
         Dim ss, s1, s3 As String
         ' ss formats coordinates and their errors, s1 formats seconds of arc and s3 formats
@@ -454,5 +454,6 @@ Partial Friend Class frmBsmb
 LoiGhiTep:
         MsgBox(Err.Description)
         FileClose(5)
+        Coloi = True
     End Sub
 End Class

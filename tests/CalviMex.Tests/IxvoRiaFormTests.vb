@@ -80,6 +80,21 @@ Public Class IxvoRiaFormTests
         Done(f)
     End Sub
 
+    ' The report still open in another program (Word holds the one it was offered last time): the error is shown
+    ' and the old report is not offered.
+    <Theory>
+    <InlineData("optVi")>
+    <InlineData("optEn")>
+    Public Sub BsmbStopsWhenItsReportIsHeldOpen(ByVal lang As String)
+        Dim f = MoBsmb(Luoi("luoi.MB", "2 6 4 0", Goc.Concat(Canh).ToArray()))
+        Ctl(f, lang).Checked = True
+        File.WriteAllText(KetQua, "{\rtf1 old}")
+        Using open As New FileStream(KetQua, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.Contains("KQBSMBPT.doc", Assert.Single(CloseDialogs(Sub() Ctl(f, "Command1").PerformClick())))
+        End Using
+        Done(f)
+    End Sub
+
     <Fact>
     Public Sub BsmbAsksForApproximateCoordinatesWhenItCannotChain()
         ' Angles at the new points only, and the side between them: nothing to start a chain from.
