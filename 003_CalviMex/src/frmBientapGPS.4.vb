@@ -18,11 +18,11 @@ Partial Public Class frmBientapGPS
         Dim GocPhu As String = " ....'"
 
         ' File number 1 is fixed and stays open until the end, so it must be free when this runs.
-        ' A file that cannot be opened stops the run with a message; the hidden progress bar tells
-        ' the caller not to write the report.
+        ' A file that cannot be opened stops the run with a message, and Coloi tells the caller not
+        ' to write the report.
         Err.Clear()
         FileOpen(1, txtPath3DAdjustmentTTC.Text, OpenMode.Input)
-        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : ProgressBar1.Visible = False : Exit Sub
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : ProgressBar1.Visible = False : Coloi = True : Exit Sub
         XauBuilder.Length = 0
         Do While Not EOF(1)
             mdString.dong = LineInput(1)

@@ -14,6 +14,7 @@ Partial Public Class frmBientapGPS
 
         ProgressBar1.Visible = True
         ProgressBar1.Value = 0
+        Coloi = False
 
         ReadVectorProcessTTC()
         Application.DoEvents()
@@ -21,7 +22,7 @@ Partial Public Class frmBientapGPS
         ' ncanh starts at the number of measured edges before the adjustment is read.
         ncanh = ncanhdo
         Read3DAdjustmentTTC()
-        If Not ProgressBar1.Visible Then Exit Sub
+        If Coloi Then Exit Sub
         Application.DoEvents()
 
         InKQBS(txtPathReportTTC.Text)
