@@ -9,7 +9,8 @@ Partial Public Class frmBientapGPS
     ''' </summary>
     Private Sub Read3DAdjustmentTTC()
         ' Any runtime error, such as a missing marker giving Mid a negative length, skips only
-        ' that statement, and parsing goes on with whatever values are already set.
+        ' that statement, and parsing goes on with whatever values are already set. A page without
+        ' the baseline count or one of the adjusted tables stops the run with a message.
         On Error Resume Next
         Dim ilan, iE, iTen, iSolieu, k3 As Integer
         Dim daocanh As Boolean
@@ -31,6 +32,9 @@ Partial Public Class frmBientapGPS
             XauBuilder.Append(mdString.dong)
         Loop
         XauString = XauBuilder.ToString()
+        For Each marker As String In {"Number of GPS Baselines", "Adjusted Baselines in WGS84", "Adjusted Points in WGS84 (Cart. Coordinates and Std.Dev.)", "Adjusted Points in WGS84 (Geogr. Coordinates and Std.Dev.", "(Plane Coord. and Std.Dev.)"}
+            If InStr(1, XauString, marker) = 0 Then MsgBox("Tệp kết quả bình sai không có mục " & marker, MsgBoxStyle.Critical, "Thông báo") : FileClose(1) : ProgressBar1.Visible = False : Coloi = True : Exit Sub
+        Next
         ProgressBar1.Value = 40
         XauString = Catchuoigiua2tu(XauString, "<td", ">")
 
@@ -296,7 +300,7 @@ Partial Public Class frmBientapGPS
         ProgressBar1.Value = 58
         ' String.Remove is zero-based: it keeps the first character and drops everything through
         ' the marker's second character, so the searches below start in this section from ilan =
-        ' 0. If the marker is absent, InStr gives 0 and nothing is removed.
+        ' 0. The marker is there, as the page was checked for it after reading.
         XauString = XauString.Remove(1, InStr(1, XauString, "Adjusted Baselines in WGS84"))
         'Kieu V-D-V
         ilan = 0

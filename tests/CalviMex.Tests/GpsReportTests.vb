@@ -183,6 +183,7 @@ Public Class GpsReportTests
     <Theory>
     <InlineData("GPSPro", "", "Path/File access error")>
     <InlineData("TTC", "3D Network Adjustment", "Path/File access error")>
+    <InlineData("TTC", "Number of GPS Baselines", "không có mục Number of GPS Baselines")>
     <InlineData("TBC", "", "Could not find file")>
     <InlineData("TBC", "Adjusted Geodetic Coordinates", "không có bảng Adjusted Geodetic Coordinates")>
     <InlineData("Compass", "", "Could not find file")>
@@ -190,7 +191,7 @@ Public Class GpsReportTests
     <InlineData("Compass", "Table of 2D Coordinate", "không có bảng Table of 2D Coordinate")>
     Public Sub AMissingPageOrTableStopsWithAMessage(ByVal program As String, ByVal missing As String, ByVal message As String)
         Dim reportFolder = Path.Combine(Folder, "missing", "Report")
-        Dim adj = TempFile(reportFolder, "adj.html", "<html><body><h1>Network Adjustment Report</h1><p>Error Ellipse</p>", "<table>" & Row("L0", "=", "105:45", "Central meridian") & "</table>",
+        Dim adj = TempFile(reportFolder, "adj.html", "<html><body><h1>Network Adjustment Report</h1><p>3D Network Adjustment<br></p><p>Error Ellipse</p>", "<table>" & Row("L0", "=", "105:45", "Central meridian") & "</table>",
             "<h2>Adjusted Grid Coordinates</h2><p>Table of 2D Coordinate</p><table><tr><td><a>A001</a></td><td>2000.000</td><td>0.010</td><td>1000.000</td></tr></table>",
             "<h2>Adjusted Geodetic Coordinates</h2><h2>Adjusted ECEF Coordinates</h2></body></html>")
         File.WriteAllText(adj, File.ReadAllText(adj).Replace(If(missing = "", "-", missing), "-"))
