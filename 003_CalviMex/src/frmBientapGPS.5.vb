@@ -51,7 +51,8 @@ Partial Public Class frmBientapGPS
 
     Private Sub CmdBientapGPSPro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBientapGPSPro.Click
         ' With On Error Resume Next, a short line skips the failing statement and leaves the fields
-        ' as they were, with no message. A file that cannot be opened stops the run with a message.
+        ' as they were, with no message. A file that cannot be opened, or one in which no baseline
+        ' or no adjusted point is found, stops the run with a message.
         On Error Resume Next
 
         ncanh = 0 : ReDim canh(0)
@@ -327,6 +328,7 @@ Partial Public Class frmBientapGPS
                     Loop
                 End If
         Loop
+        If nBaselines = 0 Or ndiem = 0 Then FileClose(1) : MsgBox("Tệp kết quả bình sai không có cạnh đo (Obs) hoặc bảng Accuracy of Wgs84coordinate & Point after Adjustment", MsgBoxStyle.Critical, "Thông báo") : Exit Sub
 
         'Sắp xếp điểm theo A,B,C...
         Dim td1 As Point

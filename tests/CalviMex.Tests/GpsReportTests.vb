@@ -182,6 +182,7 @@ Public Class GpsReportTests
     ' without the table the job reads: a message, and no report is written or offered.
     <Theory>
     <InlineData("GPSPro", "", "Path/File access error")>
+    <InlineData("GPSPro", "Obs", "không có cạnh đo (Obs) hoặc bảng Accuracy of Wgs84coordinate")>
     <InlineData("TTC", "3D Network Adjustment", "Path/File access error")>
     <InlineData("TTC", "Number of GPS Baselines", "không có mục Number of GPS Baselines")>
     <InlineData("TBC", "", "Could not find file")>
@@ -197,7 +198,7 @@ Public Class GpsReportTests
         File.WriteAllText(adj, File.ReadAllText(adj).Replace(If(missing = "", "-", missing), "-"))
         File.Delete(Path.Combine(reportFolder, "KQBSGPS.doc"))
         Dim f = Gps()
-        If missing <> "" Then TypeIn(adj, Sub() Press(If(program = "TBC", f.btAdjustmentTBC, If(program = "TTC", f.btVectorProcessTTC, f.btAdjustmentCompass))))
+        If missing <> "" Then TypeIn(adj, Sub() Press(If(program = "TBC", f.btAdjustmentTBC, If(program = "TTC", f.btVectorProcessTTC, If(program = "GPSPro", f.btReadGPSPro, f.btAdjustmentCompass)))))
         Dim seen = CloseDialogs(Sub() Press(If(program = "TBC", f.CmdBientapTBC, If(program = "Compass", f.CmdBientapCompass, If(program = "TTC", f.CmdBientapTTC, f.CmdBientapGPSPro)))))
         Done(f)
         Assert.Single(seen)
