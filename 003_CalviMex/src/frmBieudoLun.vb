@@ -469,7 +469,8 @@ Partial Friend Class frmBieudoLun
                 frmDrawing.Draw.EntityPutLayerID(hEnt, 2)
                 frmDrawing.Draw.EntityPutColor(hEnt, 7)
                 i = i + 1
-            Loop Until (i) * (Val(tbtxtey.Text)) > -Congdon
+            ' An empty or zero tick step draws the zero tick only.
+            Loop Until (i) * (Val(tbtxtey.Text)) > -Congdon Or Val(tbtxtey.Text) <= 0
             ' The next point's baseline goes below this point's lowest value plus a gap of 50
             ' units. Example: Vitricot 980, Congdon -25 and vertical scale 1 give 905.
             Vitricot = Vitricot + Congdon * (Val(tbtxtScalX.Text)) - 50

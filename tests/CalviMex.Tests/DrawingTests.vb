@@ -458,6 +458,12 @@ Public Class DrawingTests
         Dim lines = Ents("BieudoLun", 3).Where(Function(l) f.Draw.PlineGetNumVers(l) = 3 AndAlso
                          f.Draw.PlineGetX(l, 0) < f.Draw.PlineGetX(l, 1) AndAlso f.Draw.PlineGetX(l, 1) < f.Draw.PlineGetX(l, 2))
         Assert.Equal({980.0, 975, 970, 920, 917, 913, 863, 859, 854}, lines.SelectMany(Function(l) {0, 1, 2}.Select(Function(v) Math.Round(f.Draw.PlineGetY(l, v), 6))))
+        ' An empty tick step draws each panel's zero tick only, and the run ends.
+        b.tbtxtey.Text = ""
+        CloseDialogs(Sub() b.tbRun.PerformClick())
+        txt = Texts("BieudoLun")
+        Assert.Equal(3, txt.Where(Function(t) t = "00").Count())
+        Assert.DoesNotContain("-10", txt)
         Done(b)
         CloseDrw(f)
     End Sub
