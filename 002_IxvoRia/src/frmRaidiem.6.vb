@@ -193,7 +193,7 @@ ThoatNGS09:
                 If Not UBound(MangXau) < 3 Then
                     Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
-                    Grid.Rows(dem - 1).Cells(id(5).id).Value = Nothing
+                    Grid.Rows(dem - 1).Cells(id(4).id).Value = Nothing
                 End If
                 dong = LineInput(1)
                 TachXau(dong)
@@ -211,7 +211,7 @@ ThoatNGS09:
                 If Not UBound(MangXau) < 3 Then
                     Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
-                    Grid.Rows(dem - 1).Cells(id(5).id).Value = Nothing
+                    Grid.Rows(dem - 1).Cells(id(4).id).Value = Nothing
                 End If
                 dong = LineInput(1)
                 TachXau(dong)
@@ -229,7 +229,7 @@ ThoatNGS09:
                 If Not UBound(MangXau) < 3 Then
                     Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
-                    Grid.Rows(dem - 1).Cells(id(5).id).Value = Nothing
+                    Grid.Rows(dem - 1).Cells(id(4).id).Value = Nothing
                 End If
                 dong = LineInput(1)
                 TachXau(dong)

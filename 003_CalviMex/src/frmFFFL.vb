@@ -1122,7 +1122,7 @@ Partial Friend Class frmFFFL
                 If UBound(MangXau) >= 3 Then
                     Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
-                    Grid.Rows(dem - 1).Cells(id(5).id).Value = Nothing
+                    Grid.Rows(dem - 1).Cells(id(4).id).Value = Nothing
                 End If
                 dong = LineInput(1)
                 TachXau(dong)
@@ -1138,7 +1138,7 @@ Partial Friend Class frmFFFL
                 If UBound(MangXau) >= 3 Then
                     Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
-                    Grid.Rows(dem - 1).Cells(id(5).id).Value = Nothing
+                    Grid.Rows(dem - 1).Cells(id(4).id).Value = Nothing
                 End If
                 dong = LineInput(1)
                 TachXau(dong)
@@ -1154,7 +1154,7 @@ Partial Friend Class frmFFFL
                 If UBound(MangXau) >= 3 Then
                     Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
                 Else
-                    Grid.Rows(dem - 1).Cells(id(5).id).Value = Nothing
+                    Grid.Rows(dem - 1).Cells(id(4).id).Value = Nothing
                 End If
                 dong = LineInput(1)
                 TachXau(dong)

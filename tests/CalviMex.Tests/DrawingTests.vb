@@ -386,6 +386,10 @@ Public Class DrawingTests
         ' Codes N+ N N- join points 1, 2, 3 in one line.
         Dim l = Ents("Noitudong", 3).Single()
         Assert.Equal({589000.0, 2326000, 589005, 2326010, 589010, 2326020}, Enumerable.Range(0, f.Draw.PlineGetNumVers(l)).SelectMany(Function(k) {f.Draw.PlineGetX(l, k), f.Draw.PlineGetY(l, k)}))
+        ' A Topcon SSS fills the same table; a shot line without a code keeps its name.
+        TypeIn(TempFile(Dir, "raidiem.SSS", "STN,T1,1.450,MOC", "XYZ,589000.000,2326000.000,12.345", "SS,P9,1.500", "XYZ,589005.000,2326010.000,12.500"), Sub() CType(Ctl(r, "mnuTopconXYZMeanSSS"), ToolStripItem).PerformClick())
+        Dim g = CType(Ctl(r, "Grid"), DataGridView)
+        Assert.Equal({"T1", "P9"}, {0, 1}.Select(Function(k) CStr(g.Rows(k).Cells(0).Value)))
         Done(r)
         CloseDrw(f)
     End Sub

@@ -396,7 +396,7 @@ Public Class IxvoRiaFormTests
     <Fact>
     Public Sub RdOpensARecentFile()
         Dim f = PlugIn(Sub() Call New ClsCommandMethod().Raidiem(), "frmRaidiem")
-        Dim sss = TempFile(Tmp, "moi.SSS", "STN,T1,1.450,MOC", "XYZ,567890.456,2345678.123,12.345", "SS,P9,1.500,NHA", "XYZ,567900.000,2345700.000,13.000")
+        Dim sss = TempFile(Tmp, "moi.SSS", "STN,T1,1.450,MOC", "XYZ,567890.456,2345678.123,12.345", "SS,P9,1.500,NHA", "XYZ,567900.000,2345700.000,13.000", "SS,P10,1.500", "XYZ,567910.000,2345710.000,13.100")
         Goi(f, "OpenFileTOP", sss)
         Dim g As DataGridView = Ctl(f, "Grid")
         Bam(f, "mnuNew")
@@ -406,6 +406,8 @@ Public Class IxvoRiaFormTests
         CloseDialogs(Sub() item.PerformClick())
         Assert.Equal("P9", g.Rows(1).Cells(0).Value)
         Assert.Equal("2345700.000", g.Rows(1).Cells(1).Value)
+        ' A shot line without a code keeps its name.
+        Assert.Equal("P10", g.Rows(2).Cells(0).Value)
         Done(f)
     End Sub
 
