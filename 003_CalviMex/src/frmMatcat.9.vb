@@ -856,10 +856,10 @@ tt3:            Next
             If optTNtoNearest.Checked = True Then
                 If i = 1 Then
                     Dim LBD As Boolean
-                    ' Points are read again only when the cross-section layer or entity kind
-                    ' differs from the long-section one. Otherwise the BD filled in the
-                    ' long-section pass is reused.
-                    If cboLayerBlockTD.Text <> cboLayerBlockTN.Text Or cboEntTD.Text <> cboEntTN.Text Then
+                    ' Points are read again when the long section was not taken from nearest
+                    ' points or its layer or entity kind differs from the cross-section one.
+                    ' Otherwise the BD filled in the long-section pass is reused.
+                    If cboLayerBlockTD.Text <> cboLayerBlockTN.Text Or cboEntTD.Text <> cboEntTN.Text Or optTDtoNearest.Checked = False Then
                         LBD = True
                     End If
                     If LBD = True Then

@@ -300,6 +300,15 @@ Public Class DrawingTests
         Dim row = Function(g As DataGridView) Enumerable.Range(0, g.ColumnCount).Select(Function(c) CStr(g.Rows(0).Cells(c).Value)).Where(Function(v) v <> "")
         Assert.Equal({"11.00", "6.00", "18.00"}, row(m.DataSTrai).Concat(row(m.DataSPhai)))
         Assert.Equal({"10.91", "10.74", "10.62"}, row(m.DataHTrai).Concat(row(m.DataHPhai)))
+        ' Long section from the route's 3D polyline after nearest points on layer Cao had been chosen for it, cross
+        ' sections from nearest points (2D text holding Z, the same kind) on Cao too: Cao's points are read for them.
+        f.Draw.AddLayer("Cao", 3, 1, -1)
+        f.Draw.AddText2("11.08", 20.5, 8, 0, 0, 1, 1, 0, 1) : f.Draw.AddText2("10.70", 20.5, -10, 0, 0, 1, 1, 0, 1)
+        m.cboLayerBlockTD.Text = "Cao" : m.optTDtoPline3D.Checked = True
+        m.optTNtoNearest.Checked = True : m.cboLayerBlockTN.Text = "Cao"
+        CloseDialogs(Sub() Press(m.CmdCapnhat))
+        Assert.Equal({"8.00", "10.00"}, row(m.DataSTrai).Concat(row(m.DataSPhai)))
+        Assert.Equal({"11.08", "10.70"}, row(m.DataHTrai).Concat(row(m.DataHPhai)))
         m.WindowState = FormWindowState.Normal : CloseDialogs(Sub() m.Close()) : Pump()
         CloseDrw(f)
     End Sub
