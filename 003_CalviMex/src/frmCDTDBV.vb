@@ -42,8 +42,8 @@ Friend Class frmCDTDBV
         Me.Dispose()
 	End Sub
     Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
-        ' With On Error Resume Next, a failing statement (for example non-numeric meridian text)
-        ' is skipped and the row loop keeps going.
+        ' With On Error Resume Next, a failing statement is skipped and the row loop keeps going.
+        ' Meridian text that is not a number is caught first: the run stops with a message.
         On Error Resume Next
         Dim nLayer As Integer
         Dim nEntity As Integer
@@ -51,7 +51,7 @@ Friend Class frmCDTDBV
         ' here, so the change between systems happens only in the geocentric XYZ step.
         aa = 6378137
         bb = 6356752.31424783
-        Dim KVD, M0 As Double
+        Dim KVD, M0, KVDmoi As Double
         ' Any zone text other than "3*" gives the 0.9996 scale factor, so "6*" is the fallback.
         If CboMuichieucu.Text = "3*" Then
             M0 = 0.9999
@@ -60,8 +60,19 @@ Friend Class frmCDTDBV
         End If
         ' Central meridian is degrees plus minutes/60, then converted to radians. For example, 105
         ' and 30 give 105.5 degrees, which is 1.84132 rad. Option Strict Off lets the text boxes
-        ' convert implicitly.
+        ' convert implicitly; an empty or non-numeric box raises, and nothing is converted.
+        Err.Clear()
         KVD = txtDocu.Text + txtPhutcu.Text / 60
+        If Err.Number <> 0 Then
+            MsgBox("Kinh tuyến trục của hệ cũ không hợp lệ.", MsgBoxStyle.Exclamation, "Thông báo")
+            Exit Sub
+        End If
+        ' DoiXY reads the new meridian the same way; it is tried here first.
+        KVDmoi = txtDomoi.Text + txtPhutmoi.Text / 60
+        If Err.Number <> 0 Then
+            MsgBox("Kinh tuyến trục của hệ mới không hợp lệ.", MsgBoxStyle.Exclamation, "Thông báo")
+            Exit Sub
+        End If
         KVD = KVD * Pi / 180
         For i = 0 To Table1.RowCount - 1
             ' A row is converted only when both column 1 (X) and column 2 (Y) hold values.

@@ -627,6 +627,16 @@ Public Class DrawingTests
         c.Command1.PerformClick()
         Assert.Equal(2326000.0, Val(c.Table1.Rows(0).Cells(3).Value), 2)
         Assert.Equal(589000.0, Val(c.Table1.Rows(0).Cells(4).Value), 2)
+        ' An empty minutes box, old or new, stops the run with a message: table and drawing stay as they are.
+        Dim drawn = Function() {0, 1}.SelectMany(Function(v) {f.Draw.PlineGetX(pl, v), f.Draw.PlineGetY(pl, v)}).ToArray()
+        Dim table = Function() {3, 4}.Select(Function(k) CStr(c.Table1.Rows(0).Cells(k).Value)).ToArray()
+        Dim before = drawn(), rows = table()
+        c.txtPhutcu.Text = ""
+        Assert.Equal({"Thông báo: Kinh tuyến trục của hệ cũ không hợp lệ."}, CloseDialogs(Sub() c.Command1.PerformClick()))
+        c.txtPhutcu.Text = "30" : c.txtPhutmoi.Text = ""
+        Assert.Equal({"Thông báo: Kinh tuyến trục của hệ mới không hợp lệ."}, CloseDialogs(Sub() c.Command1.PerformClick()))
+        Assert.Equal(rows, table())
+        Assert.Equal(before, drawn())
         Done(c)
         CloseDrw(f)
     End Sub
