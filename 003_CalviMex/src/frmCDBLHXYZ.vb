@@ -391,15 +391,16 @@ Friend Class frmCDBLHXYZ
                 mi = Val(MangXau(1))
                 se = Val(MangXau(2))
                 ' Worked example: "21 30 15.5" gives 21 + 30/60 + 15.5/3600 = 21.5043056°, which
-                ' is 0.375321 rad. B and L are kept in radians.
-                diem(i).B = (de + mi / 60 + se / 3600) * PI / 180
+                ' is 0.375321 rad. B and L are kept in radians. A "-" before the degrees (south,
+                ' west) applies to the whole angle: "-21 30 15.5" and "-21 -30 -15.5" are the same.
+                diem(i).B = (Abs(de) + Abs(mi) / 60 + Abs(se) / 3600) * If(MangXau(0).StartsWith("-"), -1, 1) * PI / 180
 
                 dong = Table1.Rows(i).Cells(2).Value.ToString
                 Call TachXau(dong)
                 de = Val(MangXau(0))
                 mi = Val(MangXau(1))
                 se = Val(MangXau(2))
-                diem(i).L = (de + mi / 60 + se / 3600) * PI / 180
+                diem(i).L = (Abs(de) + Abs(mi) / 60 + Abs(se) / 3600) * If(MangXau(0).StartsWith("-"), -1, 1) * PI / 180
 
                 diem(i).H = Val(Table1.Rows(i).Cells(3).Value.ToString)
             Next

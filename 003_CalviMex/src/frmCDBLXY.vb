@@ -351,8 +351,9 @@ Friend Class frmCDBLXY
                 se = If(UBound(MangXau) >= 2, Val(MangXau(2)), 0)
                 ' Degrees, minutes and seconds become radians, for example 21 01 30 gives 21.025°,
                 ' about 0.366955 rad. de and mi are Short, so any fraction in the degree or minute
-                ' field is rounded off; only the seconds keep decimals.
-                diem(i).b = ((de + mi / 60 + se / 3600) * Math.PI) / 180
+                ' field is rounded off; only the seconds keep decimals. A "-" before the degrees
+                ' (south, west) applies to the whole angle: "-21 01 30" and "-21 -1 -30" are the same.
+                diem(i).b = ((Math.Abs(de) + Math.Abs(mi) / 60 + Math.Abs(se) / 3600) * If(MangXau(0).StartsWith("-"), -1, 1) * Math.PI) / 180
             Next i
             For i = 0 To nxd - 1
                 dong = Table1.Rows(i).Cells(2).Value.ToString
@@ -360,7 +361,7 @@ Friend Class frmCDBLXY
                 de = Val(MangXau(0))
                 mi = If(UBound(MangXau) >= 1, Val(MangXau(1)), 0)
                 se = If(UBound(MangXau) >= 2, Val(MangXau(2)), 0)
-                diem(i).L = ((de + mi / 60 + se / 3600) * Math.PI) / 180
+                diem(i).L = ((Math.Abs(de) + Math.Abs(mi) / 60 + Math.Abs(se) / 3600) * If(MangXau(0).StartsWith("-"), -1, 1) * Math.PI) / 180
             Next i
             aa = Val(txta.Text) : bb = Val(txtb.Text)
             Dim e2 As Double 'Binh phuong tam sai thu nhat

@@ -136,7 +136,7 @@ Public Class ConversionTests
     Public Sub BLToGaussXYAndBackReturnsThePoint()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChuyendoiBLXY, "frmCDBLXY"), frmCDBLXY)
-        Dim p = TempFile(Folder, "bl.sl", "Test BL", "P1 21 01 30.1234 105 48 12.3456", "P2 21 02 00.0000 105 49 00.0000")
+        Dim p = TempFile(Folder, "bl.sl", "Test BL", "P1 21 01 30.1234 105 48 12.3456", "P2 21 02 00.0000 105 49 00.0000", "P3 -21 01 30.1234 105 48 12.3456")
         TypeIn(p, Sub() f.mnudocsolieututep.PerformClick())
         Assert.True(f.OptBLXY.Checked)
         f.txtKinhdo.Text = "105 00"
@@ -145,6 +145,8 @@ Public Class ConversionTests
         Dim xy = Row(d.rtfText.Text, "|P1")
         Assert.InRange(xy(0), 2320000, 2340000)
         Assert.InRange(xy(1), 580000, 590000)
+        ' A southern latitude "-21 01 30.1234" mirrors P1 across the equator.
+        Assert.Equal({0.0, 0.0}, Row(d.rtfText.Text, "|P3").Zip({-xy(0), xy(1)}, Function(g, w) Math.Round(g - w, 2)))
         f.WindowState = FormWindowState.Normal
         p = TempFile(Folder, "xy.sl", "Test XY", "P1 " & xy(0).ToString(CultureInfo.InvariantCulture) & " " & xy(1).ToString(CultureInfo.InvariantCulture))
         TypeIn(p, Sub() f.mnudocsolieututep.PerformClick())
@@ -161,7 +163,8 @@ Public Class ConversionTests
     Public Sub BLHToXYZMatchesTheClosedFormula()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChuyendoiBLHXYZ, "frmCDBLHXYZ"), frmCDBLHXYZ)
-        Dim p = TempFile(Folder, "blh.sl", "Mo ta", "P1 21 01 30.1234 105 48 12.3456 25.123", "P2 20 00 00.0000 106 00 00.0000 100.000")
+        Dim p = TempFile(Folder, "blh.sl", "Mo ta", "P1 21 01 30.1234 105 48 12.3456 25.123", "P2 20 00 00.0000 106 00 00.0000 100.000",
+                         "P3 -21 30 15.5 -0 30 00 50", "P4 -21 -30 -15.5 -0 -30 -00 50")
         TypeIn(p, Sub() f.tbOpenFile.PerformButtonClick())
         f.CboEllips.Text = "WGS-84"
         mdString.FormatFile = "RichTextFormat"
@@ -175,6 +178,12 @@ Public Class ConversionTests
         Assert.InRange(got(0), (n + 100) * Math.Cos(b) * Math.Cos(l) - 0.002, (n + 100) * Math.Cos(b) * Math.Cos(l) + 0.002)
         Assert.InRange(got(1), (n + 100) * Math.Cos(b) * Math.Sin(l) - 0.002, (n + 100) * Math.Cos(b) * Math.Sin(l) + 0.002)
         Assert.InRange(got(2), (n * (1 - e2) + 100) * Math.Sin(b) - 0.002, (n * (1 - e2) + 100) * Math.Sin(b) + 0.002)
+        ' South and west: "-21 30 15.5" as typed and "-21 -30 -15.5" as the report writes it are both -21°30'15.5"; "-0 30 00" is -0.5°.
+        b = -(21 + 30 / 60 + 15.5 / 3600) * Math.PI / 180 : l = -0.5 * Math.PI / 180 : n = a / Math.Sqrt(1 - e2 * Math.Sin(b) ^ 2)
+        Dim want = {(n + 50) * Math.Cos(b) * Math.Cos(l), (n + 50) * Math.Cos(b) * Math.Sin(l), (n * (1 - e2) + 50) * Math.Sin(b)}
+        For Each key In {" P3 ", " P4 "}
+            Assert.Equal({0.0, 0.0, 0.0}, Row(t, key).Skip(3).Zip(want, Function(g, w) Math.Round(g - w, 2)))
+        Next
     End Sub
 
     <Fact>
