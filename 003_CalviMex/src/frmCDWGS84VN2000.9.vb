@@ -73,8 +73,8 @@ Partial Friend Class frmCDWGS84VN2000
                     Toado1 = Mid(strFileDocQuet, i + 5, j - i - 5)
                     lat = CType(Toado1, Double)
                     ' Searches from the start of the text, so each waypoint must carry lat, lon,
-                    ' ele and name in that order. A missing tag would take the value from a later
-                    ' waypoint.
+                    ' ele and name in that order. A missing lat, lon or name would take the value
+                    ' from a later waypoint; a waypoint with no <ele> before its <name> has height 0.
                     i = InStr(1, strFileDocQuet, "lon=", CompareMethod.Text)
                     'Tim bắt đầu vị trí tọa độ Y
                     j = InStr(i + 5, strFileDocQuet, Chr(34), CompareMethod.Text)
@@ -83,7 +83,7 @@ Partial Friend Class frmCDWGS84VN2000
                     'Tim bắt đầu vị trí tọa độ Z
                     i = InStr(1, strFileDocQuet, "<ele>", CompareMethod.Text)
                     j = InStr(i + 5, strFileDocQuet, "</ele>", CompareMethod.Text)
-                    Cao = Mid(strFileDocQuet, i + 5, j - i - 5)
+                    If i = 0 Or i > InStr(1, strFileDocQuet, "<name>", CompareMethod.Text) Then Cao = "0" Else Cao = Mid(strFileDocQuet, i + 5, j - i - 5)
                     Ele = CType(Cao, Double)
                     'Tim bắt đầu vị trí Ten diem 
                     i = InStr(1, strFileDocQuet, "<name>", CompareMethod.Text)
