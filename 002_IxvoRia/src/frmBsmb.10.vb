@@ -162,7 +162,9 @@ Loi:
         End With
         If dlgCommonDialogSave.FileName = "" Then Exit Sub
         Dim FileName As String
+        Err.Clear()
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
         mruList.AddItem(dlgCommonDialogSave.FileName)
         FileName = dlgCommonDialogSave.FileName
 

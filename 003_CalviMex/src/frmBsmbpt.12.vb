@@ -225,7 +225,9 @@ L0:     FileClose(1)
         End With
         If dlgCommonDialogSave.FileName = "" Then Exit Sub
 
+        Err.Clear()
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
         mruList.AddItem(dlgCommonDialogSave.FileName)
         Dim TenFile As String
         TenFile = dlgCommonDialogSave.FileName

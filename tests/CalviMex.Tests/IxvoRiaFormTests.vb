@@ -154,7 +154,15 @@ Public Class IxvoRiaFormTests
     Public Sub BsmbSavesTheNetworkAndReadsHeights()
         Dim f = MoBsmb(Luoi("luu.MB", "2 6 4 0", Goc.Concat(Canh).ToArray()))
         Dim out = Path.Combine(Tmp, "saved.MB")
-        If File.Exists(out) Then File.Delete(out)
+        ' Held open by another program, the file cannot be written: the error is shown and the form does not claim it.
+        File.WriteAllText(out, "")
+        Using open As New FileStream(out, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Dim loi = Answer(Sub() Ctl(f, "tbSaveFile").PerformClick(), Function(d) TypeFile(d, out) OrElse ClickButton(d, "OK"))
+            Assert.Contains(loi, Function(s) s.StartsWith("Thông báo: ") AndAlso s.Contains("saved.MB"))
+        End Using
+        Assert.DoesNotContain("saved.MB", f.Text)
+        Assert.True(Ctl(f, "tbSaveFile").Enabled)
+        File.Delete(out)
         Bam(f, "tbSaveFile", out)
         Dim saved = File.ReadAllText(out)
         Assert.Contains("LUOI MB", saved)

@@ -223,6 +223,23 @@ Public Class PlanNetworkTests
         Assert.Equal("", BaoCao())
     End Sub
 
+    ' Saving the network over a file still open in another program: the error is shown, and the form neither takes
+    ' the file as its own nor counts the data as saved.
+    <Fact>
+    Public Sub LuuTepDangMo()
+        Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
+        Tra(Sub() f.tbOpenFile.PerformButtonClick(), TempFile(Tmp, "luu.MB", MB))
+        Dim tep = TempFile(Tmp, "luu-ra.MB", ""), seen As List(Of String)
+        Using open As New FileStream(tep, FileMode.Open, FileAccess.Read, FileShare.Read)
+            seen = Answer(Sub() f.tbSaveFile.PerformClick(), Function(d) TypeFile(d, tep) OrElse ClickButton(d, "OK"))
+        End Using
+        Dim tieuDe = f.Text, conLuu = f.tbSaveFile.Enabled
+        Dong(f)
+        Assert.Contains(seen, Function(s) s.StartsWith("Thông báo: ") AndAlso s.Contains("luu-ra.MB"))
+        Assert.DoesNotContain("luu-ra.MB", tieuDe)
+        Assert.True(conLuu)
+    End Sub
+
     ' Triangle closure before adjustment: 90° + 45° + 45°00'06" - 180° = 6".
     <Theory>
     <InlineData("mnuBsmbpt")>
