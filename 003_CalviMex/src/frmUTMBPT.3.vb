@@ -74,6 +74,10 @@ Partial Friend Class frmUtmbpt
         For j = 0 To nxd - 1
             a(j) = 0
         Next j
+        If msa * msa + msb * msb = 0 Then
+            MsgBox("Bạn chưa nhập sai số đo a, b của máy đo dài", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Thông báo")
+            Coloi = True : Exit Sub
+        End If
         ' a in mm, b in ppm, s in m: a=5, b=5, s=1000 gives √50 ≈ 7.07 mm and Po = 1e6/50 = 20000.
         If CboSSCanh.Text = "mD=+/-sqr(a.a+b.b.ppm)" And (msa * msa + msb * msb <> 0) Then Po = Math.Sqrt(msa * msa + msb * msb * s * s / 1000000) : Po = 1000000 / (Po * Po)
         ' Same inputs in metres: 0.005 + 0.005 = 0.01 m, Po = 1/0.0001 = 10000.
@@ -262,6 +266,7 @@ Partial Friend Class frmUtmbpt
             For i = 0 To ncanh - 1
                 Call dc(canh(i).dd, canh(i).dc)
                 Call hcc(Id, ic)
+                If Coloi = True Then Exit Sub
                 Call ptc()
             Next i
 

@@ -61,8 +61,9 @@ Partial Friend Class frmUtmbtd
         csy = DY / s
         canh(i).s = s 'Khoi tao
         For j = 0 To nxd - 1 : a(j) = 0 : Next j
-        ' The weight follows the combo text exactly. If the text matches neither form, or both
-        ' errors are zero, Po keeps the value from the previous observation.
+        ' The weight follows the combo text exactly (a drop-down list, so one of the two forms). With
+        ' both errors zero, the row stays zeroed, Coloi is set and the run stops.
+        If msa * msa + msb * msb = 0 Then MsgBox("Bạn chưa nhập sai số đo a, b của máy đo dài", MsgBoxStyle.Critical, "Thông báo") : Coloi = True : Exit Sub
         If CboSSCanh.Text = "mD=+/-sqr(a.a+b.b.ppm)" And Not ((msa * msa) + (msb * msb)) = 0 Then
             ' E.g. a = 5, b = 2, s = 1000 gives Po = sqrt(25 + 4) = 5.385 and weight 1e6/29 ≈
             ' 34483.

@@ -20,6 +20,7 @@ Partial Friend Class frmUtmbtd
                 'Xác lập cạnh đo
                 dc(canh(i).dd, canh(i).dc)
                 hcc(Id, ic)
+                If Coloi = True Then Exit Sub
                 ptc()
             Next
         End If

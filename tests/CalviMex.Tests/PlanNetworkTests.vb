@@ -421,6 +421,8 @@ Public Class PlanNetworkTests
     <InlineData("ten", "Điểm Q nhập sai tên, đề nghị kiểm tra lại")>
     <InlineData("ut", "Bạn chưa nhập sai số đo góc")>
     <InlineData("utd", "Bạn chưa nhập sai số đo góc")>
+    <InlineData("uc", "Bạn chưa nhập sai số đo a, b của máy đo dài")>
+    <InlineData("ucd", "Bạn chưa nhập sai số đo a, b của máy đo dài")>
     <InlineData("lun", "Lưới có sở không đảm bảo kỹ thuật ")>
     <InlineData("cdn", "Lưới không đảm bảo kỹ thuật")>
     <InlineData("cdnten", "Điểm Q nhập sai tên, đề nghị kiểm tra lại")>
@@ -441,13 +443,14 @@ Public Class PlanNetworkTests
                     f.txtmb.Text = "" : seen = Tra(Sub() f.Command1.PerformClick())
                 End If
                 Dong(f)
-            Case "ten", "ut", "utd"
-                ' Pre-analysis: point Q is not in the net, or the angle accuracy is 0.
-                Dim f As Form = If(loi = "utd", Mo(Of frmUtmbtd)("mnuUtmbtd"), CType(Mo(Of frmUtmbpt)("mnuUtmbpt"), Form))
-                Tra(Sub() Ctl(f, If(loi = "utd", "mnunhaptutep", "mnuDocSLtutep")).PerformClick(), TempFile(Tmp, "loi.SL", "LuoiUT", "2 1 2 2 0",
-                    If(loi = "ten", "5", "0") & " 2 3 0.01", "A 1000 1000", "B 1000 1100", "P 1100 1100", "A B P", "B P A", "B P", If(loi = "ten", "A Q", "A P")))
+            Case "ten", "ut", "utd", "uc", "ucd"
+                ' Pre-analysis: point Q is not in the net, or the angle accuracy is 0, or the distance errors a, b are 0.
+                Dim f As Form = If(loi.EndsWith("d"), Mo(Of frmUtmbtd)("mnuUtmbtd"), CType(Mo(Of frmUtmbpt)("mnuUtmbpt"), Form))
+                Tra(Sub() Ctl(f, If(loi.EndsWith("d"), "mnunhaptutep", "mnuDocSLtutep")).PerformClick(), TempFile(Tmp, "loi.SL", "LuoiUT", "2 1 2 2 0",
+                    If(loi = "ten", "5 2 3", If(loi.StartsWith("uc"), "5 0 0", "0 2 3")) & " 0.01", "A 1000 1000", "B 1000 1100", "P 1100 1100", "A B P", "B P A", "B P", If(loi = "ten", "A Q", "A P")))
                 seen = Tra(Sub() Ctl(f, "Command1").PerformClick())
                 Dong(f)
+                Assert.Equal("", BaoCao())
             Case "lun"
                 Dim f = Mo(Of frmCDDung)("mnuDanhgia_doondinh_moclun")
                 Tra(Sub() f.mnudocsolieututep.PerformClick(), TempFile(Tmp, "lun.SL", "MocLun", "3 3", "M1 10.000", "M2 11.000", "M3 12.000", "M1 M2 1.003 1", "M2 M3 1.007 1", "M1 M3 2.010 2"))
