@@ -287,6 +287,8 @@ Partial Friend Class frmBieudoLun
         ' These locals hide the class fields of the same names.
         Dim Congdon, Kcachle As Double
         Soluong()
+        ' Without a date in the first row of BangTgian there is nothing to draw.
+        If nChuky = 0 Then Exit Sub
         Dim styleIndex As Integer
         Dim Chieudocot As Double
         Dim Vitricot As Double
@@ -299,8 +301,7 @@ Partial Friend Class frmBieudoLun
         'Duong net dut
         frmDrawing.Draw.PutLwDisplay(-1)
         frmDrawing.Draw.AddLinetype("Netcham", "A,0,-3", "*ACAD_ISO07W100,ISO dot . . . . . . . . . . . . . . . . . . . .")
-        ' Row 0 and row nChuky-1 of BangTgian must hold dates; an empty time table gives nChuky 0
-        ' and the row index -1.
+        ' Row 0 and row nChuky-1 of BangTgian hold dates, as Soluong counts them.
         Thoigian1 = Thoigian(BangTgian.Rows(0).Cells(0).Value.ToString)
         ' ThoigianMax is the span from the first to the last cycle in months, and Chieudocot, a
         ' share of it, is the gap left before the first tick. Example: cycles "1/2004" and

@@ -461,6 +461,9 @@ Public Class DrawingTests
     Public Sub SettlementChartDrawsOneLinePerPoint()
         Dim f = Drw()
         Dim b = CType(ByMenu(Doc().mnuVeBieudolun, "frmBieudoLun"), frmBieudoLun)
+        ' Run with no dates entered draws nothing.
+        b.tbRun.PerformClick()
+        Assert.Empty(Ents("BieudoLun"))
         TypeIn(TempFile(Dir, "lun.txt", "CongTrinh", "5/1/2020 5/4/2020 5/7/2020", "M1 10.000 9.995 9.990", "M2 12.000 11.997 11.993", "M3 11.500 11.496 11.491"), Sub() b.mnuDocsolieu.PerformClick())
         CloseDialogs(Sub() b.tbRun.PerformClick())
         f = CalviMex.My.MyProject.Forms.frmDrawing
