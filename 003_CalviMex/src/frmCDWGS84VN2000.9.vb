@@ -71,7 +71,7 @@ Partial Friend Class frmCDWGS84VN2000
                     ' from position 5, so both are checked. This is the only way out of the loop.
                     If i = 0 Or j = 0 Then Exit Do
                     Toado1 = Mid(strFileDocQuet, i + 5, j - i - 5)
-                    lat = CType(Toado1, Double)
+                    lat = Val(Toado1)
                     ' Searches from the start of the text, so each waypoint must carry lat, lon,
                     ' ele and name in that order. A missing lat, lon or name would take the value
                     ' from a later waypoint; a waypoint with no <ele> before its <name> has height 0.
@@ -79,12 +79,12 @@ Partial Friend Class frmCDWGS84VN2000
                     'Tim bắt đầu vị trí tọa độ Y
                     j = InStr(i + 5, strFileDocQuet, Chr(34), CompareMethod.Text)
                     Toado2 = Mid(strFileDocQuet, i + 5, j - i - 5)
-                    lon = CType(Toado2, Double)
+                    lon = Val(Toado2)
                     'Tim bắt đầu vị trí tọa độ Z
                     i = InStr(1, strFileDocQuet, "<ele>", CompareMethod.Text)
                     j = InStr(i + 5, strFileDocQuet, "</ele>", CompareMethod.Text)
                     If i = 0 Or i > InStr(1, strFileDocQuet, "<name>", CompareMethod.Text) Then Cao = "0" Else Cao = Mid(strFileDocQuet, i + 5, j - i - 5)
-                    Ele = CType(Cao, Double)
+                    Ele = Val(Cao)
                     'Tim bắt đầu vị trí Ten diem 
                     i = InStr(1, strFileDocQuet, "<name>", CompareMethod.Text)
                     j = InStr(i, strFileDocQuet, "</name>", CompareMethod.Text)

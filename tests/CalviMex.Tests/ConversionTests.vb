@@ -261,13 +261,20 @@ Public Class ConversionTests
                      End Sub)
         Dim x = Val(f.Table1.Rows(0).Cells(4).Value)
         ' A GPX file (the dialog's GPX type): a waypoint without <ele> has height 0, whether a later one has it or not.
+        ' Its dot decimals read the same under a decimal-comma locale (the grid then shows commas).
+        Dim ci = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Dim gpx = TempFile(Folder, "w.gpx", "<gpx version=""1.1"">", "<wpt lat=""21.025"" lon=""105.803""><name>G1</name></wpt>",
                            "<wpt lat=""21.03"" lon=""105.81""><ele>16.25</ele><name>G2</name></wpt>", "<wpt lat=""21.04"" lon=""105.82""><name>G3</name></wpt>", "</gpx>")
-        Answer(Sub() f.mnuOpenFile.PerformButtonClick(), Function(dl)
-                                                            AllControls(dl).OfType(Of ComboBox)().First(Function(c) c.Items.Count = 8).SelectedIndex = 5
-                                                            Return TypeFile(dl, gpx)
-                                                        End Function)
-        Assert.Equal({"G1 0.000", "G2 16.250", "G3 0.000"}, {0, 1, 2}.Select(Function(r) f.Table1.Rows(r).Cells(0).Value & " " & f.Table1.Rows(r).Cells(3).Value))
+        Try
+            Answer(Sub() f.mnuOpenFile.PerformButtonClick(), Function(dl)
+                                                                AllControls(dl).OfType(Of ComboBox)().First(Function(c) c.Items.Count = 8).SelectedIndex = 5
+                                                                Return TypeFile(dl, gpx)
+                                                            End Function)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ci
+        End Try
+        Assert.Equal({"G1 0,000", "G2 16,250", "G3 0,000"}, {0, 1, 2}.Select(Function(r) f.Table1.Rows(r).Cells(0).Value & " " & f.Table1.Rows(r).Cells(3).Value))
         Done(f)
         Assert.InRange(x, 2320000, 2340000)
     End Sub
