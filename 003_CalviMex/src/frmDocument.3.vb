@@ -136,13 +136,19 @@ Partial Class frmDocument
                 frmFormatFile.Label1.Text = "Chọn định dạng tệp tin cần lưu."
                 frmFormatFile.ShowDialog()
 
-                If FormatFile = "Text" Then
-                    .rtfText.SaveFile(sFile, RichTextBoxStreamType.PlainText)
-                End If
+                Try
+                    If FormatFile = "Text" Then
+                        .rtfText.SaveFile(sFile, RichTextBoxStreamType.PlainText)
+                    End If
 
-                If FormatFile = "RichTextFormat" Then
-                    .rtfText.SaveFile(sFile, RichTextBoxStreamType.RichText)
-                End If
+                    If FormatFile = "RichTextFormat" Then
+                        .rtfText.SaveFile(sFile, RichTextBoxStreamType.RichText)
+                    End If
+                Catch ex As Exception
+                    ' A save that failed is told, and the file is not listed or named in the title.
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Cảnh báo")
+                    Exit Sub
+                End Try
 
             End If
 

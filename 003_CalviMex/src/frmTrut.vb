@@ -192,8 +192,13 @@ L0:
         If dlgCommonDialogSave.FileName <> "" Then
             frmFormatFile.Label1.Text = "Chọn định dạng tệp tin cần lưu."
             frmFormatFile.ShowDialog()
-            If FormatFile = "Text" Then rtfText.SaveFile(sFile, System.Windows.Forms.RichTextBoxStreamType.PlainText)
-            If FormatFile = "RichTextFormat" Then rtfText.SaveFile(sFile, System.Windows.Forms.RichTextBoxStreamType.RichText)
+            Try
+                If FormatFile = "Text" Then rtfText.SaveFile(sFile, System.Windows.Forms.RichTextBoxStreamType.PlainText)
+                If FormatFile = "RichTextFormat" Then rtfText.SaveFile(sFile, System.Windows.Forms.RichTextBoxStreamType.RichText)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Cảnh báo")
+                Exit Sub
+            End Try
         End If
         Me.Text = "CalviMex " + My.Application.Info.Version.Major.ToString + "." + My.Application.Info.Version.Minor.ToString + _
                " - Đang mở tệp " + sFile

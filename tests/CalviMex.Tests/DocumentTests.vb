@@ -70,6 +70,10 @@ Public Class DocumentTests
         Using hold As New FileStream(locked, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
             Dim seen = Opened(locked)
             Assert.Contains("Cảnh báo: Tệp tin locked.txt đang được mở bởi chương trình khác", seen)
+            ' Save as over it fails: the error is shown and the title does not name it.
+            seen = Answer(Sub() Menu("mnuSaveAs").PerformClick(), Function(d) If(TypeOf d Is frmFormatFile, ClickButton(d, "Không định dạng"), ClickButton(d, "Yes", "OK") OrElse TypeFile(d, locked)))
+            Assert.Contains(seen, Function(s) s.StartsWith("Cảnh báo: "))
+            Assert.DoesNotContain("locked.txt", f.Text)
         End Using
         ' Save as over an existing file asks first (after the file dialog's own question); No keeps the file.
         Dim existing = TempFile(Dir, "existing.txt", "keep")
