@@ -316,9 +316,9 @@ Friend Class frmTrutsl
             .Filter = "Tệp văn bản (*.TXT)|*.TXT|Tất cả các tệp (*.*)|*.*"
             If .ShowDialog() <> DialogResult.OK Then Exit Sub
             If .FileName <> "" Then
-                Dim allLines As String() = File.ReadAllLines(.FileName)
                 Dim noidung As String = ""
                 Try
+                    Dim allLines As String() = File.ReadAllLines(.FileName)
                     ' LineInput strips line endings and the loop adds CRLF back after every line,
                     ' the last one included. Timer1 only sends text that ends in CRLF.
                     FileOpen(1, .FileName, OpenMode.Input)

@@ -25,6 +25,11 @@ Public Class SerialTests
             Assert.Equal("1,100.000,200.000" & vbCrLf & "2,110.000,205.000" & vbCrLf, f.txtTextBox.Text)
             TypeIn(dst, Sub() f.mnuSave.PerformClick())
             Assert.Equal(f.txtTextBox.Text & vbCrLf, File.ReadAllText(dst))
+            ' A file another program holds is told and the text stays.
+            Using hold As New FileStream(dst, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                Assert.Contains("Kết quả mở File: Có lỗi mở File", TypeIn(dst, Sub() f.mnuOpen.PerformClick()))
+            End Using
+            Assert.StartsWith("1,100.000", f.txtTextBox.Text)
         Finally
             Done(f)
         End Try
