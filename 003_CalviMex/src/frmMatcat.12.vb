@@ -75,7 +75,9 @@ Partial Friend Class frmMatcat
                         dogoc = Val(mdString.MangXau(1))
                         tgiay = Val(mdString.MangXau(2))
                         radian = (dophut + dogoc / 60 + tgiay / 3600) * Pi / 180
-                        PrintLine(10, "POLE" & Chr(9) & Trim(BangTD.Rows(i - 1).Cells(0).Value) + Chr(9) & Trim(BangTD.Rows(i - 1).Cells(1).Value) + Chr(9) & Trim(BangTD.Rows(i - 1).Cells(2).Value) + Chr(9) & "900000" + Chr(9) & Trim(BangTD.Rows(i - 1).Cells(BangTD.ColumnCount - 1).Value) + Chr(9) & radian)    ' Ghi đoạn văn bản vào tệp
+                        ' An empty radius is written as 0: the reader takes two tabs in a row as one, which
+                        ' would move the angle into the radius field.
+                        PrintLine(10, "POLE" & Chr(9) & Trim(BangTD.Rows(i - 1).Cells(0).Value) + Chr(9) & Trim(BangTD.Rows(i - 1).Cells(1).Value) + Chr(9) & Trim(BangTD.Rows(i - 1).Cells(2).Value) + Chr(9) & "900000" + Chr(9) & IIf(Trim(BangTD.Rows(i - 1).Cells(BangTD.ColumnCount - 1).Value) = "", "0", Trim(BangTD.Rows(i - 1).Cells(BangTD.ColumnCount - 1).Value)) + Chr(9) & radian)    ' Ghi đoạn văn bản vào tệp
                         ' The side grids are read at the same row index as BangTD, so each must
                         ' have at least BangTD.RowCount rows.
                         For j = 0 To DataSTrai.ColumnCount - 1

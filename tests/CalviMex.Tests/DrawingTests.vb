@@ -676,6 +676,10 @@ Public Class DrawingTests
                      {0, 1}.SelectMany(Function(r) {0, 1, 2, 3}.Select(Function(c) CStr(m.BangTD.Rows(r).Cells(c).Value))))
         Assert.Equal({5.0, 10.8, 6.0, 10.2}, {m.DataSTrai, m.DataHTrai, m.DataSPhai, m.DataHPhai}.Select(Function(g) CDbl(g.Rows(0).Cells(0).Value)))
         Assert.Equal("K1", CStr(m.DataMaPhai.Rows(0).Cells(0).Value))
+        ' A stake saved with no radius reads back with its own angle.
+        m.BangTD.Rows(1).Cells(4).Value = Nothing : luu(3)
+        CloseDialogs(Sub() m.OpenNTD(saved(3)))
+        Assert.Equal("28 38 52", CStr(m.BangTD.Rows(1).Cells(3).Value))
         ' A second, shorter file in the same form keeps nothing of the first.
         CloseDialogs(Sub() m.OpenNTD(TempFile(Dir, "ngan.ntd", "TDN", "TYPEINPUT 0 0 0 0 0", "POLE C9 0 9.00 900000 0 3.14159265358979")))
         Assert.Equal({"C9", ""}, {0, 1}.Select(Function(r) CStr(m.BangTD.Rows(r).Cells(0).Value) & ""))
