@@ -5,8 +5,8 @@ Partial Class frmDocument
 
     Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
 
-        ' Any failing step, such as a save that throws, is skipped and the steps after it still
-        ' run.
+        ' A failing step is skipped and the steps after it still run; a save that throws is told
+        ' below, before the file is listed.
         On Error Resume Next
 
 
