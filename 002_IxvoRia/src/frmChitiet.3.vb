@@ -260,10 +260,13 @@ Partial Friend Class frmChitiet
         mruList.AddItem(FileName)
         ndo = 0
         Do While Not EOF(1)
-            mdString.dong = LineInput(1)
+            ' Each word ends with a space; one is added in case the file leaves it off the last word.
+            mdString.dong = LineInput(1) & " "
             ' A "11" line is one observation. Its "+" fields are taken in order as point name,
-            ' horizontal angle, vertical angle and slope distance.
+            ' horizontal angle, vertical angle and slope distance. A value the line lacks (an
+            ' angles-only sighting has no distance) stays 0, not the previous line's.
             If Mid(mdString.dong, 1, 2) = "11" Or Mid(mdString.dong, 1, 3) = "*11" Then
+                Kcach = 0 : Gbang = 0 : Gdung = 0
                 ii = InStr(1, mdString.dong, "+", CompareMethod.Text)
                 jj = InStr(ii, mdString.dong, " ", CompareMethod.Text)
                 Xau = Mid(mdString.dong, ii + 1, jj - ii)

@@ -178,12 +178,13 @@ Partial Class frmChitiet
         Call mruList.AddItem(FileName)
         ndo = 0
         Do While Not EOF(1)
-            dong = LineInput(1)
+            ' Each word ends with a space; one is added in case the file leaves it off the last word.
+            dong = LineInput(1) & " "
             If (Mid(dong, 1, 2) = "11") Or (Mid(dong, 1, 3) = "*11") Then
+                ' A value the line lacks (an angles-only sighting has no distance) stays 0, not
+                ' the previous line's.
+                Kcach = 0 : Gbang = 0 : Gdung = 0
                 ii = InStr(1, dong, "+", CompareMethod.Text)
-                ' If no space follows the last "+", jj is 0 and Mid gets a negative length. On
-                ' Error Resume Next skips that statement, so the value from the previous line
-                ' stays in use.
                 jj = InStr(ii, dong, " ", CompareMethod.Text)
                 ' The slice also takes the character after the "+" word, so it includes the
                 ' trailing space. The loop below then drops leading zeros: "00000123 " becomes

@@ -34,16 +34,20 @@ Public Class DetailSurveyTests
         Assert.Equal(10 + 25.3 * Math.Cos(z) + 1.45 - 1.5, Val(p1(3)), 2)
     End Sub
 
-    <Fact>
-    Public Sub LeicaGsiComputesAsByHand()
+    ''' <summary>Lines end with a space (t) or without; P2 was sighted without a distance.</summary>
+    <Theory>
+    <InlineData(" ")>
+    <InlineData("")>
+    Public Sub LeicaGsiComputesAsByHand(ByVal t As String)
         Dim f = Open()
         Known(f)
         ' A field book read before, oriented at 30°: the GSI station (no orientation of its own) is at 0°.
         TypeIn(TempFile(Folder, "old.sl", "TRAM KV1 KV2 30.0000 1.450", "P0 50.000 75.3000 90.0000 1.450"), Sub() f.mnuTheodolite.PerformClick())
         TypeIn(TempFile(Folder, "do.gsi", "41....+OCUPAR 42....+00000KV1 88....+00001450",
-                              "41....+RE 42....+00000KV2 ",
-                              "110003+000000P1 21.324+04530000 22.324+09015000 31..00+00025300 87..10+00001500 ",
-                              "410004+nha "), Sub() f.mnuLeicaGSI.PerformClick())
+                              "41....+RE 42....+00000KV2" & t,
+                              "110003+000000P1 21.324+04530000 22.324+09015000 31..00+00025300 87..10+00001500" & t,
+                              "410004+nha" & t, "110005+000000P2 21.324+04530000 22.324+09015000" & t), Sub() f.mnuLeicaGSI.PerformClick())
+        Assert.Equal("nha 0.000", Trim(f.Bangdiemdo.Rows(1).Cells(5).Value) & " " & f.Bangdiemdo.Rows(2).Cells(1).Value)
         Dim msgs As List(Of String) = Nothing
         Dim r = Compute(f, msgs)
         Done(f)
