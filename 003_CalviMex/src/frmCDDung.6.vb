@@ -248,9 +248,10 @@ Partial Friend Class frmCDDung
         End With
         If DlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input)
-            ' The file header is the network name, then the number of known points, then the
-            ' number of measurements. The saving handler writes the two counts on one line.
-            Input(1, dong)
+            ' The file header is the network name on a line of its own, as the saving handler
+            ' writes it (commas included), then the number of known points and the number of
+            ' measurements, which the saving handler writes on one line.
+            dong = LineInput(1)
             txttenluoi.Text = dong
             Input(1, ng)
             Input(1, ndo)

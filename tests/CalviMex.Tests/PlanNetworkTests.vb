@@ -347,6 +347,21 @@ Public Class PlanNetworkTests
         Assert.Matches(mau, BaoCao())
     End Sub
 
+    ' Settlement marks saved with "Ghi số liệu ra tệp" open again whole: the name with its comma, and every row.
+    <Fact>
+    Public Sub LuuVaMoLaiMocLun()
+        Dim f = Mo(Of frmCDDung)("mnuDanhgia_doondinh_moclun"), p = Path.Combine(Tmp, "lun-ra.SL")
+        Tra(Sub() f.mnudocsolieututep.PerformClick(), TempFile(Tmp, "lun2.SL", "Moc, lun", "3 3", "M1 10.000", "M2 11.000", "M3 12.000", "M1 M2 1.0003 1", "M2 M3 0.9998 1", "M1 M3 2.0002 2"))
+        File.Delete(p)
+        Tra(Sub() f.mnughisolieuratep.PerformClick(), p)
+        f.mnutaoluoimoi.PerformClick()
+        Dim seen = Tra(Sub() f.mnudocsolieututep.PerformClick(), p), ten = f.txttenluoi.Text, hang = f.Bang2.RowCount
+        Dong(f)
+        Assert.DoesNotContain(seen, Function(s) s.Contains("định dạng"))
+        Assert.Equal("Moc, lun", ten)
+        Assert.Equal(4, hang)
+    End Sub
+
     ' Horizontal marks: old coordinates and the new cycle's observations. In the second net C moved 2 cm north
     ' (sides of the new cycle), beyond mQ = 5 mm.
     <Theory>
