@@ -332,8 +332,9 @@ Err_Renamed:
         For i = 1 To ndo
 
             ' Measurements are written one per line with four fields, in the order the loader
-            ' reads them back.
-            PrintLine(1, Bang2.Rows(i - 1).Cells(0).Value.ToString(), Bang2.Rows(i - 1).Cells(1).Value, Bang2.Rows(i - 1).Cells(2).Value.ToString(), Bang2.Rows(i - 1).Cells(3).Value.ToString())
+            ' reads them back. Soluong does not look at the fourth cell, so an empty one is
+            ' written as 0, which the check reads as it reads the empty cell.
+            PrintLine(1, Bang2.Rows(i - 1).Cells(0).Value.ToString(), Bang2.Rows(i - 1).Cells(1).Value, Bang2.Rows(i - 1).Cells(2).Value.ToString(), IIf(CoGiatri(Bang2.Rows(i - 1).Cells(3).Value), Bang2.Rows(i - 1).Cells(3).Value, "0"))
 
         Next i
 

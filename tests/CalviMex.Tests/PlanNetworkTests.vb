@@ -347,11 +347,13 @@ Public Class PlanNetworkTests
         Assert.Matches(mau, BaoCao())
     End Sub
 
-    ' Settlement marks saved with "Ghi số liệu ra tệp" open again whole: the name with its comma, and every row.
+    ' Settlement marks saved with "Ghi số liệu ra tệp" open again whole: the name with its comma, and every row, also
+    ' one whose length is not typed yet.
     <Fact>
     Public Sub LuuVaMoLaiMocLun()
         Dim f = Mo(Of frmCDDung)("mnuDanhgia_doondinh_moclun"), p = Path.Combine(Tmp, "lun-ra.SL")
         Tra(Sub() f.mnudocsolieututep.PerformClick(), TempFile(Tmp, "lun2.SL", "Moc, lun", "3 3", "M1 10.000", "M2 11.000", "M3 12.000", "M1 M2 1.0003 1", "M2 M3 0.9998 1", "M1 M3 2.0002 2"))
+        f.Bang2.Rows(0).Cells(3).Value = "" : f.Bang2.Rows(1).Cells(3).Value = Nothing
         File.Delete(p)
         Tra(Sub() f.mnughisolieuratep.PerformClick(), p)
         f.mnutaoluoimoi.PerformClick()
