@@ -17,7 +17,8 @@ Partial Friend Class frmBsmb
         ' listed.
         mruList.AddItem(FileName)
         'doc bang cac diem goc
-        Input(1, Tenluoi) : Input(1, sdg) : Input(1, ngoc) : Input(1, ncanh)
+        ' The name is its whole first line, as tbSaveFile_Click writes it, commas included.
+        Tenluoi = LineInput(1) : Input(1, sdg) : Input(1, ngoc) : Input(1, ncanh)
         Input(1, npvi) : Input(1, mb) : Input(1, msa) : Input(1, msb)
         Input(1, ma)
         ' The grid gets one row more than the count, and rows are filled from index 0.

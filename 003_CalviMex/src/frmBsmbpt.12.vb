@@ -78,7 +78,8 @@ Partial Class frmBsmbpt
         ' The path is added to the recent-files list before any checks, so a file that fails to
         ' parse still appears there.
         mruList.AddItem(FileName)
-        Input(1, Tenluoi)
+        ' The name is its whole first line, as tbSaveFile_Click writes it, commas included.
+        Tenluoi = LineInput(1)
         Input(1, sdg)
         Input(1, ngoc)
         Input(1, ncanh)

@@ -163,10 +163,14 @@ Public Class IxvoRiaFormTests
         Assert.DoesNotContain("saved.MB", f.Text)
         Assert.True(Ctl(f, "tbSaveFile").Enabled)
         File.Delete(out)
+        Ctl(f, "txttenluoi").Text = "LUOI MB, 2"
         Bam(f, "tbSaveFile", out)
         Dim saved = File.ReadAllText(out)
         Assert.Contains("LUOI MB", saved)
         Assert.Matches("B\s+Q\s+56\s+18\s+35", saved)
+        ' Opened again, the name comes back whole, comma and all.
+        Goi(f, "OpenFileMB", out)
+        Assert.Equal("LUOI MB, 2", Ctl(f, "txttenluoi").Text)
         ' Heights of the points, used to reduce the sides: per point, from a file.
         Ctl(f, "Check1").Checked = True
         Ctl(f, "OptTungdiem").Checked = True

@@ -224,7 +224,8 @@ Public Class PlanNetworkTests
     End Sub
 
     ' Saving the network over a file still open in another program: the error is shown, and the form neither takes
-    ' the file as its own nor counts the data as saved.
+    ' the file as its own nor counts the data as saved. Once closed there, the file is saved and opens again with
+    ' its name whole, comma and all.
     <Fact>
     Public Sub LuuTepDangMo()
         Dim f = Mo(Of frmBsmbpt)("mnuBsmbpt")
@@ -234,10 +235,15 @@ Public Class PlanNetworkTests
             seen = Answer(Sub() f.tbSaveFile.PerformClick(), Function(d) TypeFile(d, tep) OrElse ClickButton(d, "OK"))
         End Using
         Dim tieuDe = f.Text, conLuu = f.tbSaveFile.Enabled
+        f.txttenluoi.Text = "Luoi, MB" : File.Delete(tep)
+        Tra(Sub() f.tbSaveFile.PerformClick(), tep)
+        Tra(Sub() f.tbOpenFile.PerformButtonClick(), tep)
+        Dim ten = f.txttenluoi.Text
         Dong(f)
         Assert.Contains(seen, Function(s) s.StartsWith("Thông báo: ") AndAlso s.Contains("luu-ra.MB"))
         Assert.DoesNotContain("luu-ra.MB", tieuDe)
         Assert.True(conLuu)
+        Assert.Equal("Luoi, MB", ten)
     End Sub
 
     ' Triangle closure before adjustment: 90° + 45° + 45°00'06" - 180° = 6".
