@@ -23,9 +23,9 @@ Partial Friend Class frmBsmb
         Input(1, ma)
         ' The grid gets one row more than the count, and rows are filled from index 0.
         If sdg > 0 Then BangNhapdiemgoc.RowCount = sdg + 1
-        If ngoc > 0 Then BangNhapgocdo.RowCount = ngoc + 1
-        If ncanh > 0 Then BangNhapcanhdo.RowCount = ncanh + 1
-        If npvi > 0 Then BangNhappvigoc.RowCount = npvi + 1
+        If ngoc >= 0 Then BangNhapgocdo.RowCount = ngoc + 1
+        If ncanh >= 0 Then BangNhapcanhdo.RowCount = ncanh + 1
+        If npvi >= 0 Then BangNhappvigoc.RowCount = npvi + 1
         txttenluoi.Text = Tenluoi
         txtmb.Text = mb
         txtmsa.Text = msa

@@ -163,18 +163,18 @@ Partial Friend Class frmCDNgang
             Input(1, msa)
             Input(1, msb)
             Input(1, ma)
-            ' Each grid gets one row beyond its record count. A count of zero leaves the grid's
-            ' row count unchanged.
+            ' Each grid gets one row beyond its record count. A known-point count of zero leaves
+            ' that grid's row count unchanged; an observation grid with a count of zero is emptied.
             If sdg > 0 Then
                 Me.BangNhapdiemgoc.RowCount = sdg + 1
             End If
-            If ngoc > 0 Then
+            If ngoc >= 0 Then
                 Me.BangNhapgocdo.RowCount = ngoc + 1
             End If
-            If ncanh > 0 Then
+            If ncanh >= 0 Then
                 Me.BangNhapcanhdo.RowCount = ncanh + 1
             End If
-            If npvi > 0 Then
+            If npvi >= 0 Then
                 Me.BangNhappvigoc.RowCount = npvi + 1
             End If
             Me.txttenluoi.Text = Tenluoi

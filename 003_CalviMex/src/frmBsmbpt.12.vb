@@ -88,12 +88,12 @@ Partial Class frmBsmbpt
         Input(1, msa)
         Input(1, msb)
         Input(1, ma)
-        ' Each grid gets one more row than its count; a zero count leaves the grid's row count as
-        ' it was.
+        ' Each grid gets one more row than its count; a zero count leaves the known-point grid's
+        ' row count as it was and empties an observation grid.
         If sdg > 0 Then BangNhapdiemgoc.RowCount = sdg + 1
-        If ngoc > 0 Then BangNhapgocdo.RowCount = ngoc + 1
-        If ncanh > 0 Then BangNhapcanhdo.RowCount = ncanh + 1
-        If npvi > 0 Then BangNhappvigoc.RowCount = npvi + 1
+        If ngoc >= 0 Then BangNhapgocdo.RowCount = ngoc + 1
+        If ncanh >= 0 Then BangNhapcanhdo.RowCount = ncanh + 1
+        If npvi >= 0 Then BangNhappvigoc.RowCount = npvi + 1
         txttenluoi.Text = Tenluoi
         txtmb.Text = mb
         txtmsa.Text = msa

@@ -149,12 +149,12 @@ Partial Friend Class frmBsmbtd
             Input(1, msa)
             Input(1, msb)
             Input(1, ma)
-            ' A grid is resized only when its count is positive; with a zero count it keeps the
-            ' rows it already has.
+            ' The known-point grid is resized only when its count is positive; with a zero count it
+            ' keeps the rows it already has. An observation grid with a zero count is emptied.
             If sdg > 0 Then BangNhapdiemgoc.RowCount = CInt(sdg + 1)
-            If ngoc > 0 Then BangNhapgocdo.RowCount = CInt(ngoc + 1)
-            If ncanh > 0 Then BangNhapcanhdo.RowCount = CInt(ncanh + 1)
-            If npvi > 0 Then BangNhappvigoc.RowCount = CInt(npvi + 1)
+            If ngoc >= 0 Then BangNhapgocdo.RowCount = CInt(ngoc + 1)
+            If ncanh >= 0 Then BangNhapcanhdo.RowCount = CInt(ncanh + 1)
+            If npvi >= 0 Then BangNhappvigoc.RowCount = CInt(npvi + 1)
             txttenluoi.Text = Tenluoi
             txtmb.Text = mb
             txtmsa.Text = msa

@@ -189,8 +189,10 @@ Public Class IxvoRiaFormTests
     <InlineData("P A B 53 7 48.4", "A B P 63 26 5.8", "B P S 26 33 54.2", "S P A 36 52 11.6", "A P Q 240 15 18.4")>
     Public Sub BsmbClosesTrianglesWithAnAngleMeasuredInParts(ByVal ParamArray angles() As String)
         ' The angle at B (or P) of triangle P-A-B is measured in two parts, and one more angle
-        ' follows them at the same station: the chain stops where the triangle closes.
-        Dim f = MoBsmb(Luoi("kl.MB", "2 5 0 0", angles))
+        ' follows them at the same station: the chain stops where the triangle closes. Read over a net with sides, the
+        ' file without sides leaves the side table empty.
+        Dim f = MoBsmb(Luoi("kc.MB", "2 6 4 0", Goc.Concat(Canh).ToArray()))
+        Goi(f, "OpenFileMB", Luoi("kl.MB", "2 5 0 0", angles))
         Dim cwd = Environment.CurrentDirectory
         Environment.CurrentDirectory = Tmp
         Try
@@ -200,6 +202,7 @@ Public Class IxvoRiaFormTests
         End Try
         Dim r = DocRtf(Path.Combine(Tmp, "Khailuoc.doc"))
         Assert.Matches("P\s+-\s+A\s+-\s+B\s+0\.00", r)
+        Assert.Null(CType(Ctl(f, "BangNhapcanhdo"), DataGridView).Rows(0).Cells(0).Value)
         Done(f)
     End Sub
 

@@ -246,28 +246,32 @@ Public Class PlanNetworkTests
         Assert.Equal("Luoi, MB", ten)
     End Sub
 
-    ' Triangle closure before adjustment: 90° + 45° + 45°00'06" - 180° = 6".
+    ' Triangle closure before adjustment: 90° + 45° + 45°00'06" - 180° = 6". Read after a net with an azimuth (on
+    ' frmBsmbpt from the recent list, as Open clears the form), the file without one leaves the azimuth table empty.
     <Theory>
     <InlineData("mnuBsmbpt")>
     <InlineData("mnuBsmbtd")>
     <InlineData("mnuDanhgia_doondinh_mocCDngang")>
     Public Sub KiemTraKhepHinh(ByVal item As String)
-        Dim p = TempFile(Tmp, "kh.MB", TD)
+        Dim p = TempFile(Tmp, "kh.MB", TD), pv = TempFile(Tmp, "khpv.MB", {TD(0), "3 3 3 1"}.Concat(TD.Skip(2)).Concat({"B C 0 0 0"}).ToArray())
+        Dim v As Object
         Select Case item
             Case "mnuBsmbpt"
                 Dim f = Mo(Of frmBsmbpt)(item)
-                Tra(Sub() f.tbOpenFile.PerformButtonClick(), p)
-                Tra(Sub() f.tbKhephinh.PerformClick()) : Dong(f)
+                For Each t In {p, pv} : Tra(Sub() f.tbOpenFile.PerformButtonClick(), t) : Next
+                Tra(Sub() f.RecentToolStripMenuItem.DropDownItems(1).PerformClick())
+                Tra(Sub() f.tbKhephinh.PerformClick()) : v = f.BangNhappvigoc.Rows(0).Cells(0).Value : Dong(f)
             Case "mnuBsmbtd"
                 Dim f = Mo(Of frmBsmbtd)(item)
-                Tra(Sub() f.mnunhaptutep.PerformClick(), p)
-                Tra(Sub() f.mnuKiemtrakhephinh.PerformClick()) : Dong(f)
+                For Each t In {pv, p} : Tra(Sub() f.mnunhaptutep.PerformClick(), t) : Next
+                Tra(Sub() f.mnuKiemtrakhephinh.PerformClick()) : v = f.BangNhappvigoc.Rows(0).Cells(0).Value : Dong(f)
             Case Else
                 Dim f = Mo(Of frmCDNgang)(item)
-                Tra(Sub() f.mnunhaptutep.PerformClick(), p)
-                Tra(Sub() f.mnuKiemtrakhep.PerformClick()) : Dong(f)
+                For Each t In {pv, p} : Tra(Sub() f.mnunhaptutep.PerformClick(), t) : Next
+                Tra(Sub() f.mnuKiemtrakhep.PerformClick()) : v = f.BangNhappvigoc.Rows(0).Cells(0).Value : Dong(f)
         End Select
         Assert.Matches("[ABC]\s+-\s+[ABC]\s+-\s+[ABC]\s+6\.00", BaoCao())
+        Assert.Null(v)
     End Sub
 
     ' The same closure when the angle at A is measured in parts (C A D, D A B) and the round at A is closed by B A C.
