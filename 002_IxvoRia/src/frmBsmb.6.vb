@@ -58,9 +58,8 @@ Partial Friend Class frmBsmb
             If diem(i).X < 0 Then xau1 = Space(9 - Len(Str(Fix(diem(i).X))))
             If diem(i).Y >= 0 Then xau2 = Space(10 - Len(Str(Fix(diem(i).Y))))
             If diem(i).Y < 0 Then xau2 = Space(9 - Len(Str(Fix(diem(i).Y))))
-            ' Names are padded to 8 characters. A longer name makes Space raise an error, which
-            ' goes to the handler at label 1300.
-            PrintLine(2, "                | " & i - sdm + 1 & Space(5 - Len(Str(i - sdm + 1))) & "| " & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & xau1 & Format(diem(i).X, "#0.0000#") & " |" & xau2 & Format(diem(i).Y, "#0.0000#") & " |")
+            ' Names are padded to 8 characters. A longer name is written whole, without padding.
+            PrintLine(2, "                | " & i - sdm + 1 & Space(5 - Len(Str(i - sdm + 1))) & "| " & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & xau1 & Format(diem(i).X, "#0.0000#") & " |" & xau2 & Format(diem(i).Y, "#0.0000#") & " |")
         Next i
         PrintLine(2, "                *===============================================*" & vbCrLf)
         ProgressBar1.Value = 55
@@ -94,7 +93,7 @@ Partial Friend Class frmBsmb
             If diem(i).Y >= 0 Then xau2 = Space(10 - Len(Str(Fix(diem(i).Y))))
             If diem(i).Y < 0 Then xau2 = Space(9 - Len(Str(Fix(diem(i).Y))))
             ' 180 / π / 2 converts the doubled angle to degrees and halves it in one step.
-            PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & xau1 & Format(diem(i).X, "0.000") & "|" & xau2 & Format(diem(i).Y, "0.000") & "|" & Format(mo * Sqrt(R(2 * i + ir(2 * i))), "0.000") & "|" & Format(mo * Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & Format(mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & Format(Major(i), "0.000") & "|" & Format(Minor(i), "0.000") & "|" & Format(180 / Pi / 2 * MajorAngle(i), "00.0") & "|")
+            PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & xau1 & Format(diem(i).X, "0.000") & "|" & xau2 & Format(diem(i).Y, "0.000") & "|" & Format(mo * Sqrt(R(2 * i + ir(2 * i))), "0.000") & "|" & Format(mo * Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & Format(mo * Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & Format(Major(i), "0.000") & "|" & Format(Minor(i), "0.000") & "|" & Format(180 / Pi / 2 * MajorAngle(i), "00.0") & "|")
         Next i
         PrintLine(2, " *===========================================================================*" & vbCrLf)
         ProgressBar1.Value = 57
@@ -125,7 +124,7 @@ Partial Friend Class frmBsmb
                 ' blank instead of a sign. It is also the only branch that sets xau2 when V(i) is
                 ' exactly zero.
                 If CDbl(Format(V(i), "0.00")) = 0 Then xau2 = Space(4 - Len(Str(Fix(V(i))))) & " "
-                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(goc(i).it).Ten & Space(8 - Len(diem(goc(i).it).Ten)) & "|" & diem(goc(i).ig).Ten & Space(8 - Len(diem(goc(i).ig).Ten)) & "|" & diem(goc(i).ip).Ten & Space(8 - Len(diem(goc(i).ip).Ten)) & "|" & xau & de & " " & Format(mi, "00") & " " & Format(se, "00.00") & " |" & xau2 & Format(V(i), "0.00") & " |" & xau1 & de1 & " " & Format(mi1, "00") & " " & Format(se1, "00.00") & " |")
+                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(goc(i).it).Ten & Space(Math.Max(0, 8 - Len(diem(goc(i).it).Ten))) & "|" & diem(goc(i).ig).Ten & Space(Math.Max(0, 8 - Len(diem(goc(i).ig).Ten))) & "|" & diem(goc(i).ip).Ten & Space(Math.Max(0, 8 - Len(diem(goc(i).ip).Ten))) & "|" & xau & de & " " & Format(mi, "00") & " " & Format(se, "00.00") & " |" & xau2 & Format(V(i), "0.00") & " |" & xau1 & de1 & " " & Format(mi1, "00") & " " & Format(se1, "00.00") & " |")
             Next i
             PrintLine(2, "   #=====================================================================#" & vbCrLf)
         End If
@@ -160,7 +159,7 @@ Partial Friend Class frmBsmb
                 ' Here canh(i).s already includes both reductions, so the measured length is
                 ' recovered by subtracting them: s = 1000.050, ds1 = −0.020, ds2 = 0.030 gives
                 ' 1000.040. The adjusted length is s + V(i + ngoc) in both distance tables.
-                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(id).Ten & Space(8 - Len(diem(id).Ten)) & "|" & diem(ic).Ten & Space(8 - Len(diem(ic).Ten)) & "|" & xau & Format(canh(i).s - ds1(i) - ds2(i), "0.000") & " | " & xau2 & Format(ds1(i), "0.000") & " |" & xau4 & Format(ds2(i), "0.000") & " |" & xau3 & Format(V(i + ngoc), "0.000") & " |" & xau1 & Format(canh(i).s + V(i + ngoc), "0.000") & " |")
+                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(id).Ten & Space(Math.Max(0, 8 - Len(diem(id).Ten))) & "|" & diem(ic).Ten & Space(Math.Max(0, 8 - Len(diem(ic).Ten))) & "|" & xau & Format(canh(i).s - ds1(i) - ds2(i), "0.000") & " | " & xau2 & Format(ds1(i), "0.000") & " |" & xau4 & Format(ds2(i), "0.000") & " |" & xau3 & Format(V(i + ngoc), "0.000") & " |" & xau1 & Format(canh(i).s + V(i + ngoc), "0.000") & " |")
             Next i
             PrintLine(2, "   *=========================================================================*" & vbCrLf)
         End If
@@ -178,7 +177,7 @@ Partial Friend Class frmBsmb
                 If V(i + ngoc) > 0 Then xau2 = Space(4 - Len(Str(Fix(V(i + ngoc))))) & "+"
                 If V(i + ngoc) < 0 Then xau2 = Space(4 - Len(Str(Fix(V(i + ngoc)))))
                 If CDbl(Format(V(i + ngoc), "0.000")) = 0 Then xau2 = Space(4 - Len(Str(Fix(V(i + ngoc))))) & " "
-                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & diem(id).Ten & Space(8 - Len(diem(id).Ten)) & " | " & diem(ic).Ten & Space(8 - Len(diem(ic).Ten)) & "  |" & xau & Format(canh(i).s, "0.000") & " |" & xau2 & Format(V(i + ngoc), "0.000") & " |" & xau1 & Format(canh(i).s + V(i + ngoc), "0.000") & " |")
+                PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & diem(id).Ten & Space(Math.Max(0, 8 - Len(diem(id).Ten))) & " | " & diem(ic).Ten & Space(Math.Max(0, 8 - Len(diem(ic).Ten))) & "  |" & xau & Format(canh(i).s, "0.000") & " |" & xau2 & Format(V(i + ngoc), "0.000") & " |" & xau1 & Format(canh(i).s + V(i + ngoc), "0.000") & " |")
             Next i
             PrintLine(2, "   *================================================================*" & vbCrLf)
         End If
@@ -213,7 +212,7 @@ Partial Friend Class frmBsmb
                 ' ρ = 206264.806… seconds per radian turns the azimuth error into a transverse
                 ' shift: M(th) = mo·√(fs + Fa·S²/ρ²), where s is already S². With mS = 0.010 m, ma
                 ' = 2" and S = 1000 m, M(th) = 0.014 m.
-                PrintLine(2, "  |" & diem(dohinh(i).id).Ten & Space(8 - Len(diem(dohinh(i).id).Ten)) & "|" & diem(dohinh(i).ic).Ten & Space(8 - Len(diem(dohinh(i).ic).Ten)) & "|" & Space(7 - xau) & Format(Sqrt(s), "0.000") & " | " & Format(mo * Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Round(Sqrt(s) / (mo * Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & Format(mi, "00") & " " & Format(se, "00.00") & "|" & Format(mo * Sqrt(Fa), "00.00") & "|" & Format(mo * Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
+                PrintLine(2, "  |" & diem(dohinh(i).id).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).id).Ten))) & "|" & diem(dohinh(i).ic).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).ic).Ten))) & "|" & Space(7 - xau) & Format(Sqrt(s), "0.000") & " | " & Format(mo * Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Round(Sqrt(s) / (mo * Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & Format(mi, "00") & " " & Format(se, "00.00") & "|" & Format(mo * Sqrt(Fa), "00.00") & "|" & Format(mo * Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
                 ' min keeps the smallest S/mS, the weakest relative length. max1 and max2 keep the
                 ' largest azimuth error and M(th), and the d/c pairs hold the point indices for
                 ' the summary.

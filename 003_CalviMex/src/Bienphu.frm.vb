@@ -120,8 +120,8 @@ Partial Friend Class frmCDNgang
                 xau2 = Space(13 - Len(Str(VB.Fix(diem(i).Y))))
             End If
             ' The index column is 10 characters wide, so index 1 (Str " 1") gets 9 spaces. Point
-            ' names are padded to 10 characters.
-            PrintLine(2, i + 1 & (Space(11 - Len(Str(i + 1)))) & diem(i).Ten & Space(10 - Len(diem(i).Ten)) & xau1 & VB6.Format(diem(i).X, "#0.0000") & xau2 & VB6.Format(diem(i).Y, "#0.0000"))
+            ' names are padded to 10 characters; a longer name is written whole, without padding.
+            PrintLine(2, i + 1 & (Space(11 - Len(Str(i + 1)))) & diem(i).Ten & Space(Math.Max(0, 10 - Len(diem(i).Ten))) & xau1 & VB6.Format(diem(i).X, "#0.0000") & xau2 & VB6.Format(diem(i).Y, "#0.0000"))
         Next
         FileClose(2)
         f = MsgBox("Đã xuất toạ độ ra tệp: XY.txt. Bạn muốn xem kết quả không?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Thông báo")

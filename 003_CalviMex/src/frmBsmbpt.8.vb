@@ -70,7 +70,7 @@ Private Sub GhiKetQuaRaTepText()
 		If (diem(i).Y < 0) Then
 			xau2 = Space(9 - Len(Str(Fix(diem(i).Y))))
 		End If
-		PrintLine(2, "                | " & i - sdm + 1 & Space(5 - Len(Str(i - sdm + 1))) & "| " & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & xau1 & VB6.Format(diem(i).X, "#0.0000#") & " |" & xau2 & VB6.Format(diem(i).Y, "#0.0000#") & " |")
+		PrintLine(2, "                | " & i - sdm + 1 & Space(5 - Len(Str(i - sdm + 1))) & "| " & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & xau1 & VB6.Format(diem(i).X, "#0.0000#") & " |" & xau2 & VB6.Format(diem(i).Y, "#0.0000#") & " |")
 	Next
 	PrintLine(2, "                *===============================================*" & vbCrLf)
 	ProgressBar1.Value = 55
@@ -114,7 +114,7 @@ Private Sub GhiKetQuaRaTepText()
 		End If
 		' The factor 90/pi halves the doubled angle while converting it to degrees, so F prints in
 		' [0, 180).
-		PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & xau1 & VB6.Format(diem(i).X, "0.000") & "|" & xau2 & VB6.Format(diem(i).Y, "0.000") & "|" & VB6.Format(mo * Math.Sqrt(R(2 * i + ir(2 * i))), "0.000") & "|" & VB6.Format(mo * Math.Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(mo * Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Major(i), "0.000") & "|" & VB6.Format(Minor(i), "0.000") & "|" & VB6.Format(90 / Math.PI * MajorAngle(i), "00.0") & "|")
+		PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & xau1 & VB6.Format(diem(i).X, "0.000") & "|" & xau2 & VB6.Format(diem(i).Y, "0.000") & "|" & VB6.Format(mo * Math.Sqrt(R(2 * i + ir(2 * i))), "0.000") & "|" & VB6.Format(mo * Math.Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(mo * Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Major(i), "0.000") & "|" & VB6.Format(Minor(i), "0.000") & "|" & VB6.Format(90 / Math.PI * MajorAngle(i), "00.0") & "|")
 	Next
 	PrintLine(2, " *===========================================================================*" & vbCrLf)
 	ProgressBar1.Value = 57
@@ -154,7 +154,7 @@ Private Sub GhiKetQuaRaTepText()
 			' Under Option Strict Off the formatted text is compared as a number. Any correction
 			' that shows as zero at two decimals gets a blank in place of a sign.
 			If VB6.Format(V(i), "0.00") = 0 Then xau2 = Space(4 - Len(Str(Fix(V(i))))) & " "
-			PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(goc(i).it).Ten & Space(8 - Len(diem(goc(i).it).Ten)) & "|" & diem(goc(i).ig).Ten & Space(8 - Len(diem(goc(i).ig).Ten)) & "|" & diem(goc(i).ip).Ten & Space(8 - Len(diem(goc(i).ip).Ten)) & "|" & xau & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & " |" & xau2 & VB6.Format(V(i), "0.00") & " |" & xau1 & de1 & " " & VB6.Format(mi1, "00") & " " & VB6.Format(se1, "00.00") & " |")
+			PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(goc(i).it).Ten & Space(Math.Max(0, 8 - Len(diem(goc(i).it).Ten))) & "|" & diem(goc(i).ig).Ten & Space(Math.Max(0, 8 - Len(diem(goc(i).ig).Ten))) & "|" & diem(goc(i).ip).Ten & Space(Math.Max(0, 8 - Len(diem(goc(i).ip).Ten))) & "|" & xau & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & " |" & xau2 & VB6.Format(V(i), "0.00") & " |" & xau1 & de1 & " " & VB6.Format(mi1, "00") & " " & VB6.Format(se1, "00.00") & " |")
 		Next
 		PrintLine(2, "   #=====================================================================#" & vbCrLf)
 	End If
@@ -190,7 +190,7 @@ Private Sub GhiKetQuaRaTepText()
 			If VB6.Format(ds2(i), "0.000") = 0 Then xau4 = Space(3 - Len(Str(Fix(ds2(i))))) & " "
 			' canh(i).s holds the reduced length. The measured value printed is s - ds1 - ds2
 			' (ellipsoid and projection reductions), and the adjusted value is s + V.
-			PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(id).Ten & Space(8 - Len(diem(id).Ten)) & "|" & diem(ic).Ten & Space(8 - Len(diem(ic).Ten)) & "|" & xau & VB6.Format(canh(i).s - ds1(i) - ds2(i), "0.000") & " | " & xau2 & VB6.Format(ds1(i), "0.000") & " |" & xau4 & VB6.Format(ds2(i), "0.000") & " |" & xau3 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format(canh(i).s + V(i + ngoc), "0.000") & " |")
+			PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|" & diem(id).Ten & Space(Math.Max(0, 8 - Len(diem(id).Ten))) & "|" & diem(ic).Ten & Space(Math.Max(0, 8 - Len(diem(ic).Ten))) & "|" & xau & VB6.Format(canh(i).s - ds1(i) - ds2(i), "0.000") & " | " & xau2 & VB6.Format(ds1(i), "0.000") & " |" & xau4 & VB6.Format(ds2(i), "0.000") & " |" & xau3 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format(canh(i).s + V(i + ngoc), "0.000") & " |")
 		Next
 
 		PrintLine(2, "   *=========================================================================*" & vbCrLf)
@@ -214,7 +214,7 @@ Private Sub GhiKetQuaRaTepText()
 			If V(i + ngoc) < 0 Then xau2 = Space(4 - Len(Str(Fix(V(i + ngoc)))))
 			If VB6.Format(V(i + ngoc), "0.000") = 0 Then xau2 = Space(4 - Len(Str(Fix(V(i + ngoc))))) & " "
 			' Without reductions, canh(i).s is printed directly as the measured length.
-			PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & diem(id).Ten & Space(8 - Len(diem(id).Ten)) & " | " & diem(ic).Ten & Space(8 - Len(diem(ic).Ten)) & "  |" & xau & VB6.Format(canh(i).s, "0.000") & " |" & xau2 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format(canh(i).s + V(i + ngoc), "0.000") & " |")
+			PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & diem(id).Ten & Space(Math.Max(0, 8 - Len(diem(id).Ten))) & " | " & diem(ic).Ten & Space(Math.Max(0, 8 - Len(diem(ic).Ten))) & "  |" & xau & VB6.Format(canh(i).s, "0.000") & " |" & xau2 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format(canh(i).s + V(i + ngoc), "0.000") & " |")
 		Next
 		PrintLine(2, "   *================================================================*" & vbCrLf)
 	End If
@@ -256,7 +256,7 @@ Private Sub GhiKetQuaRaTepText()
 			' The 206264.806 factor converts seconds to radians, so the azimuth error becomes a
 			' transverse error at distance S. For ma = 2" and S = 1000 m this is about 0.0097 m,
 			' which is combined with mS into M(th).
-			PrintLine(2, "  |" & diem(dohinh(i).id).Ten & Space(8 - Len(diem(dohinh(i).id).Ten)) & "|" & diem(dohinh(i).ic).Ten & Space(8 - Len(diem(dohinh(i).ic).Ten)) & "|" & Space(7 - xau) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(mo * Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Math.Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
+			PrintLine(2, "  |" & diem(dohinh(i).id).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).id).Ten))) & "|" & diem(dohinh(i).ic).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).ic).Ten))) & "|" & Space(7 - xau) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(mo * Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00|" & xau2 & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Math.Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
 
 			If min > (Math.Sqrt(s) / (mo * Math.Sqrt(fs))) Then
 				min = (Math.Sqrt(s) / (mo * Math.Sqrt(fs)))

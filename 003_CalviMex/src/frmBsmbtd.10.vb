@@ -107,8 +107,8 @@ Partial Friend Class frmBsmbtd
             If diem(i).Y >= 0 Then xau2 = Space(14 - Len(Str(Fix(diem(i).Y))))
             If diem(i).Y < 0 Then xau2 = Space(13 - Len(Str(Fix(diem(i).Y))))
             ' Str(i + 1) carries a leading space, so the index column is 11 characters wide. Names
-            ' are padded to 10.
-            PrintLine(2, i + 1 & Space(11 - Len(Str(i + 1))) & diem(i).Ten & Space(10 - Len(diem(i).Ten)) & xau1 & VB6.Format(diem(i).X, "#0.0000") & xau2 & VB6.Format(diem(i).Y, "#0.0000"))
+            ' are padded to 10; a longer name is written whole, without padding.
+            PrintLine(2, i + 1 & Space(11 - Len(Str(i + 1))) & diem(i).Ten & Space(Math.Max(0, 10 - Len(diem(i).Ten))) & xau1 & VB6.Format(diem(i).X, "#0.0000") & xau2 & VB6.Format(diem(i).Y, "#0.0000"))
         Next i
         FileClose(2) 'Ðóng file
         If MsgBox("Đã xuất toạ độ ra tệp: XY.txt. Bạn muốn xem kết quả không?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Thông báo") = MsgBoxResult.Yes Then

@@ -53,7 +53,7 @@ Partial Friend Class frmCDNgang
             If xi < 0 Then xau1 = Space(10 - Len(Str(Fix(xi))))
             If yi >= 0 Then xau2 = Space(11 - Len(Str(Fix(yi))))
             If yi < 0 Then xau2 = Space(10 - Len(Str(Fix(yi))))
-            xau3 = Space(8 - Len(Me.BangNhapdiemgoc.Rows.Item(CInt(i)).Cells.Item(0).Value))
+            xau3 = Space(Math.Max(0, 8 - Len(Me.BangNhapdiemgoc.Rows.Item(CInt(i)).Cells.Item(0).Value)))
             PrintLine(2, "               | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & Me.BangNhapdiemgoc.Rows.Item(CInt(i)).Cells.Item(0).Value & xau3 & "|" & xau1 & Format(xi, "#0.0000#") & " |" & xau2 & Format(yi, "#0.0000#") & " |")
         Next
         PrintLine(2, "               *=================================================*" & vbNewLine)
@@ -84,7 +84,7 @@ Partial Friend Class frmCDNgang
             If diem(CInt(i)).Y >= 0 Then xau2 = Space(10 - Len(Str(Fix(diem(CInt(i)).Y))))
             If diem(CInt(i)).Y < 0 Then xau2 = Space(9 - Len(Str(Fix(diem(CInt(i)).Y))))
             ' Errors are multiplied by 100 to give centimetres in the Mx, My, Mp, A and B columns.
-            PrintLine(2, " | " & CStr(i + 1) & Space(4 - Len(Str(i + 1))) & "|" & diem(CInt(i)).Ten & Space(8 - Len(diem(CInt(i)).Ten)) & "|" & xau1 & VB6.Format(diem(CInt(i)).X, "0.000") & "|" & xau2 & VB6.Format(diem(CInt(i)).Y, "0.000") & "| " & VB6.Format(100 * mo * Math.Sqrt(R(2 * i + ir(2 * i))), "0.00") & "| " & VB6.Format(100 * mo * Math.Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * mo * Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Major(i), "0.00") & "| " & VB6.Format(100 * Minor(i), "0.00") & "|" & VB6.Format(90 / pi * MajorAngle(i), "00.0") & "|")
+            PrintLine(2, " | " & CStr(i + 1) & Space(4 - Len(Str(i + 1))) & "|" & diem(CInt(i)).Ten & Space(Math.Max(0, 8 - Len(diem(CInt(i)).Ten))) & "|" & xau1 & VB6.Format(diem(CInt(i)).X, "0.000") & "|" & xau2 & VB6.Format(diem(CInt(i)).Y, "0.000") & "| " & VB6.Format(100 * mo * Math.Sqrt(R(2 * i + ir(2 * i))), "0.00") & "| " & VB6.Format(100 * mo * Math.Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * mo * Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Major(i), "0.00") & "| " & VB6.Format(100 * Minor(i), "0.00") & "|" & VB6.Format(90 / pi * MajorAngle(i), "00.0") & "|")
         Next
         PrintLine(2, " *===========================================================================*" & vbNewLine)
         PrintLine(2, "                         §¸nh Gi¸ §é LÖch To¹ §é §iÓm ")
@@ -107,7 +107,7 @@ Partial Friend Class frmCDNgang
             ' This is the planar displacement. For example, 3 mm and 4 mm give 5 mm.
             s = Math.Sqrt(X(2 * i) * X(2 * i) + X(2 * i + 1) * X(2 * i + 1))
             xau3 = Space(6 - Len(Str(Fix(1000 * s))))
-            PrintLine(2, "       | " & CStr(i + 1 - sdm) & Space(5 - Len(Str(i + 1))) & "| " & diem(CInt(i)).Ten & Space(8 - Len(diem(CInt(i)).Ten)) & "|" & xau1 & VB6.Format(1000 * X(2 * i), "0.00") & "  |" & xau2 & VB6.Format(1000 * X(2 * i + 1), "0.00") & "  |" & xau3 & VB6.Format(1000 * s, "0.00") & "  |" & dong & "|")
+            PrintLine(2, "       | " & CStr(i + 1 - sdm) & Space(5 - Len(Str(i + 1))) & "| " & diem(CInt(i)).Ten & Space(Math.Max(0, 8 - Len(diem(CInt(i)).Ten))) & "|" & xau1 & VB6.Format(1000 * X(2 * i), "0.00") & "  |" & xau2 & VB6.Format(1000 * X(2 * i + 1), "0.00") & "  |" & xau3 & VB6.Format(1000 * s, "0.00") & "  |" & dong & "|")
         Next
         PrintLine(2, "       *==============================================================*" & vbNewLine)
         ProgressBar1.Value = 50
@@ -143,7 +143,7 @@ Partial Friend Class frmCDNgang
                 ' The formatted string is compared with 0 as a number, so the test holds whenever
                 ' the value rounds to zero at two decimals.
                 If VB6.Format(V(CInt(i)), "0.00") = 0 Then xau2 = Space(4 - Len(Str(Fix(V(CInt(i)))))) & " "
-                PrintLine(2, "   | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & goc(CInt(i)).dt & Space(8 - Len(goc(CInt(i)).dt)) & "|" & goc(CInt(i)).dg & Space(8 - Len(goc(CInt(i)).dg)) & "|" & goc(CInt(i)).dp & Space(8 - Len(goc(CInt(i)).dp)) & "|" & Xau & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & " |" & xau2 & VB6.Format(V(CInt(i)), "0.00") & " |" & xau1 & de1 & " " & VB6.Format(mi1, "00") & " " & VB6.Format(se1, "00.00") & " |")
+                PrintLine(2, "   | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & goc(CInt(i)).dt & Space(Math.Max(0, 8 - Len(goc(CInt(i)).dt))) & "|" & goc(CInt(i)).dg & Space(Math.Max(0, 8 - Len(goc(CInt(i)).dg))) & "|" & goc(CInt(i)).dp & Space(Math.Max(0, 8 - Len(goc(CInt(i)).dp))) & "|" & Xau & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & " |" & xau2 & VB6.Format(V(CInt(i)), "0.00") & " |" & xau1 & de1 & " " & VB6.Format(mi1, "00") & " " & VB6.Format(se1, "00.00") & " |")
             Next
             PrintLine(2, "   #=====================================================================#" & vbNewLine)
         End If
@@ -175,7 +175,7 @@ Partial Friend Class frmCDNgang
                 ' The length column prints s - ds1 - ds2, while the adjusted column prints s + V.
                 ' For example, s = 1000.000, ds1 = 0.012 and ds2 = -0.050 print 1000.038 as the
                 ' measured length.
-                PrintLine(2, "   | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & canh(CInt(i)).dd & Space(8 - Len(canh(CInt(i)).dd)) & "|" & canh(CInt(i)).dc & Space(8 - Len(canh(CInt(i)).dc)) & "|" & Xau & VB6.Format(canh(CInt(i)).s - ds1(i) - ds2(i), "0.000") & " | " & xau2 & VB6.Format(ds1(i), "0.000") & " |" & xau4 & VB6.Format(ds2(i), "0.000") & " |" & xau3 & VB6.Format(V(CInt(i + ngoc)), "0.000") & " |" & xau1 & VB6.Format(canh(CInt(i)).s + V(CInt(i + ngoc)), "0.000") & " |")
+                PrintLine(2, "   | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "|" & canh(CInt(i)).dd & Space(Math.Max(0, 8 - Len(canh(CInt(i)).dd))) & "|" & canh(CInt(i)).dc & Space(Math.Max(0, 8 - Len(canh(CInt(i)).dc))) & "|" & Xau & VB6.Format(canh(CInt(i)).s - ds1(i) - ds2(i), "0.000") & " | " & xau2 & VB6.Format(ds1(i), "0.000") & " |" & xau4 & VB6.Format(ds2(i), "0.000") & " |" & xau3 & VB6.Format(V(CInt(i + ngoc)), "0.000") & " |" & xau1 & VB6.Format(canh(CInt(i)).s + V(CInt(i + ngoc)), "0.000") & " |")
             Next
             PrintLine(2, "   *=========================================================================*" & vbNewLine)
         End If
@@ -192,7 +192,7 @@ Partial Friend Class frmCDNgang
                 If V(i + ngoc) > 0 Then xau2 = Space(4 - Len(Str(Fix(V(i + ngoc))))) & "+"
                 If V(i + ngoc) < 0 Then xau2 = Space(4 - Len(Str(Fix(V(i + ngoc)))))
                 If VB6.Format(V(i + ngoc), "0.000") = 0 Then xau2 = Space(4 - Len(Str(Fix(V(i + ngoc))))) & " "
-                PrintLine(2, "   | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "| " & canh(CInt(i)).dd & Space(8 - Len(canh(CInt(i)).dd)) & " | " & canh(CInt(i)).dc & Space(8 - Len(canh(CInt(i)).dc)) & "  |" & Xau & VB6.Format(canh(CInt(i)).s, "0.000") & " |" & xau2 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format(canh(CInt(i)).s + V(i + ngoc), "0.000") & " |")
+                PrintLine(2, "   | " & CStr(i + 1) & Space(5 - Len(Str(i + 1))) & "| " & canh(CInt(i)).dd & Space(Math.Max(0, 8 - Len(canh(CInt(i)).dd))) & " | " & canh(CInt(i)).dc & Space(Math.Max(0, 8 - Len(canh(CInt(i)).dc))) & "  |" & Xau & VB6.Format(canh(CInt(i)).s, "0.000") & " |" & xau2 & VB6.Format(V(i + ngoc), "0.000") & " |" & xau1 & VB6.Format(canh(CInt(i)).s + V(i + ngoc), "0.000") & " |")
             Next
             PrintLine(2, "   *================================================================*" & vbNewLine)
         End If
@@ -241,7 +241,7 @@ Partial Friend Class frmCDNgang
             ' 206264.806247097 is the number of arc-seconds in a radian. M(th) adds the transverse
             ' error to the length variance, so an azimuth error of 2" over 1000 m adds about
             ' 2*1000/206265 = 0.0097 m.
-            PrintLine(2, "  |" & diem(CInt(dohinh(CInt(i)).dd)).Ten & Space(8 - Len(diem(CInt(dohinh(CInt(i)).dd)).Ten)) & "|" & diem(CInt(dohinh(CInt(i)).dc)).Ten & Space(8 - Len(diem(CInt(dohinh(CInt(i)).dc)).Ten)) & "|" & Space(7 - Xau) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(mo * Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00|" & xau2 & Fix(de) & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Math.Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
+            PrintLine(2, "  |" & diem(CInt(dohinh(CInt(i)).dd)).Ten & Space(Math.Max(0, 8 - Len(diem(CInt(dohinh(CInt(i)).dd)).Ten))) & "|" & diem(CInt(dohinh(CInt(i)).dc)).Ten & Space(Math.Max(0, 8 - Len(diem(CInt(dohinh(CInt(i)).dc)).Ten))) & "|" & Space(7 - Xau) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(mo * Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - xau1) & Math.Round(Math.Sqrt(s) / (mo * Math.Sqrt(fs)) / 100, 0) & "00|" & xau2 & Fix(de) & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(mo * Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(mo * Math.Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
             If min > Math.Sqrt(s) / (mo * Math.Sqrt(fs)) Then
                 min = Math.Sqrt(s) / (mo * Math.Sqrt(fs))
                 d1 = dohinh(CInt(i)).dd

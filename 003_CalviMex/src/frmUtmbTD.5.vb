@@ -62,7 +62,7 @@ Partial Friend Class frmUtmbtd
 			If diem(i).X < 0 Then vita = Space(10 - Len(Str(Fix(diem(i).X))))
 			If diem(i).Y >= 0 Then vite = Space(11 - Len(Str(Fix(diem(i).Y))))
 			If diem(i).Y < 0 Then vite = Space(10 - Len(Str(Fix(diem(i).Y))))
-			PrintLine(2, "                | " & i - sdm + 1 & Space(5 - Len(Str(i - sdm + 1))) & "| " & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & vita & VB6.Format(diem(i).X, "#0.0000#") & " |" & vite & VB6.Format(diem(i).Y, "#0.0000#") & " |")
+			PrintLine(2, "                | " & i - sdm + 1 & Space(5 - Len(Str(i - sdm + 1))) & "| " & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & vita & VB6.Format(diem(i).X, "#0.0000#") & " |" & vite & VB6.Format(diem(i).Y, "#0.0000#") & " |")
 		Next i
 		PrintLine(2, "                *=================================================*" & vbCrLf)
 		
@@ -94,7 +94,7 @@ Partial Friend Class frmUtmbtd
 				If Len(Str(Fix(goc(i).doo))) = 2 Then kho = "  "
 				If Len(Str(Fix(goc(i).doo))) = 3 Then kho = " "
 				If Len(Str(Fix(goc(i).doo))) = 4 Then kho = ""
-				PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|  " & goc(i).dt & Space(8 - Len(goc(i).dt)) & " |  " & goc(i).dg & Space(8 - Len(goc(i).dg)) & " |  " & goc(i).dp & Space(8 - Len(goc(i).dp)) & " | " & kho & goc(i).doo & " " & VB6.Format(goc(i).pH, "00") & " " & VB6.Format(goc(i).gi, "00.00") & " |            |")
+				PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|  " & goc(i).dt & Space(Math.Max(0, 8 - Len(goc(i).dt))) & " |  " & goc(i).dg & Space(Math.Max(0, 8 - Len(goc(i).dg))) & " |  " & goc(i).dp & Space(Math.Max(0, 8 - Len(goc(i).dp))) & " | " & kho & goc(i).doo & " " & VB6.Format(goc(i).pH, "00") & " " & VB6.Format(goc(i).gi, "00.00") & " |            |")
 			Next i
 			PrintLine(2, "   #=====================================================================#")
 		End If
@@ -144,7 +144,7 @@ Partial Friend Class frmUtmbtd
 				End If
 				kho = Len(Str(Fix(s)))
 				vita = Len(Str(Math.Round(s * Math.Sqrt(Po), 0)))
-				PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & canh(i).dd & Space(8 - Len(canh(i).dd)) & " | " & canh(i).dc & Space(8 - Len(canh(i).dc)) & "  | " & Space(7 - kho) & VB6.Format(s, "0.0000") & " |  " & VB6.Format(1 / Math.Sqrt(Po), "0.0000") & " | 1 : " & Space(7 - vita) & Math.Round((s * Math.Sqrt(Po)) / 100, 0) & "00 |")
+				PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & canh(i).dd & Space(Math.Max(0, 8 - Len(canh(i).dd))) & " | " & canh(i).dc & Space(Math.Max(0, 8 - Len(canh(i).dc))) & "  | " & Space(7 - kho) & VB6.Format(s, "0.0000") & " |  " & VB6.Format(1 / Math.Sqrt(Po), "0.0000") & " | 1 : " & Space(7 - vita) & Math.Round((s * Math.Sqrt(Po)) / 100, 0) & "00 |")
 			Next i
 			PrintLine(2, "   *=================================================================*")
 			If ncanh > 1 Then
@@ -185,7 +185,7 @@ Partial Friend Class frmUtmbtd
 			If diem(i).Y >= 0 Then vite = Space(10 - Len(Str(Fix(diem(i).Y))))
 			If diem(i).Y < 0 Then vite = Space(9 - Len(Str(Fix(diem(i).Y))))
 			' The variances are in m². Taking the root and multiplying by 100 gives cm.
-			PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & vita & VB6.Format(diem(i).X, "0.000") & "|" & vite & VB6.Format(diem(i).Y, "0.000") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + ir(2 * i))), "0.00") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Major(i), "0.00") & "| " & VB6.Format(100 * Minor(i), "0.00") & "|" & VB6.Format((90 / Pi) * MajorAngle(i), "00.0") & "|")
+			PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & vita & VB6.Format(diem(i).X, "0.000") & "|" & vite & VB6.Format(diem(i).Y, "0.000") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + ir(2 * i))), "0.00") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Math.Sqrt(R(2 * i + ir(2 * i)) + R(2 * i + 1 + ir(2 * i + 1))), "0.00") & "| " & VB6.Format(100 * Major(i), "0.00") & "| " & VB6.Format(100 * Minor(i), "0.00") & "|" & VB6.Format((90 / Pi) * MajorAngle(i), "00.0") & "|")
 		Next i
 		PrintLine(2, " *===========================================================================*" & vbCrLf)
 
@@ -225,7 +225,7 @@ Partial Friend Class frmUtmbtd
 				If Len(Str(de)) = 4 Then vite = ""
 				' M(th) = sqrt(mS² + (ma″·S/ρ″)²), with ρ″ = 206264.8 and s the squared length.
 				' Example: mS=0.01 m, ma=2″, S=1000 m gives about 0.0139 m.
-				PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(8 - Len(diem(dohinh(i).dd).Ten)) & "|" & diem(dohinh(i).dc).Ten & Space(8 - Len(diem(dohinh(i).dc).Ten)) & "|" & Space(7 - kho) & VB6.Format(Math.Sqrt(s), "0.0000") & "| " & VB6.Format(Math.Sqrt(fs), "0.0000") & "|1/" & Space(6 - vita) & Math.Round((Math.Sqrt(s) / Math.Sqrt(fs)) / 100, 0) & "00|" & vite & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(Math.Sqrt(fs + Fa * s / ro / ro), "0.0000") & "|")
+				PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dd).Ten))) & "|" & diem(dohinh(i).dc).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dc).Ten))) & "|" & Space(7 - kho) & VB6.Format(Math.Sqrt(s), "0.0000") & "| " & VB6.Format(Math.Sqrt(fs), "0.0000") & "|1/" & Space(6 - vita) & Math.Round((Math.Sqrt(s) / Math.Sqrt(fs)) / 100, 0) & "00|" & vite & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(Math.Sqrt(fs + Fa * s / ro / ro), "0.0000") & "|")
 				If min > Math.Sqrt(s) / Math.Sqrt(fs) Then
 					min = Math.Sqrt(s) / Math.Sqrt(fs)
 					d1 = dohinh(i).dd

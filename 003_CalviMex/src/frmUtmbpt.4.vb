@@ -72,7 +72,7 @@ Partial Friend Class frmUtmbpt
 			If diem(i).Y < 0 Then
 				Hoa = Space(10 - Len(Str(Fix(diem(i).Y))))
 			End If
-			PrintLine(2, "                | " & i - sdm + 1 & Space(5 - Len(Str(i - sdm + 1))) & "| " & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & Khoang & VB6.Format(diem(i).X, "#0.000#") & " |" & Hoa & VB6.Format(diem(i).Y, "#0.000#") & " |")
+			PrintLine(2, "                | " & i - sdm + 1 & Space(5 - Len(Str(i - sdm + 1))) & "| " & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & Khoang & VB6.Format(diem(i).X, "#0.000#") & " |" & Hoa & VB6.Format(diem(i).Y, "#0.000#") & " |")
 		Next i
 		PrintLine(2, "                *===============================================*" & vbCrLf)
 		ProgressBar1.Value = 65
@@ -102,7 +102,7 @@ Partial Friend Class frmUtmbpt
 				If Len(Str(Fix(goc(i).Doo))) = 2 Then Bu = "  "
 				If Len(Str(Fix(goc(i).Doo))) = 3 Then Bu = " "
 				If Len(Str(Fix(goc(i).Doo))) = 4 Then Bu = ""
-				PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|  " & goc(i).dt & Space(8 - Len(goc(i).dt)) & " |  " & goc(i).dg & Space(8 - Len(goc(i).dg)) & " |  " & goc(i).dp & Space(8 - Len(goc(i).dp)) & " | " & Bu & goc(i).Doo & " " & VB6.Format(goc(i).pH, "00") & " " & VB6.Format(goc(i).gi, "00.00") & " |            |")
+				PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "|  " & goc(i).dt & Space(Math.Max(0, 8 - Len(goc(i).dt))) & " |  " & goc(i).dg & Space(Math.Max(0, 8 - Len(goc(i).dg))) & " |  " & goc(i).dp & Space(Math.Max(0, 8 - Len(goc(i).dp))) & " | " & Bu & goc(i).Doo & " " & VB6.Format(goc(i).pH, "00") & " " & VB6.Format(goc(i).gi, "00.00") & " |            |")
 			Next i
 			PrintLine(2, "   #=====================================================================#")
 		End If
@@ -148,7 +148,7 @@ Partial Friend Class frmUtmbpt
 				Khoang = Len(Str(Math.Round(s * Math.Sqrt(Po), 0)))
 				' The relative error S/mS is rounded to hundreds and "00" is appended. For
 				' example, 100000 prints as 1 : 100000.
-				PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & canh(i).dd & Space(8 - Len(canh(i).dd)) & " | " & canh(i).dc & Space(8 - Len(canh(i).dc)) & "  | " & Space(7 - Bu) & VB6.Format(s, "0.000") & "  |  " & VB6.Format(1 / Math.Sqrt(Po), "0.000") & "  | 1 : " & Space(7 - Khoang) & Math.Round(s * Math.Sqrt(Po) / 100, 0) & "00 |")
+				PrintLine(2, "   | " & i + 1 & Space(5 - Len(Str(i + 1))) & "| " & canh(i).dd & Space(Math.Max(0, 8 - Len(canh(i).dd))) & " | " & canh(i).dc & Space(Math.Max(0, 8 - Len(canh(i).dc))) & "  | " & Space(7 - Bu) & VB6.Format(s, "0.000") & "  |  " & VB6.Format(1 / Math.Sqrt(Po), "0.000") & "  | 1 : " & Space(7 - Khoang) & Math.Round(s * Math.Sqrt(Po) / 100, 0) & "00 |")
 			Next i
 			PrintLine(2, "   *=================================================================*")
 			If ncanh > 1 Then
@@ -194,7 +194,7 @@ Partial Friend Class frmUtmbpt
 				Hoa = Space(9 - Len(Str(Fix(diem(i).Y))))
 			End If
 			' 90/π halves the doubled angle while converting it to degrees, so F lies in [0, 180).
-			PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(8 - Len(diem(i).Ten)) & "|" & Khoang & VB6.Format(diem(i).X, "0.000") & "|" & Hoa & VB6.Format(diem(i).Y, "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + ir(2 * i))), "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + ir(2 * i)) + r(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Major(i), "0.000") & "|" & VB6.Format(Minor(i), "0.000") & "|" & VB6.Format(90 / Pi * MajorAngle(i), "00.0") & "|")
+			PrintLine(2, " | " & i + 1 & Space(4 - Len(Str(i + 1))) & "|" & diem(i).Ten & Space(Math.Max(0, 8 - Len(diem(i).Ten))) & "|" & Khoang & VB6.Format(diem(i).X, "0.000") & "|" & Hoa & VB6.Format(diem(i).Y, "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + ir(2 * i))), "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Math.Sqrt(r(2 * i + ir(2 * i)) + r(2 * i + 1 + ir(2 * i + 1))), "0.000") & "|" & VB6.Format(Major(i), "0.000") & "|" & VB6.Format(Minor(i), "0.000") & "|" & VB6.Format(90 / Pi * MajorAngle(i), "00.0") & "|")
 		Next i
 		PrintLine(2, " *===========================================================================*" & vbCrLf)
 		ProgressBar1.Value = 83
@@ -236,7 +236,7 @@ Partial Friend Class frmUtmbpt
 				' s is used as a squared length. 206264.806… is the number of arc seconds per
 				' radian, so M(th) = √(mS² + (ma/ρ)²·S²). For S = 1000 m, mS² = 1e-4 and ma = 2″,
 				' M(th) = 0.0139 m.
-				PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(8 - Len(diem(dohinh(i).dd).Ten)) & "|" & diem(dohinh(i).dc).Ten & Space(8 - Len(diem(dohinh(i).dc).Ten)) & "|" & Space(7 - Bu) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - Khoang) & Math.Round(Math.Sqrt(s) / Math.Sqrt(fs) / 100, 0) & "00|" & Hoa & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(Math.Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
+				PrintLine(2, "  |" & diem(dohinh(i).dd).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dd).Ten))) & "|" & diem(dohinh(i).dc).Ten & Space(Math.Max(0, 8 - Len(diem(dohinh(i).dc).Ten))) & "|" & Space(7 - Bu) & VB6.Format(Math.Sqrt(s), "0.000") & " | " & VB6.Format(Math.Sqrt(fs), "0.000") & " |1/" & Space(6 - Khoang) & Math.Round(Math.Sqrt(s) / Math.Sqrt(fs) / 100, 0) & "00|" & Hoa & de & " " & VB6.Format(mi, "00") & " " & VB6.Format(se, "00.00") & "|" & VB6.Format(Math.Sqrt(Fa), "00.00") & "|" & VB6.Format(Math.Sqrt(fs + Fa * s / ro / ro), "0.000") & "|")
 				' This tracks the smallest S/mS, which is the weakest relative side accuracy.
 				If min > Math.Sqrt(s) / Math.Sqrt(fs) Then
 					min = Math.Sqrt(s) / Math.Sqrt(fs)

@@ -74,13 +74,15 @@ Public Class PlanNetworkTests
 
     ' Pre-analysis: the design's mutual-position table gives each side's length and azimuth (A→P 45°, P→Q 270°).
     ' P fixed by the 100 m side A P along X and the 1100 m side B P along Y: the longer side's larger error lays the
-    ' ellipse along Y, bearing 90°.
+    ' ellipse along Y, bearing 90°. A point named with 12 characters keeps its rows.
     <Theory>
     <InlineData("mnuUtmbpt", "2 1 2 2 0|A 1000 1000|B 1000 1100|P 1100 1100|A B P|B P A|B P|A P", "A\s*\|P\s*\|\s*141\.421.*\|\s*45 00 00\.00\|")>
     <InlineData("mnuUtmbpt", "2 2 0 5 0|A 1000 1000|B 1000 1100|P 1100 1100|Q 1100 1000|A Q|B P|P Q|A P|B Q", "P\s*\|Q\s*\|\s*100\.000.*\|270 00 00\.00\|")>
     <InlineData("mnuUtmbtd", "2 1 2 2 0|A 1000 1000|B 1000 1100|P 1100 1100|A B P|B P A|B P|A P", "A\s*\|P\s*\|\s*141\.421.*\|\s*45 00 00\.00\|")>
     <InlineData("mnuUtmbtd", "2 2 0 5 0|A 1000 1000|B 1000 1100|P 1100 1100|Q 1100 1000|A Q|B P|P Q|A P|B Q", "P\s*\|Q\s*\|\s*100\.000.*\|270 00 00\.00\|")>
     <InlineData("mnuUtmbpt", "2 1 0 2 0|A 1000 1000|B 1100 2100|P 1100 1000|A P|B P", "\|P\s*\|.*\|90\.0\|")>
+    <InlineData("mnuUtmbpt", "2 1 2 2 0|A 1000 1000|B 1000 1100|P-MOC-123456 1100 1100|A B P-MOC-123456|B P-MOC-123456 A|B P-MOC-123456|A P-MOC-123456", "A\s*\|P-MOC-123456\|\s*141\.421")>
+    <InlineData("mnuUtmbtd", "2 1 2 2 0|A 1000 1000|B 1000 1100|P-MOC-123456 1100 1100|A B P-MOC-123456|B P-MOC-123456 A|B P-MOC-123456|A P-MOC-123456", "A\s*\|P-MOC-123456\|\s*141\.421")>
     Public Sub UocTinhLuoiMatBang(ByVal item As String, ByVal data As String, ByVal mau As String)
         Dim lines = {"LuoiUT"}.Concat({data.Split("|"c)(0), "5 2 3 0.01"}).Concat(data.Split("|"c).Skip(1)).ToArray()
         Dim f As Form, seen As List(Of String)
@@ -178,15 +180,18 @@ Public Class PlanNetworkTests
     End Sub
 
     ' The free net with azimuth B→C 359°59'55" (ma 5"), where the coordinates give 0°: its misclosure is 5", not
-    ' 720°, so C moves by millimetres only.
+    ' 720°, so C moves by millimetres only. A, named with 12 characters, is exported with the others.
     <Fact>
     Public Sub BinhSaiLuoiTuDoPhuongViQuaPhuongBac()
         Dim f = Mo(Of frmBsmbtd)("mnuBsmbtd")
-        Dim lines = {TD(0), "3 3 3 1", "5 2 3 5"}.Concat(TD.Skip(3)).Concat({"B C 359 59 55"}).ToArray()
+        Dim lines = {TD(0), "3 3 3 1", "5 2 3 5"}.Concat(TD.Skip(3)).Concat({"B C 359 59 55"}).Select(Function(l) Regex.Replace(l, "\bA\b", "A-MOC-123456")).ToArray()
         Tra(Sub() f.mnunhaptutep.PerformClick(), TempFile(Tmp, "pv.MB", lines))
         Tra(Sub() f.Command1.PerformClick(), dinhDang:="Text")
+        Dim r = BaoCao()
+        Tra(Sub() f.mnuXuattoado.PerformClick())
         Dong(f)
-        Assert.Matches("C\s+\|\s*1100\.00\d\|\s*1099\.99\d", BaoCao())
+        Assert.Matches("C\s+\|\s*1100\.00\d\|\s*1099\.99\d", r)
+        Assert.Matches("1\s+A-MOC-123456\s+999\.998", BaoCao())
     End Sub
 
     ' A report still open in another program (Word holds the one it was offered last time): the adjustment or
@@ -375,10 +380,11 @@ Public Class PlanNetworkTests
     End Sub
 
     ' Horizontal marks: old coordinates and the new cycle's observations. In the second net C moved 2 cm north
-    ' (sides of the new cycle), beyond mQ = 5 mm.
+    ' (sides of the new cycle), beyond mQ = 5 mm. A mark named with 12 characters keeps its rows.
     <Theory>
     <InlineData("Text", "3 3 3 0|A B C 90 00 00|B C A 45 00 00|C A B 45 00 00|A B 100.000|B C 100.000|A C 141.421", "\|\s*3\s*\|\s*C\s*\|.*\|\s+æn ®Þnh")>
     <InlineData("RTF", "4 0 6 0|D 1100.000 1000.000|A B 100.000|B C 100.020|C D 100.000|D A 100.000|A C 141.435|B D 141.421", "C\s+19\.\d\d\s+-?0\.\d\d\s+19\.\d\dKh«ng æn ®Þnh")>
+    <InlineData("Text", "4 0 6 0|D-MOC-123456 1100.000 1000.000|A B 100.000|B C 100.020|C D-MOC-123456 100.000|D-MOC-123456 A 100.000|A C 141.435|B D-MOC-123456 141.421", "\|\s*4\s*\|\s*D-MOC-123456\|.*\|\s+æn ®Þnh")>
     Public Sub DanhGiaOnDinhMocChuyenDichNgang(ByVal dinhDang As String, ByVal data As String, ByVal mau As String)
         Dim d = data.Split("|"c)
         Dim f = Mo(Of frmCDNgang)("mnuDanhgia_doondinh_mocCDngang")
