@@ -149,7 +149,8 @@ Partial Class frmSDTC
             If (Grid1.Rows(i).Cells(0).Value <> Nothing) And (Grid1.Rows(i).Cells(1).Value <> Nothing) And (Grid1.Rows(i).Cells(2).Value <> Nothing) Then
                 ' A 1 in the first column restarts station numbering for a new leg.
                 If Grid1.Rows(i).Cells(0).Value = 1 Then Count = 0
-                ReDim Preserve tramdo(UBound(tramdo) + 1)
+                ' tramdo is indexed by the Grid1 row, so it reaches row i even after skipped rows.
+                ReDim Preserve tramdo(i + 1)
                 Count = Count + 1
                 mia = mia + 1
 
@@ -157,8 +158,9 @@ Partial Class frmSDTC
                 ' rows 0 to 3 and RowCount 5.
                 j1 = (i + 1) * 4
                 Grid2.RowCount = j1 + 1
-                ' Column 3 holds "from ==> to". The two parts label the T row and the S-T row.
-                k = Split(Grid1.Rows(i).Cells(3).Value.ToString, "==>")
+                ' Column 3 holds "from ==> to". The two parts label the T row and the S-T row; an
+                ' empty column 3 leaves both unlabelled.
+                k = Split(Grid1.Rows(i).Cells(3).Value & "", "==>")
                 If i Mod 2 = 0 Then
                     For j = 1 To 4
                         Grid2.Rows(j1 - j).DefaultCellStyle.BackColor = Color.LightCyan

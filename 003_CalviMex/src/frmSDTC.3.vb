@@ -62,7 +62,8 @@ Partial Class frmSDTC
                     ' restart there.
                     ThuTrindo = 0
                 End If
-                ReDim Preserve tramdo(UBound(tramdo) + 1)
+                ' tramdo is indexed by the Grid1 row, so it reaches row i even after skipped rows.
+                ReDim Preserve tramdo(i + 1)
                 ThuTrindo = ThuTrindo + 1
                 ifCha2 = ifCha2 + 1
                 ' Each input row fills four grid rows, chitren−4 to chitren−1. Input row 0 uses
@@ -70,8 +71,8 @@ Partial Class frmSDTC
                 chitren = (i + 1) * 4
                 Grid2.RowCount = chitren + 1
                 ' Column 3 must read "from ==> to". The first name heads the T row and the second
-                ' heads the S−T row.
-                chuoi = Split((Grid1.Rows(i).Cells(3).Value).ToString, "==>")
+                ' heads the S−T row; an empty column 3 leaves both unlabelled.
+                chuoi = Split((Grid1.Rows(i).Cells(3).Value) & "", "==>")
                 ' Alternate input rows are shaded across all four of their grid rows.
                 If i Mod 2 = 0 Then
                     For j = 1 To 4

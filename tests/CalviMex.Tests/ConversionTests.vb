@@ -391,6 +391,15 @@ Public Class ConversionTests
         Assert.Empty(msgs)
         Assert.Equal(2, Enumerable.Range(0, f.Grid1.RowCount).Count(Function(r) f.Grid1.Rows(r).Cells(3).Value IsNot Nothing))
         Assert.True(f.Grid2.RowCount > 8, f.Grid2.RowCount & " rows")
+        ' The second station moved two rows down, without its note: it is still generated, and unlabelled.
+        f.Grid1.RowCount = 5
+        For c = 0 To 3 : f.Grid1(c, 3).Value = If(c < 3, f.Grid1(c, 1).Value, Nothing) : f.Grid1(c, 1).Value = Nothing : Next
+        For Each luoi In {"Thủy chuẩn hạng II", "Thủy chuẩn kỹ thuật"}
+            f.cboLuoi.Text = luoi
+            Assert.Empty(CloseDialogs(Sub() Press(f.btTaosodo)))
+            Assert.Equal(f.Grid1(1, 3).Value, f.Grid2(6, 14).Value)
+            Assert.Equal("", f.Grid2.Rows(13).HeaderCell.Value & "")
+        Next
         ' A K of 0 admits no reading: it is refused instead of drawing for ever.
         f.txtK.Text = "0"
         msgs = CloseDialogs(Sub() Press(f.btTaosodo))
