@@ -102,6 +102,7 @@ Partial Friend Class frmBsmb
             Next i
         End If
         'doc bang 3
+        Bang3.Clear()
         i = 0
         Do While Not EOF(1)
             dong = LineInput(1)
@@ -110,8 +111,8 @@ Partial Friend Class frmBsmb
             Call TachXau(dong)
             i = i + 1
             ' Each line after the azimuth block becomes one column of Bang3, with its tokens
-            ' running down the rows. This code only ever grows the grid, to one column and one row
-            ' more than the data needs.
+            ' running down the rows. The grid, emptied above, only grows here, to one column and one
+            ' row more than the data needs.
             If Bang3.ColumnCount < i Then Bang3.ColumnCount = i + 1
             If Bang3.RowCount < UBound(MangXau) + 2 Then Bang3.RowCount = UBound(MangXau) + 2
             For j = 0 To UBound(MangXau) 'dat tieu de cot

@@ -247,9 +247,10 @@ Partial Friend Class frmCDNgang
                     End If
                 Next
             End If
+            Me.Bang3.Clear()
             i = 0
-            ' Route lines are read until end of file or the first blank line. Line n fills column
-            ' n-1.
+            ' Route lines are read, into the emptied route table, until end of file or the first
+            ' blank line. Line n fills column n-1.
             Do While Not EOF(1)
                 dong = LineInput(1)
                 If dong = "" Then

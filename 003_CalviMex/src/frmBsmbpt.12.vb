@@ -167,9 +167,10 @@ Partial Class frmBsmbpt
             Next
         End If
         ' Nhập bảng 3
+        Bang3.Clear()
         i = 0
         ' Every remaining line up to the first blank one is a route. Route i fills column i-1 from
-        ' top to bottom, and the grid grows to fit the longest route.
+        ' top to bottom of the emptied grid, and the grid grows to fit the longest route.
         Do While Not EOF(1)
             dong = LineInput(1)
             If dong = "" Then Exit Do

@@ -225,8 +225,9 @@ Partial Friend Class frmBsmbtd
                     End If
                 Next 'Ðoc ten diem goc, so do, so giay do
             End If  '------------------------------------Ðoc tuyen do----------------------------------------------
-            ' Every remaining line up to end of file or the first blank line is one route, placed
-            ' in column i - 1 with one point name per row.
+            ' The route table is emptied first. Every remaining line up to end of file or the first
+            ' blank line is one route, placed in column i - 1 with one point name per row.
+            Bang3.Clear()
             i = 0
             Do While Not EOF(1)
                 dong = LineInput(1)

@@ -189,9 +189,9 @@ Public Class IxvoRiaFormTests
     <InlineData("P A B 53 7 48.4", "A B P 63 26 5.8", "B P S 26 33 54.2", "S P A 36 52 11.6", "A P Q 240 15 18.4")>
     Public Sub BsmbClosesTrianglesWithAnAngleMeasuredInParts(ByVal ParamArray angles() As String)
         ' The angle at B (or P) of triangle P-A-B is measured in two parts, and one more angle
-        ' follows them at the same station: the chain stops where the triangle closes. Read over a net with sides, the
-        ' file without sides leaves the side table empty.
-        Dim f = MoBsmb(Luoi("kc.MB", "2 6 4 0", Goc.Concat(Canh).ToArray()))
+        ' follows them at the same station: the chain stops where the triangle closes. Read over a net with sides and a
+        ' route, the file without them leaves the side and route tables empty.
+        Dim f = MoBsmb(Luoi("kc.MB", "2 6 4 0", Goc.Concat(Canh).Concat({"A B P Q"}).ToArray()))
         Goi(f, "OpenFileMB", Luoi("kl.MB", "2 5 0 0", angles))
         Dim cwd = Environment.CurrentDirectory
         Environment.CurrentDirectory = Tmp
@@ -203,6 +203,7 @@ Public Class IxvoRiaFormTests
         Dim r = DocRtf(Path.Combine(Tmp, "Khailuoc.doc"))
         Assert.Matches("P\s+-\s+A\s+-\s+B\s+0\.00", r)
         Assert.Null(CType(Ctl(f, "BangNhapcanhdo"), DataGridView).Rows(0).Cells(0).Value)
+        Assert.Null(CType(Ctl(f, "Bang3"), DataGridView).Rows(0).Cells(0).Value)
         Done(f)
     End Sub
 

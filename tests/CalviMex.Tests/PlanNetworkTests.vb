@@ -289,32 +289,37 @@ Public Class PlanNetworkTests
         Assert.Matches("[ABC]\s+-\s+[ABC]\s+-\s+[ABC]\s+6\.00", BaoCao())
     End Sub
 
-    ' Traverse check over the two routes read from the file (grade Cấp 2).
+    ' Traverse check over the two routes read from the file (grade Cấp 2), read after a net with a third route (on
+    ' frmBsmbpt from the recent list, as Open clears the form): that route is not kept.
     <Theory>
     <InlineData("mnuBsmbpt")>
     <InlineData("mnuBsmbtd")>
     <InlineData("mnuDanhgia_doondinh_mocCDngang")>
     Public Sub KiemTraTuyen(ByVal item As String)
-        Dim p = TempFile(Tmp, "tt.MB", TT)
-        Dim seen As List(Of String)
+        Dim p = TempFile(Tmp, "tt.MB", TT), p3 = TempFile(Tmp, "tt3r.MB", TT.Concat({"X0 X1 X2"}).ToArray())
+        Dim seen As List(Of String), v As Object
         Select Case item
             Case "mnuBsmbpt"
                 Dim f = Mo(Of frmBsmbpt)(item)
-                seen = Tra(Sub() f.tbOpenFile.PerformButtonClick(), p)
+                For Each t In {p, p3} : Tra(Sub() f.tbOpenFile.PerformButtonClick(), t) : Next
+                seen = Tra(Sub() f.RecentToolStripMenuItem.DropDownItems(1).PerformClick())
                 Assert.Equal("D", CStr(f.Bang3.Rows(0).Cells(1).Value))
                 f.SSTab1.SelectedIndex = 4
-                Tra(Sub() f.cmdKiemtraTuyen.PerformClick()) : Dong(f)
+                Tra(Sub() f.cmdKiemtraTuyen.PerformClick()) : v = f.Bang3.Rows(0).Cells(2).Value : Dong(f)
             Case "mnuBsmbtd"
                 Dim f = Mo(Of frmBsmbtd)(item)
+                Tra(Sub() f.mnunhaptutep.PerformClick(), p3)
                 seen = Tra(Sub() f.mnunhaptutep.PerformClick(), p)
                 f.SSTab1.SelectedIndex = 4
-                Tra(Sub() f.mnuKiemTraTuyen.PerformClick()) : Dong(f)
+                Tra(Sub() f.mnuKiemTraTuyen.PerformClick()) : v = f.Bang3.Rows(0).Cells(2).Value : Dong(f)
             Case Else
                 Dim f = Mo(Of frmCDNgang)(item)
+                Tra(Sub() f.mnunhaptutep.PerformClick(), p3)
                 seen = Tra(Sub() f.mnunhaptutep.PerformClick(), p)
                 f.SSTab1.SelectedIndex = 4
-                Tra(Sub() f.mnuKiemTraTuyen.PerformClick()) : Dong(f)
+                Tra(Sub() f.mnuKiemTraTuyen.PerformClick()) : v = f.Bang3.Rows(0).Cells(2).Value : Dong(f)
         End Select
+        Assert.Null(v)
         Assert.Empty(seen.Where(Function(s) s.Contains("định dạng")))
         Assert.Matches("fx = -(1\.41 \(cm\)|0\.014 \(m\))", BaoCao())
     End Sub
