@@ -138,7 +138,8 @@ Partial Friend Class frmBsmbtd
         End With
         If dlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
-            Input(1, Tenluoi)
+            ' The name is its whole first line, as mnughisolieuratep_Click writes it, commas included.
+            Tenluoi = LineInput(1)
             ' The counts are Short, so a value above 32767 in the file raises an error and jumps
             ' to err_0.
             Input(1, sdg)

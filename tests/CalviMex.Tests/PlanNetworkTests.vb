@@ -161,14 +161,14 @@ Public Class PlanNetworkTests
     <Fact>
     Public Sub BinhSaiLuoiMatBangTuDo()
         Dim f = Mo(Of frmBsmbtd)("mnuBsmbtd")
-        Dim p = TempFile(Tmp, "td4.MB", "LuoiTD4", "4 6 6 0", "5 2 2 0", "A 1000.000 1000.000", "B 1000.000 1300.000",
+        Dim p = TempFile(Tmp, "td4.MB", "Luoi, TD4", "4 6 6 0", "5 2 2 0", "A 1000.000 1000.000", "B 1000.000 1300.000",
             "C 1250.000 1320.000", "D 1220.000 980.000", "D A B 95 11 46.7", "A B C 94 34 43.5", "B C D 80 22 35.2",
             "C D A 89 50 57.6", "C A B 37 59 56.7", "A C B 312 34 37.0", "A B 299.995", "B C 250.808", "C D 341.347",
             "D A 220.897", "A C 406.094", "B D 388.323")
         Tra(Sub() f.mnunhaptutep.PerformClick(), p)
         File.Delete(p & ".ghi")
         Tra(Sub() f.mnughisolieuratep.PerformClick(), p & ".ghi")
-        Assert.StartsWith("LuoiTD4" & vbCrLf & "4 6 6 0" & vbCrLf & "5 2 2 0" & vbCrLf & "A", File.ReadAllText(p & ".ghi"))
+        Assert.StartsWith("Luoi, TD4" & vbCrLf & "4 6 6 0" & vbCrLf & "5 2 2 0" & vbCrLf & "A", File.ReadAllText(p & ".ghi"))
         Tra(Sub() f.Command1.PerformClick(), dinhDang:="Text")
         Assert.Contains("KQBSMBTD.kq", Doc().Text)
         For Each diem In {"A\s+\|\s*1000\.002\|\s*999\.998", "B\s+\|\s*1000\.000\|\s*1299\.993", "C\s+\|\s*1250\.007\|\s*1320\.016", "D\s+\|\s*1219\.991\|\s*979\.993", "mo = 0\.514"}
