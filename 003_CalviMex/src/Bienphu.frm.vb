@@ -154,7 +154,8 @@ Partial Friend Class frmCDNgang
         End With
         If Me.dlgCommonDialogOpen.FileName <> "" Then
             FileOpen(1, Me.dlgCommonDialogOpen.FileName, OpenMode.Input)
-            Input(1, Tenluoi)
+            ' The name is its whole first line, as mnughisolieuratep_Click writes it, commas included.
+            Tenluoi = LineInput(1)
             Input(1, sdg)
             Input(1, ngoc)
             Input(1, ncanh)

@@ -393,7 +393,7 @@ Public Class PlanNetworkTests
     Public Sub DanhGiaOnDinhMocChuyenDichNgang(ByVal dinhDang As String, ByVal data As String, ByVal mau As String)
         Dim d = data.Split("|"c)
         Dim f = Mo(Of frmCDNgang)("mnuDanhgia_doondinh_mocCDngang")
-        Dim p = TempFile(Tmp, "cdn.MB", {"LuoiQT", d(0), "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1100.000"}.Concat(d.Skip(1)).ToArray())
+        Dim p = TempFile(Tmp, "cdn.MB", {"Luoi, QT", d(0), "5 2 3 0.01", "A 1000.000 1000.000", "B 1000.000 1100.000", "C 1100.000 1100.000"}.Concat(d.Skip(1)).ToArray())
         Tra(Sub() f.mnunhaptutep.PerformClick(), p)
         Tra(Sub() f.Command1.PerformClick(), dinhDang:=dinhDang)
         Dong(f)
