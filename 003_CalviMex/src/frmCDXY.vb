@@ -524,7 +524,8 @@ Friend Class frmCDXY
         FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input)
         ' File layout: the title on the first line, then nst and nxd. After that come nst lines of
         ' name, X and Y for table 1, then nxd such lines for table 2.
-        Input(1, Tenluoi)
+        ' The title is its whole first line, as mnughisolieuratep_Click writes it, commas included.
+        Tenluoi = LineInput(1)
         txtMota.Text = Tenluoi
         Input(1, nst)
         Input(1, nxd)

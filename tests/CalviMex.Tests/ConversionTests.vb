@@ -23,7 +23,7 @@ Public Class ConversionTests
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChuyendoiXY, "frmCDXY"), frmCDXY)
         ' System 2 is system 1 shifted by (-500, -1500): P must land at (1050, 2050).
-        Dim p = TempFile(Folder, "cdxy.sl", "CDXY", "3 4", "A 1000.000 2000.000", "B 1100.000 2000.000", "C 1000.000 2100.000",
+        Dim p = TempFile(Folder, "cdxy.sl", "CD, XY", "3 4", "A 1000.000 2000.000", "B 1100.000 2000.000", "C 1000.000 2100.000",
                     "A 500.000 500.000", "B 600.000 500.000", "C 500.000 600.000", "P 550.000 550.000")
         TypeIn(p, Sub() f.mnudocsolieututep.PerformClick())
         Assert.Equal("P", f.MFCTable2.Rows(3).Cells(0).Value)
