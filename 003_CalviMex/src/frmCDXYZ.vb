@@ -471,9 +471,8 @@ Friend Class frmCDXYZ
             ' File layout: the description, then nst and nxd, then nst rows for table 1 and nxd
             ' rows for table 2, each holding name, X, Y and Z.
             FileOpen(1, DlgCommonDialogOpen.FileName, OpenMode.Input)
-            ' Input stops at a comma, so a description containing one is cut there and the rest is
-            ' read as nst.
-            Input(1, Tenluoi)
+            ' The description is its whole first line, as mnughisolieuratep_Click writes it, commas included.
+            Tenluoi = LineInput(1)
 			txtMota.Text = Tenluoi
 			Input(1, nst)
 			Input(1, nxd)

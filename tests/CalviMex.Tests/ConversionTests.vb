@@ -97,7 +97,7 @@ Public Class ConversionTests
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuChuyendoiXYZ, "frmCDXYZ"), frmCDXYZ)
         ' System 1 = system 2 + (100, 200, 300): P (15, 25, 35) must become (115, 225, 335).
-        Dim p = TempFile(Folder, "cdxyz.sl", "CDXYZ", "4 5", "A 100.000 200.000 300.000", "B 110.000 200.000 300.000", "C 100.000 220.000 300.000", "D 100.000 200.000 340.000",
+        Dim p = TempFile(Folder, "cdxyz.sl", "CD, XYZ", "4 5", "A 100.000 200.000 300.000", "B 110.000 200.000 300.000", "C 100.000 220.000 300.000", "D 100.000 200.000 340.000",
                     "A 0.000 0.000 0.000", "B 10.000 0.000 0.000", "C 0.000 20.000 0.000", "D 0.000 0.000 40.000", "P 15.000 25.000 35.000")
         TypeIn(p, Sub() f.mnudocsolieututep.PerformClick())
         CloseDialogs(Sub() f.Command1.PerformClick())
