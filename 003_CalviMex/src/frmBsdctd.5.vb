@@ -244,7 +244,8 @@ UIError:
             ' File layout: the network name, then the point count and the measurement count, then
             ' ng point lines, ndo measurement lines, and one line of point names per route until a
             ' blank line or end of file.
-            VB.FileSystem.Input(1, dong)
+            ' The name is its whole first line, as mnughisolieuratep_Click writes it, commas included.
+            dong = VB.FileSystem.LineInput(1)
             txttenluoi.Text = dong
             VB.FileSystem.Input(1, ng)    ' so luong diem
             VB.FileSystem.Input(1, ndo)     ' so luong tuyen

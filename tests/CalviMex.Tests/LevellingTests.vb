@@ -150,7 +150,7 @@ Public Class LevellingTests
     ' frmBsdctd, one datum A1 = 10 (by hand: P1 = 10.5120, P2 = 11.24525, mo = 0.61); the second file
     ' carries two route lines as well, which its reader used to refuse.
     <Theory>
-    <InlineData("LuoiTD|1 4|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|P2 A1 -1.244 5|P1 A1 -0.513 4|", "mo = 0.61")>
+    <InlineData("Luoi, TD|1 4|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|P2 A1 -1.244 5|P1 A1 -0.513 4|", "mo = 0.61")>
     <InlineData("LuoiTD|1 4|A1 10.000|A1 P1 0.512 4|P1 P2 0.734 3|P2 A1 -1.244 5|P1 A1 -0.513 4|A1 P1 P2 A1|P1 P2 A1|", "11.2453")>
     <InlineData("LuoiTD|1 4|A1 10.000|A1 P1 0.512 4|P1 MOCPHU-002 0.734 3|MOCPHU-002 A1 -1.244 5|P1 A1 -0.513 4|", "| MOCPHU-002 |        11.2453")>
     Public Sub AdjustmentOfFreeNetWritesKQBSDCTD(ByVal data As String, ByVal expected As String)
