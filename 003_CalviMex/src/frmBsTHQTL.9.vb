@@ -39,7 +39,8 @@ Partial Friend Class frmBsTHQTL
         On Error GoTo END_SDC
         ' File number 1 is also used when saving, so only one of the two can be open at a time.
         FileOpen(1, FileName, OpenMode.Input)
-        Input(1, dong) : txttenluoi.Text = dong
+        ' The name is its whole first line, as tbSaveFile_Click writes it, commas included.
+        dong = LineInput(1) : txttenluoi.Text = dong
 
         Input(1, ng) : Input(1, ndo)
         ' With a zero count the grid keeps its old row count; otherwise one spare row is left.

@@ -374,7 +374,8 @@ Partial Friend Class frmBsdcpt
         FileOpen(1, FileName, OpenMode.Input)
         mruList.AddItem(Me.DlgCommonDialogOpen.FileName)
 
-        Input(1, dong)
+        ' The name is its whole first line, as tbSaveFile_Click writes it, commas included.
+        dong = LineInput(1)
         Me.txttenluoi.Text = dong
         Input(1, ng)
         Input(1, ndo)

@@ -7,7 +7,7 @@ Public Class LevellingTests
     ' Known A1 = 10, A2 = 12. Route A1-P1-P2-A2 sums 2.002 m over 3.5 km (Wh = +2.0 mm), route
     ' A1-P2-A2 sums 2.001 m over 3.1 km (Wh = +1.0 mm). Least squares by hand: P1 = 10.5113,
     ' P2 = 11.2449, mo = 0.76.
-    Private Const DC As String = "LuoiDC|2 4|A1 10.000|A2 12.000|A1 P1 0.512 1.2|P1 P2 0.734 0.8|P2 A2 0.756 1.5|A1 P2 1.245 1.6|A1 P1 P2 A2|A1 P2 A2|"
+    Private Const DC As String = "Luoi, DC|2 4|A1 10.000|A2 12.000|A1 P1 0.512 1.2|P1 P2 0.734 0.8|P2 A2 0.756 1.5|A1 P2 1.245 1.6|A1 P1 P2 A2|A1 P2 A2|"
 
     ''' <summary>Opens a form through its frmDocument menu item.</summary>
     Private Shared Function Open(Of T As Form)(ByVal item As String) As T
@@ -100,7 +100,7 @@ Public Class LevellingTests
     Public Sub ALockedEnglishReportStopsTheAdjustment()
         Dim f As New frmBsTHQTL()
         f.Show() : Pump()
-        TypeIn(Write(DC, ".DC"), Sub() f.tbOpenFile.PerformButtonClick())
+        Assert.DoesNotContain(TypeIn(Write(DC, ".DC"), Sub() f.tbOpenFile.PerformButtonClick()), Function(s) s.Contains("định dạng"))
         f.optVi.Checked = False : f.optEn.Checked = True
         Dim seen As List(Of String)
         Using held As New FileStream(Path.Combine(Reports, "KQBSDCPT.doc"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.None)
