@@ -86,10 +86,11 @@ Partial Friend Class frmSDTC
             Select Case dlgCommonDialogOpen.FilterIndex
                 Case 1 ' file dac trung hanh I VA II
                     FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
-                    ' The file header holds a first field read into dong, then the count of point
+                    ' The file header holds the network name, read into dong as its whole line (the
+                    ' adjustment forms write it so, commas included), then the count of point
                     ' lines and the count of segment lines. The point lines are skipped, and only
                     ' segments fill Bang1.
-                    Input(1, dong)
+                    dong = LineInput(1)
                     Input(1, SDiemmax)
                     Input(1, SdongLuoimax)
 
@@ -117,7 +118,7 @@ Partial Friend Class frmSDTC
 
                 Case 2 ' file du lieu ban chat *.sdc
                     FileOpen(1, dlgCommonDialogOpen.FileName, OpenMode.Input)
-                    Input(1, dong)
+                    dong = LineInput(1)
                     Input(1, SDiemmax)
                     Input(1, SdongLuoimax)
 

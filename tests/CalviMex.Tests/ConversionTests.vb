@@ -341,7 +341,7 @@ Public Class ConversionTests
     Public Sub LevellingFieldBookGoesToExcel()
         Dim d = Doc()
         Dim f = CType(ByMenu(d.mnuSodoTC, "frmSDTC"), frmSDTC)
-        Dim p = TempFile(Folder, "tc.dc", "Test", "1 1", "A1 10.000", "A1 P1 0.512 0.2")
+        Dim p = TempFile(Folder, "tc.dc", "Te, st", "1 1", "A1 10.000", "A1 P1 0.512 0.2")
         TypeIn(p, Sub() f.mnuOpen.PerformClick())
         Assert.Equal("P1", f.Bang1.Rows(0).Cells(1).Value)
         Dim msgs = CloseDialogs(Sub()
