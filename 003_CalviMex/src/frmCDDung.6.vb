@@ -309,12 +309,14 @@ Err_Renamed:
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
             .FileName = ""
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         Call Soluong()
 
+        Err.Clear()
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         tenluoi = txttenluoi.Text
         PrintLine(1, tenluoi)
 
