@@ -135,14 +135,16 @@ END_SDC:
             .Filter = "Tệp số liệu (*.dc)|*.dc|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
             .FileName = ""
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         Soluong()
         If Not DuSoLieu() Then
             MsgBox("Số liệu điểm hoặc trị đo còn ô trống.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Thông báo lỗi")
             Exit Sub
         End If
+        Err.Clear()
         FileOpen(1, DlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         mruList.AddItem(DlgCommonDialogSave.FileName) ' Thêm hăng mới vào mru
         ChuoiSS = txttenluoi.Text 'dòng text ở bang để lấy tên lưới
         PrintLine(1, ChuoiSS)

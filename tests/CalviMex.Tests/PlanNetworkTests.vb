@@ -368,15 +368,20 @@ Public Class PlanNetworkTests
     End Sub
 
     ' Settlement marks saved with "Ghi số liệu ra tệp" open again whole: the name with its comma, and every row, also
-    ' one whose length is not typed yet. Over a file still open in another program the save shows its error.
-    <Fact>
-    Public Sub LuuVaMoLaiMocLun()
-        Dim f = Mo(Of frmCDDung)("mnuDanhgia_doondinh_moclun"), p = Path.Combine(Tmp, "lun-ra.SL"), khoa As List(Of String)
-        Tra(Sub() f.mnudocsolieututep.PerformClick(), TempFile(Tmp, "lun2.SL", "Moc, lun", "3 3", "M1 10.000", "M2 11.000", "M3 12.000", "M1 M2 1.0003 1", "M2 M3 0.9998 1", "M1 M3 2.0002 2"))
-        f.Bang2.Rows(0).Cells(3).Value = "" : f.Bang2.Rows(1).Cells(3).Value = Nothing
+    ' one whose length is not typed yet. Over a file still open in another program the save shows its error (also
+    ' on the other forms that save the same way).
+    <Theory>
+    <InlineData("mnuDanhgia_doondinh_moclun", "frmCDDung")>
+    <InlineData("", "frmBsTHQTL")>
+    Public Sub LuuVaMoLaiMocLun(ByVal item As String, ByVal form As String)
+        Dim g As Form = If(item = "", New frmBsTHQTL(), ByMenu(Menu(item), form)), f = TryCast(g, frmCDDung), p = Path.Combine(Tmp, "lun-ra.SL"), khoa As List(Of String)
+        g.Show()
+        If f IsNot Nothing Then Tra(Sub() f.mnudocsolieututep.PerformClick(), TempFile(Tmp, "lun2.SL", "Moc, lun", "3 3", "M1 10.000", "M2 11.000", "M3 12.000", "M1 M2 1.0003 1", "M2 M3 0.9998 1", "M1 M3 2.0002 2"))
+        If f IsNot Nothing Then f.Bang2.Rows(0).Cells(3).Value = "" : f.Bang2.Rows(1).Cells(3).Value = Nothing
         Using open As New FileStream(TempFile(Tmp, "lun-ra.SL", ""), FileMode.Open, FileAccess.Read, FileShare.Read)
-            khoa = Answer(Sub() f.mnughisolieuratep.PerformClick(), Function(d) TypeFile(d, p) OrElse ClickButton(d, "OK"))
+            khoa = Answer(Sub() Ctl(g, If(item = "", "tbSaveFile", "mnughisolieuratep")).PerformClick(), Function(d) TypeFile(d, p) OrElse ClickButton(d, "OK"))
         End Using
+        If f Is Nothing Then Dong(g) : Assert.Contains(khoa, Function(s) s.StartsWith("Thông báo lỗi: ") AndAlso s.Contains("lun-ra.SL")) : Return
         File.Delete(p)
         Tra(Sub() f.mnughisolieuratep.PerformClick(), p)
         f.mnutaoluoimoi.PerformClick()
