@@ -19,10 +19,11 @@ Partial Friend Class frmBsmbtd
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
             .FileName = ""
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         Tenluoi = txttenluoi.Text
         mb = Val(txtmb.Text)
         msa = Val(txtmsa.Text)

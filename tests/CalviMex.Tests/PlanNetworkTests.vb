@@ -372,6 +372,7 @@ Public Class PlanNetworkTests
     ' on the other forms that save the same way).
     <Theory>
     <InlineData("mnuDanhgia_doondinh_moclun", "frmCDDung")>
+    <InlineData("mnuBsmbtd", "frmBsmbtd")>
     <InlineData("", "frmBsTHQTL")>
     Public Sub LuuVaMoLaiMocLun(ByVal item As String, ByVal form As String)
         Dim g As Form = If(item = "", New frmBsTHQTL(), ByMenu(Menu(item), form)), f = TryCast(g, frmCDDung), p = Path.Combine(Tmp, "lun-ra.SL"), khoa As List(Of String)
