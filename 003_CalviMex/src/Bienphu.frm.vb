@@ -21,9 +21,10 @@ Partial Friend Class frmCDNgang
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
             .FileName = ""
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         FileOpen(1, Me.dlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         Tenluoi = Me.txttenluoi.Text
         mb = Val(Me.txtmb.Text)
         msa = Val(Me.txtmsa.Text)
