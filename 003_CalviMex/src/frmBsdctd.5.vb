@@ -304,9 +304,11 @@ UIError:
             .FilterIndex = 1
             .FileName = ""
         End With
-        DlgCommonDialogSave.ShowDialog()
+        If DlgCommonDialogSave.ShowDialog() <> DialogResult.OK Then Exit Sub
         Soluong()
+        Err.Clear()
         VB.FileSystem.FileOpen(1, DlgCommonDialogSave.FileName, VB.OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         dong1 = txttenluoi.Text
         PrintLine(1, dong1)
         ' Both counts go on one line, the same layout the reader expects.

@@ -374,6 +374,7 @@ Public Class PlanNetworkTests
     <InlineData("mnuDanhgia_doondinh_moclun", "frmCDDung")>
     <InlineData("mnuBsmbtd", "frmBsmbtd")>
     <InlineData("mnuDanhgia_doondinh_mocCDngang", "frmCDNgang")>
+    <InlineData("mnuBsdctd", "frmBsdctd")>
     <InlineData("", "frmBsTHQTL")>
     Public Sub LuuVaMoLaiMocLun(ByVal item As String, ByVal form As String)
         Dim g As Form = If(item = "", New frmBsTHQTL(), ByMenu(Menu(item), form)), f = TryCast(g, frmCDDung), p = Path.Combine(Tmp, "lun-ra.SL"), khoa As List(Of String)
