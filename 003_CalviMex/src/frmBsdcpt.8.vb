@@ -372,7 +372,7 @@ Partial Friend Class frmBsdcpt
     Public Sub OpenFileDC(ByVal FileName As String)
         On Error GoTo KhongMo
         FileOpen(1, FileName, OpenMode.Input)
-        mruList.AddItem(Me.DlgCommonDialogOpen.FileName)
+        mruList.AddItem(FileName)
 
         ' The name is its whole first line, as tbSaveFile_Click writes it, commas included.
         dong = LineInput(1)

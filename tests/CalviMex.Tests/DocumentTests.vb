@@ -236,6 +236,7 @@ Public Class DocumentTests
                     Assert.Equal("LuoiDC", bs.txttenluoi.Text)
                     Assert.Equal({"A2", "12.000"}, {bs.Bang1.Rows(1).Cells(0).Value, bs.Bang1.Rows(1).Cells(1).Value})
                     Assert.Equal({"A1", "P2", "1.245", "1.6"}, Enumerable.Range(0, 4).Select(Function(c) CStr(bs.Bang2.Rows(3).Cells(c).Value)).ToArray())
+                    Assert.Equal("1 " & fileName, bs.RecentToolStripMenuItem.DropDownItems(0).Text)
                 Case "frmCDWGS84VN2000"
                     Dim cd = CType(OpenForm(form), frmCDWGS84VN2000)
                     Assert.Equal({"P2", "2330100.000", "585100.000"}, Enumerable.Range(0, 3).Select(Function(c) CStr(cd.Table1.Rows(1).Cells(c).Value)).ToArray())
