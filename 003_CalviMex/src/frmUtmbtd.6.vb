@@ -53,9 +53,10 @@ Partial Friend Class frmUtmbtd
             .Filter = "Tệp số liệu (*.SL)|*.SL|Tệp văn bản (*.TXT)|*.TXT|Tất cả tệp ( *.* )|*.*"
             .FilterIndex = 1
             .FileName = ""
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo lỗi") : Exit Sub
         Dim luoi As String
         luoi = Me.txttenluoi.Text 'Ten luoi
         mb = Val(Me.txtmb.Text)

@@ -375,6 +375,7 @@ Public Class PlanNetworkTests
     <InlineData("mnuBsmbtd", "frmBsmbtd")>
     <InlineData("mnuDanhgia_doondinh_mocCDngang", "frmCDNgang")>
     <InlineData("mnuBsdctd", "frmBsdctd")>
+    <InlineData("mnuUtmbtd", "frmUtmbtd")>
     <InlineData("", "frmBsTHQTL")>
     Public Sub LuuVaMoLaiMocLun(ByVal item As String, ByVal form As String)
         Dim g As Form = If(item = "", New frmBsTHQTL(), ByMenu(Menu(item), form)), f = TryCast(g, frmCDDung), p = Path.Combine(Tmp, "lun-ra.SL"), khoa As List(Of String)
