@@ -617,6 +617,7 @@ Public Class IxvoRiaFormTests
             Dim back = tree2.Nodes(PaletteConstants.Be_mat_dia_hinh_M).Nodes("M1").Nodes(PaletteConstants.Diem_do).Nodes
             Assert.Equal({"P1", "P2"}, back.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
             Assert.Equal("13.000", CType(back(1).Tag, PointSurvey).PointH)
+            Assert.Equal("NHA", New ClsSurveyPoint("P2", 2345700, 567900, 13, "NHA").PointCode)
         Finally
             For Each ev In {"DocumentCreated", "DocumentActivated", "DocumentToBeDestroyed"}
                 BoHandler(docs, ev, GetType(PaletteHelper))
