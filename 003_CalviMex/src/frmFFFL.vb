@@ -475,14 +475,16 @@ Partial Friend Class frmFFFL
                     frmDrawing.Draw.EntityPutLayerID(ident, tlayer)
                 Else 'Tach Z
                     dong = Trim(Format(diem(i).H, local))
-                    vitri = InStr(dong, ".", CompareMethod.Text)
-                    ' These are the decimals after the "."; with no "." InStr gives 0 and str
-                    ' becomes the whole text.
+                    vitri = InStr(dong, System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, CompareMethod.Text)
+                    ' These are the decimals after the decimal point; with none (format "0") the
+                    ' whole text is the whole part and str is empty.
+                    If vitri = 0 Then vitri = Len(dong) + 1
                     str = Mid(dong, vitri + 1, Len(dong))
-                    ' Fix truncates toward zero, so 12.35 and -12.35 give "12" and "-12". The
-                    ' whole part is aligned 2 (bottom right) and the decimals 3 (middle left) at
-                    ' 0.8 height, both at the point.
-                    ident = frmDrawing.Draw.AddText2(CStr(Fix(diem(i).H)), diem(i).Y, diem(i).X, diem(i).H, 2, h1, tileho, 0, 1)
+                    ' The whole part is the formatted text before the point, so 12.999 with "0.00"
+                    ' gives "13" and "00", and -0.5 gives "-0" and "50". The whole part is aligned
+                    ' 2 (bottom right) and the decimals 3 (middle left) at 0.8 height, both at the
+                    ' point.
+                    ident = frmDrawing.Draw.AddText2(Mid(dong, 1, vitri - 1), diem(i).Y, diem(i).X, diem(i).H, 2, h1, tileho, 0, 1)
                     frmDrawing.Draw.EntityPutLayerID(ident, tlayer)
                     ident = frmDrawing.Draw.AddText2(str, diem(i).Y, diem(i).X, diem(i).H, 3, h1 * 0.8, tileho, 0, 1)
                     frmDrawing.Draw.EntityPutLayerID(ident, tlayer)

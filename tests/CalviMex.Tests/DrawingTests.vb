@@ -384,10 +384,13 @@ Public Class DrawingTests
     Public Sub CoordinateFilePointsArePlotted(ByVal item As String, ByVal form As String)
         Dim f = Drw()
         Dim r = ByMenu(Menu(item), form)
-        TypeIn(TempFile(Dir, "raidiem.txt", "1 2326000.000 589000.000 12.345 N+", "2 2326010.000 589005.000 12.500 N", "3 2326020.000 589010.000 12.800 N-"), Sub() CType(Ctl(r, "mnuCoordStandard"), ToolStripItem).PerformClick())
-        For Each c In {"ChkTendiem", "ChkDiem"} : CType(Ctl(r, c), CheckBox).Checked = True : Next
+        TypeIn(TempFile(Dir, "raidiem.txt", "1 2326000.000 589000.000 12.345 N+", "2 2326010.000 589005.000 12.500 N", "3 2326020.000 589010.000 12.999 N-"), Sub() CType(Ctl(r, "mnuCoordStandard"), ToolStripItem).PerformClick())
+        For Each c In {"ChkTendiem", "ChkDiem", "ChkDocao"} : CType(Ctl(r, c), CheckBox).Checked = True : Next
+        CType(Ctl(r, "cboDocao"), ComboBox).Text = "Tách Z"
         CloseDialogs(Sub() CType(Ctl(r, "cmdRaidiem"), Button).PerformClick())
         Assert.Equal({"1", "2", "3"}, Texts("Tendiem"))
+        ' Split heights: 12.999 as "0.00" is "13" and "00", not "12" and "00".
+        Assert.Equal({"12", "35", "12", "50", "13", "00"}, Texts("Docao"))
         ' Drawing x is the survey Y, drawing y the survey X, z the height.
         Dim pts = Ents("diem", 1)
         Assert.Equal(3, pts.Count)
