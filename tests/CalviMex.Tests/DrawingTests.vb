@@ -398,6 +398,16 @@ Public Class DrawingTests
         ' Codes N+ N N- join points 1, 2, 3 in one line.
         Dim l = Ents("Noitudong", 3).Single()
         Assert.Equal({589000.0, 2326000, 589005, 2326010, 589010, 2326020}, Enumerable.Range(0, f.Draw.PlineGetNumVers(l)).SelectMany(Function(k) {f.Draw.PlineGetX(l, k), f.Draw.PlineGetY(l, k)}))
+        ' The DXF text export puts the name at (Y, X, Z) as the drawing does; each point gives a name, height and code text
+        ' (24 + 26 + 26 lines), the empty last row nothing.
+        Dim dxf = Path.Combine(Path.GetTempPath(), Dir, "raidiem.dxf")
+        Dim xuat As Action = Sub() r.GetType().GetMethod("mnuXuattepDXF_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r, {Nothing, Nothing})
+        File.Delete(dxf)
+        TypeIn(dxf, xuat)
+        Dim d = File.ReadAllLines(dxf)
+        Assert.Equal({"10", "589000.000", "20", "2326000.000", "30", "12.345", "40"}, d.Skip(8).Take(7))
+        Assert.Equal({"1", "1", "1", "12.345", "1", "N+"}, {d(16), d(17), d(42), d(43), d(68), d(69)})
+        Assert.Equal(8 + 3 * 76, d.Length)
         ' A Topcon SSS fills the same table; a shot line without a code keeps its name.
         TypeIn(TempFile(Dir, "raidiem.SSS", "STN,T1,1.450,MOC", "XYZ,589000.000,2326000.000,12.345", "SS,P9,1.500", "XYZ,589005.000,2326010.000,12.500"), Sub() CType(Ctl(r, "mnuTopconXYZMeanSSS"), ToolStripItem).PerformClick())
         Dim g = CType(Ctl(r, "Grid"), DataGridView)
