@@ -28,7 +28,7 @@ Partial Friend Class frmRaidiem
     ''' <summary>
     ''' The export format comes from the dialog's filter index: 3 is GSI16, 4 is Excel, and anything
     ''' else writes plain text for both TXT and XYH. Under On Error Resume Next, a failing line is
-    ''' skipped and the next one runs.
+    ''' skipped and the next one runs; a file that cannot be opened is told.
     ''' </summary>
     Private Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
         'Export file
@@ -45,7 +45,7 @@ Partial Friend Class frmRaidiem
             .Filter = "Tệp văn bản TXT (*.TXT)|*.TXT|Tệp toạ độ XYH (*.XYH)|*.XYH|Tệp toạ độ GSI16 (*.GSI)|*.GSI|Tệp định dạng excel XLS (*.XLS)|*.XLS"
             .FileName = ""
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         'Sap xep lai theo STT
@@ -59,6 +59,7 @@ Partial Friend Class frmRaidiem
                 ' File number 1 is used by every reader and writer here, so only one file can be
                 ' open at a time.
                 FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
 
                 For i = 0 To Me.Grid.RowCount - 1
                     If Me.Grid.Rows(i).Cells(id(0).id).Value Is Nothing Then Continue For
@@ -168,6 +169,7 @@ Partial Friend Class frmRaidiem
 
             Case Else
                 FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
 
                 For i = 0 To Me.Grid.RowCount - 1
                     If Me.Grid.Rows(i).Cells(id(4).id).Value <> Nothing Then

@@ -563,6 +563,7 @@ Partial Friend Class frmFFFL
             If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
         PrintLine(1, "0")
         PrintLine(1, "SECTION")
         PrintLine(1, "2")
@@ -689,12 +690,13 @@ Partial Friend Class frmFFFL
             .Filter = "Tệp văn bản TXT (*.TXT)|*.TXT|Tệp toạ độ XYH (*.XYH)|*.XYH|Tệp toạ độ GSI16 (*.GSI)|*.GSI|Tệp định dạng excel XLS (*.XLS)|*.XLS"
             .FileName = ""
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         SortIndex()
         Select Case dlgCommonDialogSave.FilterIndex
             Case 3  'GSI16
                 FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
                 For i = 0 To Grid.RowCount - 1
                     Dim TEN, MA, STT, sU, sE, sV, TD As String
                     ' The name is left-padded with zeros to 16 characters: "P12" becomes
@@ -776,6 +778,7 @@ Partial Friend Class frmFFFL
                 System.Threading.Thread.CurrentThread.CurrentCulture = strCulture
             Case Else
                 FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
                 For i = 0 To Grid.RowCount - 1
                     If Grid.Rows(i).Cells(id(4).id).Value <> Nothing Then
                         ' PrintLine with several values separates them by print zones, not commas.

@@ -690,6 +690,7 @@ Friend Class frmRaidiem
             If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
         PrintLine(1, "0")
         PrintLine(1, "SECTION")
         PrintLine(1, "2")
@@ -809,7 +810,7 @@ Friend Class frmRaidiem
             .Filter = "Tệp văn bản TXT (*.TXT)|*.TXT|Tệp toạ độ XYH (*.XYH)|*.XYH|Tệp toạ độ GSI16 (*.GSI)|*.GSI|Tệp định dạng excel XLS (*.XLS)|*.XLS"
             .FileName = ""
             .FilterIndex = 1
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         ' SortIndex runs first so every format writes columns by display position.
@@ -817,6 +818,7 @@ Friend Class frmRaidiem
         Select Case dlgCommonDialogSave.FilterIndex
             Case 3
                 FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
                 For i = 0 To (Grid.RowCount - 1)
                     If Grid.Rows(i).Cells(id(0).id).Value Is Nothing Then Continue For
                     Dim tenstr As String = ""
@@ -911,6 +913,7 @@ Friend Class frmRaidiem
                 ' PrintLine with several arguments puts each value in the next print zone. The
                 ' code column is written only when its cell has a value.
                 FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
                 For i = 0 To (Grid.RowCount - 1)
                     If Grid.Rows(i).Cells(id(4).id).Value <> Nothing Then
                         Call PrintLine(1, Grid.Rows(i).Cells(id(0).id).Value, _

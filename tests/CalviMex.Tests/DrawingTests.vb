@@ -400,7 +400,7 @@ Public Class DrawingTests
         Assert.Equal({589000.0, 2326000, 589005, 2326010, 589010, 2326020}, Enumerable.Range(0, f.Draw.PlineGetNumVers(l)).SelectMany(Function(k) {f.Draw.PlineGetX(l, k), f.Draw.PlineGetY(l, k)}))
         ' The DXF text export puts the name at (Y, X, Z) as the drawing does; each point gives a name, height and code text
         ' (24 + 26 + 26 lines), the empty last row nothing.
-        Dim dxf = Path.Combine(Path.GetTempPath(), Dir, "raidiem.dxf")
+        Dim dxf = Path.Combine(Path.GetTempPath(), Dir, "raidiem.dxf"), ghi = Function(w As Form) TypeFile(w, dxf) OrElse ClickButton(w, "OK")
         Dim xuat As Action = Sub() r.GetType().GetMethod("mnuXuattepDXF_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r, {Nothing, Nothing})
         File.Delete(dxf)
         TypeIn(dxf, xuat)
@@ -408,6 +408,12 @@ Public Class DrawingTests
         Assert.Equal({"10", "589000.000", "20", "2326000.000", "30", "12.345", "40"}, d.Skip(8).Take(7))
         Assert.Equal({"1", "1", "1", "12.345", "1", "N+"}, {d(16), d(17), d(42), d(43), d(68), d(69)})
         Assert.Equal(8 + 3 * 76, d.Length)
+        ' Cancelled, a save says nothing; over a file held open by another program, the error is shown.
+        Assert.DoesNotContain(CloseDialogs(Sub() CType(Ctl(r, "mnuSave"), ToolStripItem).PerformClick()), Function(s) s.StartsWith("Thông báo"))
+        Using open As New FileStream(dxf, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.Contains(Answer(Sub() CType(Ctl(r, "mnuSave"), ToolStripItem).PerformClick(), ghi), Function(s) s.StartsWith("Thông báo: "))
+            Assert.Contains(Answer(xuat, ghi), Function(s) s.StartsWith("Thông báo: "))
+        End Using
         ' A Topcon SSS fills the same table; a shot line without a code keeps its name.
         TypeIn(TempFile(Dir, "raidiem.SSS", "STN,T1,1.450,MOC", "XYZ,589000.000,2326000.000,12.345", "SS,P9,1.500", "XYZ,589005.000,2326010.000,12.500"), Sub() CType(Ctl(r, "mnuTopconXYZMeanSSS"), ToolStripItem).PerformClick())
         Dim g = CType(Ctl(r, "Grid"), DataGridView)

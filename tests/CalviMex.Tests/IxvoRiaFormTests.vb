@@ -367,11 +367,18 @@ Public Class IxvoRiaFormTests
         For Each old In Directory.GetFiles(Tmp, "save.*")
             File.Delete(old)
         Next
-        Answer(Sub() Ctl(f, "mnuSave").PerformClick(), Function(d)
-                                                          AllControls(d).OfType(Of ComboBox)().First(Function(c) c.Text.Contains("(*.TXT)")).SelectedIndex = loai - 1
-                                                          Return TypeFile(d, out)
-                                                      End Function)
+        Dim luu = Function() Answer(Sub() Ctl(f, "mnuSave").PerformClick(), Function(d)
+                                                                             If ClickButton(d, "OK") Then Return True
+                                                                             AllControls(d).OfType(Of ComboBox)().First(Function(c) c.Text.Contains("(*.TXT)")).SelectedIndex = loai - 1
+                                                                             Return TypeFile(d, out)
+                                                                         End Function)
+        luu()
         Assert.Matches(expected, File.ReadAllText(Path.Combine(Tmp, written)))
+        ' Cancelled, the save says nothing; over a text or GSI file held open by another program, the error is shown.
+        Assert.DoesNotContain(CloseDialogs(Sub() Ctl(f, "mnuSave").PerformClick()), Function(m) m.StartsWith("Thông báo"))
+        Using open As New FileStream(out, FileMode.OpenOrCreate, FileAccess.Read, FileShare.Read)
+            If loai < 4 Then Assert.Contains(luu(), Function(m) m.StartsWith("Thông báo: "))
+        End Using
         Done(f)
     End Sub
 
