@@ -698,6 +698,7 @@ Partial Friend Class frmFFFL
                 FileOpen(1, dlgCommonDialogSave.FileName, OpenMode.Output)
                 If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Thông báo") : Exit Sub
                 For i = 0 To Grid.RowCount - 1
+                    If Grid.Rows(i).Cells(id(0).id).Value Is Nothing Then Continue For
                     Dim TEN, MA, STT, sU, sE, sV, TD As String
                     ' The name is left-padded with zeros to 16 characters: "P12" becomes
                     ' "0000000000000P12". The code is padded the same way, or is all zeros when
@@ -718,26 +719,26 @@ Partial Friend Class frmFFFL
                     STT = STT.Replace(" ", "0")
                     STT = STT & CStr(i + 1)
                     ' Coordinates are rounded to 4 decimals and written as whole units of 0.0001,
-                    ' zero-padded to 16: 1234.5678 becomes "0000000012345678". Grid X goes to word
-                    ' 81, Y to 82 and Z to 83.
+                    ' zero-padded to 16 after the sign: 1234.5678 becomes "+0000000012345678". Grid X
+                    ' goes to word 81, Y to 82 and Z to 83.
                     sU = Format(Val(Grid.Rows(i).Cells(id(1).id).Value), "0.0000")
                     sU = Trim(CStr(Val(sU) * 10000))
-                    TD = Space(16 - Len(sU))
+                    TD = Space(16 - Len(sU.TrimStart("-"c)))
                     TD = TD.Replace(" ", "0")
-                    TD = TD & sU
+                    TD = If(sU.StartsWith("-"), "-", "+") & TD & sU.TrimStart("-"c)
                     sU = Format(Val(Grid.Rows(i).Cells(id(2).id).Value), "0.0000")
                     sU = Trim(CStr(Val(sU) * 10000))
-                    sE = Space(16 - Len(sU))
+                    sE = Space(16 - Len(sU.TrimStart("-"c)))
                     sE = sE.Replace(" ", "0")
-                    sE = sE & sU
+                    sE = If(sU.StartsWith("-"), "-", "+") & sE & sU.TrimStart("-"c)
                     sU = Format(Val(Grid.Rows(i).Cells(id(3).id).Value), "0.0000")
                     sU = Trim(CStr(Val(sU) * 10000))
-                    sV = Space(16 - Len(sU))
+                    sV = Space(16 - Len(sU.TrimStart("-"c)))
                     sV = sV.Replace(" ", "0")
-                    sV = sV & sU
-                    ' One GSI line per row: word 11 with row number and name, 71 with the code,
-                    ' then 81, 82 and 83.
-                    PrintLine(1, "*11" & STT & "+" & TEN & " 71....+" & MA & " 81..16+" & TD & " 82..16+" & sE & " 83..16+" & sV)
+                    sV = If(sU.StartsWith("-"), "-", "+") & sV & sU.TrimStart("-"c)
+                    ' One GSI line per filled row: word 11 with row number and name, 71 with the
+                    ' code, then 81, 82 and 83.
+                    PrintLine(1, "*11" & STT & "+" & TEN & " 71....+" & MA & " 81..16" & TD & " 82..16" & sE & " 83..16" & sV)
                 Next i
                 FileClose(1)
             Case 4 'XLS Excel File

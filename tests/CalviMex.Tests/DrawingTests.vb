@@ -414,9 +414,19 @@ Public Class DrawingTests
             Assert.Contains(Answer(Sub() CType(Ctl(r, "mnuSave"), ToolStripItem).PerformClick(), ghi), Function(s) s.StartsWith("Thông báo: "))
             Assert.Contains(Answer(xuat, ghi), Function(s) s.StartsWith("Thông báo: "))
         End Using
+        ' GSI16: one line per filled row (none for the empty last row), a height below zero with its sign.
+        Dim g = CType(Ctl(r, "Grid"), DataGridView), gsi = Path.Combine(Path.GetTempPath(), Dir, "raidiem.GSI")
+        g.Rows(2).Cells(3).Value = "-0.500"
+        File.Delete(gsi)
+        Answer(Sub() CType(Ctl(r, "mnuSave"), ToolStripItem).PerformClick(), Function(w)
+                                                                                 AllControls(w).OfType(Of ComboBox)().First(Function(c) c.Text.Contains("(*.TXT)")).SelectedIndex = 2
+                                                                                 Return TypeFile(w, gsi)
+                                                                             End Function)
+        Dim gl = File.ReadAllLines(gsi)
+        Assert.Equal(3, gl.Length)
+        Assert.EndsWith(" 83..16-0000000000005000", gl(2))
         ' A Topcon SSS fills the same table; a shot line without a code keeps its name.
         TypeIn(TempFile(Dir, "raidiem.SSS", "STN,T1,1.450,MOC", "XYZ,589000.000,2326000.000,12.345", "SS,P9,1.500", "XYZ,589005.000,2326010.000,12.500"), Sub() CType(Ctl(r, "mnuTopconXYZMeanSSS"), ToolStripItem).PerformClick())
-        Dim g = CType(Ctl(r, "Grid"), DataGridView)
         Assert.Equal({"T1", "P9"}, {0, 1}.Select(Function(k) CStr(g.Rows(k).Cells(0).Value)))
         Done(r)
         CloseDrw(f)
