@@ -260,6 +260,7 @@ Partial Friend Class frmRaidiem
             Me.Grid.Rows(kyhieu).Cells(id(1).id).Value = Format(Val(MangXau(1)) / 1000, "0.000")
             Me.Grid.Rows(kyhieu).Cells(id(2).id).Value = Format(Val(MangXau(2)) / 1000, "0.000")
             Me.Grid.Rows(kyhieu).Cells(id(3).id).Value = Format(Val(MangXau(3)) / 1000, "0.000")
+            Me.Grid.Rows(kyhieu).Cells(id(4).id).Value = Nothing
         Next kyhieu
 
         Me.ProgressBar1.Visible = False

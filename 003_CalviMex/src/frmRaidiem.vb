@@ -986,6 +986,7 @@ Friend Class frmRaidiem
             Grid.Rows(i).Cells(id(1).id).Value = Format(Val(MangXau(1)) / 1000, "0.000")
             Grid.Rows(i).Cells(id(2).id).Value = Format(Val(MangXau(2)) / 1000, "0.000")
             Grid.Rows(i).Cells(id(3).id).Value = Format(Val(MangXau(3)) / 1000, "0.000")
+            Grid.Rows(i).Cells(id(4).id).Value = Nothing
         Next i
         ProgressBar1.Visible = False
     End Sub
