@@ -59,7 +59,7 @@ Partial Friend Class frmRaidiem
                 Grid.Rows(dem - 1).Cells(id(1).id).Value = MangXau(0)
                 Grid.Rows(dem - 1).Cells(id(2).id).Value = MangXau(1)
                 Grid.Rows(dem - 1).Cells(id(3).id).Value = MangXau(2)
-                Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
+                If UBound(MangXau) >= 3 Then Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3) Else Grid.Rows(dem - 1).Cells(id(4).id).Value = Nothing
                 ' An 08TP record takes its code from the fourth coordinate field and an 02TP
                 ' record from the fifth. Both write to grid column 4 by position, not through id,
                 ' overwriting the value set just above.
@@ -109,10 +109,12 @@ ThoatNGS08:
                 Grid.Rows(dem - 1).Cells(id(1).id).Value = MangXau(1)
                 Grid.Rows(dem - 1).Cells(id(2).id).Value = MangXau(2)
                 Grid.Rows(dem - 1).Cells(id(3).id).Value = MangXau(3)
-                ' The code field is optional. It is written only when the line splits into exactly
-                ' five fields (UBound 4).
+                ' The code field is optional. It is filled only when the line splits into exactly
+                ' five fields (UBound 4), and emptied otherwise.
                 If UBound(MangXau) = 4 Then
                     Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(4)
+                Else
+                    Grid.Rows(dem - 1).Cells(id(4).id).Value = Nothing
                 End If
             Loop
             ProgressBar1.Value = 0

@@ -1011,7 +1011,7 @@ Partial Friend Class frmFFFL
                     Grid.Rows(i - 1).Cells(id(1).id).Value = MangXau(0)
                     Grid.Rows(i - 1).Cells(id(2).id).Value = MangXau(1)
                     Grid.Rows(i - 1).Cells(id(3).id).Value = MangXau(2)
-                    Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(3)
+                    If UBound(MangXau) >= 3 Then Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(3) Else Grid.Rows(i - 1).Cells(id(4).id).Value = Nothing
                     ' These write the code into fixed column 4 after the id(4) write: 08TP records
                     ' keep field 3, and 02TP records take field 4.
                     If gLeft(dong, 4) = "08TP" Then Grid.Rows(i - 1).Cells(4).Value = MangXau(3)
@@ -1055,8 +1055,8 @@ Partial Friend Class frmFFFL
                 Grid.Rows(i - 1).Cells(id(1).id).Value = MangXau(1)
                 Grid.Rows(i - 1).Cells(id(2).id).Value = MangXau(2)
                 Grid.Rows(i - 1).Cells(id(3).id).Value = MangXau(3)
-                ' The code column is filled only when a line has exactly five fields.
-                If UBound(MangXau) = 4 Then Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(4)
+                ' The code column is filled only when a line has exactly five fields, and emptied otherwise.
+                If UBound(MangXau) = 4 Then Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(4) Else Grid.Rows(i - 1).Cells(id(4).id).Value = Nothing
             Loop
             ProgressBar1.Visible = False
             FileClose(1)

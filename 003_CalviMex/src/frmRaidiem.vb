@@ -1148,7 +1148,7 @@ Friend Class frmRaidiem
                 Grid.Rows(i - 1).Cells(id(1).id).Value = MangXau(0)
                 Grid.Rows(i - 1).Cells(id(2).id).Value = MangXau(1)
                 Grid.Rows(i - 1).Cells(id(3).id).Value = MangXau(2)
-                Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(3)
+                If UBound(MangXau) >= 3 Then Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(3) Else Grid.Rows(i - 1).Cells(id(4).id).Value = Nothing
                 ' These lines write underlying column 4 directly: 08TP takes the code from field
                 ' 3, and 02TP from field 4.
                 If gLeft(dong, 4) = "08TP" Then Grid.Rows(i - 1).Cells(4).Value = MangXau(3)
@@ -1196,7 +1196,7 @@ Friend Class frmRaidiem
             Grid.Rows(i - 1).Cells(id(2).id).Value = MangXau(2)
             Grid.Rows(i - 1).Cells(id(3).id).Value = MangXau(3)
             ' Each line holds name, X, Y and Z, with an optional fifth field for the code.
-            If UBound(MangXau) >= 4 Then Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(4)
+            If UBound(MangXau) >= 4 Then Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(4) Else Grid.Rows(i - 1).Cells(id(4).id).Value = Nothing
         Loop
         ProgressBar1.Visible = False
         FileClose(1)

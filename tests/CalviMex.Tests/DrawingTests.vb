@@ -426,7 +426,7 @@ Public Class DrawingTests
         Assert.Equal(3, gl.Length)
         Assert.EndsWith(" 83..16-0000000000005000", gl(2))
         ' A point file without codes leaves no code of the points before on its points.
-        For Each m In {({"mnuTopconXYZCoord", "0_+4_ x+2326000000_ y+589000000_ z+1000 1A2B"})}
+        For Each m In {({"mnuTopconXYZCoord", "0_+4_ x+2326000000_ y+589000000_ z+1000 1A2B"}), ({"mnuCoordStandard", "4 2326000.000 589000.000 1.000"}), ({"mnuSokkiaXYZ", "08TP" & "4".PadRight(16) & "2326000.000 589000.000 1.000"})}
             g.Rows(0).Cells(4).Value = "N+"
             TypeIn(TempFile(Dir, "ma.txt", m(1)), Sub() CType(Ctl(r, m(0)), ToolStripItem).PerformClick())
             Assert.Equal({m(0), "4", "2326000.000", ""}, {m(0), CStr(g.Rows(0).Cells(0).Value), CStr(g.Rows(0).Cells(1).Value), "" & g.Rows(0).Cells(4).Value})
