@@ -68,9 +68,10 @@ Public Class Grid : Inherits DataGridView
 
             firstrow = CurrentCell.RowIndex
             firstcell = CurrentCell.ColumnIndex
-            ' Grows the grid when the pasted lines would run past the end. Example: 3 lines
-            ' (UBound 2) pasted at row 5 into 6 rows gives 2 + 5 > 6, so RowCount becomes 9.
-            If VB.UBound(values) + firstrow > Me.RowCount Then
+            ' Grows the grid when the pasted lines would reach the new row, which keeps no pasted value,
+            ' or run past the end. Example: 3 lines (UBound 2) pasted at row 3 into 6 rows whose new row
+            ' is row 5 gives 2 + 3 >= 5, so RowCount becomes 7.
+            If VB.UBound(values) + firstrow >= If(Me.NewRowIndex < 0, Me.RowCount, Me.NewRowIndex) Then
                 Me.RowCount = VB.UBound(values) + firstrow + 2
             End If
             For Each row In values
@@ -346,7 +347,7 @@ Public Class Grid : Inherits DataGridView
 
         firstrow = CurrentCell.RowIndex
         firstcell = CurrentCell.ColumnIndex
-        If VB.UBound(values) + firstrow > Me.RowCount Then
+        If VB.UBound(values) + firstrow >= If(Me.NewRowIndex < 0, Me.RowCount, Me.NewRowIndex) Then
             Me.RowCount = VB.UBound(values) + firstrow + 2
         End If
         For Each myrow In values
@@ -391,9 +392,9 @@ Public Class Grid : Inherits DataGridView
 
         firstrow = CurrentCell.RowIndex
         firstcell = CurrentCell.ColumnIndex
-        If VB.UBound(values) + firstrow > Me.RowCount Then
-            ' Grows to one row past the last pasted line, where the tab paste grows by two.
-            Me.RowCount = VB.UBound(values) + firstrow + 1
+        If VB.UBound(values) + firstrow >= If(Me.NewRowIndex < 0, Me.RowCount, Me.NewRowIndex) Then
+            ' Grows by two, as the tab paste does, so the last pasted line stays above the new row.
+            Me.RowCount = VB.UBound(values) + firstrow + 2
         End If
         For Each myrow In values
             Do While VB.InStr(myrow, vbLf) <> False
@@ -440,8 +441,8 @@ Public Class Grid : Inherits DataGridView
 
         firstrow = CurrentCell.RowIndex
         firstcell = CurrentCell.ColumnIndex
-        If VB.UBound(values) + firstrow > Me.RowCount Then
-            Me.RowCount = VB.UBound(values) + firstrow + 1
+        If VB.UBound(values) + firstrow >= If(Me.NewRowIndex < 0, Me.RowCount, Me.NewRowIndex) Then
+            Me.RowCount = VB.UBound(values) + firstrow + 2
         End If
         For Each myrow In values
             Do While VB.InStr(myrow, vbLf) <> False

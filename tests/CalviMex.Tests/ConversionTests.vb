@@ -499,6 +499,23 @@ Public Class ConversionTests
         Assert.Equal({"A", "B", "x", "B", "A", "B"}, Enumerable.Range(0, 6).Select(Function(c) g(c, 6).Value).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub GridPasteKeepsALastLineThatLandsOnTheNewRowOrJustPastTheEnd()
+        ' Three lines whose last lands on the new row (row 7 of 8), then, with no new row, on row
+        ' RowCount: the grid grows and the third line is kept. The space paste grows the same way.
+        Dim f As New Form, g As New Grid With {.ColumnCount = 6, .RowCount = 8}
+        f.Controls.Add(g) : f.Show()
+        Clipboard.SetText("a" & vbCrLf & "b" & vbCrLf & "c")
+        Dim paste = Sub(name As String, args As Object()) GetType(Grid).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, args)
+        g.CurrentCell = g(0, 5) : paste("OnKeyDown", {New KeyEventArgs(Keys.Control Or Keys.V)})
+        Assert.Equal("c", g(0, 7).Value)
+        g.AllowUserToAddRows = False : g.CurrentCell = g(1, 6) : paste("OnKeyDown", {New KeyEventArgs(Keys.Control Or Keys.V)})
+        Assert.Equal("c", g(1, 8).Value)
+        g.AllowUserToAddRows = True : g.CurrentCell = g(2, 8) : paste("mnuPasteSpace_Click", {Nothing, EventArgs.Empty})
+        Assert.Equal("c", g(2, 10).Value)
+        Done(f)
+    End Sub
+
     ''' <summary>A middle-button drag of the block (c1, r1)-(c2, r2) dropped at (endCol, endRow), the state
     ''' that Grid's mouse-down and drag-over handlers leave.</summary>
     Private Shared Sub Drop(ByVal g As Grid, ByVal c1 As Integer, ByVal r1 As Integer, ByVal c2 As Integer, ByVal r2 As Integer, ByVal endCol As Integer, ByVal endRow As Integer)
