@@ -184,7 +184,7 @@ Loi:
         ' This layout must match the read order in OpenFileMB: the name line, then the counts sdg
         ' ngoc ncanh npvi, then mb msa msb ma.
         PrintLine(1, CStr(sdg) & " " & CStr(ngoc) & " " & CStr(ncanh) & " " & CStr(npvi))
-        PrintLine(1, CStr(mb) & " " & CStr(msa) & " " & CStr(msb) & " " & CStr(ma))
+        PrintLine(1, Str(mb) & " " & Str(msa) & " " & Str(msb) & " " & Str(ma))
         'Ghi diem goc
         For i = 0 To sdg - 1
             PrintLine(1, BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString, BangNhapdiemgoc.Rows(i).Cells(1).Value.ToString, BangNhapdiemgoc.Rows(i).Cells(2).Value.ToString)

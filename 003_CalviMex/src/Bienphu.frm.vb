@@ -36,7 +36,7 @@ Partial Friend Class frmCDNgang
         ' Load reads these four counts in this order and then expects exactly that many rows of
         ' each table, so the save order must match the load order.
         PrintLine(1, CStr(sdg) + " " + CStr(ngoc) + " " + CStr(ncanh) + " " + CStr(npvi))
-        PrintLine(1, CStr(mb) + " " + CStr(msa) + " " + CStr(msb) + " " + CStr(ma))
+        PrintLine(1, Str(mb) + " " + Str(msa) + " " + Str(msb) + " " + Str(ma))
         For i = 0 To sdg - 1
             ' PrintLine with several arguments puts each value in its own print zone. Load splits
             ' the line again and requires exactly three fields.

@@ -244,7 +244,7 @@ L0:     FileClose(1)
         ' The header order here must match the Input order in OpenFileMB.
         PrintLine(1, Tenluoi)
         PrintLine(1, sdg & " " & ngoc & " " & ncanh & " " & npvi)
-        PrintLine(1, mb & " " & msa & " " & msb & " " & ma)
+        PrintLine(1, Str(mb) & " " & Str(msa) & " " & Str(msb) & " " & Str(ma))
         For i = 0 To sdg - 1
             ' When PrintLine is given several values, each value starts in the next print zone, so
             ' the fields are separated by spaces.

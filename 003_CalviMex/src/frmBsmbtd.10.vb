@@ -35,7 +35,7 @@ Partial Friend Class frmBsmbtd
         ' The load handler reads these eight header values back in this order (sdg, ngoc, ncanh,
         ' npvi, then mb, msa, msb, ma), so the two must change together.
         PrintLine(1, sdg & " " & ngoc & " " & ncanh & " " & npvi)
-        PrintLine(1, mb & " " & msa & " " & msb & " " & ma)
+        PrintLine(1, Str(mb) & " " & Str(msa) & " " & Str(msb) & " " & Str(ma))
         For i = 0 To sdg - 1
             PrintLine(1, BangNhapdiemgoc.Rows(i).Cells(0).Value.ToString, BangNhapdiemgoc.Rows(i).Cells(1).Value.ToString, BangNhapdiemgoc.Rows(i).Cells(2).Value.ToString)
         Next 'In ra: ten diem goc, x, y

@@ -66,7 +66,7 @@ Partial Friend Class frmUtmbpt
         ' The load routine reads these counts and accuracy values back in exactly this order.
         ' Changing the order or the number of fields breaks existing files.
         PrintLine(1, sdg & " " & sdm & " " & ngoc & " " & ncanh & " " & npvi)
-        PrintLine(1, mb & " " & msa & " " & msb & " " & ma)
+        PrintLine(1, Str(mb) & " " & Str(msa) & " " & Str(msb) & " " & Str(ma))
         For i = 0 To sdg - 1
             ' Each row is written as one line, and TachXau splits it back into cells on load. Save
             ' and load both use file number 1, so only one of them can have a file open at a time.

@@ -74,7 +74,7 @@ Partial Friend Class frmUtmbtd
         PrintLine(1, sdg & " " & sdm & " " & ngoc & " " & ncanh & " " & npvi)
 
         ' The accuracy order mb, msa, msb, ma must match the Input calls on load.
-        PrintLine(1, mb & " " & msa & " " & msb & " " & ma)
+        PrintLine(1, Str(mb) & " " & Str(msa) & " " & Str(msb) & " " & Str(ma))
         For i = 0 To sdg - 1 Step 1
             PrintLine(1, Convert.ToString(Me.BangNhapdiemgoc.Rows(i).Cells(0).Value), Convert.ToString(Me.BangNhapdiemgoc.Rows(i).Cells(1).Value), Convert.ToString(Me.BangNhapdiemgoc.Rows(i).Cells(2).Value))
         Next

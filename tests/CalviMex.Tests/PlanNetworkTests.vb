@@ -168,7 +168,7 @@ Public Class PlanNetworkTests
         Tra(Sub() f.mnunhaptutep.PerformClick(), p)
         File.Delete(p & ".ghi")
         Tra(Sub() f.mnughisolieuratep.PerformClick(), p & ".ghi")
-        Assert.StartsWith("Luoi, TD4" & vbCrLf & "4 6 6 0" & vbCrLf & "5 2 2 0" & vbCrLf & "A", File.ReadAllText(p & ".ghi"))
+        Assert.StartsWith("Luoi, TD4" & vbCrLf & "4 6 6 0" & vbCrLf & " 5  2  2  0" & vbCrLf & "A", File.ReadAllText(p & ".ghi"))
         Tra(Sub() f.Command1.PerformClick(), dinhDang:="Text")
         Assert.Contains("KQBSMBTD.kq", Doc().Text)
         For Each diem In {"A\s+\|\s*1000\.002\|\s*999\.998", "B\s+\|\s*1000\.000\|\s*1299\.993", "C\s+\|\s*1250\.007\|\s*1320\.016", "D\s+\|\s*1219\.991\|\s*979\.993", "mo = 0\.514"}
@@ -385,7 +385,17 @@ Public Class PlanNetworkTests
         Using open As New FileStream(TempFile(Tmp, "lun-ra.SL", ""), FileMode.Open, FileAccess.Read, FileShare.Read)
             khoa = Answer(Sub() Ctl(g, If(item = "", "tbSaveFile", "mnughisolieuratep")).PerformClick(), Function(d) TypeFile(d, p) OrElse ClickButton(d, "OK"))
         End Using
-        If f Is Nothing Then Dong(g) : Assert.Contains(khoa, Function(s) s.StartsWith("Thông báo lỗi: ") AndAlso s.Contains("lun-ra.SL")) : Return
+        ' The accuracies (msb 0.5) saved and opened again under a decimal-comma locale keep their fractions.
+        Dim ci = Threading.Thread.CurrentThread.CurrentCulture, b = TryCast(g.Controls.Find("txtmsb", True).FirstOrDefault(), TextBox), msb As Double = 0.5
+        If b IsNot Nothing Then
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE") : b.Text = "0.5" : File.Delete(p)
+            Try
+                Tra(Sub() Ctl(g, "mnughisolieuratep").PerformClick(), p) : Tra(Sub() Ctl(g, "mnunhaptutep").PerformClick(), p) : msb = Ctl(g, "msb")
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = ci
+            End Try
+        End If
+        If f Is Nothing Then Dong(g) : Assert.Contains(khoa, Function(s) s.StartsWith("Thông báo lỗi: ") AndAlso s.Contains("lun-ra.SL")) : Assert.Equal(0.5, msb) : Return
         File.Delete(p)
         Tra(Sub() f.mnughisolieuratep.PerformClick(), p)
         f.mnutaoluoimoi.PerformClick()
