@@ -27,10 +27,10 @@ Partial Friend Class frmBsmb
         If ncanh >= 0 Then BangNhapcanhdo.RowCount = ncanh + 1
         If npvi >= 0 Then BangNhappvigoc.RowCount = npvi + 1
         txttenluoi.Text = Tenluoi
-        txtmb.Text = mb
-        txtmsa.Text = msa
-        txtmsb.Text = msb
-        txtma.Text = ma
+        txtmb.Text = mb.ToString(System.Globalization.CultureInfo.InvariantCulture)
+        txtmsa.Text = msa.ToString(System.Globalization.CultureInfo.InvariantCulture)
+        txtmsb.Text = msb.ToString(System.Globalization.CultureInfo.InvariantCulture)
+        txtma.Text = ma.ToString(System.Globalization.CultureInfo.InvariantCulture)
 
         For i = 1 To sdg
             dong = LineInput(1)

@@ -180,10 +180,10 @@ Partial Friend Class frmCDNgang
                 Me.BangNhappvigoc.RowCount = npvi + 1
             End If
             Me.txttenluoi.Text = Tenluoi
-            Me.txtmb.Text = mb
-            Me.txtmsa.Text = msa
-            Me.txtmsb.Text = msb
-            Me.txtma.Text = ma
+            Me.txtmb.Text = mb.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            Me.txtmsa.Text = msa.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            Me.txtmsb.Text = msb.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            Me.txtma.Text = ma.ToString(System.Globalization.CultureInfo.InvariantCulture)
             For i = 1 To sdg
                 dong = LineInput(1)
                 TachXau(dong)

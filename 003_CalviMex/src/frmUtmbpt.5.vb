@@ -145,10 +145,10 @@ ErrorHandler:
                 BangNhappvido.RowCount = npvi + 1
             End If
             txttenluoi.Text = tenluoi
-            txtmb.Text = mb
-            txtmsa.Text = msa
-            txtmsb.Text = msb
-            txtma.Text = ma
+            txtmb.Text = mb.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            txtmsa.Text = msa.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            txtmsb.Text = msb.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            txtma.Text = ma.ToString(System.Globalization.CultureInfo.InvariantCulture)
             For i = 0 To sdg - 1
                 dong = LineInput(1)
                 TachXau(dong)

@@ -151,11 +151,11 @@ Partial Friend Class frmUtmbtd
             If npvi >= 0 Then Me.BangNhappvido.RowCount = npvi + 1
             'doc du lieu vao bang nhap. Quy trinh nhap ca ba bang la tương tự nhau
             Me.txttenluoi.Text = Tenluoi
-            ' Option Strict Off turns these Doubles into text.
-            Me.txtmb.Text = mb
-            Me.txtmsa.Text = msa
-            Me.txtmsb.Text = msb
-            Me.txtma.Text = ma
+            ' Written with a decimal point, as Val reads them back.
+            Me.txtmb.Text = mb.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            Me.txtmsa.Text = msa.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            Me.txtmsb.Text = msb.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            Me.txtma.Text = ma.ToString(System.Globalization.CultureInfo.InvariantCulture)
             For i = 0 To sdg - 1 Step 1
                 ' Each row is read as a whole line and split afterwards, unlike the header fields,
                 ' which are read with Input.

@@ -385,12 +385,14 @@ Public Class PlanNetworkTests
         Using open As New FileStream(TempFile(Tmp, "lun-ra.SL", ""), FileMode.Open, FileAccess.Read, FileShare.Read)
             khoa = Answer(Sub() Ctl(g, If(item = "", "tbSaveFile", "mnughisolieuratep")).PerformClick(), Function(d) TypeFile(d, p) OrElse ClickButton(d, "OK"))
         End Using
-        ' The accuracies (msb 0.5) saved and opened again under a decimal-comma locale keep their fractions.
+        ' The accuracies (msb 0.5) saved and opened again, twice, under a decimal-comma locale keep their fractions.
         Dim ci = Threading.Thread.CurrentThread.CurrentCulture, b = TryCast(g.Controls.Find("txtmsb", True).FirstOrDefault(), TextBox), msb As Double = 0.5
         If b IsNot Nothing Then
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE") : b.Text = "0.5" : File.Delete(p)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE") : b.Text = "0.5"
             Try
-                Tra(Sub() Ctl(g, "mnughisolieuratep").PerformClick(), p) : Tra(Sub() Ctl(g, "mnunhaptutep").PerformClick(), p) : msb = Ctl(g, "msb")
+                For k = 1 To 2
+                    File.Delete(p) : Tra(Sub() Ctl(g, "mnughisolieuratep").PerformClick(), p) : Tra(Sub() Ctl(g, "mnunhaptutep").PerformClick(), p) : msb = Ctl(g, "msb")
+                Next
             Finally
                 Threading.Thread.CurrentThread.CurrentCulture = ci
             End Try
