@@ -196,6 +196,7 @@ Partial Friend Class frmChitiet
                 BangDiemgoc.Rows(i).Cells(1).Value = Format(Val(MangXau(1)) / 1000, "0.000")
                 BangDiemgoc.Rows(i).Cells(2).Value = Format(Val(MangXau(2)) / 1000, "0.000")
                 BangDiemgoc.Rows(i).Cells(3).Value = Format(Val(MangXau(3)) / 1000, "0.000")
+                BangDiemgoc.Rows(i).Cells(4).Value = Nothing
             Next
             ProgressBar1.Visible = False
         End If

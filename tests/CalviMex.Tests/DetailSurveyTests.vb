@@ -194,6 +194,12 @@ Public Class DetailSurveyTests
         TypeIn(xyh, Sub() f.mnuXuattepXYH.PerformClick())
         TypeIn(slg, Sub() f.mnuGhisolieugocratep.PerformClick())
         TypeIn(sl, Sub() f.mnuGhisolieudoratep.PerformClick())
+        ' A point file without codes leaves no code of the points before on its points.
+        For Each m In {({"mnuTopconXYZCoord", "0_+KV1_ x+1000000_ y+2000000_ z+10000 1A2B"})}
+            f.BangDiemgoc.Rows(0).Cells(4).Value = "nha"
+            TypeIn(TempFile(Folder, "ma.txt", m(1)), Sub() CType(Ctl(f, m(0)), ToolStripItem).PerformClick())
+            Assert.Equal({m(0), "KV1", ""}, {m(0), CStr(f.BangDiemgoc.Rows(0).Cells(0).Value), "" & f.BangDiemgoc.Rows(0).Cells(4).Value})
+        Next
         Done(f)
         CheckP1(r, msgs)
         Dim p1 = r.First(Function(x) x(0) = "P1")
