@@ -37,7 +37,7 @@ Partial Friend Class frmChitiet
                 BangDiemgoc.Rows(i - 1).Cells(1).Value = MangXau(0)
                 BangDiemgoc.Rows(i - 1).Cells(2).Value = MangXau(1)
                 BangDiemgoc.Rows(i - 1).Cells(3).Value = MangXau(2)
-                BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(3)
+                If UBound(MangXau) >= 3 Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(3) Else BangDiemgoc.Rows(i - 1).Cells(4).Value = Nothing
 
                 ' An "02TP" line carries one more field, so its last column comes from field 4
                 ' instead of field 3.
@@ -223,9 +223,11 @@ Partial Friend Class frmChitiet
             BangDiemgoc.Rows(i - 1).Cells(1).Value = MangXau(1)
             BangDiemgoc.Rows(i - 1).Cells(2).Value = MangXau(2)
             BangDiemgoc.Rows(i - 1).Cells(3).Value = MangXau(3)
-            ' The fifth field is optional.
+            ' The fifth field is optional; without it the code is emptied.
             If UBound(MangXau) = 4 Then
                 BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(4)
+            Else
+                BangDiemgoc.Rows(i - 1).Cells(4).Value = Nothing
             End If
         Loop
         FileClose(1)

@@ -59,7 +59,7 @@ Partial Friend Class frmChitiet
                     BangDiemgoc.Rows(i - 1).Cells(1).Value = MangXau(0)
                     BangDiemgoc.Rows(i - 1).Cells(2).Value = MangXau(1)
                     BangDiemgoc.Rows(i - 1).Cells(3).Value = MangXau(2)
-                    BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(3)
+                    If UBound(MangXau) >= 3 Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(3) Else BangDiemgoc.Rows(i - 1).Cells(4).Value = Nothing
                     ' 08TP rows keep field 3 in column 4, while 02TP rows replace it with field 4.
                     If gLeft(dong, 4) = "08TP" Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(3)
                     If gLeft(dong, 4) = "02TP" Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(4)
@@ -235,8 +235,8 @@ Partial Friend Class frmChitiet
                 BangDiemgoc.Rows(i - 1).Cells(1).Value = MangXau(1)
                 BangDiemgoc.Rows(i - 1).Cells(2).Value = MangXau(2)
                 BangDiemgoc.Rows(i - 1).Cells(3).Value = MangXau(3)
-                ' A fifth column is filled only when the line has exactly five fields.
-                If UBound(MangXau) = 4 Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(4)
+                ' A fifth column is filled only when the line has exactly five fields, and emptied otherwise.
+                If UBound(MangXau) = 4 Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(4) Else BangDiemgoc.Rows(i - 1).Cells(4).Value = Nothing
             Loop
             FileClose(1)
         End If
