@@ -290,6 +290,8 @@ Partial Friend Class frmChitiet
             Grid1.Rows(i - 1).Cells(3).Value = MangXau(3)
             If UBound(MangXau) = 4 Then
                 Grid1.Rows(i - 1).Cells(4).Value = MangXau(4)
+            Else
+                Grid1.Rows(i - 1).Cells(4).Value = Nothing
             End If
         Loop
         i = 0
@@ -313,6 +315,8 @@ Partial Friend Class frmChitiet
             Grid2.Rows(i - 1).Cells(4).Value = MangXau(4)
             If UBound(MangXau) = 5 Then
                 Grid2.Rows(i - 1).Cells(5).Value = MangXau(5)
+            Else
+                Grid2.Rows(i - 1).Cells(5).Value = Nothing
             End If
         Loop
         FileClose(1)

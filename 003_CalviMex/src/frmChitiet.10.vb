@@ -300,7 +300,7 @@ Partial Friend Class frmChitiet
                 Grid1.Rows(i - 1).Cells(1).Value = MangXau(1)
                 Grid1.Rows(i - 1).Cells(2).Value = MangXau(2)
                 Grid1.Rows(i - 1).Cells(3).Value = MangXau(3)
-                If UBound(MangXau) = 4 Then Grid1.Rows(i - 1).Cells(4).Value = MangXau(4)
+                If UBound(MangXau) = 4 Then Grid1.Rows(i - 1).Cells(4).Value = MangXau(4) Else Grid1.Rows(i - 1).Cells(4).Value = Nothing
             Loop
 
             'Đọc toạ độ điểm đo
@@ -319,9 +319,9 @@ Partial Friend Class frmChitiet
                 Grid2.Rows(i - 1).Cells(2).Value = MangXau(2)
                 Grid2.Rows(i - 1).Cells(3).Value = MangXau(3)
                 ' Every Grid2 line must have at least five fields. The sixth is read only when
-                ' there are exactly six.
+                ' there are exactly six, and emptied otherwise.
                 Grid2.Rows(i - 1).Cells(4).Value = MangXau(4)
-                If UBound(MangXau) = 5 Then Grid2.Rows(i - 1).Cells(5).Value = MangXau(5)
+                If UBound(MangXau) = 5 Then Grid2.Rows(i - 1).Cells(5).Value = MangXau(5) Else Grid2.Rows(i - 1).Cells(5).Value = Nothing
             Loop
             FileClose(1) 'Đóng lại tệp tin
         End If

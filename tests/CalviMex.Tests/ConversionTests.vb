@@ -586,6 +586,10 @@ Public Class ConversionTests
         TypeIn(p, Sub() Press(f.btOpen))
         f.cboFormat.Text = "Topcon SSS"
         CloseDialogs(Sub() Press(f.btConvert))
+        ' A file whose points carry no code leaves none of the codes before on them.
+        f.Grid1(4, 0).Value = "nha" : f.Grid2(5, 0).Value = "nha"
+        TypeIn(TempFile(Folder, "cv2.slc", "A 1 2 3", "END", "B 1 2 3 1.500"), Sub() Press(f.btOpen))
+        Assert.Equal({"A", "", "B", ""}, {f.Grid1(0, 0).Value, "" & f.Grid1(4, 0).Value, f.Grid2(0, 0).Value, "" & f.Grid2(5, 0).Value})
         Done(f)
         Dim t = File.ReadAllText(Path.Combine(Reports, "Convert.txt"))
         Assert.Contains("STN     KV1,", t)

@@ -339,6 +339,11 @@ Public Class IxvoRiaFormTests
         Else
             Assert.Contains("110001+00000001 21.024+09000000 22.024+09000000 31...0+00100000", t)
         End If
+        ' A file whose points carry no code leaves none of the codes before on them.
+        Dim g2 As DataGridView = Ctl(f, "Grid2")
+        g2.Rows(0).Cells(5).Value = "NHA"
+        Bam(f, "btOpen", TempFile(Tmp, "conv2.SLC", "A 1 2 3", "END", "B 1 2 3 1.500"))
+        Assert.Equal({"A", "", "B", ""}, {g1.Rows(0).Cells(0).Value, "" & g1.Rows(0).Cells(4).Value, g2.Rows(0).Cells(0).Value, "" & g2.Rows(0).Cells(5).Value})
         Done(f)
     End Sub
 
