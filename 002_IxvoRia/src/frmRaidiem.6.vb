@@ -61,10 +61,10 @@ Partial Friend Class frmRaidiem
                 Grid.Rows(dem - 1).Cells(id(3).id).Value = MangXau(2)
                 If UBound(MangXau) >= 3 Then Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3) Else Grid.Rows(dem - 1).Cells(id(4).id).Value = Nothing
                 ' An 08TP record takes its code from the fourth coordinate field and an 02TP
-                ' record from the fifth. Both write to grid column 4 by position, not through id,
-                ' overwriting the value set just above.
-                If gLeft(dong, 4) = "08TP" Then Grid.Rows(dem - 1).Cells(4).Value = MangXau(3)
-                If gLeft(dong, 4) = "02TP" Then Grid.Rows(dem - 1).Cells(4).Value = MangXau(4)
+                ' record from the fifth (none when it has no fifth), overwriting the value set
+                ' just above.
+                If gLeft(dong, 4) = "08TP" Then Grid.Rows(dem - 1).Cells(id(4).id).Value = MangXau(3)
+                If gLeft(dong, 4) = "02TP" Then Grid.Rows(dem - 1).Cells(id(4).id).Value = If(UBound(MangXau) >= 4, MangXau(4), Nothing)
             End If
         Loop
         FileClose(1)

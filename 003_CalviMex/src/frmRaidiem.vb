@@ -1149,10 +1149,10 @@ Friend Class frmRaidiem
                 Grid.Rows(i - 1).Cells(id(2).id).Value = MangXau(1)
                 Grid.Rows(i - 1).Cells(id(3).id).Value = MangXau(2)
                 If UBound(MangXau) >= 3 Then Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(3) Else Grid.Rows(i - 1).Cells(id(4).id).Value = Nothing
-                ' These lines write underlying column 4 directly: 08TP takes the code from field
-                ' 3, and 02TP from field 4.
-                If gLeft(dong, 4) = "08TP" Then Grid.Rows(i - 1).Cells(4).Value = MangXau(3)
-                If gLeft(dong, 4) = "02TP" Then Grid.Rows(i - 1).Cells(4).Value = MangXau(4)
+                ' These lines write the code column again: 08TP takes the code from field 3, and
+                ' 02TP from field 4 (none when the line has no field 4).
+                If gLeft(dong, 4) = "08TP" Then Grid.Rows(i - 1).Cells(id(4).id).Value = MangXau(3)
+                If gLeft(dong, 4) = "02TP" Then Grid.Rows(i - 1).Cells(id(4).id).Value = If(UBound(MangXau) >= 4, MangXau(4), Nothing)
             End If
         Loop
         FileClose(1)

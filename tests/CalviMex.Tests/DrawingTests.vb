@@ -426,11 +426,17 @@ Public Class DrawingTests
         Assert.Equal(3, gl.Length)
         Assert.EndsWith(" 83..16-0000000000005000", gl(2))
         ' A point file without codes leaves no code of the points before on its points.
-        For Each m In {({"mnuTopconXYZCoord", "0_+4_ x+2326000000_ y+589000000_ z+1000 1A2B"}), ({"mnuCoordStandard", "4 2326000.000 589000.000 1.000"}), ({"mnuSokkiaXYZ", "08TP" & "4".PadRight(16) & "2326000.000 589000.000 1.000"})}
+        For Each m In {({"mnuTopconXYZCoord", "0_+4_ x+2326000000_ y+589000000_ z+1000 1A2B"}), ({"mnuCoordStandard", "4 2326000.000 589000.000 1.000"}), ({"mnuSokkiaXYZ", "08TP" & "4".PadRight(16) & "2326000.000 589000.000 1.000"}), ({"mnuSokkiaXYZ", "02TP" & "4".PadRight(16) & "2326000.000 589000.000 1.000 1.450"})}
             g.Rows(0).Cells(4).Value = "N+"
             TypeIn(TempFile(Dir, "ma.txt", m(1)), Sub() CType(Ctl(r, m(0)), ToolStripItem).PerformClick())
             Assert.Equal({m(0), "4", "2326000.000", ""}, {m(0), CStr(g.Rows(0).Cells(0).Value), CStr(g.Rows(0).Cells(1).Value), "" & g.Rows(0).Cells(4).Value})
         Next
+        ' With the code column dragged to the front, a Sokkia point still shows as name, X, Y, Z, code.
+        g.Columns(4).DisplayIndex = 0
+        TypeIn(TempFile(Dir, "ma.txt", "08TP" & "4".PadRight(16) & "2326000.000 589000.000 1.000 nha"), Sub() CType(Ctl(r, "mnuSokkiaXYZ"), ToolStripItem).PerformClick())
+        Dim shown = g.Columns.Cast(Of DataGridViewColumn)().OrderBy(Function(c) c.DisplayIndex).Select(Function(c) CStr(g.Rows(0).Cells(c.Index).Value)).Take(5).ToArray()
+        For k = 0 To 4 : g.Columns(k).DisplayIndex = k : Next
+        Assert.Equal({"4", "2326000.000", "589000.000", "1.000", "nha"}, shown)
         ' A Topcon SSS fills the same table; a shot line without a code keeps its name.
         TypeIn(TempFile(Dir, "raidiem.SSS", "STN,T1,1.450,MOC", "XYZ,589000.000,2326000.000,12.345", "SS,P9,1.500", "XYZ,589005.000,2326010.000,12.500"), Sub() CType(Ctl(r, "mnuTopconXYZMeanSSS"), ToolStripItem).PerformClick())
         Assert.Equal({"T1", "P9"}, {0, 1}.Select(Function(k) CStr(g.Rows(k).Cells(0).Value)))

@@ -425,7 +425,7 @@ Public Class IxvoRiaFormTests
         Bam(f, "ExportExcel")
         Assert.Matches("A2\tP1\r?\nB2\t2345678\.123\r?\nC2\t567890\.456\r?\nD2\t12\.345\r?\nE2\tNHA", File.ReadAllText(cells))
         ' A point file without codes leaves no code of the points before on its points.
-        For Each m In {({"mnuTopconXYZCoord", "0_+P3_ x+2345700000_ y+567900000_ z+13000 3C4D"}), ({"mnuCoordStandard", "P3 2345700.000 567900.000 13.000"}), ({"mnuSokkiaXYZ", "08TP" & "P3".PadRight(16) & "2345700.000 567900.000 13.000"})}
+        For Each m In {({"mnuTopconXYZCoord", "0_+P3_ x+2345700000_ y+567900000_ z+13000 3C4D"}), ({"mnuCoordStandard", "P3 2345700.000 567900.000 13.000"}), ({"mnuSokkiaXYZ", "08TP" & "P3".PadRight(16) & "2345700.000 567900.000 13.000"}), ({"mnuSokkiaXYZ", "02TP" & "P3".PadRight(16) & "2345700.000 567900.000 13.000 1.450"})}
             Ctl(f, "Grid").Rows(0).Cells(4).Value = "NHA"
             Bam(f, m(0), TempFile(Tmp, "ma.TXT", m(1)))
             Assert.Equal({m(0), "P3", ""}, {m(0), CStr(Ctl(f, "Grid").Rows(0).Cells(0).Value), "" & Ctl(f, "Grid").Rows(0).Cells(4).Value})
