@@ -40,12 +40,12 @@ Partial Friend Class frmChitiet
                 If UBound(MangXau) >= 3 Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(3) Else BangDiemgoc.Rows(i - 1).Cells(4).Value = Nothing
 
                 ' An "02TP" line carries one more field, so its last column comes from field 4
-                ' instead of field 3.
+                ' instead of field 3 (none when it has no field 4).
                 If gLeft(dong, 4) = "08TP" Then
                     BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(3)
                 End If
                 If gLeft(dong, 4) = "02TP" Then
-                    BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(4)
+                    BangDiemgoc.Rows(i - 1).Cells(4).Value = If(UBound(MangXau) >= 4, MangXau(4), Nothing)
                 End If
             End If 'Sokkia
 

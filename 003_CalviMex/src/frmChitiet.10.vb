@@ -60,9 +60,9 @@ Partial Friend Class frmChitiet
                     BangDiemgoc.Rows(i - 1).Cells(2).Value = MangXau(1)
                     BangDiemgoc.Rows(i - 1).Cells(3).Value = MangXau(2)
                     If UBound(MangXau) >= 3 Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(3) Else BangDiemgoc.Rows(i - 1).Cells(4).Value = Nothing
-                    ' 08TP rows keep field 3 in column 4, while 02TP rows replace it with field 4.
+                    ' 08TP rows keep field 3 in column 4, while 02TP rows replace it with field 4 (or none).
                     If gLeft(dong, 4) = "08TP" Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(3)
-                    If gLeft(dong, 4) = "02TP" Then BangDiemgoc.Rows(i - 1).Cells(4).Value = MangXau(4)
+                    If gLeft(dong, 4) = "02TP" Then BangDiemgoc.Rows(i - 1).Cells(4).Value = If(UBound(MangXau) >= 4, MangXau(4), Nothing)
                 End If
             Loop
             FileClose(1)

@@ -195,7 +195,7 @@ Public Class DetailSurveyTests
         TypeIn(slg, Sub() f.mnuGhisolieugocratep.PerformClick())
         TypeIn(sl, Sub() f.mnuGhisolieudoratep.PerformClick())
         ' A point file without codes leaves no code of the points before on its points.
-        For Each m In {({"mnuTopconXYZCoord", "0_+KV1_ x+1000000_ y+2000000_ z+10000 1A2B"}), ({"mnuCoordStandard", "KV1 1000.000 2000.000 10.000"}), ({"mnuSokkiaXYZ", "08TP" & "KV1".PadRight(16) & "1000.000 2000.000 10.000"})}
+        For Each m In {({"mnuTopconXYZCoord", "0_+KV1_ x+1000000_ y+2000000_ z+10000 1A2B"}), ({"mnuCoordStandard", "KV1 1000.000 2000.000 10.000"}), ({"mnuSokkiaXYZ", "08TP" & "KV1".PadRight(16) & "1000.000 2000.000 10.000"}), ({"mnuSokkiaXYZ", "02TP" & "KV1".PadRight(16) & "1000.000 2000.000 10.000 1.450"})}
             f.BangDiemgoc.Rows(0).Cells(4).Value = "nha"
             TypeIn(TempFile(Folder, "ma.txt", m(1)), Sub() CType(Ctl(f, m(0)), ToolStripItem).PerformClick())
             Assert.Equal({m(0), "KV1", ""}, {m(0), CStr(f.BangDiemgoc.Rows(0).Cells(0).Value), "" & f.BangDiemgoc.Rows(0).Cells(4).Value})

@@ -284,7 +284,7 @@ Public Class IxvoRiaFormTests
         Assert.Equal("1" & vbTab & "900.000" & vbTab & "1000.000" & vbTab & "10.000" & vbTab & "NHA", t(2))
         Assert.Equal("2" & vbTab & "1000.000" & vbTab & "1050.000" & vbTab & "9.950" & vbTab, t(3))
         ' A point file without codes leaves no code of the points before on its points.
-        For Each m In {({"mnuTopconXYZCoord", "0_+T1_ x+1000000_ y+1000000_ z+10000 1A2B"}), ({"mnuCoordStandard", "T1 1000.000 1000.000 10.000"}), ({"mnuSokkiaXYZ", "08TP" & "T1".PadRight(16) & "1000.000 1000.000 10.000"})}
+        For Each m In {({"mnuTopconXYZCoord", "0_+T1_ x+1000000_ y+1000000_ z+10000 1A2B"}), ({"mnuCoordStandard", "T1 1000.000 1000.000 10.000"}), ({"mnuSokkiaXYZ", "08TP" & "T1".PadRight(16) & "1000.000 1000.000 10.000"}), ({"mnuSokkiaXYZ", "02TP" & "T1".PadRight(16) & "1000.000 1000.000 10.000 1.450"})}
             g.Rows(0).Cells(4).Value = "NHA"
             Bam(f, m(0), TempFile(Tmp, "ma.TXT", m(1)))
             Assert.Equal({m(0), "T1", ""}, {m(0), CStr(g.Rows(0).Cells(0).Value), "" & g.Rows(0).Cells(4).Value})
