@@ -106,18 +106,24 @@ Public Class PaletteHelper
 
 
     ''' <summary>
-    ''' Registers the document events and creates the palette for the current drawing. Palettes are
-    ''' kept in guiList, keyed by document name.
+    ''' Registers the document events (once) and creates the palette for the current drawing, or shows
+    ''' the one it has. Palettes are kept in guiList, keyed by document name.
     ''' </summary>
     <CommandMethod("DLDH")> _
    Public Sub DoIt() 'This method can have any name
         docs = CadApplication.DocumentManager
-        guiList = New Dictionary(Of String, Gui)()
-        AddHandler docs.DocumentCreated, AddressOf OnDocumentCreated
-        AddHandler docs.DocumentActivated, AddressOf OnDocumentActivated
-        AddHandler docs.DocumentToBeDestroyed, AddressOf OnDocumentToBeDestroyed
-        Dim gui As Gui = InitPalette2(CadApplication.DocumentManager.MdiActiveDocument)
-        guiList.Add(CadApplication.DocumentManager.MdiActiveDocument.Name, gui)
+        If guiList Is Nothing Then
+            guiList = New Dictionary(Of String, Gui)()
+            AddHandler docs.DocumentCreated, AddressOf OnDocumentCreated
+            AddHandler docs.DocumentActivated, AddressOf OnDocumentActivated
+            AddHandler docs.DocumentToBeDestroyed, AddressOf OnDocumentToBeDestroyed
+        End If
+        If guiList.ContainsKey(CadApplication.DocumentManager.MdiActiveDocument.Name) Then
+            guiList(CadApplication.DocumentManager.MdiActiveDocument.Name).m_ps.Visible = True
+        Else
+            Dim gui As Gui = InitPalette2(CadApplication.DocumentManager.MdiActiveDocument)
+            guiList.Add(CadApplication.DocumentManager.MdiActiveDocument.Name, gui)
+        End If
     End Sub
     Private Sub OnDocumentToBeDestroyed(sender As Object, e As DocumentCollectionEventArgs)
 

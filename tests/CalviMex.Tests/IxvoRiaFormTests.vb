@@ -642,6 +642,12 @@ Public Class IxvoRiaFormTests
             Assert.Equal({"P1", "P2"}, back.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
             Assert.Equal("13.000", CType(back(1).Tag, PointSurvey).PointH)
             Assert.Equal("NHA", New ClsSurveyPoint("P2", 2345700, 567900, 13, "NHA").PointCode)
+            ' DLDH once more while the palette stands: no second set of handlers, no second palette.
+            Dim palettes = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Count(Function(x) x.Text = "DỮ LIỆU ĐỊA HÌNH")
+            CloseDialogs(Sub() ph.DoIt())
+            Assert.Equal(palettes, System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Count(Function(x) x.Text = "DỮ LIỆU ĐỊA HÌNH"))
+            Dim created = CType(docs.GetType().GetField("DocumentCreated", Flags).GetValue(docs), [Delegate])
+            Assert.Equal(1, created.GetInvocationList().Count(Function(x) x.Method.DeclaringType Is GetType(PaletteHelper)))
         Finally
             For Each ev In {"DocumentCreated", "DocumentActivated", "DocumentToBeDestroyed"}
                 BoHandler(docs, ev, GetType(PaletteHelper))
@@ -649,6 +655,7 @@ Public Class IxvoRiaFormTests
             For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Text = "DỮ LIỆU ĐỊA HÌNH" OrElse x.Text = "Thêm mô hình").ToList()
                 f.Dispose()
             Next
+            GetType(PaletteHelper).GetField("guiList", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         End Try
     End Sub
 
