@@ -207,6 +207,7 @@ Public Class PaletteHelper
             End If
 
         End While
+        fs.Close()
     End Sub
 
     Private Shared Function ParsePointFromText(input As String) As PointSurvey

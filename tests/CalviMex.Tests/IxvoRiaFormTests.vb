@@ -630,6 +630,8 @@ Public Class IxvoRiaFormTests
                 PaletteHelper.CreateTreeNodeData(p, Ctl(p1, "ContextMenuItemDiemdo"), diemdo)
             Next
             Assert.Equal(2, diemdo.Nodes.Count)
+            ' The imported file is let go, so it can be saved again.
+            File.AppendAllText(ntd, "")
             ' The document closes: the points go into its dictionary and it is saved.
             Dim closing = GetType(PaletteHelper).GetMethod("OnDocumentToBeDestroyed", Flags)
             closing.Invoke(ph, {docs, New Autodesk.AutoCAD.ApplicationServices.DocumentCollectionEventArgs(doc)})
